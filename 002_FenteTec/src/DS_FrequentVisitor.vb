@@ -1,0 +1,7 @@
+Partial Class DS_FrequentVisitor
+
+    Partial Class TBL_TransactionDataTable
+
+    End Class
+
+End Class

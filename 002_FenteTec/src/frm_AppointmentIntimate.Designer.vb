@@ -1,0 +1,100 @@
+Partial Class frm_AppointmentIntimate
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If components IsNot Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents NotifyIconMessage As System.Windows.Forms.NotifyIcon
+    Friend WithEvents FormTimer As System.Windows.Forms.Timer
+    Friend WithEvents notifyTimer As System.Windows.Forms.Timer
+    Friend WithEvents IconTimer As System.Windows.Forms.Timer
+    Friend WithEvents IconImageList As System.Windows.Forms.ImageList
+    Friend WithEvents lblMessage As System.Windows.Forms.LinkLabel
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frm_AppointmentIntimate))
+        Me.FormTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.NotifyIconMessage = New System.Windows.Forms.NotifyIcon(Me.components)
+        Me.notifyTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.IconTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.IconImageList = New System.Windows.Forms.ImageList(Me.components)
+        Me.lblMessage = New System.Windows.Forms.LinkLabel
+        Me.SuspendLayout()
+        '
+        'FormTimer
+        '
+        Me.FormTimer.Interval = 1000
+        '
+        'NotifyIconMessage
+        '
+        Me.NotifyIconMessage.Icon = CType(resources.GetObject("NotifyIconMessage.Icon"), System.Drawing.Icon)
+        '
+        'notifyTimer
+        '
+        Me.notifyTimer.Interval = 1000
+        '
+        'IconTimer
+        '
+        Me.IconTimer.Interval = 500
+        '
+        'IconImageList
+        '
+        Me.IconImageList.ImageStream = CType(resources.GetObject("IconImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.IconImageList.TransparentColor = System.Drawing.Color.Transparent
+        Me.IconImageList.Images.SetKeyName(0, "")
+        Me.IconImageList.Images.SetKeyName(1, "")
+        '
+        'lblMessage
+        '
+        Me.lblMessage.AutoSize = True
+        Me.lblMessage.BackColor = System.Drawing.Color.Transparent
+        Me.lblMessage.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblMessage.Font = New System.Drawing.Font("Verdana", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMessage.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
+        Me.lblMessage.Location = New System.Drawing.Point(0, 0)
+        Me.lblMessage.Name = "lblMessage"
+        Me.lblMessage.Padding = New System.Windows.Forms.Padding(4, 2, 4, 2)
+        Me.lblMessage.Size = New System.Drawing.Size(356, 36)
+        Me.lblMessage.TabIndex = 3
+        Me.lblMessage.TabStop = True
+        Me.lblMessage.Text = "Your Visitor is Arrived"
+        Me.lblMessage.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'frm_AppointmentIntimate
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.BackgroundImage = My.Resources.Resources.Background_1x710
+        Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ClientSize = New System.Drawing.Size(363, 40)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.lblMessage)
+        Me.DoubleBuffered = True
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.KeyPreview = True
+        Me.Name = "frm_AppointmentIntimate"
+        Me.ShowInTaskbar = False
+        Me.TopMost = True
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

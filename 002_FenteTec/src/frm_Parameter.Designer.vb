@@ -1,0 +1,54 @@
+Partial Class frm_Parameter
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtIPAddress As System.Windows.Forms.TextBox
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents chkDesignation As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBroadcast As System.Windows.Forms.CheckBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtVisitorStatusLeft As System.Windows.Forms.TextBox
+    Friend WithEvents txtVisitorStatusOverStaying As System.Windows.Forms.TextBox
+    Friend WithEvents txtVisitorStatusInside As System.Windows.Forms.TextBox
+    Friend WithEvents txtVisitorStatusWaiting As System.Windows.Forms.TextBox
+    Friend WithEvents txtVisitorStatusRejected As System.Windows.Forms.TextBox
+    Friend WithEvents btnVisitorStatusLeft As System.Windows.Forms.Button
+    Friend WithEvents btnVisitorStatusOverStaying As System.Windows.Forms.Button
+    Friend WithEvents btnVisitorStatusInside As System.Windows.Forms.Button
+    Friend WithEvents btnVisitorStatusWaiting As System.Windows.Forms.Button
+    Friend WithEvents btnVisitorStatusRejected As System.Windows.Forms.Button
+    Friend WithEvents grpVisitorColorStatus As System.Windows.Forms.GroupBox
+    Friend WithEvents chkShowHelpMsges As System.Windows.Forms.CheckBox
+    Friend WithEvents grpGatePass As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbSvisitorPass As System.Windows.Forms.ComboBox
+    Friend WithEvents btnVisitorStatusMeetingOver As System.Windows.Forms.Button
+    Friend WithEvents txtVisitorStatusMeetingOver As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents lblHeading As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+    Friend WithEvents pnlMessage As System.Windows.Forms.Panel
+    Friend WithEvents lblMessage As System.Windows.Forms.Label
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmbLVisitorPass As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnVisitorStatusPreApproved As System.Windows.Forms.Button
+    Friend WithEvents txtVisitorStatusPreApproved As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents chkPurpose As System.Windows.Forms.CheckBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Material As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbMaterialPrintFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+End Class
