@@ -292,7 +292,7 @@ Public Class frmUpdateAgp
 
     ''' <summary>
     ''' Expects three lines in order: user name, encoded password, server. The second line goes
-    ''' through clsEncryption.DecriptPassword before it is stored in DBPwd. A missing line gives an
+    ''' through FenteTec's clsFunctions.DecriptUsernamePassword before it is stored in DBPwd. A missing line gives an
     ''' empty value, since Trim turns Nothing into an empty string.
     ''' </summary>
     Private Function ReadIni(ByVal FilePath As String) As Boolean
@@ -317,7 +317,7 @@ Public Class frmUpdateAgp
             DBUser = Trim(myReader.ReadLine())
             DBPwd = Trim(myReader.ReadLine())
             'Decript password to connect with database
-            DBPwd = clsEncryption.DecriptPassword(DBPwd)
+            DBPwd = New FenteTec.clsFunctions().DecriptUsernamePassword(DBPwd)
             DBServer = Trim(myReader.ReadLine())
 
             myReader.Close()
@@ -618,12 +618,12 @@ Public Class frmUpdateAgp
 
     ''' <summary>
     ''' Hands the server, database name, credentials and this setup's startup folder to
-    ''' InstallDB.Install, then appends any text left in DbErrors to txtReport.
+    ''' InstallDB.Main, then appends any text left in DbErrors to txtReport.
     ''' </summary>
     Private Sub UpgradeDatabase(ByVal AgpPath As String)
         'Calling InstallDB to Upgrade DB
         Dim objdb As New InstallDB
-        objdb.Install(DBServer, AGPDBName, DBUser, DBPwd, System.Windows.Forms.Application.StartupPath)
+        objdb.Main(DBServer, AGPDBName, DBUser, DBPwd, System.Windows.Forms.Application.StartupPath)
         If objdb.DbErrors <> "" Then
             txtReport.Text = txtReport.Text & vbCrLf & objdb.DbErrors
         End If

@@ -11,7 +11,7 @@ Imports System.Net.NetworkInformation
 Imports System.Text
 Imports System.IO.Ports
 
-Module CALVAVEXLib
+Public Module CALVAVEXLib
     Public Const CodeVersion As String = "2.01 Release 19"
     Public Const DataVersion As String = "Data63"
     Public blnRelease As Boolean
@@ -292,7 +292,7 @@ Module CALVAVEXLib
                 bln2WaySMS = True
                 blnCardReader = True
             Else
-                intPos = InStr(strPKey, "ng=", 1) 'Get Number of Gates
+                intPos = InStr(strPKey, "ng=", CompareMethod.Text) 'Get Number of Gates
                 If intPos > 0 Then
                     intPosEndsAt = InStr(intPos + 3, strPKey, ";")
                     intNoofgates = Mid(strPKey, intPos + 3, intPosEndsAt - intPos - 3)
@@ -300,21 +300,21 @@ Module CALVAVEXLib
                 Else
                     intNoofgates = 0
                 End If
-                intPos = InStr(strPKey, "mp=", 1)
+                intPos = InStr(strPKey, "mp=", CompareMethod.Text)
                 If intPos > 0 Then
                     intPosEndsAt = InStr(intPos + 3, strPKey, ";")
                     strModules = Mid(strPKey, intPos + 3, intPosEndsAt - intPos - 3)
-                    blnAuthorizationMod = InStr(strModules, ",OA,", 1) > 0
-                    blnUserChatMod = InStr(strModules, ",CM,", 1) > 0
-                    blnAppointmentMod = InStr(strModules, ",AM,", 1) > 0
-                    blnBarcodeMod = InStr(strModules, ",BM,", 1) > 0
-                    blnVehicleMod = InStr(strModules, ",VM,", 1) > 0
-                    blnMultigate = InStr(strModules, ",MG,", 1) > 0
-                    bln1WaySMS = InStr(strModules, ",1S,", 1) > 0
-                    bln2WaySMS = InStr(strModules, ",2S,", 1) > 0
-                    blnMultiSite = InStr(strModules, ",MS,", 1) > 0
-                    blnMaterialIO = InStr(strModules, ",IO,", 1) > 0
-                    blnCardReader = InStr(strModules, ",CR,", 1) > 0
+                    blnAuthorizationMod = InStr(strModules, ",OA,", CompareMethod.Text) > 0
+                    blnUserChatMod = InStr(strModules, ",CM,", CompareMethod.Text) > 0
+                    blnAppointmentMod = InStr(strModules, ",AM,", CompareMethod.Text) > 0
+                    blnBarcodeMod = InStr(strModules, ",BM,", CompareMethod.Text) > 0
+                    blnVehicleMod = InStr(strModules, ",VM,", CompareMethod.Text) > 0
+                    blnMultigate = InStr(strModules, ",MG,", CompareMethod.Text) > 0
+                    bln1WaySMS = InStr(strModules, ",1S,", CompareMethod.Text) > 0
+                    bln2WaySMS = InStr(strModules, ",2S,", CompareMethod.Text) > 0
+                    blnMultiSite = InStr(strModules, ",MS,", CompareMethod.Text) > 0
+                    blnMaterialIO = InStr(strModules, ",IO,", CompareMethod.Text) > 0
+                    blnCardReader = InStr(strModules, ",CR,", CompareMethod.Text) > 0
                     If Not blnMultiSite Then
                         GI_Site_Cnt = 1
                     End If

@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Net.Mail
 Imports System.Net
-Imports xl = Excel
+Imports xl = Microsoft.Office.Interop.Excel
 
 
 ''' <summary>

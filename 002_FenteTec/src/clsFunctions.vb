@@ -513,7 +513,7 @@ Public Class clsFunctions
     '               strCriteria    = Criteria of Query which are constant for particual grid. It do not depend of settings of back button at run time.
     ' Return      : Sql statement having all table related to the grid and its Criteria
     ' Created/Modified : 08 Jan 2007/30 Dec 2007
-    Public Function GetSQLQuery(ByVal strFormCaption As String, ByVal strCriteria As String) As String
+    Public Function GetSQLQuery(ByVal strFormCaption As String, Optional ByVal strCriteria As String = "") As String
         Dim DS As DataSet
         Dim strQuery As String
         Dim index As Integer

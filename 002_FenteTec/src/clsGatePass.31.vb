@@ -285,9 +285,9 @@ Partial Public Class clsGatePass
             ElseIf GPID = 46 Then
                 Print_BRISATIA_JALVONO(intRowid, GPID, e, PrintDoc)
             ElseIf GPID = 48 Then
-                Print_BRISATIA_VALTEZA(intRowid, GPID, e, PrintDoc)
+                Print_BRISATIA_WWI(intRowid, GPID, e, PrintDoc)
             ElseIf GPID = 51 Then
-                Print_BRISATIA_JALBEVIK(intRowid, GPID, e, PrintDoc)
+                Print_BRISATIA_PULLMAN(intRowid, GPID, e, PrintDoc)
             End If
         Catch ex As Exception
             ' Errors here are only shown to the user and are not written to tbl_ErrorLog.

@@ -133,7 +133,7 @@ Partial Public Class clsGatePass
             ElseIf mPrintFormatID = 19 Then
                 PrintGPPLN37X40NMDCKD(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 20 Then
-                PrintGPPLN37X40DRABELIAWithLogoKD(intRowid, mPrintFormatID, e, PrintDoc)
+                PrintGPPLN37X40NMDCWithLogoKD(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 22 Then
                 Print_OBRADOR_GP_PLN37X40(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 25 Then
@@ -165,11 +165,11 @@ Partial Public Class clsGatePass
             ElseIf mPrintFormatID = 45 Then
                 Print_General_JALVONO_7X4(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 47 Then
-                Print_General_WWI_7X4(intRowid, mPrintFormatID, e, PrintDoc)
+                Print_General_VALTEZA_7X4(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 49 Then
                 Print_General_Excel_Crop_7X4(intRowid, mPrintFormatID, e, PrintDoc)
             ElseIf mPrintFormatID = 50 Then
-                Print_VP_PullMan(intRowid, mPrintFormatID, e, PrintDoc)
+                Print_VP_JalbeVik(intRowid, mPrintFormatID, e, PrintDoc)
             End If
 
         Catch ex As Exception

@@ -85,7 +85,7 @@ Public Class frm_PostOutTime
             If tnghrminsec.Length = 3 Then
                 vOutTomeSplit = tnghrminsec(1) & ":00 " & tnghrminsec(2)
                 ' The date part is not saved here, only the time with seconds added.
-                clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & Replace(vOutTomeSplit, "'", "''") & "', VisitorStatusId =" & lvisitorstatusid.PostOutTime & ",ExitGate=" & intGateID & " where TranId = " & vTransId)
+                clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & Replace(vOutTomeSplit, "'", "''") & "', VisitorStatusId =" & VisitorStatus.Left & ",ExitGate=" & intGateID & " where TranId = " & vTransId)
                 Me.Close()
             Else
                 MsgBox("Invalid  Out Time.")

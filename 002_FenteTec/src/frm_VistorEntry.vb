@@ -251,7 +251,7 @@ Public Class frm_VistorEntry
 
             ' The entry is stamped with the server's current time and this station's gate,
             ' intGateID.
-            clsTransaction.SaveTransaction("A"c, 0, "", objGP.VisitorID, ControlClass.GetServerTime, objGP.CompanyID, objGP.CompanyAddID, objGP.MainEmpToMeet, ControlClass.GetServerTime().ToString("hh:mm:ss tt"), intGateID, ControlClass.GetServerTime().ToString("hh:mm:ss tt"), A51TimeCategory.Other, Duration, objGP.VisitType, objGP.VisitorType, objGP.Purpose, True, False, 0, False, DateTime.MinValue, Nothing, 0, GPID)
+            clsTransaction.SaveTransaction("A"c, 0, "", objGP.VisitorID, ControlClass.GetServerTime, objGP.CompanyID, objGP.CompanyAddID, objGP.MainEmpToMeet, ControlClass.GetServerTime().ToString("hh:mm:ss tt"), intGateID, ControlClass.GetServerTime().ToString("hh:mm:ss tt"), VisitorStatus.Inside, Duration, objGP.VisitType, objGP.VisitorType, objGP.Purpose, True, False, 0, False, DateTime.MinValue, Nothing, 0, GPID)
             Return True
         Catch ex As Exception
             MsgBox("Error in Attendance Entry : " & ex.Message)

@@ -1,0 +1,3 @@
+Public Class crpt_brisatia_pelbetra
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSendSMS
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frm_ChangePassword
+    Inherits Form
+End Class

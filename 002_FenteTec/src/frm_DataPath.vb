@@ -1,0 +1,4 @@
+Public Class frm_DataPath
+    Inherits Form
+    Public blnCallByUser As Boolean
+End Class

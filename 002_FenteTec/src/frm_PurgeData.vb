@@ -1,0 +1,3 @@
+Public Class frm_PurgeData
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frm_VisitorInbox
+    Inherits Form
+End Class

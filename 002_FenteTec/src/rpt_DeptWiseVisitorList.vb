@@ -1,0 +1,3 @@
+Public Class rpt_DeptWiseVisitorList
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class

@@ -1,0 +1,3 @@
+Public Class rpt_FrequentVisitorDetails
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class

@@ -1,0 +1,3 @@
+Public Class rpt_OrgWiseVisitorList
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class

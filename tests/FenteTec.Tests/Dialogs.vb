@@ -1,0 +1,83 @@
+''' <summary>
+''' Answers the modal dialogs a test opens and keeps their texts, so a run never waits for a
+''' person. A message box is answered with the next queued answer, or OK/Yes when none is
+''' queued; a modal form is handed to the action a test registered for its name, or cancelled.
+''' </summary>
+Public Class Dialogs
+    ''' <summary>Texts of the message boxes shown since the test began, in order.</summary>
+    Public Shared Texts As New List(Of String)
+    Private Shared colAnswers As New Queue(Of DialogResult)
+    Private Shared colFormActions As New Dictionary(Of String, Action(Of Form))(StringComparer.OrdinalIgnoreCase)
+    Private Shared WithEvents tmrWatch As Timer
+
+    Public Shared Sub Start()
+        tmrWatch = New Timer With {.Interval = 100}
+        tmrWatch.Start()
+    End Sub
+
+    Public Shared Sub Reset()
+        Texts.Clear()
+        colAnswers.Clear()
+        colFormActions.Clear()
+    End Sub
+
+    ''' <summary>Queues the answer for the next message box.</summary>
+    Public Shared Sub Answer(ByVal drAnswer As DialogResult)
+        colAnswers.Enqueue(drAnswer)
+    End Sub
+
+    ''' <summary>Runs actFill on the modal form named strFormName when it appears.</summary>
+    Public Shared Sub OnForm(ByVal strFormName As String, ByVal actFill As Action(Of Form))
+        colFormActions(strFormName) = actFill
+    End Sub
+
+    ''' <summary>Lets the UI run until blnDone returns True or the seconds pass.</summary>
+    Public Shared Function WaitFor(ByVal blnDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20) As Boolean
+        Dim dtEnd As Date = Now.AddSeconds(intSeconds)
+        Do Until blnDone()
+            If Now > dtEnd Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Closes every form a test left open.</summary>
+    Public Shared Sub CloseAll()
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            Try
+                frmOpen.Dispose()
+            Catch
+            End Try
+        Next
+    End Sub
+
+    Private Shared Sub tmrWatch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrWatch.Tick
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not frmOpen.Modal OrElse Not frmOpen.Visible Then Continue For
+            Dim fldText = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If fldText IsNot Nothing Then
+                Texts.Add(CStr(fldText.GetValue(frmOpen)))
+                frmOpen.DialogResult = If(colAnswers.Count > 0, colAnswers.Dequeue(), DefaultAnswer(frmOpen))
+            ElseIf colFormActions.ContainsKey(frmOpen.Name) Then
+                Dim actFill As Action(Of Form) = colFormActions(frmOpen.Name)
+                colFormActions.Remove(frmOpen.Name)
+                actFill(frmOpen)
+            Else
+                Texts.Add("[form " & frmOpen.Name & "]")
+                frmOpen.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    ''' <summary>OK for a one-button box, Yes for a Yes/No box.</summary>
+    Private Shared Function DefaultAnswer(ByVal frmBox As Form) As DialogResult
+        Dim fldButtons = frmBox.GetType().GetField("msgbox_buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim mbbButtons As MessageBoxButtons = If(fldButtons Is Nothing, MessageBoxButtons.OK, CType(fldButtons.GetValue(frmBox), MessageBoxButtons))
+        Select Case mbbButtons
+            Case MessageBoxButtons.YesNo, MessageBoxButtons.YesNoCancel : Return DialogResult.Yes
+            Case MessageBoxButtons.RetryCancel : Return DialogResult.Cancel
+            Case Else : Return DialogResult.OK
+        End Select
+    End Function
+End Class

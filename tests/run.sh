@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# The test command: installs the Debian packages that are missing, builds both programs, the
+# stand-ins and the tests, starts the stand-ins, and runs every test under Mono in Xvfb.
+# Arguments, when given, pick the tests whose "Class.Method" name contains one of them.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
+need=()
+for pkg in mono-complete xvfb xauth postgresql postgresql-contrib; do
+  dpkg -s "$pkg" >/dev/null 2>&1 || need+=("$pkg")
+done
+if [ ${#need[@]} -gt 0 ]; then
+  $SUDO apt-get update -q
+  DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -q "${need[@]}"
+fi
+dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+bash stubs/start.sh
+cd tests/FenteTec.Tests/bin/Debug/net48
+MONO_IOMAP=all timeout 3600 xvfb-run -a -s "-screen 0 1280x1024x24" mono FenteTec.Tests.exe "$@"
