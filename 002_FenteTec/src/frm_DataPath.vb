@@ -1,4 +1,27 @@
+''' <summary>
+''' Asks for the database server, user and password, and writes them to GatePass.ini through
+''' WriteToINIFile. Shown by frm_Enter.CheckDatabase when GatePass.ini is missing, and from
+''' Settings > Data Connection (blnCallByUser).
+''' </summary>
 Public Class frm_DataPath
-    Inherits Form
     Public blnCallByUser As Boolean
+
+    ''' <summary>
+    ''' On a first run the ini's last line is True, so CheckDatabase installs the database, and
+    ''' FirstRun is set for the forms that follow.
+    ''' </summary>
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If Trim(txtServerName.Text) = "" Or Trim(txtUserID.Text) = "" Then
+            MsgBox("Enter the database server and the user id.", MsgBoxStyle.Information, strGlbApplicationName)
+            txtServerName.Focus()
+            Exit Sub
+        End If
+        WriteToINIFile(Trim(txtUserID.Text), txtPassword.Text, Trim(txtServerName.Text), Not blnCallByUser)
+        If Not blnCallByUser Then FirstRun = True
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
+    End Sub
 End Class

@@ -459,6 +459,7 @@ Public Class frm_Enter
             If blnNewDatabase = True Then
                 Dim objInstall As New InstallDB
                 Try
+                    objInstall.InstallDB(strPassword, strDataBaseName, strServerName, strUserID, System.Windows.Forms.Application.StartupPath)
                     Call WriteToINIFile(strServerName, strUserID, strPassword, False)
                 Catch ex As System.Exception
                     MsgBox("Err in Database Installtion:" & ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
