@@ -116,7 +116,7 @@ Public Class InstallDB
 
     Private Sub RunSampleDataScripts(ByVal dbName As String)
             If File.Exists(DBPath & "\DB Scripts\SQL_DefaultData.sql") Then
-                Dim NewDataStatements() As String = GetScriptStatements(IO.File.OpenText(DBPath & "\DB Scripts\SQL_DefaultData.Sql").ReadToEnd)
+                Dim NewDataStatements() As String = GetScriptStatements(IO.File.OpenText(DBPath & "\DB Scripts\SQL_DefaultData.sql").ReadToEnd)
                 ExecuteStatements(NewDataStatements, dbName)
             End If
     End Sub

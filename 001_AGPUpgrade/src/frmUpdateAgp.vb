@@ -19,7 +19,7 @@ Public Class frmUpdateAgp
 #Region "Constants"
     Const AGPExeName As String = "FenteTec.exe"
     Const AGPDBName As String = "FenteTecDB"
-    Const AGPINIFile As String = "Gatepass.ini"
+    Const AGPINIFile As String = "GatePass.ini"
     ''' <summary>
     ''' Kept as a string: CheckDataVersion compares it numerically with ActVer, and SetVersion
     ''' stores it with "Data" in front, e.g. "Data63", which is the form ReadVersion parses back.
@@ -93,7 +93,7 @@ Public Class frmUpdateAgp
             lblStatus.Text = "Reading Ini ..."
             System.Windows.Forms.Application.DoEvents()
             'Reading GatePass.ini for Database Details
-            If Not ReadIni(RemoveSlash(txtAGPPath.Text) & "\Gatepass.ini") Then Exit Sub
+            If Not ReadIni(RemoveSlash(txtAGPPath.Text) & "\GatePass.ini") Then Exit Sub
 
             System.Threading.Thread.Sleep(100)
             ' ReadValidDate reads LockNo from the database, so it depends on the fields ReadIni

@@ -101,7 +101,7 @@ Public Class InstallDB
     Private Sub RunSampleDataScripts(ByVal dbName As String)
 
         If IO.File.Exists(DBPath & "\DB Scripts\" & "SQL_DefaultData.sql") Then
-            Dim data() As String = GetScriptStatements(File.OpenText(DBPath & "\DB Scripts\" & "SQL_DefaultData.Sql").ReadToEnd)
+            Dim data() As String = GetScriptStatements(File.OpenText(DBPath & "\DB Scripts\" & "SQL_DefaultData.sql").ReadToEnd)
             ExecuteStatements(data, dbName)
         End If
     End Sub

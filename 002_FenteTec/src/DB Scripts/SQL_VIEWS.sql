@@ -1,0 +1,2 @@
+-- FenteTec database: views.
+-- The program reads no view: every query names its tables, so this script creates none.
