@@ -13,6 +13,9 @@ if [ ${#need[@]} -gt 0 ]; then
   $SUDO apt-get update -q
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -q "${need[@]}"
 fi
+# One build and test run at a time on this machine (they share the bin folders, the database and port 9500).
+exec 9>/tmp/fentetec-tests.lock
+flock 9
 dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 bash stubs/start.sh
 cd tests/FenteTec.Tests/bin/Debug/net48
