@@ -42,13 +42,21 @@ Public Class Dialogs
         Return True
     End Function
 
-    ''' <summary>Closes every form a test left open.</summary>
+    ''' <summary>
+    ''' Closes every form a test left open; the main window's message listener is stopped first,
+    ''' so the next test's main window can listen on port 9500 again.
+    ''' </summary>
     Public Shared Sub CloseAll()
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray()
             Try
+                Dim fldListener = frmOpen.GetType().GetField("listener", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If fldListener IsNot Nothing AndAlso fldListener.GetValue(frmOpen) IsNot Nothing Then CType(fldListener.GetValue(frmOpen), Net.Sockets.TcpListener).Stop()
                 frmOpen.Dispose()
             Catch
             End Try
+        Next
+        For Each objForm As Object In FenteTec.CALVAVEXLib.Forms
+            FenteTec.CALVAVEXLib.Forms.Remove(objForm)
         Next
     End Sub
 

@@ -32,4 +32,15 @@ Public Class StartTests
         Assert.IsTrue(CALVAVEXLib.blnIsAdmin, "Admin is in an administrator group")
         Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select StatusId from tbl_Users where UserName = 'Admin'")), "Admin marked online")
     End Sub
+
+    <Test()>
+    Public Sub AWrongPasswordAndAnEmptyUserNameAreRefused()
+        TestDatabase.Create()
+        Dim frmLogin As frm_Enter = TestSession.Login("Admin", "wrong")
+        Assert.AreEqual(New clsFunctions().GetErrorMsg("E29"), Dialogs.Texts.LastOrDefault(), "wrong password")
+        Assert.IsFalse(TestSession.MainForm.Visible, "no main window")
+        frmLogin.txtUserName.Text = ""
+        frmLogin.cmdOK.PerformClick()
+        Assert.AreEqual(New clsFunctions().GetErrorMsg("E27"), Dialogs.Texts.LastOrDefault(), "empty user name")
+    End Sub
 End Class
