@@ -43,4 +43,100 @@ Public Class StartTests
         frmLogin.cmdOK.PerformClick()
         Assert.AreEqual(New clsFunctions().GetErrorMsg("E27"), Dialogs.Texts.LastOrDefault(), "empty user name")
     End Sub
+
+    <Test()>
+    Public Sub AGateUserLogsInAtTheirGateAndSeesOnlyTheirMenus()
+        TestDatabase.Create()
+        TestDatabase.Execute("Insert into tbl_Users (UserName, Password, IsGateUser, EmpFullName, SiteID) values ('Guard', '" & New clsFunctions().EncriptUsernamePassword("guard") & "', 1, 'Gate Guard', 22)")
+        TestDatabase.Execute("Insert into TBL_GroupUsers (GroupId, UserId) select 2, UserId from tbl_Users where UserName = 'Guard'")
+        TestDatabase.Execute("Insert into TBL_GateUser (GateID, UserID) select 1, UserId from tbl_Users where UserName = 'Guard'")
+        TestSession.Login("Guard", "guard", "Main Gate")
+        Assert.IsTrue(TestSession.MainForm.Visible, "main window shown")
+        Assert.AreEqual(1, CALVAVEXLib.intGateID, "gate chosen")
+        Assert.IsTrue(CALVAVEXLib.blnIsGateUser, "gate user")
+        Assert.IsFalse(TestSession.MainForm.mnuSystem.Visible, "the System menu is the administrators'")
+    End Sub
+
+    <Test()>
+    Public Sub LogOffMarksTheUserOfflineAndShowsTheLogin()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuLogOff.PerformClick()
+        Assert.AreEqual(2, CInt(TestDatabase.Scalar("Select StatusId from tbl_Users where UserName = 'Admin'")), "offline")
+        Assert.IsFalse(TestSession.MainForm.Visible, "main window hidden")
+        Assert.IsTrue(Application.OpenForms.OfType(Of frm_Enter).Any(Function(f) f.Visible), "a new login window")
+    End Sub
+
+    <Test()>
+    Public Sub AboutAndTheWindowsMenuArrangeAndCloseTheOpenWindows()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        Dim blnAbout As Boolean = False
+        Dialogs.OnForm("frm_About", Sub(f)
+                                        blnAbout = True
+                                        f.Close()
+                                    End Sub)
+        TestSession.MainForm.mnuExitAboutUs.PerformClick()
+        Assert.IsTrue(blnAbout, "About shown")
+        TestSession.MainForm.mnuHistory.PerformClick()
+        TestSession.MainForm.mnuCategories.PerformClick()
+        Dim frmChildren() As Form = TestSession.MainForm.MdiChildren
+        Assert.AreEqual(2, frmChildren.Length, "two windows open")
+        TestSession.MainForm.mnuCascade.PerformClick()
+        TestSession.MainForm.mnuTileVertically.PerformClick()
+        TestSession.MainForm.mnuMinimizeAll.PerformClick()
+        Assert.IsTrue(frmChildren.All(Function(f) f.WindowState = FormWindowState.Minimized), "all minimised")
+        TestSession.MainForm.mnuCloseAll.PerformClick()
+        Assert.IsTrue(frmChildren.All(Function(f) f.IsDisposed), "all closed")
+    End Sub
+
+    <Test()>
+    Public Sub SetIPStoresThisPCsAddressForTheUser()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestDatabase.Execute("Update tbl_Users set IPAddress = '' where UserName = 'Admin'")
+        Dialogs.OnForm("frm_SetIP", Sub(f)
+                                        Dim frmIP As frm_SetIP = DirectCast(f, frm_SetIP)
+                                        frmIP.cmbIPList.Text = "127.0.0.1"
+                                        frmIP.btnSave.PerformClick()
+                                    End Sub)
+        TestSession.MainForm.mnuSetIP.PerformClick()
+        Assert.AreEqual("127.0.0.1", TestDatabase.Scalar("Select IPAddress from tbl_Users where UserName = 'Admin'"))
+    End Sub
+
+    <Test()>
+    Public Sub RememberMeLogsInByItselfAtTheNextStart()
+        TestDatabase.Create()
+        Dim frmLogin As frm_Enter = TestSession.OpenLogin()
+        frmLogin.txtUserName.Text = "Admin"
+        frmLogin.txtPassword.Text = "admin"
+        frmLogin.chkAutoLogin.Checked = True
+        frmLogin.cmdOK.PerformClick()
+        Dialogs.CloseAll()
+        TestDatabase.Execute("Update tbl_Users set StatusId = 2, IPAddress = '' where UserName = 'Admin'")
+        CALVAVEXLib.myUserId = 0
+        Dim dtGiveUp As Date = Now.AddSeconds(30)
+        Dim tmrStop As New Timer With {.Interval = 200}
+        AddHandler tmrStop.Tick, Sub()
+                                     If CALVAVEXLib.myUserId <> 0 OrElse Now > dtGiveUp Then tmrStop.Stop() : Application.ExitThread()
+                                 End Sub
+        tmrStop.Start()
+        Try
+            CALVAVEXLib.main()
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Microsoft\Internet Explorer\GMS\NIGOLOTUA")
+        End Try
+        Assert.AreEqual(1, CALVAVEXLib.myUserId, "Admin logged in")
+        Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select StatusId from tbl_Users where UserName = 'Admin'")), "online")
+    End Sub
+
+    <Test()>
+    Public Sub TheDataVersionCheckPassesWithData63()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        CALVAVEXLib.CheckMe()
+        Assert.AreEqual(50000, TestSession.MainForm.Timer3.Interval, "checked every 50 seconds")
+        Assert.IsTrue(TestSession.MainForm.Timer3.Enabled, "the check runs")
+        Assert.IsFalse(Dialogs.Texts.Any(Function(t) t.Contains("New version")), "no upgrade asked")
+    End Sub
 End Class

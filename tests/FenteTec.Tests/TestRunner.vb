@@ -32,6 +32,7 @@ Public Module TestRunner
         For Each mthTest As MethodInfo In lstTests
             Dim strName As String = mthTest.DeclaringType.Name & "." & mthTest.Name
             Dialogs.Reset()
+            FenteTec.My.MySettings.Default.IP = "127.0.0.1"
             Try
                 mthTest.Invoke(Activator.CreateInstance(mthTest.DeclaringType), Nothing)
                 intPassed += 1
