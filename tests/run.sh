@@ -16,7 +16,8 @@ fi
 # One build and test run at a time on this machine (they share the bin folders, the database and port 9500).
 exec 9>/tmp/fentetec-tests.lock
 flock 9
-dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly
-bash stubs/start.sh
+dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly 9>&-
+# The stand-ins keep running after this run: they must not inherit the lock.
+bash stubs/start.sh 9>&-
 cd tests/FenteTec.Tests/bin/Debug/net48
 MONO_IOMAP=all timeout 3600 xvfb-run -a -s "-screen 0 1280x1024x24" mono FenteTec.Tests.exe "$@"

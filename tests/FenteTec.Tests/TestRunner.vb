@@ -28,9 +28,27 @@ Public Module TestRunner
             Next
         Next
 
+        ' A test that hangs (a window nobody answers) ends the run instead of holding it forever.
+        Dim strCurrent As String = ""
+        Dim dtStarted As Date
+        Dim thrWatch As New Threading.Thread(Sub()
+                                                 Do
+                                                     Threading.Thread.Sleep(1000)
+                                                     If strCurrent <> "" AndAlso Now > dtStarted.AddSeconds(120) Then
+                                                         Console.WriteLine("FAIL " & strCurrent & ": did not end within 120 seconds")
+                                                         Console.WriteLine(intPassed & " passed, " & (intFailed + 1) & " failed")
+                                                         Environment.Exit(1)
+                                                     End If
+                                                 Loop
+                                             End Sub)
+        thrWatch.IsBackground = True
+        thrWatch.Start()
+        Console.Out.Flush()
         Dialogs.Start()
         For Each mthTest As MethodInfo In lstTests
             Dim strName As String = mthTest.DeclaringType.Name & "." & mthTest.Name
+            strCurrent = strName
+            dtStarted = Now
             Dialogs.Reset()
             FenteTec.My.MySettings.Default.IP = "127.0.0.1"
             Try
@@ -43,8 +61,10 @@ Public Module TestRunner
                 If Dialogs.Texts.Count > 0 Then Console.WriteLine("  messages: " & String.Join(" | ", Dialogs.Texts))
             Finally
                 Dialogs.CloseAll()
+                Console.Out.Flush()
             End Try
         Next
+        strCurrent = ""
         Console.WriteLine(intPassed & " passed, " & intFailed & " failed")
         Return If(intFailed > 0, 1, 0)
     End Function
