@@ -453,10 +453,9 @@ Public Class frmUpdateAgp
     End Function
 
     ''' <summary>
-    ''' Copies the program file from the folder this setup runs from into AgpPath twice, overwriting
-    ''' both times. The first copy is named "AGP", then today's date as ddMMyy, then ".exe"; the
-    ''' second replaces the installed program file. Errors go to a message box and leave the result
-    ''' False.
+    ''' Keeps the installed program file in AgpPath as "AGP", then today's date as ddMMyy, then
+    ''' ".exe", and replaces it with the one from the folder this setup runs from, overwriting both
+    ''' times. Errors go to a message box and leave the result False.
     ''' </summary>
     Private Function UpdateExe(ByVal AgpPath As String, ByVal ExeFile As String) As Boolean
 
@@ -476,7 +475,7 @@ Public Class frmUpdateAgp
             Dim oldfile As String = RemoveSlash(System.Windows.Forms.Application.StartupPath) & "\" & ExeFile
             Dim Upfile As String = AgpPath & "\" & ExeFile
 
-            File.Copy(oldfile, AgpPath & "\" & "AGP" & Today.ToString("ddMMyy") & ".exe", True)
+            File.Copy(Upfile, AgpPath & "\" & "AGP" & Today.ToString("ddMMyy") & ".exe", True)
             File.Copy(oldfile, Upfile, True)
             UpdateExe = True
 
@@ -580,7 +579,7 @@ Public Class frmUpdateAgp
 
     ''' <summary>
     ''' Connects to the Master database and backs up AGPDBName to a file in the Data subfolder of
-    ''' AgpPath. The file is named AGPDBBKUP followed by day, month, four-digit year, hour and
+    ''' AgpPath, made when missing. The file is named AGPDBBKUP followed by day, month, four-digit year, hour and
     ''' minute. The path is opened by the SQL Server service, so it must be reachable from the
     ''' server. Errors are not thrown; they return False with the message in lblStatus.
     ''' </summary>
@@ -600,6 +599,7 @@ Public Class frmUpdateAgp
             Dim cmdAccess As New SqlCommand(strCommand, cnBackupDatabase)
             cmdAccess.Parameters.AddWithValue("@BackupFile", RemoveSlash(AgpPath) & "\Data\" & "AGPDBBKUP" & Format(Now, "ddMMyyyyhhmm") & ".bak")
             cmdAccess.Parameters.AddWithValue("@BackupName", "AGPDBBKUP" & Format(Now, "ddMMyyyyhhmm"))
+            Directory.CreateDirectory(RemoveSlash(AgpPath) & "\Data")
             cnBackupDatabase.Open()
             cmdAccess.ExecuteNonQuery()
             BackupDatabase = True
