@@ -6,13 +6,17 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
 need=()
-for pkg in mono-complete xvfb xauth postgresql postgresql-contrib; do
+for pkg in mono-complete xvfb xauth postgresql postgresql-contrib cups printer-driver-cups-pdf poppler-utils tesseract-ocr; do
   dpkg -s "$pkg" >/dev/null 2>&1 || need+=("$pkg")
 done
 if [ ${#need[@]} -gt 0 ]; then
   $SUDO apt-get update -q
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -q "${need[@]}"
 fi
+# Passes and reports print to CUPS's PDF printer (queue PDF, the default printer); pages land in ~/PDF.
+lpstat -r >/dev/null 2>&1 || { $SUDO cupsd; for i in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done; }
+lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+$SUDO lpadmin -d PDF
 # One build and test run at a time on this machine (they share the bin folders, the database and port 9500).
 exec 9>/tmp/fentetec-tests.lock
 flock 9

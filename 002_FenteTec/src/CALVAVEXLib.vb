@@ -399,7 +399,7 @@ Public Module CALVAVEXLib
         Dim bw As IO.BinaryWriter
         Dim fs As IO.FileStream
         If bytPatchFile IsNot Nothing AndAlso bytPatchFile.Length > 0 Then
-            fs = New IO.FileStream(Application.StartupPath + "\Client.exe", IO.FileMode.Create, IO.FileAccess.Write)
+            fs = New IO.FileStream(Application.StartupPath + "\client.exe", IO.FileMode.Create, IO.FileAccess.Write)
             bw = New IO.BinaryWriter(fs)
             bw.Write(bytPatchFile, 0, bytPatchFile.Length)
             bw.Flush()
@@ -487,6 +487,20 @@ TryAgain:
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Disposes a closed form at the first idle moment after its dialog has ended. Mono's
+    ''' ShowDialog never returns for a dialog disposed while its message loop still runs.
+    ''' </summary>
+    Public Sub DisposeWhenClosed(ByVal frmClosed As Form)
+        Dim hndIdle As EventHandler = Nothing
+        hndIdle = Sub(sender, e)
+                      If frmClosed.Modal Then Exit Sub
+                      RemoveHandler Application.Idle, hndIdle
+                      frmClosed.Dispose()
+                  End Sub
+        AddHandler Application.Idle, hndIdle
     End Sub
 
     Public Function HasMenuItemVisible(ByVal Menu As ToolStripMenuItem) As Boolean

@@ -14,6 +14,10 @@ Partial Public Class clsGatePass
     ''' </summary>
     Dim clsProcObj As New clsProcedures
     Dim bcFont As Font
+    ''' <summary>
+    ''' True while a layout draws on the page bitmap of PrintedThroughBitmap.
+    ''' </summary>
+    Dim blnOnBitmap As Boolean
 
     ''' <summary>
     ''' Red, green and blue components (each 0–255) of a colour. Equal values of 245 give a very
@@ -87,6 +91,8 @@ Partial Public Class clsGatePass
     Public Sub PrintGatePass(ByVal intRowid As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef PrintDoc As PrintDocument)
         Dim mdr As SqlDataReader
         Dim mPrintFormatID As Integer
+        Dim docPass As PrintDocument = PrintDoc
+        If PrintedThroughBitmap(e, Sub(ePage) PrintGatePass(intRowid, ePage, docPass)) Then Exit Sub
         Try
             'Print the Visitor Card
             'Find the Format of the Gate Pass
@@ -179,6 +185,32 @@ Partial Public Class clsGatePass
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' Under Mono the printer's graphics (libgdiplus) place text in points while lines and clipping
+    ''' follow the page units (1/100 inch), so every label lands beside its cell or is clipped away.
+    ''' There the layout draws on a 300 dpi bitmap of the page instead, where text and lines agree,
+    ''' and the bitmap is printed. Returns False on .NET, and while drawing on that bitmap, so the
+    ''' caller then draws as usual.
+    ''' </summary>
+    Private Function PrintedThroughBitmap(ByVal e As PrintPageEventArgs, ByVal actDraw As Action(Of PrintPageEventArgs)) As Boolean
+        If Type.GetType("Mono.Runtime") Is Nothing Or blnOnBitmap Then Return False
+        Using bmpPage As New Bitmap(e.PageBounds.Width * 3, e.PageBounds.Height * 3)
+            ' 100 dpi makes one pixel one page unit; the scale then gives 300 dots per inch.
+            bmpPage.SetResolution(100, 100)
+            Using grpPage As Graphics = Graphics.FromImage(bmpPage)
+                grpPage.Clear(Color.White)
+                grpPage.ScaleTransform(3, 3)
+                Dim ePage As New PrintPageEventArgs(grpPage, e.MarginBounds, e.PageBounds, e.PageSettings)
+                blnOnBitmap = True
+                actDraw(ePage)
+                blnOnBitmap = False
+                e.HasMorePages = ePage.HasMorePages
+            End Using
+            e.Graphics.DrawImage(bmpPage, e.PageBounds)
+        End Using
+        Return True
+    End Function
 
     '**************************************Print Standard Gate Pass********************************************
 

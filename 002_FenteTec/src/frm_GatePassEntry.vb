@@ -373,9 +373,9 @@ Public Class frm_GatePassEntry
     End Sub
 
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Removes the form from the shared list, then releases its resources as soon as it closes.
+        ' Removes the form from the shared list, then releases its resources once it has closed.
         SMGLib.Forms.Remove(Me)
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
 

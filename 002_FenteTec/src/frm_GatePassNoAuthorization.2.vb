@@ -190,7 +190,7 @@ Partial Public Class frm_GatePassNoAuthorization
     ''' </summary>
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed        'If the form is closed then...
         GC.Collect()
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     ''' <summary>

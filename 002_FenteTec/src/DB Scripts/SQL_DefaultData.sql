@@ -797,16 +797,6 @@ IF NOT EXISTS (SELECT ControlID FROM dbo.tblDynamicControlSettings WHERE Control
         Name1, VisibleName, DefaultName, CompulsaryName, ControlName2, ControlType2, Value, VisibleValue, DefaultValue,
         CompulsaryValue, IsDeleted)
     VALUES (28, 2, 12, 'Purpose', 'ComboBox', 'Label12', 'LABEL', 'Purpose', 1, 'Purpose', 'No', 'cmbPurpose', 'COMBOBOX', '', 1, '', '', 0)
-IF NOT EXISTS (SELECT ControlID FROM dbo.tblDynamicControlSettings WHERE ControlID = 29)
-    INSERT INTO dbo.tblDynamicControlSettings (ControlID, FormID, Sequence, DisplayName, FieldType, ControlName1, ControlType1,
-        Name1, VisibleName, DefaultName, CompulsaryName, ControlName2, ControlType2, Value, VisibleValue, DefaultValue,
-        CompulsaryValue, IsDeleted)
-    VALUES (29, 2, 13, 'Visit Date', 'TextBox', 'Label1', 'LABEL', 'Visit Date', 1, 'Visit Date', 'No', 'txtVisitDate', 'TEXTBOX', '', 1, '', '', 0)
-IF NOT EXISTS (SELECT ControlID FROM dbo.tblDynamicControlSettings WHERE ControlID = 30)
-    INSERT INTO dbo.tblDynamicControlSettings (ControlID, FormID, Sequence, DisplayName, FieldType, ControlName1, ControlType1,
-        Name1, VisibleName, DefaultName, CompulsaryName, ControlName2, ControlType2, Value, VisibleValue, DefaultValue,
-        CompulsaryValue, IsDeleted)
-    VALUES (30, 2, 14, 'Visit Time', 'TextBox', 'Label2', 'LABEL', 'Visit Time', 1, 'Visit Time', 'No', 'txtVisitTime', 'TEXTBOX', '', 1, '', '', 0)
 IF NOT EXISTS (SELECT ControlID FROM dbo.tblDynamicControlSettings WHERE ControlID = 31)
     INSERT INTO dbo.tblDynamicControlSettings (ControlID, FormID, Sequence, DisplayName, FieldType, ControlName1, ControlType1,
         Name1, VisibleName, DefaultName, CompulsaryName, ControlName2, ControlType2, Value, VisibleValue, DefaultValue,

@@ -452,7 +452,7 @@ BEGIN
             MainEmpToMeetId, EntryGate, InTime, VisitorStatusId, ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose,
             IssueGatePass, AuthoRequest, PersonsAccompanying, IsAppointment, IsExecuted, MeetingLocation, GatePassID, SiteID,
             VisitorInTime)
-        VALUES (@TokenNo, @SavedVisitorId, CONVERT(datetime, @uspVisitDate), CONVERT(datetime, NULLIF(@uspVisitTime, '')), @CompanyId, @AddressId,
+        VALUES (@TokenNo, @SavedVisitorId, CONVERT(datetime, @uspVisitDate), NULLIF(@uspVisitTime, ''), @CompanyId, @AddressId,
             CONVERT(int, ISNULL(NULLIF(@uspMainEmpToMeetId, ''), '0')), CONVERT(int, ISNULL(NULLIF(@uspEntryGate, ''), '0')),
             @uspInTime, CASE WHEN @StatusId = 0 THEN 28 ELSE @StatusId END, @uspExpectedDuration,
             CONVERT(int, ISNULL(NULLIF(@uspVisitTypeId, ''), '0')), CONVERT(int, ISNULL(NULLIF(@uspVisitorTypeId, ''), '0')),
@@ -598,7 +598,7 @@ BEGIN
         INSERT INTO dbo.TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, MainEmpToMeetId, VisitorStatusId,
             ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose, IssueGatePass, AuthoRequest, PersonsAccompanying,
             IsAppointment, IsExecuted, MeetingLocation, GatePassID, SiteID, FirstSendDT, Is2WaySMS, LastSendDT, IsTotalSendCnt)
-        VALUES (@VisitorId, CONVERT(datetime, @uspVisitDate), CONVERT(datetime, NULLIF(@uspVisitTime, '')), @CompanyId,
+        VALUES (@VisitorId, CONVERT(datetime, @uspVisitDate), NULLIF(@uspVisitTime, ''), @CompanyId,
             CONVERT(int, ISNULL(NULLIF(@uspMainEmpToMeetId, ''), '0')), CASE WHEN @StatusId = 0 THEN 32 ELSE @StatusId END,
             @uspExpectedDuration, CONVERT(int, ISNULL(NULLIF(@uspVisitTypeId, ''), '0')),
             CONVERT(int, ISNULL(NULLIF(@uspVisitorTypeId, ''), '0')), @uspPurpose, 0, ISNULL(@uspHasAuthoRequest, 1), 0,
@@ -697,7 +697,7 @@ BEGIN
         UPDATE dbo.TBL_Transaction SET
             VisitorId = @VisitorId,
             VisitDate = CONVERT(datetime, @uspVisitDate),
-            VisitTime = CONVERT(datetime, NULLIF(@uspVisitTime, '')),
+            VisitTime = NULLIF(@uspVisitTime, ''),
             VisitorCompanyId = @CompanyId,
             MainEmpToMeetId = CONVERT(int, ISNULL(NULLIF(@uspMainEmpToMeetId, ''), '0')),
             VisitorStatusId = CASE WHEN @StatusId = 0 THEN VisitorStatusId ELSE @StatusId END,
@@ -714,7 +714,7 @@ BEGIN
         INSERT INTO dbo.TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, MainEmpToMeetId, VisitorStatusId,
             ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose, IssueGatePass, AuthoRequest, PersonsAccompanying,
             IsAppointment, IsExecuted, AppDate, AppTime, MeetingLocation, GatePassID, SiteID)
-        VALUES (@VisitorId, CONVERT(datetime, @uspVisitDate), CONVERT(datetime, NULLIF(@uspVisitTime, '')), @CompanyId,
+        VALUES (@VisitorId, CONVERT(datetime, @uspVisitDate), NULLIF(@uspVisitTime, ''), @CompanyId,
             CONVERT(int, ISNULL(NULLIF(@uspMainEmpToMeetId, ''), '0')), CASE WHEN @StatusId = 0 THEN 73 ELSE @StatusId END,
             @uspExpectedDuration, CONVERT(int, ISNULL(NULLIF(@uspVisitTypeId, ''), '0')),
             CONVERT(int, ISNULL(NULLIF(@uspVisitorTypeId, ''), '0')), @uspPurpose, 0, ISNULL(@uspHasAuthoRequest, 1), 0,
@@ -1222,7 +1222,7 @@ BEGIN
         UPDATE dbo.TBL_Transaction SET
             TokenNo = @TokenNo, VisitorId = @VisitorID, VisitDate = CONVERT(datetime, @VisitDate),
             VisitorCompanyId = @VisitorCompanyId, VisitorCompanyAddressId = @VisitorCompanyAddressId,
-            MainEmpToMeetId = @MainEmpToMeetId, VisitTime = CONVERT(datetime, NULLIF(@VisitTime, '')), EntryGate = @EntryGate,
+            MainEmpToMeetId = @MainEmpToMeetId, VisitTime = NULLIF(@VisitTime, ''), EntryGate = @EntryGate,
             InTime = @InTime, VisitorStatusId = @VisitorStatusId, ExpectedDuration = @ExpectedDuration, VisitTypeId = @VisitTypeId,
             VisitorTypeId = @VisitorTypeId, Purpose = @Purpose, IssueGatePass = @IssueGatePass, AuthoRequest = @AuthoRequest,
             PersonsAccompanying = @PersonsAccompanying, IsAppointment = @IsAppointment, AppDate = @AppDate, AppTime = @AppTime,
@@ -1236,7 +1236,7 @@ BEGIN
             MainEmpToMeetId, EntryGate, InTime, VisitorStatusId, ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose,
             IssueGatePass, AuthoRequest, PersonsAccompanying, IsAppointment, IsExecuted, AppDate, AppTime, MeetingLocation,
             GatePassID, SiteID, VisitorInTime)
-        VALUES (@TokenNo, @VisitorID, CONVERT(datetime, @VisitDate), CONVERT(datetime, NULLIF(@VisitTime, '')), @VisitorCompanyId,
+        VALUES (@TokenNo, @VisitorID, CONVERT(datetime, @VisitDate), NULLIF(@VisitTime, ''), @VisitorCompanyId,
             @VisitorCompanyAddressId, @MainEmpToMeetId, @EntryGate, @InTime, @VisitorStatusId, @ExpectedDuration, @VisitTypeId,
             @VisitorTypeId, @Purpose, ISNULL(@IssueGatePass, 0), ISNULL(@AuthoRequest, 0), ISNULL(@PersonsAccompanying, 0),
             @IsAppointment, 0, @AppDate, @AppTime, @MeetingLocation, ISNULL(@GatePassID, 0), @SiteID, GETDATE())

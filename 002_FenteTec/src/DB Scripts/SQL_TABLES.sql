@@ -272,7 +272,7 @@ BEGIN
         TokenNo nvarchar(20) NULL,
         VisitorId int NOT NULL CONSTRAINT FK_TBL_Transaction_TBL_VisitorMaster FOREIGN KEY REFERENCES dbo.TBL_VisitorMaster (VisitorId),
         VisitDate datetime NOT NULL,
-        VisitTime datetime NULL,
+        VisitTime varchar(12) NULL,
         VisitorCompanyId int NULL,
         VisitorCompanyAddressId int NULL,
         MainEmpToMeetId int NULL,
@@ -811,7 +811,11 @@ BEGIN
         VisibleValue bit NOT NULL CONSTRAINT DF_tblDynamicControlSettings_VisibleValue DEFAULT (1),
         DefaultValue varchar(255) NULL,
         CompulsaryValue varchar(10) NULL,
-        IsDeleted bit NOT NULL CONSTRAINT DF_tblDynamicControlSettings_IsDeleted DEFAULT (0)
+        IsDeleted bit NOT NULL CONSTRAINT DF_tblDynamicControlSettings_IsDeleted DEFAULT (0),
+        -- What Form Preferences lets change of the label (1) and of the value (2): 1 nothing, 2 visibility,
+        -- 3 caption or value, 4 both.
+        CompulsaryField1 int NOT NULL CONSTRAINT DF_tblDynamicControlSettings_CompulsaryField1 DEFAULT (4),
+        CompulsaryField2 int NOT NULL CONSTRAINT DF_tblDynamicControlSettings_CompulsaryField2 DEFAULT (4)
     )
 END
 GO
