@@ -3,3 +3,6 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 bash SqlServer/start.sh
+bash SmsGateway/start.sh
+bash Ldap/start.sh
+bash GsmModem/start.sh

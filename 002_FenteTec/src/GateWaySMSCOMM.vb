@@ -271,12 +271,12 @@ Public Class GateWaySMSCOMM
             End If
 
 
-            Url = "http://api.abooksms.in/SendSMS.aspx?UserID={0}&Password={1}&SenderID={2}&MsgText={3}&RecipientMobileNo={4}"
+            Url = "http://" & My.Settings.SMSGateway & "/SendSMS.aspx?UserID={0}&Password={1}&SenderID={2}&MsgText={3}&RecipientMobileNo={4}"
 
             If ScheduleSMS = True Then
                 SchDate = ScheduleDate.ToString("dd/MM/yyyy")
                 SchTime = ScheduleTime.ToString("HH:mm")
-                Url = "http://api.abooksms.in/ScheduledSMSReport.aspx?UserID={0}&Password={1}&SenderID={2}&MsgText={3}&RecipientMobileNo={4}&SchDate={5}&SchTime={6}"
+                Url = "http://" & My.Settings.SMSGateway & "/ScheduledSMSReport.aspx?UserID={0}&Password={1}&SenderID={2}&MsgText={3}&RecipientMobileNo={4}&SchDate={5}&SchTime={6}"
             End If
 
             uname = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(SMSUserID,'') from TBL_Parameters ")
@@ -333,7 +333,7 @@ Public Class GateWaySMSCOMM
                     ss = MatchColl(i).Value
                     ss = ss.Remove(0, 1)
                     ss = ss.Remove(ss.Length - 1, 1)
-                    Result = Result.Replace(MatchColl(i).Value, GetMsgFiledVal(ContactID, ss))
+                    Result = Result.Replace(MatchColl(i).Value, Convert.ToString(GetMsgFiledVal(ContactID, ss)))
                 Next
             End If
         Catch ex As Exception
@@ -342,7 +342,7 @@ Public Class GateWaySMSCOMM
 
         Return Result
     End Function
-    Public Function GetMsgFiledVal(ByVal TranID As String, ByVal FieldName As String) As String
+    Public Function GetMsgFiledVal(ByVal TranID As String, ByVal FieldName As String) As Object
         Select Case FieldName
             Case "Visitor Name"
                 Return SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "select VisitorName from  TBL_Transaction left outer join TBL_VisitorMaster on TBL_VisitorMaster.VisitorId = TBL_Transaction.VisitorId where TranID = @TranID", New SqlParameter("@TranID", TranID))

@@ -267,6 +267,7 @@ Public Class SMSCOMMS
     Private Sub ReadPort()
         Dim ReceivingString As String = Nothing
         Dim BufferingArray() As Byte = New Byte(SMSPort.ReadBufferSize) {}
+        Try
         Do While SMSPort.IsOpen
             If SMSPort.BytesToRead <> 0 And SMSPort.IsOpen = True Then
                 Do While SMSPort.BytesToRead <> 0
@@ -295,6 +296,9 @@ Public Class SMSCOMMS
                             If Val(newstr(1)) > 0 Then
                                 ReadSMS(CInt(newstr(1)))
                             End If
+                            ' The notice is cleared, as after +CMGS:, so that the +CMGR: answer is read on its own.
+                            ReceivingString = String.Empty
+                            BufferingArray = New Byte(SMSPort.ReadBufferSize) {}
 
                             MsgBox("Message Received")
                         End If
@@ -312,6 +316,9 @@ Public Class SMSCOMMS
                 BufferingArray = New Byte(SMSPort.ReadBufferSize) {}
             End If
         Loop
+        Catch ex As Exception When Not SMSPort.IsOpen
+            ' Close, on another thread, can shut the port between the checks above; the reader then ends.
+        End Try
     End Sub
 
 End Class

@@ -419,14 +419,14 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub mnuImportUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportData.Click
-        If Not clsFuncObj.FormIsAlreadyOpened("frm_importUserUtility", False, 0) Then
+        If Not clsFuncObj.FormIsAlreadyOpened("frm_importUtility", False, 0) Then
             Dim objFrmimport As New frm_importUtility
             objFrmimport.ShowInTaskbar = False
             objFrmimport.ShowDialog()
         Else
 
             For Each frmElement As Object In Forms
-                If frmElement.name = "frm_importUserUtility" Then
+                If frmElement.name = "frm_importUtility" Then
                     frmElement.focus()
                 End If
             Next
@@ -482,7 +482,7 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub mnuSMSParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSMSParameters.Click
-        If Not clsFuncObj.FormIsAlreadyOpened("frm_BlackList", False, 0) Then
+        If Not clsFuncObj.FormIsAlreadyOpened("frm_SMSParameter", False, 0) Then
             Dim objsmsparameter As New frm_SMSParameter
             objsmsparameter.ShowInTaskbar = False
             objsmsparameter.ShowDialog()

@@ -246,9 +246,9 @@ Public Class frm_MasterGrid
                         ' Rows are colored by the "visitor status" column, compared in lower case:
                         ' waiting rows are green and rejected rows are red. Any other status keeps
                         ' the default color. A grid without this column would fail here.
-                        If LCase(dtgMainGrid.Item("visitor status", i).Value) = "waiting" Then
+                        If LCase(dtgMainGrid.Item("Visitor Status", i).Value) = "waiting" Then
                             dtgMainGrid.Rows(i).DefaultCellStyle.ForeColor = Color.Green
-                        ElseIf LCase(dtgMainGrid.Item("visitor status", i).Value) = "rejected" Then
+                        ElseIf LCase(dtgMainGrid.Item("Visitor Status", i).Value) = "rejected" Then
                             dtgMainGrid.Rows(i).DefaultCellStyle.ForeColor = Color.Red
 
                         End If
@@ -960,7 +960,8 @@ Public Class frm_MasterGrid
         ' any other status nothing happens.
         If SqlHelper.ExecuteScalar(SMGLib.Cnn.ConnectionString, CommandType.Text, "Select VisitorStatusId from TBL_Transaction where TranID = " & tranId) = 32 Then
             Dim frmObj As frmSendSMS = New frmSendSMS
-            frmSendSMS.ShowDialog()
+            frmObj.intTranId = tranId
+            frmObj.ShowDialog()
         End If
     End Sub
 
