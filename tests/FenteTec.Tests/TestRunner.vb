@@ -16,6 +16,16 @@ Public Module TestRunner
 
     <STAThread()>
     Public Function Main(ByVal args() As String) As Integer
+        ' "--part Class.Method" runs one Public Sub (no test) in this process alone, for a job that
+        ' ends the program's process: the message-box texts are written out as the process ends,
+        ' and 3 is returned if the Sub comes back.
+        If args.Length = 2 AndAlso args(0) = "--part" Then
+            Dialogs.Start()
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Console.WriteLine(String.Join(" | ", Dialogs.Texts))
+            Dim typPart As Type = GetType(TestRunner).Assembly.GetTypes().First(Function(t) t.Name = args(1).Split("."c)(0))
+            typPart.GetMethod(args(1).Split("."c)(1)).Invoke(Activator.CreateInstance(typPart), Nothing)
+            Return 3
+        End If
         Dim intPassed As Integer = 0
         Dim intFailed As Integer = 0
         Dim lstTests As New List(Of MethodInfo)
@@ -37,7 +47,8 @@ Public Module TestRunner
                                                      If strCurrent <> "" AndAlso Now > dtStarted.AddSeconds(120) Then
                                                          Console.WriteLine("FAIL " & strCurrent & ": did not end within 120 seconds")
                                                          Console.WriteLine(intPassed & " passed, " & (intFailed + 1) & " failed")
-                                                         Environment.Exit(1)
+                                                         Console.Out.Flush()
+                                                         Process.GetCurrentProcess().Kill()
                                                      End If
                                                  Loop
                                              End Sub)
