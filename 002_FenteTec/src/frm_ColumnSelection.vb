@@ -94,7 +94,7 @@ Public Class frm_ColumnSelection
         Me.Close()
     End Sub
 
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCanel.Click
         Me.Close()
     End Sub
 

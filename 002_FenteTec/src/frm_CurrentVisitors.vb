@@ -651,7 +651,7 @@ Public Class frm_CurrentVisitors
                 .Style.SelectionForeColor = dtgVisitorGrid.DefaultCellStyle.SelectionForeColor : End With : tmGridSearch.Stop()
         End If
     End Sub
-    Private Sub dtgVisitorGrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtgVisitorGrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtgVisitorGrid.KeyPress
         If dtgVisitorGrid.Rows.Count = 0 Then Exit Sub
         If dtgVisitorGrid.SortedColumn Is Nothing Then 'when typing for the first time if grid is not sorted then sort on ColName
             dtgVisitorGrid.Sort(dtgVisitorGrid.Columns("Visitor Name"), System.ComponentModel.ListSortDirection.Ascending)
