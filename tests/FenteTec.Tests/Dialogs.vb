@@ -47,7 +47,14 @@ Public Class Dialogs
     ''' so the next test's main window can listen on port 9500 again.
     ''' </summary>
     Public Shared Sub CloseAll()
-        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray()
+        ' Hidden forms (the main window in tray mode) are only in the program's Forms list or
+        ' among its default instances.
+        Dim objMyForms As Object = FenteTec.My.MyProject.Forms
+        Dim frmDefaults = From fldForm In objMyForms.GetType().GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+                          Where GetType(Form).IsAssignableFrom(fldForm.FieldType) AndAlso fldForm.GetValue(objMyForms) IsNot Nothing
+                          Select CType(fldForm.GetValue(objMyForms), Form)
+        Dim frmLeft As IEnumerable(Of Form) = Application.OpenForms.Cast(Of Form).Union(FenteTec.CALVAVEXLib.Forms.Cast(Of Form)).Union(frmDefaults)
+        For Each frmOpen As Form In frmLeft.ToArray()
             Try
                 Dim fldListener = frmOpen.GetType().GetField("listener", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 If fldListener IsNot Nothing AndAlso fldListener.GetValue(frmOpen) IsNot Nothing Then CType(fldListener.GetValue(frmOpen), Net.Sockets.TcpListener).Stop()

@@ -97,7 +97,7 @@ Public Class StartTests
         TestDatabase.Execute("Update tbl_Users set IPAddress = '' where UserName = 'Admin'")
         Dialogs.OnForm("frm_SetIP", Sub(f)
                                         Dim frmIP As frm_SetIP = DirectCast(f, frm_SetIP)
-                                        frmIP.cmbIPList.Text = "127.0.0.1"
+                                        frmIP.cmbIPList.SelectedIndex = frmIP.cmbIPList.FindStringExact("127.0.0.1")
                                         frmIP.btnSave.PerformClick()
                                     End Sub)
         TestSession.MainForm.mnuSetIP.PerformClick()
@@ -114,15 +114,18 @@ Public Class StartTests
         frmLogin.cmdOK.PerformClick()
         Dialogs.CloseAll()
         TestDatabase.Execute("Update tbl_Users set StatusId = 2, IPAddress = '' where UserName = 'Admin'")
+        ' A new start: FirstRun is set only in the run that wrote GatePass.ini.
         CALVAVEXLib.myUserId = 0
+        CALVAVEXLib.FirstRun = False
         Dim dtGiveUp As Date = Now.AddSeconds(30)
         Dim tmrStop As New Timer With {.Interval = 200}
         AddHandler tmrStop.Tick, Sub()
-                                     If CALVAVEXLib.myUserId <> 0 OrElse Now > dtGiveUp Then tmrStop.Stop() : Application.ExitThread()
+                                     If CALVAVEXLib.myUserId <> 0 AndAlso TestSession.MainForm.IsHandleCreated OrElse Now > dtGiveUp Then Application.ExitThread()
                                  End Sub
         tmrStop.Start()
         Try
             CALVAVEXLib.main()
+            tmrStop.Stop()
         Finally
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Microsoft\Internet Explorer\GMS\NIGOLOTUA")
         End Try

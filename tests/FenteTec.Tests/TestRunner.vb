@@ -14,6 +14,10 @@ End Class
 ''' </summary>
 Public Module TestRunner
 
+    <Runtime.InteropServices.DllImport("libc", EntryPoint:="_exit")>
+    Private Sub ExitProcess(ByVal intCode As Integer)
+    End Sub
+
     <STAThread()>
     Public Function Main(ByVal args() As String) As Integer
         ' "--part Class.Method" runs one Public Sub (no test) in this process alone, for a job that
@@ -77,6 +81,10 @@ Public Module TestRunner
         Next
         strCurrent = ""
         Console.WriteLine(intPassed & " passed, " & intFailed & " failed")
-        Return If(intFailed > 0, 1, 0)
+        Console.Out.Flush()
+        ' Ends the process at once: what the program left undisposed (a tray icon) would otherwise
+        ' be finalized after the display has gone and end the run with an error of its own.
+        ExitProcess(If(intFailed > 0, 1, 0))
+        Return 0
     End Function
 End Module
