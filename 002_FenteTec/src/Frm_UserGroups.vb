@@ -229,10 +229,11 @@ Public Class frm_UserGroups
             End Try
 
             Try
-                ' Both calls run before @RETURNVALUE is examined, so they also run when the
-                ' procedure reports -9.
+                ' Members and rights are written only for a saved group; on -9 there is no group id.
+                If cmdTemp.Parameters.Item("@RETURNVALUE").Value = 0 Then
                 clsProcObj.SaveGroupUsers(cmdTemp.Parameters.Item("@RETURNID").Value, dtgUsers, False, blnNewRec)
                 Call SaveGroupRights(cmdTemp.Parameters.Item("@RETURNID").Value)
+                End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
@@ -249,7 +250,6 @@ Public Class frm_UserGroups
             If cmdTemp.Parameters.Item("@RETURNVALUE").Value = 0 Then
                 blnTemp = True
                 blnNewRec = False
-                Me.Close()
             ElseIf cmdTemp.Parameters.Item("@RETURNVALUE").Value = -9 Then
                 MsgBox(cmdTemp.Parameters.Item("@frmErrorMessage").Value.ToString, MsgBoxStyle.Critical, strGlbApplicationName)
             End If
@@ -259,13 +259,15 @@ Public Class frm_UserGroups
         End Try
         'Diplays the data entered in the form in the main grid after the record is being saved.
         clsProcObj.ShowMainGridFrom("Group Rights", clsFuncObj.GetFilterCriteria(Me.Text), "")
-        ' The loop is late-bound: every open form named FRM_GRID, compared case-insensitively, is
+        ' The loop is late-bound: every open grid window, compared case-insensitively, is
         ' told to reapply its rights for "Group Rights".
         For Each objTemp In Forms
-            If UCase(objTemp.name) = "FRM_GRID" Then
+            If UCase(objTemp.name) = "FRM_MASTERGRID" Then
                 objTemp.SetFormUserRights("Group Rights")
             End If
         Next
+        ' Closed after the grid refresh: closing first leaves Mono's dialog loop waiting.
+        If blnTemp Then Me.Close()
     End Sub
     ''' <summary>
     ''' Deletes the group's rights, then inserts one row per grid row with positional values

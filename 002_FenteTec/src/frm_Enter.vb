@@ -236,7 +236,7 @@ Public Class frm_Enter
                         Dim ctrl As Object
                         For Each ctrl In Forms
                             Select Case UCase(ctrl.name)
-                                Case "FRM_GRID" : ctrl.SetFormUserRights("Users")
+                                Case "FRM_MASTERGRID" : ctrl.SetFormUserRights("Users")
                             End Select
                         Next
                         ctrl = Nothing
