@@ -8,7 +8,7 @@ Imports System.ComponentModel
 ''' Window where a host answers one pending visitor request. The caller must set intTranId before
 ''' the form loads, because every query in Load, the buttons and the history grid is keyed on it.
 ''' Allow, Do Not Allow and Forward each send a message to another workstation, write a row to the
-''' response history, then remove the form from the shared Forms collection and dispose it.
+''' response history, then remove the form from the shared Forms collection and close it.
 ''' </summary>
 Public Class frm_AuthorizationRequest
     ''' <summary>
@@ -176,7 +176,7 @@ Public Class frm_AuthorizationRequest
         SendRecordInResponse("Authorization request rejected", strRes)
 
         Forms.Remove(Me)
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -319,7 +319,7 @@ Public Class frm_AuthorizationRequest
         End Try
 
         Forms.Remove(Me)
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -346,7 +346,7 @@ Public Class frm_AuthorizationRequest
         End If
 
         Forms.Remove(Me)
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -391,7 +391,7 @@ Public Class frm_AuthorizationRequest
         Dim cmdtranx As SqlCommand
 
         strResDate = CType(GetServerTime(), Date).ToString("dd-MMM-yyyy")
-        strResTime = CType(GetServerTime(), Date).ToString("dd-MMM-yyyy")
+        strResTime = CType(GetServerTime(), Date).ToString("hh:mm:ss tt")
 
         OpenConnection()
         cmdtranx = New SqlCommand("Pr_Response", Cnn)

@@ -784,7 +784,7 @@ Public Class clsProcedures
 
                 End While
 
-                If Len(strMessage) < 64 Then
+                If Len(strMessage) <= 64 Then
                     ServiceLog.LogInfo("SendDataToRemoteMachine Message < 64 " & strMessage & Chr(254) & strTargetIPAddress)
                     frm_Main.SendData(strMessage & Chr(254), strTargetIPAddress)
                 End If
