@@ -11,6 +11,7 @@ case "$prog" in
 esac
 dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
 bash stubs/start.sh
+export FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 cd "$(dirname "$proj")/bin/Debug/net48"
 if [ -n "${DISPLAY:-}" ]; then
   MONO_IOMAP=all exec mono "$prog.exe"

@@ -6,7 +6,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
 need=()
-for pkg in mono-complete xvfb xauth postgresql postgresql-contrib cups printer-driver-cups-pdf poppler-utils tesseract-ocr; do
+for pkg in mono-complete xvfb xauth postgresql postgresql-contrib cups printer-driver-cups-pdf poppler-utils tesseract-ocr fonts-wine; do
   dpkg -s "$pkg" >/dev/null 2>&1 || need+=("$pkg")
 done
 if [ ${#need[@]} -gt 0 ]; then
@@ -23,5 +23,6 @@ flock 9
 dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly 9>&-
 # The stand-ins keep running after this run: they must not inherit the lock.
 bash stubs/start.sh 9>&-
+export FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 cd tests/FenteTec.Tests/bin/Debug/net48
 MONO_IOMAP=all timeout 3600 xvfb-run -a -s "-screen 0 1280x1024x24" mono FenteTec.Tests.exe "$@"
