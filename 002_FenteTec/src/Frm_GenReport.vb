@@ -103,9 +103,9 @@ Public Class Frm_GenReport
     Private Sub Cmdprint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdPrint.Click
         Me.Cursor = Cursors.WaitCursor
 
-        ' A selection grid holding exactly one row ends the click with message E56, the same code
-        ' StartReport uses for an empty result; grids with zero or several rows go on.
-        If dtgRepSelection1.Rows.Count = 1 Or dtgRepSelection2.Rows.Count = 1 Then
+        ' An empty selection grid ends the click with message E56, the same code StartReport uses
+        ' for an empty result.
+        If dtgRepSelection1.Rows.Count = 0 Or dtgRepSelection2.Rows.Count = 0 Then
             MsgBox(clsFuncObj.GetErrorMsg("E56"), MsgBoxStyle.Information, Me.Text)
             Me.Cursor = Cursors.Arrow
             Exit Sub

@@ -8,6 +8,7 @@ Public Class Dialogs
     Public Shared Texts As New List(Of String)
     Private Shared colAnswers As New Queue(Of DialogResult)
     Private Shared colFormActions As New Dictionary(Of String, Action(Of Form))(StringComparer.OrdinalIgnoreCase)
+    Private Shared colBusy As New HashSet(Of Form)
     Private Shared WithEvents tmrWatch As Timer
 
     Public Shared Sub Start()
@@ -19,6 +20,7 @@ Public Class Dialogs
         Texts.Clear()
         colAnswers.Clear()
         colFormActions.Clear()
+        colBusy.Clear()
     End Sub
 
     ''' <summary>Queues the answer for the next message box.</summary>
@@ -69,15 +71,25 @@ Public Class Dialogs
 
     Private Shared Sub tmrWatch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrWatch.Tick
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If Not frmOpen.Modal OrElse Not frmOpen.Visible Then Continue For
+            If Not frmOpen.Modal OrElse Not frmOpen.Visible OrElse colBusy.Contains(frmOpen) Then Continue For
             Dim fldText = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If fldText IsNot Nothing Then
                 Texts.Add(CStr(fldText.GetValue(frmOpen)))
                 frmOpen.DialogResult = If(colAnswers.Count > 0, colAnswers.Dequeue(), DefaultAnswer(frmOpen))
             ElseIf colFormActions.ContainsKey(frmOpen.Name) Then
+                ' The action runs from the form's message queue, not inside this tick, so the
+                ' message boxes it raises are answered too.
                 Dim actFill As Action(Of Form) = colFormActions(frmOpen.Name)
+                Dim frmTarget As Form = frmOpen
                 colFormActions.Remove(frmOpen.Name)
-                actFill(frmOpen)
+                colBusy.Add(frmTarget)
+                frmTarget.BeginInvoke(Sub()
+                                          Try
+                                              actFill(frmTarget)
+                                          Finally
+                                              colBusy.Remove(frmTarget)
+                                          End Try
+                                      End Sub)
             Else
                 Texts.Add("[form " & frmOpen.Name & "]")
                 frmOpen.DialogResult = DialogResult.Cancel
