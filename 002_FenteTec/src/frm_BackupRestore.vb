@@ -32,7 +32,8 @@ Public Class frm_BackupRestore
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         SMGLib.Forms.Remove(Me)
-        Dispose()
+        DisposeWhenClosed(Me)
+        Close()
     End Sub
 
     Private Sub frm_BackupRestore_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -81,7 +82,8 @@ Public Class frm_BackupRestore
         ' the call returns without an exception.
         clsProcObj.BackupDatabase(strFilePath, optBackup.Checked, True)
         SMGLib.Forms.Remove(Me)
-        Dispose()
+        DisposeWhenClosed(Me)
+        Close()
 
     End Sub
 
