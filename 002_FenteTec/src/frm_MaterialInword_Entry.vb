@@ -370,7 +370,7 @@ Public Class frm_MaterialInword_Entry
                     .Add(para)
                     .Add(New SqlParameter("@TranID", SqlDbType.Decimal)).Value = Arg_tranID
                     .Add(New SqlParameter("@OutWardSubTranID", SqlDbType.Decimal)).Value = dtgMainGrid.Item("SubTranID", i).Value
-                    .Add(New SqlParameter("@ItemID", SqlDbType.Int)).Value = dtgMainGrid.Item("ItemID", i).Value
+                    .Add(New SqlParameter("@ItemID", SqlDbType.Int)).Value = dtgMainGrid.Item("itemid", i).Value
                     .Add(New SqlParameter("@Quantity", SqlDbType.VarChar)).Value = dtgMainGrid.Item("Quantity", i).Value
                     .Add(New SqlParameter("@SrNo", SqlDbType.VarChar)).Value = dtgMainGrid.Item("SrNo", i).Value
                     .Add(New SqlParameter("@Description", SqlDbType.VarChar)).Value = dtgMainGrid.Item("Description", i).Value
@@ -601,4 +601,11 @@ Public Class frm_MaterialInword_Entry
     End Sub
 
 
+    ''' <summary>
+    ''' Releases the dialog once its ShowDialog has ended; under Mono a dialog left to the finalizer
+    ''' takes its closed owner down with it.
+    ''' </summary>
+    Private Sub frm_MaterialInword_Entry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        DisposeWhenClosed(Me)
+    End Sub
 End Class

@@ -212,7 +212,7 @@ Public Class frm_MaterialOutword_Authorization
                     dtgMainGrid.Rows.Add()
                     ' The stored OutwardType must match one of the Ret column's items,
                     ' "Returnable" or "Non - Returnable", for the cell to show it.
-                    dtgMainGrid.Item("ret", i).Value = dsDataSub.Tables(0).Rows(i).Item("OutwardType")
+                    dtgMainGrid.Item("Ret", i).Value = dsDataSub.Tables(0).Rows(i).Item("OutwardType")
                     ' Item is set before ItemSrno on purpose. Changing Item raises
                     ' CellValueChanged, which blanks ItemSrno, so the stored serial has to be
                     ' written afterwards.
@@ -221,7 +221,7 @@ Public Class frm_MaterialOutword_Authorization
                     dtgMainGrid.Item("ItemSrno", i).Value = dsDataSub.Tables(0).Rows(i).Item("SrNo")
                     ' Overwrites the current time that RowsAdded put into EDT with the stored EDR.
                     dtgMainGrid.Item("EDT", i).Value = dsDataSub.Tables(0).Rows(i).Item("EDR")
-                    dtgMainGrid.Item("descr", i).Value = dsDataSub.Tables(0).Rows(i).Item("Description")
+                    dtgMainGrid.Item("Descr", i).Value = dsDataSub.Tables(0).Rows(i).Item("Description")
                 Next
                 FlexNumbering()
             End If
@@ -264,7 +264,7 @@ Public Class frm_MaterialOutword_Authorization
         If e.RowIndex = -1 Then Exit Sub
         Dim i As Integer
         For i = e.RowIndex To dtgMainGrid.Rows.Count - 1
-            dtgMainGrid.Item("edt", i).Value = Date.Now
+            dtgMainGrid.Item("EDT", i).Value = Date.Now
         Next
     End Sub
 
@@ -356,18 +356,20 @@ Public Class frm_MaterialOutword_Authorization
         If dtgMainGrid("Item", e.RowIndex).Value.ToString.Trim = "" Then Exit Sub
 
         If e.ColumnIndex = dtgMainGrid.Columns("Qty").Index Then
+            ' The copies are appended only after a complete row, so a row still without Ret is not split.
+            If StringNullValueCheck(dtgMainGrid("Ret", e.RowIndex).Value) = "" Then Exit Sub
 
             ' The scalar result is read as a Boolean; a null srno defaults to 'False', which means
             ' no splitting.
             If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(srno,'False') from tbl_item where itemid = " & dtgMainGrid("Item", e.RowIndex).Value) Then
-                If Not IsNumeric(dtgMainGrid("qty", e.RowIndex).Value) Then
+                If Not IsNumeric(dtgMainGrid("Qty", e.RowIndex).Value) Then
                     MsgBox("Quantity Must be Integer", MsgBoxStyle.Information)
-                    dtgMainGrid.CurrentCell = dtgMainGrid("qty", e.RowIndex)
+                    dtgMainGrid.CurrentCell = dtgMainGrid("Qty", e.RowIndex)
                     Exit Sub
                 End If
                 ' Example: Qty 3 gives qty = 2. The row is reset to 1 and the loop below adds two
                 ' copies, leaving three rows of quantity 1.
-                qty = dtgMainGrid("qty", e.RowIndex).Value - 1
+                qty = dtgMainGrid("Qty", e.RowIndex).Value - 1
                 dtgMainGrid("Qty", e.RowIndex).Value = 1
                 For i = 1 To qty
                     AddRecord(dtgMainGrid)
@@ -487,7 +489,7 @@ Public Class frm_MaterialOutword_Authorization
         Dim tranid1 As Int32 = 0
         Dim i As Integer
         For i = 0 To dtgMainGrid.Rows.Count - 1
-            If dtgMainGrid("Item", i).Value Is Nothing Or dtgMainGrid("ret", i).Value Is Nothing Then
+            If dtgMainGrid("Item", i).Value Is Nothing Or dtgMainGrid("Ret", i).Value Is Nothing Then
             Else
                 OpenConnection()
                 Dim SQLCommObj1 As SqlCommand
@@ -514,13 +516,13 @@ Public Class frm_MaterialOutword_Authorization
 
 
                         .Add(New SqlParameter("@TranID", SqlDbType.Decimal)).Value = Arg_tranID
-                        .Add(New SqlParameter("@OutwardType", SqlDbType.VarChar)).Value = dtgMainGrid("ret", i).Value
+                        .Add(New SqlParameter("@OutwardType", SqlDbType.VarChar)).Value = dtgMainGrid("Ret", i).Value
                         .Add(New SqlParameter("@ItemID", SqlDbType.Int)).Value = dtgMainGrid("Item", i).Value
                         .Add(New SqlParameter("@Quantity", SqlDbType.VarChar)).Value = dtgMainGrid("Qty", i).Value
                         .Add(New SqlParameter("@SrNo", SqlDbType.VarChar)).Value = dtgMainGrid("ItemSrno", i).Value
                         .Add(New SqlParameter("@EDR", SqlDbType.DateTime)).Value = dtgMainGrid("EDT", i).Value
                         ' A Nothing description is sent as "" instead.
-                        .Add(New SqlParameter("@Description", SqlDbType.VarChar)).Value = IIf(dtgMainGrid("descr", i).Value Is Nothing, "", dtgMainGrid("descr", i).Value)
+                        .Add(New SqlParameter("@Description", SqlDbType.VarChar)).Value = IIf(dtgMainGrid("Descr", i).Value Is Nothing, "", dtgMainGrid("Descr", i).Value)
                         ' SubTranID -1 with mode "A" makes every row an insert. This matches the
                         ' delete SaveMainTransaction does in mode "M".
                         SQLCommObj1.Parameters.Add(New SqlParameter("@SubTranID", SqlDbType.Decimal)).Value = -1
@@ -632,6 +634,11 @@ Public Class frm_MaterialOutword_Authorization
         If e.RowIndex = -1 Then Exit Sub
         If dtgMainGrid("Item", e.RowIndex).Value Is Nothing Then Exit Sub
         If Not e.ColumnIndex = dtgMainGrid.Columns("Item").Index Then Exit Sub
+        ' Under Mono an item picked from the list arrives as the text of its row; the cell keeps its ItemID.
+        If Not IsNumeric(dtgMainGrid("Item", e.RowIndex).Value) AndAlso TypeOf dtgMainGrid.EditingControl Is ComboBox AndAlso TypeOf CType(dtgMainGrid.EditingControl, ComboBox).SelectedItem Is DataRowView Then
+            dtgMainGrid("Item", e.RowIndex).Value = CType(CType(dtgMainGrid.EditingControl, ComboBox).SelectedItem, DataRowView)("ItemID")
+            Exit Sub
+        End If
         dtgMainGrid("ItemSrno", e.RowIndex).Value = ""
         If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(srno,'False') from tbl_item where itemid = " & dtgMainGrid("Item", e.RowIndex).Value) = False Then
             dtgMainGrid("ItemSrno", e.RowIndex).ReadOnly = True
@@ -645,4 +652,21 @@ Public Class frm_MaterialOutword_Authorization
 
     End Sub
 
+    ''' <summary>
+    ''' Releases the dialog once its ShowDialog has ended; under Mono a dialog left to the finalizer
+    ''' takes its closed owner down with it.
+    ''' </summary>
+    Private Sub frm_MaterialOutword_Authorization_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        DisposeWhenClosed(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the Item column shows the ItemID it holds rather than its name; the item list gives
+    ''' the name.
+    ''' </summary>
+    Private Sub dtgMainGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgMainGrid.CellFormatting
+        If e.ColumnIndex <> dtgMainGrid.Columns("Item").Index OrElse Not IsNumeric(e.Value) OrElse Item.DataSource Is Nothing Then Exit Sub
+        Dim rowItem() As DataRow = CType(Item.DataSource, DataTable).Select("ItemID = " & e.Value)
+        If rowItem.Length > 0 Then e.Value = rowItem(0)("Name") : e.FormattingApplied = True
+    End Sub
 End Class

@@ -126,13 +126,13 @@ Public Class frm_MaterialOutword_Print
                     ' Cells are filled by index, so row count must match the loop counter. This
                     ' holds because the grid starts empty and users cannot add rows.
                     dtgMainGrid.Rows.Add()
-                    dtgMainGrid.Item("ret", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("OutwardType")
+                    dtgMainGrid.Item("Ret", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("OutwardType")
                     dtgMainGrid.Item("Item", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("ItemID")
                     dtgMainGrid.Item("Qty", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("Quantity")
                     dtgMainGrid.Item("ItemSrno", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("SrNo")
                     ' "EDT" exists only after DrawGrid has run; the stored field is EDR.
                     dtgMainGrid.Item("EDT", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("EDR")
-                    dtgMainGrid.Item("descr", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("Description")
+                    dtgMainGrid.Item("Descr", count).Value = dsSubTRANData.Tables(0).Rows(count).Item("Description")
 
                 Next
                 FlexNumbering()
@@ -273,4 +273,21 @@ Public Class frm_MaterialOutword_Print
     End Sub
 
 
+    ''' <summary>
+    ''' Releases the dialog once its ShowDialog has ended; under Mono a dialog left to the finalizer
+    ''' takes its closed owner down with it.
+    ''' </summary>
+    Private Sub frm_MaterialOutword_Print_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        DisposeWhenClosed(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the Item column shows the ItemID it holds rather than its name; the item list gives
+    ''' the name.
+    ''' </summary>
+    Private Sub dtgMainGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgMainGrid.CellFormatting
+        If e.ColumnIndex <> dtgMainGrid.Columns("Item").Index OrElse Not IsNumeric(e.Value) OrElse Item.DataSource Is Nothing Then Exit Sub
+        Dim rowItem() As DataRow = CType(Item.DataSource, DataTable).Select("ItemID = " & e.Value)
+        If rowItem.Length > 0 Then e.Value = rowItem(0)("Name") : e.FormattingApplied = True
+    End Sub
 End Class

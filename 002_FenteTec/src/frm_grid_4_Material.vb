@@ -524,10 +524,10 @@ Public Class frm_grid_4_Material
                         MsgBox("You are not Authorized to Delete this Record.", MsgBoxStyle.Information)
                         Exit Sub
                     End If
-                    ' Blocks the delete when an inward record has the same TranID or when this
-                    ' outward record's isPrinted is set. The second scalar is again used directly
+                    ' Blocks the delete when an inward record was made from this outward document or
+                    ' when this outward record's isPrinted is set. The second scalar is again used directly
                     ' as a Boolean.
-                    If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(count(*),0) from TBL_InwardMainTran Where TranID = " & CDec(dtgMainGrid.Item("TranID", dtgMainGrid.SelectedRows.Item(0).Index).Value)) > 0 _
+                    If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(count(*),0) from TBL_InwardMainTran Where OutwardDocNo = (Select DocNo from TBL_OutWardMainTran where TranID = " & CDec(dtgMainGrid.Item("TranID", dtgMainGrid.SelectedRows.Item(0).Index).Value) & ")") > 0 _
                         Or SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(isPrinted,0) from TBL_OutWardMainTran where tranid = " & CDec(dtgMainGrid.Item("TranID", dtgMainGrid.SelectedRows.Item(0).Index).Value)) Then
                         MsgBox("You can not Delete this Record.", MsgBoxStyle.Information)
                         Exit Sub

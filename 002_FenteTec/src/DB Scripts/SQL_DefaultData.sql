@@ -18,7 +18,7 @@ IF NOT EXISTS (SELECT DataVersion FROM dbo.TBL_Parameters)
     VALUES ('Company Name', 'Company Address', '', '', '127.0.0.1', 'Data63', '2.01 Release 19',
         1, 0, 0, 0, 1, 0,
         0, 1, 1, 0, 1, 30,
-        60, 3, 1, 41, 1,
+        60, 3, 1, 41, 3,
         0, 0, 1, 1, 1, '', '', '', '',
         0, 0, 0, 0, 0, '', 0, 0,
         1, 0, 0, 0, 0, 0, 0,
@@ -59,7 +59,7 @@ BEGIN
     INSERT INTO dbo.TBL_Categories (CategoryId, CategoryType, CategoryName, MeetingLocationID) VALUES (27, 'Field Type', 'Barcode', -1)
 END
 IF NOT EXISTS (SELECT CategoryId FROM dbo.TBL_Categories WHERE CategoryId = 1)
-    INSERT INTO dbo.TBL_Categories (CategoryId, CategoryType, CategoryName, MeetingLocationID) VALUES (1, 'User Status', 'Available', -1)
+    INSERT INTO dbo.TBL_Categories (CategoryId, CategoryType, CategoryName, MeetingLocationID) VALUES (1, 'User Status', 'Online', -1)
 IF NOT EXISTS (SELECT CategoryId FROM dbo.TBL_Categories WHERE CategoryId = 2)
     INSERT INTO dbo.TBL_Categories (CategoryId, CategoryType, CategoryName, MeetingLocationID) VALUES (2, 'User Status', 'Not Available', -1)
 IF NOT EXISTS (SELECT CategoryId FROM dbo.TBL_Categories WHERE CategoryId = 28)
@@ -501,7 +501,7 @@ IF NOT EXISTS (SELECT TempID FROM dbo.TBL_SMSTemplete WHERE TempID = 7)
     INSERT INTO dbo.TBL_SMSTemplete (TempID, TempName, Message) VALUES (7, 'Reject Response', 'Rejected')
 GO
 
--- Print formats: the visitor passes the Parameters screen offers (ids 1 to 7) and the general long duration pass.
+-- Print formats: the visitor passes the Parameters screen offers (ids 1 to 7; 3 is the vehicle pass) and the general long duration pass.
 IF NOT EXISTS (SELECT GatePassID FROM dbo.TBL_GatePass WHERE GatePassID = 1)
     INSERT INTO dbo.TBL_GatePass (GatePassID, GatePassName, Size, Description, ImagePath, VehiclePass, LongGatePass, IsMaterialFormat, IsDefaultFormat)
     VALUES (1, 'Standard', 'A5', 'Standard visitor pass', '', 0, 0, 0, 1)
@@ -510,7 +510,7 @@ IF NOT EXISTS (SELECT GatePassID FROM dbo.TBL_GatePass WHERE GatePassID = 2)
     VALUES (2, 'Callalor Standard', 'A5', 'Visitor pass', '', 0, 0, 0, 0)
 IF NOT EXISTS (SELECT GatePassID FROM dbo.TBL_GatePass WHERE GatePassID = 3)
     INSERT INTO dbo.TBL_GatePass (GatePassID, GatePassName, Size, Description, ImagePath, VehiclePass, LongGatePass, IsMaterialFormat, IsDefaultFormat)
-    VALUES (3, 'Valdevio Standard', 'A5', 'Visitor pass', '', 0, 0, 0, 0)
+    VALUES (3, 'Valdevio Standard', 'A5', 'Vehicle pass', '', 1, 0, 0, 0)
 IF NOT EXISTS (SELECT GatePassID FROM dbo.TBL_GatePass WHERE GatePassID = 4)
     INSERT INTO dbo.TBL_GatePass (GatePassID, GatePassName, Size, Description, ImagePath, VehiclePass, LongGatePass, IsMaterialFormat, IsDefaultFormat)
     VALUES (4, 'Pre-printed 4 x 3', '4 x 3 inch', 'Visitor pass on pre-printed paper', '', 0, 0, 0, 0)

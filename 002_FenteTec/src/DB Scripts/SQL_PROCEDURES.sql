@@ -1364,7 +1364,7 @@ BEGIN
     VALUES (@TranID, @AuthorizationByID, GETDATE())
     SET @Id = SCOPE_IDENTITY()
     -- The entry counts as authorized once the number of authorizations the parameters ask for is reached.
-    SELECT @Required = ISNULL(NoOfAuth, 1) FROM dbo.TBL_Parameters
+    SELECT @Required = ISNULL(ReqAuth, 1) FROM dbo.TBL_Parameters
     SELECT @Done = COUNT(*) FROM dbo.TBL_OutWardAuthorization WHERE TranID = @TranID
     IF @Done >= ISNULL(@Required, 1)
         UPDATE dbo.TBL_OutWardMainTran SET IsAuthorized = 1 WHERE TranID = @TranID

@@ -38,10 +38,11 @@ BEGIN
         MessageDisplayTime int NOT NULL CONSTRAINT DF_TBL_Parameters_MessageDisplayTime DEFAULT (30),
         MessageHideTime int NOT NULL CONSTRAINT DF_TBL_Parameters_MessageHideTime DEFAULT (60),
         MessageReminderCount int NOT NULL CONSTRAINT DF_TBL_Parameters_MessageReminderCount DEFAULT (3),
-        VisitorPassFormat smallint NULL,
-        LongDurationVisitorPassFormat smallint NULL,
-        VehiclePassFormat smallint NULL,
-        MaterialPassFormat smallint NULL,
+        -- Pass formats: TBL_GatePass.GatePassID, an int like it.
+        VisitorPassFormat int NULL,
+        LongDurationVisitorPassFormat int NULL,
+        VehiclePassFormat int NULL,
+        MaterialPassFormat int NULL,
         CreatorISAuth bit NULL,
         NoOfAuth tinyint NULL,
         ReqAuth tinyint NULL,
@@ -658,10 +659,11 @@ GO
 IF OBJECT_ID('dbo.TBL_VehicleTransactionFields') IS NULL
 BEGIN
     CREATE TABLE dbo.TBL_VehicleTransactionFields (
-        GateID int NOT NULL,
+        GateID int NULL,
         FieldID int NOT NULL,
         Action char(1) NULL,
-        Seq int NULL
+        Seq int NULL,
+        TranID int NULL
     )
 END
 GO
