@@ -341,7 +341,7 @@ Public Class Frm_Gates
         ' call.
         clsProcObj.ShowMainGridFrom("Gates", clsFuncObj.GetFilterCriteria(Me.Text), "")
         For Each loFrm As Object In Forms
-            If UCase(loFrm.name) = "FRM_GRID" Then
+            If UCase(loFrm.name) = "FRM_MASTERGRID" Then
                 loFrm.SetFormUserRights("Gates")
             End If
         Next
@@ -364,9 +364,8 @@ Public Class Frm_Gates
                     Else
                         flag = dtgGateTransactions.Item(3, intRow).Value.ToString().Substring(0, 1)
                     End If
-                    ' The values are positional, so the table's column order must be gate, field,
-                    ' action, sequence.
-                    clsProcObj.ExecuteSQL("insert into TBL_VehicleTransactionFields values(" & intTranID & "," & dtgGateTransactions.Item(0, intRow).Value & ",'" & flag & "'," & dtgGateTransactions.Item(4, intRow).Value & ")")
+                    ' The row of a gate: gate, field, action, sequence.
+                    clsProcObj.ExecuteSQL("insert into TBL_VehicleTransactionFields (GateID,FieldID,Action,Seq) values(" & intTranID & "," & dtgGateTransactions.Item(0, intRow).Value & ",'" & flag & "'," & dtgGateTransactions.Item(4, intRow).Value & ")")
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
@@ -474,6 +473,6 @@ Public Class Frm_Gates
     ''' Disposes the form once it has closed, so a new instance is needed to open it again.
     ''' </summary>
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 End Class

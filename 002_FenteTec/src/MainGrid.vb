@@ -154,37 +154,38 @@ Public Class MainGrid
 
     Private Sub SetDefaultStyle()
         Try
+            ' Columns are named as the designer spells them: Mono finds a column by its exact name.
 
-            DataGridView1.Columns.Item("ControlID").Visible = False
-            DataGridView1.Columns.Item("ControlNAme1").Visible = False
+            DataGridView1.Columns.Item("ControlId").Visible = False
+            DataGridView1.Columns.Item("ControlName1").Visible = False
             DataGridView1.Columns.Item("ControlType1").Visible = False
-            DataGridView1.Columns.Item("CompulsaryNAme").Visible = False
-            DataGridView1.Columns.Item("ControlNAme2").Visible = False
+            DataGridView1.Columns.Item("CompulsaryName").Visible = False
+            DataGridView1.Columns.Item("ControlName2").Visible = False
             DataGridView1.Columns.Item("ControlType2").Visible = False
 
             DataGridView1.Columns.Item("CompulsaryValue").Visible = False
-            DataGridView1.Columns.Item("FORMID").Visible = False
-            DataGridView1.Columns.Item("DefaultNAme").Visible = False
-            DataGridView1.Columns.Item("DefaultValue").Visible = False
+            DataGridView1.Columns.Item("FormID").Visible = False
+            DataGridView1.Columns.Item("DefaultName").Visible = False
+            DataGridView1.Columns.Item("Defaultvalue").Visible = False
             DataGridView1.Columns.Item("CompulsaryField1").Visible = False
             DataGridView1.Columns.Item("CompulsaryField2").Visible = False
 
 
             DataGridView1.Columns.Item("VisibleName").Visible = False
 
-            DataGridView1.Columns.Item("ControlID").ReadOnly = True
-            DataGridView1.Columns.Item("ControlNAme1").ReadOnly = True
+            DataGridView1.Columns.Item("ControlId").ReadOnly = True
+            DataGridView1.Columns.Item("ControlName1").ReadOnly = True
             DataGridView1.Columns.Item("ControlType1").ReadOnly = True
 
-            DataGridView1.Columns.Item("CompulsaryNAme").ReadOnly = True
-            DataGridView1.Columns.Item("ControlNAme2").ReadOnly = True
+            DataGridView1.Columns.Item("CompulsaryName").ReadOnly = True
+            DataGridView1.Columns.Item("ControlName2").ReadOnly = True
             DataGridView1.Columns.Item("ControlType2").ReadOnly = True
 
 
             DataGridView1.Columns.Item("CompulsaryValue").ReadOnly = True
-            DataGridView1.Columns.Item("FORMID").ReadOnly = True
-            DataGridView1.Columns.Item("DefaultNAme").ReadOnly = True
-            DataGridView1.Columns.Item("DefaultValue").ReadOnly = True
+            DataGridView1.Columns.Item("FormID").ReadOnly = True
+            DataGridView1.Columns.Item("DefaultName").ReadOnly = True
+            DataGridView1.Columns.Item("Defaultvalue").ReadOnly = True
             DataGridView1.Columns.Item("CompulsaryField1").ReadOnly = True
             DataGridView1.Columns.Item("CompulsaryField2").ReadOnly = True
 
@@ -192,13 +193,13 @@ Public Class MainGrid
             DataGridView1.Columns.Item("VisibleName").ReadOnly = True
 
             DataGridView1.Columns.Item("DisplayName").DefaultCellStyle.BackColor = mReadOnlyColor
-            DataGridView1.Columns.Item("DefaultNAme").DefaultCellStyle.BackColor = mReadOnlyColor
-            DataGridView1.Columns.Item("DefaultValue").DefaultCellStyle.BackColor = mReadOnlyColor
+            DataGridView1.Columns.Item("DefaultName").DefaultCellStyle.BackColor = mReadOnlyColor
+            DataGridView1.Columns.Item("Defaultvalue").DefaultCellStyle.BackColor = mReadOnlyColor
             DataGridView1.Columns.Item("FieldType").DefaultCellStyle.BackColor = mReadOnlyColor
 
             DataGridView1.Columns.Item("DisplayName").ReadOnly = True
-            DataGridView1.Columns.Item("DefaultNAme").ReadOnly = True
-            DataGridView1.Columns.Item("DefaultValue").ReadOnly = True
+            DataGridView1.Columns.Item("DefaultName").ReadOnly = True
+            DataGridView1.Columns.Item("Defaultvalue").ReadOnly = True
             DataGridView1.Columns.Item("FieldType").ReadOnly = True
 
             DataGridView1.Columns.Item("DisplayName").HeaderText = "Control Name"

@@ -16,17 +16,15 @@ Public Class clsPlaySound
     Public Const SND_FILENAME As Integer = &H20000 ' name is a file name   
     Public Const SND_RESOURCE As Integer = &H40004 ' name is a resource name or atom    
 
-    ' Declare the function of PlaySound    
-    <DllImport("winmm.dll", _
-               EntryPoint:="PlaySound",  _
-               SetLastError:=True,  _
-               CharSet:=CharSet.Auto,  _
-               ExactSpelling:=False,  _
-               CallingConvention:=CallingConvention.Winapi)>  _
+    ' Declare the function of PlaySound: winmm.dll is Windows only, so the wave file is played through
+    ' System.Media.SoundPlayer, which Mono provides; hmod and flags (always file name, asynchronous) are not needed.
     Public Shared Function PlaySound(ByVal name As String, _
                                      ByVal hmod As Integer, _
                                      ByVal flags As Integer) _
                                      As Integer
+        Dim objPlayer As New System.Media.SoundPlayer(name)
+        objPlayer.Play()
+        Return 1
     End Function
 
     ''' <summary>

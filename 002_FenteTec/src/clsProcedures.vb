@@ -89,7 +89,7 @@ Public Class clsProcedures
 
     ''' <summary>
     ''' Removes and disposes every form in Forms whose caption equals strFormCaption, except a form
-    ''' named FRM_GRID. Under Option Compare Text both the name and caption comparisons ignore case.
+    ''' named FRM_MASTERGRID. Under Option Compare Text both the name and caption comparisons ignore case.
     ''' </summary>
     Public Sub RemoveLoadedGridForm(ByVal strFormCaption As String)
 
@@ -97,7 +97,7 @@ Public Class clsProcedures
 
         For Each frm In Forms
 
-            If UCase(frm.Name) <> "FRM_GRID" And frm.Text = strFormCaption Then
+            If UCase(frm.Name) <> "FRM_MASTERGRID" And frm.Text = strFormCaption Then
 
                 Forms.Remove(frm)
 

@@ -162,6 +162,6 @@ Public Class frmErrorMessages
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Disposing on close means a closed instance can't be shown again, so callers must create
         ' a new form.
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 End Class

@@ -18,7 +18,7 @@ Public Class frmSMSTemplete
     Private Sub frmCompany_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Disposing as the form closes means this instance cannot be shown again; callers need a
         ' new instance each time.
-        Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     Private Sub frmCompany_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -274,7 +274,7 @@ Public Class frm_Categories
     ''' </summary>
     Private Sub frm_Categories_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Forms.Remove(Me)
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

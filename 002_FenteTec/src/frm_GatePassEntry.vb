@@ -64,6 +64,9 @@ Public Class frm_GatePassEntry
         Dim blnIssueGatePass As Boolean = clsFuncObj.FindFieldValue("Select IssueGatePass From TBL_Transaction where TranId = " & intRowId, "IssueGatePass")
 
         strCriteria = clsFuncObj.GetFilterCriteria(Me.Text)
+        ' Applies the captions and visibility set under Form Preferences > GatePass With Authorization.
+        Dim clsLockObj As New ControlClass()
+        clsLockObj.FillForm_Visible_on_loading("Visible", 4, Me)
 
 
         Me.WindowState = FormWindowState.Normal

@@ -144,6 +144,6 @@ Public Class frm_GatePassFields
     End Sub
 
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 End Class

@@ -169,7 +169,7 @@ Public Class frm_MasterGrid
             With dtgMainGrid
                 ' Each written line holds the trimmed values of columns 0, 1 and 2, joined by
                 ' Chr(255) as the field separator.
-                For i As Integer = 1 To .Rows.Count - 1
+                For i As Integer = 0 To .Rows.Count - 1
                     sr.WriteLine(Trim(Convert.ToString(.Item(.Columns(0).Index, i).Value)) & Chr(255) & Trim(Convert.ToString(.Item(.Columns(1).Index, i).Value)) & Chr(255) & Trim(Convert.ToString(.Item(.Columns(2).Index, i).Value)))
                 Next
             End With
@@ -189,7 +189,7 @@ Public Class frm_MasterGrid
         ' Asks before changing anything, because every listed message is overwritten with no undo.
         If MsgBox("This will Restore all Default Error Messages..." & ControlChars.CrLf & "Are you Sure want to Do this ?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
             With dtgMainGrid
-                For i As Integer = 1 To .Rows.Count - 1
+                For i As Integer = 0 To .Rows.Count - 1
                     ' Copies the text held in grid column 3 back into ERRORMESSAGE for the ErrorID
                     ' in column 0, so column 3 of the Errors query must be the default text.
                     ' Single quotes are doubled so the text stays one SQL string literal.
@@ -670,7 +670,7 @@ Public Class frm_MasterGrid
                 Case "Long duration Gatepass"
                     ' Long-duration passes are found by the GatePassID column by name rather than
                     ' by column 0. The list is reloaded after the dialog closes.
-                    frm_GatePassIssue.EditGatePass(CInt(dtgMainGrid.Item("GatePassID", dtgMainGrid.CurrentRow.Index).Value))
+                    frm_GatePassIssue.EditGatePass(CInt(dtgMainGrid.Item("GatepassID", dtgMainGrid.CurrentRow.Index).Value))
                     frm_GatePassIssue.ShowDialog()
                     FillMainGrid("Long duration Gatepass", clsFuncObj.GetFilterCriteria("Long duration Gatepass"))
                 Case "Errors"
@@ -743,7 +743,7 @@ Public Class frm_MasterGrid
                         ' through an entry form.
                         clsProcObj.DeleteGatePassEntry(CInt(dtgMainGrid.Item(0, dtgMainGrid.CurrentRow.Index).Value))
                     Case "Long duration Gatepass"
-                        clsGatePassIssue.Delete(CInt(dtgMainGrid.Item("GatePassID", dtgMainGrid.CurrentRow.Index).Value))
+                        clsGatePassIssue.Delete(CInt(dtgMainGrid.Item("GatepassID", dtgMainGrid.CurrentRow.Index).Value))
                         FillMainGrid("Long duration Gatepass", clsFuncObj.GetFilterCriteria("Long duration Gatepass"))
                     ' Because of Option Compare Text this upper-case label still matches the
                     ' "Visitor Company" caption.
@@ -752,6 +752,9 @@ Public Class frm_MasterGrid
                         frmVC.intRowId = CInt(dtgMainGrid.Item(0, dtgMainGrid.CurrentRow.Index).Value)
                         frmVC.DeleteTheRecord()
                         frmVC = Nothing
+                    ' Like New, Delete does nothing to a print format; without this case it fell to the
+                    ' vehicle entries and deleted the entry whose id equals the format's.
+                    Case "Gate Pass Print Format"
                     Case Else
                         Dim frmVT As Frm_VehicleTransactionEntry = New Frm_VehicleTransactionEntry
                         frmVT.intRowId = CInt(dtgMainGrid.Item(0, dtgMainGrid.CurrentRow.Index).Value)
@@ -938,6 +941,10 @@ Public Class frm_MasterGrid
                     ' column 0. The form is not shown.
                     frm_GatePassEntry.intRowId = CInt(dtgMainGrid.Item(0, dtgMainGrid.CurrentRow.Index).Value)
                     frm_GatePassEntry.PrintGatepass()
+                Case "Long duration Gatepass"
+                    ' The pass is loaded as Modify loads it and printed through its form, not shown.
+                    frm_GatePassIssue.EditGatePass(CInt(dtgMainGrid.Item("GatepassID", dtgMainGrid.CurrentRow.Index).Value))
+                    frm_GatePassIssue.PrintGatePass()
             End Select
         End If
     End Sub

@@ -252,7 +252,7 @@ Partial Public Class frm_Parameter
                     ' Pass entry, no-authorization and authorization screens, plus grid screens
                     ' titled Authorization or Gate Pass Entry, are closed so that none keeps
                     ' showing settings from before this save.
-                    If UCase(ctl.name) = "FRM_GATEPASSENTRY" Or UCase(ctl.name) = "FRM_GATEPASSNOAUTHORIZATION" Or (UCase(ctl.Name) = "FRM_GRID" And (UCase(ctl.text) = "AUTHORIZATION" Or UCase(ctl.text) = "GATE PASS ENTRY")) Or UCase(ctl.Name) = "FRM_AUTHORIZATION" Then
+                    If UCase(ctl.name) = "FRM_GATEPASSENTRY" Or UCase(ctl.name) = "FRM_GATEPASSNOAUTHORIZATION" Or (UCase(ctl.Name) = "FRM_MASTERGRID" And (UCase(ctl.text) = "AUTHORIZATION" Or UCase(ctl.text) = "GATE PASS ENTRY")) Or UCase(ctl.Name) = "FRM_AUTHORIZATION" Then
 
                         'Close the form
                         ctl.dispose()
@@ -270,7 +270,8 @@ Partial Public Class frm_Parameter
                 ' Removing from Forms before Dispose keeps the shared list from holding a disposed
                 ' screen.
                 Forms.Remove(Me)
-                Me.Dispose()
+                DisposeWhenClosed(Me)
+                Close()
             End If
 
         Catch ex As Exception

@@ -89,7 +89,8 @@ Partial Public Class frm_Parameter
                     ' A null NoOfAuth gives 1; a stored value outside the control's Minimum and
                     ' Maximum throws and ends loading through the Catch.
                     nudreqAuth.Value = IIf(IsDBNull(.Item("NoOfAuth")), 1, .Item("NoOfAuth"))
-                    cmbReqAuth.SelectedValue = IIf(IsDBNull(.Item("ReqAuth")), 1, .Item("ReqAuth"))
+                    ' The list's IDs are text (AddReqAuth); under Mono a combo finds only a value of that type.
+                    cmbReqAuth.SelectedValue = CStr(IIf(IsDBNull(.Item("ReqAuth")), 1, .Item("ReqAuth")))
                     ' A null DefaultSenderID selects the first sender; a stored 1 also selects it,
                     ' and any other value, such as 2 or 0, selects the second.
                     If Not IsDBNull(.Item("DefaultSenderID")) Then

@@ -107,7 +107,8 @@ Partial Public Class frm_Parameter
             End If
         Else
             Forms.Remove(Me)
-            Me.Dispose()
+            DisposeWhenClosed(Me)
+            Close()
         End If
     End Sub
     Private Sub frm_Parameter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -48,7 +48,9 @@ Public Class frm_UserParameters
             ' Status is looked up by user name, while the other two values are looked up by
             ' myUserId.
             cmbStatus.SelectedValue = clsFuncObj.FindFieldValue("Select StatusId from tbl_Users where username = '" & strCurrentUser.Trim.Replace("'", "''") & "'", "StatusId")
-            cmbMeetingLocation.SelectedValue = ControlClass.Nvl(clsFuncObj.FindFieldValue("Select MeetingLocation from tbl_Users where userid =" & myUserId, "MeetingLocation"))
+            ' A combo finds SelectedValue only among values of its own type under Mono, so Nvl's Double
+            ' is given as the Integer CategoryId.
+            cmbMeetingLocation.SelectedValue = CInt(ControlClass.Nvl(clsFuncObj.FindFieldValue("Select MeetingLocation from tbl_Users where userid =" & myUserId, "MeetingLocation")))
 
             'To Check whether the auto login option is enabled by the user , then it can be done by checking the Registry  
             rkAutoLogin = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\" & "Microsoft\\" & "Internet Explorer\\" & _
@@ -165,9 +167,10 @@ Public Class frm_UserParameters
                     ShellLinks.Link.Update(System.Environment.SpecialFolder.Startup, Application.ExecutablePath, "FenteTec", False)
                 End If
 
-                ' Dispose closes the shown form; the Closing handler also calls Remove.
+                ' Close ends the dialog, disposed once it has ended; the Closing handler also calls Remove.
                 Forms.Remove(Me)
-                Me.Dispose()
+                DisposeWhenClosed(Me)
+                Close()
             End If
 
         Catch ex As Exception
@@ -201,7 +204,8 @@ Public Class frm_UserParameters
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Forms.Remove(Me)
-        Me.Dispose()
+        DisposeWhenClosed(Me)
+        Close()
     End Sub
 
     Private Sub frm_UserParameters_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

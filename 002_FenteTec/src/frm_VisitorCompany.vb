@@ -118,6 +118,8 @@ Public Class frm_VisitorCompany
                     Chkblacklist.Checked = .GetValue(6)
                 End If
             End With
+            ' Closing the reader frees Cnn, which ValidateControls uses directly for its duplicate check.
+            sdrTemp.Close()
             sdrTemp = Nothing
 
         End If
@@ -266,6 +268,6 @@ Public Class frm_VisitorCompany
 
     Private Sub frm_VisitorCompany_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Releases the form and its components as soon as it has closed.
-        Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 End Class
