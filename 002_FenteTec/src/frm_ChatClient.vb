@@ -40,6 +40,7 @@ Public Class frm_ChatClient
             clsProcObj.PopulateComboBox(cmbMessageTo, "Select UserId, EmpFullName from tbl_Users where upper(UserName) = '" & Replace(UCase(strClickedUser), "'", "''") & "' and SiteID = " & GI_SiteID, "EmpFullName", "UserId")
             blnMsgToComboFill = True
             cmbMessageTo.SelectedIndex = 0
+            cmbMessageTo_SelectedIndexChanged(sender, e)
             cmbMessageTo.TabStop = False
             txtMessage.Focus()
         End If
@@ -143,7 +144,7 @@ Public Class frm_ChatClient
         RTBChat.SelectionStart = lngInsertionPoint + Len(strUserName)
         RTBChat.SelectionFont = New Font("Arial", 8, FontStyle.Regular)
         RTBChat.SelectionColor = System.Drawing.Color.Black
-        RTBChat.SelectedText = strAdd & vbCr
+        RTBChat.SelectedText = strAdd & vbLf
         RTBChat.ScrollToCaret()
         txtMessage.Focus()
 

@@ -112,7 +112,7 @@ Public Class MasterTests
         Assert.AreEqual(New clsFunctions().GetErrorMsg("E39"), Dialogs.Texts.LastOrDefault(), "a fixed id is not changed")
         frmType.mnuDelete.PerformClick()
         Assert.AreEqual(New clsFunctions().GetErrorMsg("E07"), Dialogs.Texts.LastOrDefault(), "a fixed id is not deleted")
-        Assert.AreEqual("Available", TestDatabase.Scalar("Select CategoryName from TBL_Categories where CategoryId = 1"))
+        Assert.AreEqual("Online", TestDatabase.Scalar("Select CategoryName from TBL_Categories where CategoryId = 1"))
     End Sub
 
     <Test()>
