@@ -17,12 +17,27 @@ fi
 lpstat -r >/dev/null 2>&1 || { $SUDO cupsd; for i in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done; }
 lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 $SUDO lpadmin -d PDF
-# One build and test run at a time on this machine (they share the bin folders, the database and port 9500).
+# One build and test run at a time on this machine (they share the bin folders).
 exec 9>/tmp/fentetec-tests.lock
 flock 9
 dotnet build tests/FenteTec.Tests/FenteTec.Tests.vbproj -nologo -v q -clp:ErrorsOnly 9>&-
-# The stand-ins keep running after this run: they must not inherit the lock.
-bash stubs/start.sh 9>&-
-export FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
-cd tests/FenteTec.Tests/bin/Debug/net48
+for proj in stubs/*/*.vbproj; do
+  [ "$(basename "$proj")" = StandIns.vbproj ] && continue
+  dotnet build "$proj" -c Release -o "$(dirname "$proj")/bin/out" -nologo -v q -clp:ErrorsOnly 9>&-
+done
+# The stand-ins and the tests run in namespaces of their own: a network holding only the loopback
+# (every address the program uses is 127.0.0.1, and no other can be reached) and a process space
+# whose processes all end with the run. The stand-ins keep their files under /tmp/fentetec-tests.
+export TDS_PGDATA=/tmp/fentetec-tests/pgdata TDS_RUN_DIR=/tmp/fentetec-tests/sqlserver \
+  SMS_GATEWAY_DIR=/tmp/fentetec-tests/smsgateway LDAP_RUN_DIR=/tmp/fentetec-tests/ldap \
+  GSM_MODEM_DIR=/tmp/fentetec-tests/gsmmodem GSM_MODEM_PORT=/tmp/fentetec-tests/ttyUSB0 \
+  FONTCONFIG_FILE="$PWD/stubs/fonts.conf" ROOT="$PWD"
+mkdir -p /tmp/fentetec-tests
+exec ${SUDO:+sudo -E} unshare --net --pid --fork --mount --mount-proc bash -c '
+ip link set lo up
+bash "$ROOT/stubs/start.sh" 9>&- >/dev/null
+cd "$ROOT/tests/FenteTec.Tests/bin/Debug/net48"
 MONO_IOMAP=all timeout 3600 xvfb-run -a -s "-screen 0 1280x1024x24" mono FenteTec.Tests.exe "$@"
+rc=$?
+bash "$ROOT/stubs/SqlServer/stop.sh" >/dev/null 2>&1
+exit $rc' run "$@"
