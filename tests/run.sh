@@ -30,7 +30,7 @@ done
 # whose processes all end with the run. The stand-ins keep their files under /tmp/fentetec-tests.
 export TDS_PGDATA=/tmp/fentetec-tests/pgdata TDS_RUN_DIR=/tmp/fentetec-tests/sqlserver \
   SMS_GATEWAY_DIR=/tmp/fentetec-tests/smsgateway LDAP_RUN_DIR=/tmp/fentetec-tests/ldap \
-  GSM_MODEM_DIR=/tmp/fentetec-tests/gsmmodem GSM_MODEM_PORT=/tmp/fentetec-tests/ttyUSB0 \
+  GSM_MODEM_DIR=/tmp/fentetec-tests/gsmmodem GSM_MODEM_PORT=/tmp/ttyUSBtest \
   FONTCONFIG_FILE="$PWD/stubs/fonts.conf" ROOT="$PWD"
 mkdir -p /tmp/fentetec-tests
 exec ${SUDO:+sudo -E} unshare --net --pid --fork --mount --mount-proc bash -c '
