@@ -341,6 +341,7 @@ Public Class frm_Authorization
                 OpenConnection()
 
                 CmdDelete.CommandText = "Delete From TBL_VisitorPhotos Where TransID=0"
+                CmdDelete.ExecuteNonQuery()
 
                 If Cnn.State = ConnectionState.Open Then Cnn.Close()
             End If
@@ -1396,11 +1397,13 @@ Public Class frm_Authorization
         CompanyCity = Data.City
 
 
-        ' Expects display.jpeg to exist after the dialog; it is opened read-only and kept in fs,
+        ' display.jpeg exists when a card was scanned; it is opened read-only and kept in fs,
         ' since the card image needs its stream to stay open.
-        fs = New System.IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
+        If System.IO.File.Exists(strFile) Then
+            fs = New System.IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
 
-        picCardIMG.Image = System.Drawing.Image.FromStream(fs)
+            picCardIMG.Image = System.Drawing.Image.FromStream(fs)
+        End If
 
         ' The visitor type is inserted as text into the editable box and focus moves there for the
         ' operator to confirm.

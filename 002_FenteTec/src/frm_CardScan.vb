@@ -26,7 +26,7 @@ Public Class frm_CardScan
     ''' object rather than from this form's controls.
     ''' </summary>
     Private Sub frm_CardScan_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        DisposeWhenClosed(Me)
 
     End Sub
 
@@ -256,7 +256,7 @@ Public Class frm_CardScan
         End If
 
         If IO.File.Exists(Application.StartupPath & "\display.jpeg") Then
-            Dim b As Image = Image.FromFile(Application.StartupPath & "\display.jpeg")
+            Dim b As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Application.StartupPath & "\display.jpeg")))
             Dim g As Graphics = Graphics.FromImage(b)
             g.DrawImage(PictureBox1.Image, 0, 0, 500, 300)
             g.Dispose()

@@ -589,11 +589,13 @@ Partial Public Class frm_GatePassNoAuthorization
             cmbVisitorName.Text = card.VisitorName
             txtPhone.Text = card.CompanyPhone
             txtVisitorPhoneNo.Text = card.VisitorMobile
-            ' FileMode.Open does not create the file, so display.jpeg must exist when the dialog
-            ' closes. The stream is kept in fs and not closed here, because GDI+ needs the stream
-            ' that an image was loaded from to stay open for as long as the image is in use.
-            fs = New FileStream(str, FileMode.Open, FileAccess.Read)
-            picCardIMG.Image = Image.FromStream(fs)
+            ' display.jpeg is there only when a card was scanned. The stream is kept in fs and not
+            ' closed here, because GDI+ needs the stream that an image was loaded from to stay open
+            ' for as long as the image is in use.
+            If File.Exists(str) Then
+                fs = New FileStream(str, FileMode.Open, FileAccess.Read)
+                picCardIMG.Image = Image.FromStream(fs)
+            End If
             ' SelectedText replaces the selected part of the combo's edit text with the card's
             ' visitor type; it does not pick a list item by value.
             cmbVisitorType.SelectedText = card.VisitorType

@@ -29,11 +29,11 @@ Namespace CardScanSDK
         End Sub
 
         ''' <summary>
-        ''' Scans one card: False when CARDSCAN_IMAGE names no image file.
+        ''' Scans one card: False, after the failure is shown, when CARDSCAN_IMAGE names no image file.
         ''' </summary>
         Public Function AcquireImage() As Boolean
             strCardFile = Environment.GetEnvironmentVariable("CARDSCAN_IMAGE")
-            If String.IsNullOrEmpty(strCardFile) OrElse Not File.Exists(strCardFile) Then Return False
+            If String.IsNullOrEmpty(strCardFile) OrElse Not File.Exists(strCardFile) Then Return CheckStatus(-2, "AcquireImage")
             Using fs As New FileStream(strCardFile, FileMode.Open, FileAccess.Read)
                 Using img As Image = Image.FromStream(fs)
                     imgCard = New Bitmap(img)
@@ -66,7 +66,11 @@ Namespace CardScanSDK
             Return 0
         End Function
 
+        ''' <summary>
+        ''' True for status 0; any other status is shown as the failure of the function named.
+        ''' </summary>
         Public Function CheckStatus(ByVal intStatus As Integer, ByVal strFunction As String) As Boolean
+            If intStatus <> 0 Then MsgBox(strFunction & " failed: " & If(intStatus = -2, "no card in the scanner", "status " & intStatus), MsgBoxStyle.Critical, "Card Scan")
             Return intStatus = 0
         End Function
 
