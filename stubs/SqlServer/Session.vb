@@ -201,7 +201,8 @@ Partial Public Class Session
             Case Else
                 p.NpgsqlDbType = NpgsqlDbType.Unknown
                 If Not TypeOf v Is DBNull Then
-                    v = Translator.FixDateText(TdsWriter.ToText(v))
+                    ' PostgreSQL text holds no NUL characters (a modem reply padded with them): they are dropped
+                    v = Translator.FixDateText(TdsWriter.ToText(v).Replace(ChrW(0), ""))
                     If Translator.NeedsText(CStr(v)) Then p.NpgsqlDbType = NpgsqlDbType.Text
                 End If
         End Select

@@ -133,6 +133,7 @@ Public Class Translator
         Dim sb As New StringBuilder
         Dim limit As String = Nothing
         Dim firstSel As Boolean = True
+        Dim heads As List(Of String) = Nothing
         Dim sawUnion As Boolean = False
         Dim inOrder As Boolean = False, desc As Boolean = False
         Dim i As Integer = a
@@ -145,13 +146,16 @@ Public Class Translator
                         i = j + 1
                         Continue While
                     End If
-                    sb.Append(" (").Append(Range(i + 1, j, False)).Append(")")
+                    ' a derived table's item names are the names SELECT * shows ("... AS 'Driver Name') AS DET")
+                    Dim derived As Boolean = top AndAlso Tk(i + 1).IsWord("SELECT") AndAlso (Tk(j + 1).IsWord("AS") OrElse Tk(j + 1).Kind = TokKind.QIdent OrElse (Tk(j + 1).Kind = TokKind.Ident AndAlso Not IsKw(Tk(j + 1))))
+                    sb.Append(" (").Append(Range(i + 1, j, derived)).Append(")")
                     i = j + 1
                 Case TokKind.Ident
                     Dim u As String = t.Upper
                     If u = "SELECT" Then
                         Dim lim As String = Nothing
-                        i = SelectHead(i, b, sb, top AndAlso firstSel, lim)
+                        If firstSel Then heads = New List(Of String)
+                        i = SelectHead(i, b, sb, top AndAlso firstSel, lim, If(firstSel, heads, Nothing))
                         firstSel = False
                         If limit Is Nothing Then limit = lim
                     ElseIf Keywords.Contains(u) Then
@@ -182,8 +186,9 @@ Public Class Translator
                                 sawUnion = True
                                 sb.Append(" ").Append(u)
                             Case "ORDER"
-                                ' ORDER BY after UNION names the output columns: "US.EmpFullName" is "EmpFullName"
-                                If sawUnion Then unqualify = True
+                                ' ORDER BY after UNION names the output columns: "US.EmpFullName" is "EmpFullName", or
+                                ' the first SELECT's item of that expression (by position)
+                                If sawUnion Then unqualify = True : orderKeys = heads
                                 inOrder = True : desc = False
                                 sb.Append(" ").Append(u)
                             Case "DESC", "ASC"
@@ -233,15 +238,16 @@ Public Class Translator
         End While
         If inOrder Then sb.Append(If(desc, " NULLS LAST", " NULLS FIRST"))
         If limit IsNot Nothing Then sb.Append(" LIMIT ").Append(limit)
-        If sawUnion Then unqualify = False
+        If sawUnion Then unqualify = False : orderKeys = Nothing
         Return sb.ToString()
     End Function
 
     Private unqualify As Boolean
+    Private orderKeys As List(Of String)
 
     Private Shared ReadOnly ClauseWords As New HashSet(Of String)(New String() {"FROM", "INTO", "WHERE", "GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "OPTION"})
 
-    Private Function SelectHead(ByVal i As Integer, ByVal b As Integer, ByVal sb As StringBuilder, ByVal top As Boolean, ByRef limit As String) As Integer
+    Private Function SelectHead(ByVal i As Integer, ByVal b As Integer, ByVal sb As StringBuilder, ByVal top As Boolean, ByRef limit As String, ByVal keys As List(Of String)) As Integer
         sb.Append(" SELECT")
         i += 1
         If Tk(i).IsWord("ALL") OrElse Tk(i).IsWord("DISTINCT") Then
@@ -271,7 +277,7 @@ Public Class Translator
         End While
         Dim first As Boolean = True
         For Each r In SplitArgs(i, e)
-            sb.Append(If(first, " ", ", ")).Append(Item(r(0), r(1), top))
+            sb.Append(If(first, " ", ", ")).Append(Item(r(0), r(1), top, keys))
             first = False
         Next
         Return e
@@ -287,7 +293,7 @@ Public Class Translator
         Return False
     End Function
 
-    Private Function Item(ByVal s As Integer, ByVal f As Integer, ByVal top As Boolean) As String
+    Private Function Item(ByVal s As Integer, ByVal f As Integer, ByVal top As Boolean, ByVal keys As List(Of String)) As String
         Dim aliasName As String = Nothing
         Dim es As Integer = s, ef As Integer = f
         If f - s >= 3 AndAlso (Tk(s).Kind = TokKind.Str OrElse Tk(s).Kind = TokKind.QIdent OrElse (Tk(s).Kind = TokKind.Ident AndAlso Not IsKw(Tk(s)))) AndAlso Tk(s + 1).IsOp("=") Then
@@ -301,9 +307,16 @@ Public Class Translator
                 aliasName = last.Text : ef = f - 1
             End If
         End If
+        If keys IsNot Nothing Then
+            Dim key As New StringBuilder
+            For k As Integer = es To ef - 1
+                key.Append(Tk(k).Text.ToUpperInvariant())
+            Next
+            keys.Add(key.ToString())
+        End If
         Dim sql As String = If(ef - es = 1 AndAlso Tk(es).Kind = TokKind.Var, Bnd.BindVarTyped(Tk(es).Text), Range(es, ef, False).Trim())
         If aliasName IsNot Nothing Then
-            If top Then OutNames(aliasName.ToLowerInvariant()) = aliasName
+            If top AndAlso Not OutNames.ContainsKey(aliasName.ToLowerInvariant()) Then OutNames(aliasName.ToLowerInvariant()) = aliasName
             Return sql & " AS " & Q(aliasName)
         End If
         ' plain column: a, t.a, [t].[a]
@@ -345,6 +358,10 @@ Public Class Translator
         Loop
         If Tk(i).Kind = TokKind.LParen Then
             Return Func(parts, quoted, i, sb)
+        End If
+        If unqualify AndAlso orderKeys IsNot Nothing AndAlso orderKeys.Contains(String.Join(".", parts).ToUpperInvariant()) Then
+            sb.Append(" ").Append(orderKeys.IndexOf(String.Join(".", parts).ToUpperInvariant()) + 1)
+            Return i
         End If
         If unqualify AndAlso parts.Count > 1 Then parts = New List(Of String) From {parts(parts.Count - 1)}
         sb.Append(" ").Append(ObjName(parts))

@@ -59,7 +59,7 @@ CREATE OR REPLACE FUNCTION tsql.tnum(text) RETURNS numeric LANGUAGE sql IMMUTABL
   $$ SELECT CASE WHEN trim($1) = '' THEN 0 ELSE numeric_in(trim($1)::cstring, 0, -1) END $$;
 -- dates: text is read month-first (us_english), '' is 1900-01-01, '15:20:11 PM' is read as 15:20:11
 CREATE OR REPLACE FUNCTION tsql.todatetime(s text, style int DEFAULT 0) RETURNS timestamp LANGUAGE plpgsql IMMUTABLE STRICT AS $$
-DECLARE t text := trim(s); m text[];
+DECLARE t text COLLATE "C" := trim(s); m text[];
 BEGIN
   IF t = '' THEN RETURN timestamp '1900-01-01'; END IF;
   m := regexp_match(t, '^(.*?)(\d{1,2})(:\d{1,2}(:\d{1,2}([.:]\d{1,3})?)?)\s*([AaPp][Mm])(.*)$');
@@ -127,7 +127,7 @@ CREATE OR REPLACE FUNCTION tsql.txt2bigint(text) RETURNS bigint LANGUAGE sql IMM
 CREATE OR REPLACE FUNCTION tsql.txt2numeric(text) RETURNS numeric LANGUAGE sql IMMUTABLE STRICT AS
   $$ SELECT CASE WHEN trim($1) = '' THEN 0 ELSE numeric_in(trim($1)::cstring, 0, -1) END $$;
 CREATE OR REPLACE FUNCTION tsql.txt2bool(text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS
-  $$ SELECT CASE WHEN trim($1) = '' THEN false WHEN trim($1) ~ '^[-+]?[0-9.]+$' THEN numeric_in(trim($1)::cstring, 0, -1) <> 0 ELSE boolin(trim($1)::cstring) END $$;
+  $$ SELECT CASE WHEN trim($1) = '' THEN false WHEN trim($1) COLLATE "C" ~ '^[-+]?[0-9.]+$' THEN numeric_in(trim($1)::cstring, 0, -1) <> 0 ELSE boolin(trim($1)::cstring) END $$;
 CREATE OR REPLACE FUNCTION tsql.txt2timestamp(text) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS 'SELECT tsql.todatetime($1)';
 CREATE OR REPLACE FUNCTION tsql.txt2date(text) RETURNS date LANGUAGE sql IMMUTABLE STRICT AS 'SELECT tsql.todatetime($1)::date';
 DO $$
@@ -269,7 +269,7 @@ CREATE OR REPLACE FUNCTION tsql.stuff(text, int, int, text) RETURNS text LANGUAG
 CREATE OR REPLACE FUNCTION tsql.str(float8, len int DEFAULT 10, decs int DEFAULT 0) RETURNS text LANGUAGE sql IMMUTABLE AS
   'SELECT lpad(pg_catalog.round($1::numeric, decs)::text, len)';
 CREATE OR REPLACE FUNCTION tsql.isnumeric(text) RETURNS int LANGUAGE sql IMMUTABLE AS
-  $$ SELECT CASE WHEN $1 ~ '^\s*[-+]?(\d+\.?\d*|\.\d+)([eE][-+]?\d+)?\s*$' THEN 1 ELSE 0 END $$;
+  $$ SELECT CASE WHEN $1 COLLATE "C" ~ '^\s*[-+]?(\d+\.?\d*|\.\d+)([eE][-+]?\d+)?\s*$' THEN 1 ELSE 0 END $$;
 CREATE OR REPLACE FUNCTION tsql.isnumeric(numeric) RETURNS int LANGUAGE sql IMMUTABLE AS 'SELECT 1';
 CREATE OR REPLACE FUNCTION tsql.isdate(text) RETURNS int LANGUAGE plpgsql IMMUTABLE AS
   $$ BEGIN PERFORM tsql.todatetime($1); RETURN 1; EXCEPTION WHEN others THEN RETURN 0; END $$;
