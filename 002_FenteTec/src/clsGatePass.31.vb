@@ -239,6 +239,8 @@ Partial Public Class clsGatePass
     Public Sub PrintLongDurationGatePass(ByVal intRowid As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef PrintDoc As System.Drawing.Printing.PrintDocument)
         Dim dr As SqlDataReader
         Dim GPID As Integer
+        Dim docPass As System.Drawing.Printing.PrintDocument = PrintDoc
+        If PrintedThroughBitmap(e, Sub(ePage) PrintLongDurationGatePass(intRowid, ePage, docPass)) Then Exit Sub
 
         Try
             ' Clearing PrintFormat makes the format lookup run on every call.

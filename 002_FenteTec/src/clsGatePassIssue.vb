@@ -424,7 +424,7 @@ Public Class clsGatePassIssue
         Try
             Dim StrSelectQuery As String = ""
             StrSelectQuery = ""
-            StrSelectQuery = " Select cast((Case When Count(*)>0 Then 1 else 0 end) as bit) as Found From TBL_GatepassIssue Where GatepassID=@GatepassID and Convert(varchar(12),ValidFrom,101) <= Convert(varchar(12),Getdate(),101) and Convert(varchar(12),ValidUpto,101)>= Convert(varchar(12),Getdate(),101) "
+            StrSelectQuery = " Select cast((Case When Count(*)>0 Then 1 else 0 end) as bit) as Found From TBL_GatepassIssue Where GatepassID=@GatepassID and Convert(varchar(12),ValidFrom,112) <= Convert(varchar(12),Getdate(),112) and Convert(varchar(12),ValidUpto,112)>= Convert(varchar(12),Getdate(),112) "
 
             result = SqlHelper.ExecuteScalar(sqlCnn, CommandType.Text, StrSelectQuery, New SqlParameter("@GatepassID", PassID))
             If IsDBNull(result) Then result = False

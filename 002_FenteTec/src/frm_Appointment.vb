@@ -313,7 +313,7 @@ Public Class frm_Appointment
         Dim strSMS As String
         Dim strVisitorPhone As String
         If clsFuncObj.getRecordCount("select count(TranId) from tbl_Transaction where IssueGatePass = 0 and TranId =" & intRowId) > 0 Then
-            If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "select datediff(day,visitdate,getdate()) from TBL_Transaction where tranid =  " & intRowId) >= 0 Then
+            If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "select datediff(day,visitdate,getdate()) from TBL_Transaction where tranid =  " & intRowId) <= 0 Then
                 Dim sendsms As Boolean
                 sendsms = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(AppCancelInfoMsg,0) from TBL_Parameters ")
                 If sendsms = True Then
@@ -529,7 +529,7 @@ Public Class frm_Appointment
     End Sub
 
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     Private Sub btnAttachPhoto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAttachPhoto.Click

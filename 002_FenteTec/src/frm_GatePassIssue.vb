@@ -92,11 +92,11 @@ Public Class frm_GatePassIssue
     End Sub
 
     ''' <summary>
-    ''' A form shown with ShowDialog is not disposed when it closes, so it is disposed here. The
-    ''' instance cannot be shown again afterwards.
+    ''' A form shown with ShowDialog is not disposed when it closes, so it is disposed once it has
+    ''' closed. The instance cannot be shown again afterwards.
     ''' </summary>
     Private Sub Me_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     ''' <summary>
@@ -155,6 +155,13 @@ Public Class frm_GatePassIssue
             ' Runs after every attempt, including a cancelled dialog.
             PrintDoc.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Prints the pass EditGatePass loaded, as its Print button does. The list's Print calls it.
+    ''' </summary>
+    Public Sub PrintGatePass()
+        If btnPrint.Enabled Then btnPrint_Click(btnPrint, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -813,9 +820,11 @@ ExitHandler:
 
 
         ' The stream stays open in fs, because Image.FromStream needs it for the life of the
-        ' image. If display.jpeg was not written, opening it throws FileNotFoundException.
-        fs = New FileStream(scanFile, FileMode.Open, FileAccess.Read)
-        Me.picCardIMG.Image = Image.FromStream(fs)
+        ' image. display.jpeg is there only when a card was scanned.
+        If File.Exists(scanFile) Then
+            fs = New FileStream(scanFile, FileMode.Open, FileAccess.Read)
+            Me.picCardIMG.Image = Image.FromStream(fs)
+        End If
 
         ' SelectedText puts the scanned type into the combo's editable text rather than selecting
         ' a list item.

@@ -114,6 +114,12 @@ Public Class frm_VistorEntry
                     DoClearDetails(2000)
                     Exit Sub
                 End If
+                ' A holder whose last entry by this pass is still inside cannot enter again.
+                If Not clsTransaction.VerifyRepeatEntry(GPID, ControlClass.GetServerTime, VisitorStatus.Inside) Then
+                    DisplayStatus("Already Inside", My.Resources.Invalid, 1000, True)
+                    DoClearDetails(2000)
+                    Exit Sub
+                End If
 
                 ' Only this path enables Save. Each failure path leaves it disabled through
                 ' DisplayStatus.
@@ -284,7 +290,7 @@ Public Class frm_VistorEntry
 
     Private Sub frmAttendance_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Disposes the form once closed so its timers and images are released.
-        Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
