@@ -14,7 +14,8 @@ if [ ${#need[@]} -gt 0 ]; then
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -q "${need[@]}"
 fi
 # Passes and reports print to CUPS's PDF printer (queue PDF, the default printer); pages land in ~/PDF.
-lpstat -r >/dev/null 2>&1 || { $SUDO cupsd; for i in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done; }
+cups_up() { lpstat -r 2>/dev/null | grep -qx "scheduler is running"; }
+cups_up || { $SUDO cupsd; for i in $(seq 20); do cups_up && break; sleep 0.5; done; }
 lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 $SUDO lpadmin -d PDF
 # One build and test run at a time on this machine (they share the bin folders).

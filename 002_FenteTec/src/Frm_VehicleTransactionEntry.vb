@@ -48,7 +48,7 @@ Public Class Frm_VehicleTransactionEntry
     Public blnAllowModify As Boolean
     ''' <summary>
     ''' TranID of the row being edited or printed; after a save it is replaced by the procedure's
-    ''' RETURNID only when the save was started from Print.
+    ''' RETURNID when the save added the row or was started from Print.
     ''' </summary>
     Public intRowId As Integer
     Private strCriteria As String
@@ -696,9 +696,9 @@ Public Class Frm_VehicleTransactionEntry
             ' open.
             If spInsertTransaction.Parameters("@RETURNVALUE").Value = 0 Then
                 blnUpdateStatus = True
-                If blnPrint = True Then
-                    ' Print needs the saved ID, which for a new row exists only after the
-                    ' procedure assigns it.
+                If blnPrint = True Or blnNewRec = True Then
+                    ' Print and the gate's track row need the saved ID, which for a new row
+                    ' exists only after the procedure assigns it.
                     intRowId = CInt(spInsertTransaction.Parameters("@RETURNID").Value)
                 End If
                 blnNewRec = False
@@ -814,7 +814,7 @@ Public Class Frm_VehicleTransactionEntry
                             ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Disposing the form also disposes the controls built at run time, since they belong to
         ' pnlTrans.
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 
 End Class

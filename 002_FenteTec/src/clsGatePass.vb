@@ -49,6 +49,8 @@ Partial Public Class clsGatePass
 
         Dim mdr As SqlDataReader
         Dim mPrintFormatID As Integer
+        Dim docPass As PrintDocument = PrintDoc
+        If PrintedThroughBitmap(e, Sub(ePage) PrintVehiclePass(intRowid, ePage, docPass)) Then Exit Sub
         Try
             'Find the Format of the Vehicle Pass
 

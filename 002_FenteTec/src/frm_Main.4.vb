@@ -21,7 +21,7 @@ Partial Public Class frm_Main
     Private Sub mnuGates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGates.Click
         clsProcObj.ShowMainGridFrom("Gates", clsFuncObj.GetFilterCriteria("Gates"), "")
     End Sub
-    Private Sub mnuVehicleTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuVehicleTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVehicleTransaction.Click
         clsProcObj.ShowMainGridFrom("Vehicle Transaction", clsFuncObj.GetFilterCriteria("Vehicle Transaction"), "")
     End Sub
     Private Sub mnuGatePassFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGatePassFormat.Click

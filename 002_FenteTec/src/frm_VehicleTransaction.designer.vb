@@ -159,7 +159,6 @@ Partial Class  Frm_VehicleTransaction
         Me.dtgTransactions.EnableHeadersVisualStyles = False
         Me.dtgTransactions.Location = New System.Drawing.Point(0, 0)
         Me.dtgTransactions.Name = "dtgTransactions"
-        Me.dtgTransactions.ReadOnly = True
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle6.BackColor = System.Drawing.Color.WhiteSmoke
         DataGridViewCellStyle6.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -207,13 +207,12 @@ Public Class Frm_VehicleTransaction
             Exit Sub
         End Try
 
-        ' With Option Compare Text, Select Case compares without case, so UCase(name) still
-        ' matches "frm_grid".
+        ' The grid that lists the transactions gets its rights refreshed.
         clsProcObj.ShowMainGridFrom("Vehicle Transaction", clsFuncObj.GetFilterCriteria(Me.Text), "")
 
         For Each clsFrm_Obj In Forms
             Select Case UCase(clsFrm_Obj.name)
-                Case "frm_grid"
+                Case "FRM_MASTERGRID"
                     clsFrm_Obj.setformuserrights("Vehicle Transaction")
             End Select
         Next
@@ -245,9 +244,9 @@ Public Class Frm_VehicleTransaction
                         strAction = dtgTransactions.Item(3, intR).Value.ToString.Substring(0, 1)
                     End If
 
-                    ' Values are positional: TranID, FieldID from column 0, then the action
-                    ' letter, so the table's column order must match.
-                    clsProcObj.ExecuteSQL("insert into TBL_VehicleTransactionFields values(" & intTranID & "," & dtgTransactions.Item(0, intR).Value & ",'" & strAction & "')")
+                    ' The row of a transaction: TranID, FieldID from column 0, then the action
+                    ' letter; the gates' rows of the same table leave TranID empty.
+                    clsProcObj.ExecuteSQL("insert into TBL_VehicleTransactionFields (TranID,FieldID,Action) values(" & intTranID & "," & dtgTransactions.Item(0, intR).Value & ",'" & strAction & "')")
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
@@ -315,6 +314,6 @@ Public Class Frm_VehicleTransaction
     ''' Frees the form once it has closed, so a closed instance cannot be shown again.
     ''' </summary>
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Me.Dispose()
+        DisposeWhenClosed(Me)
     End Sub
 End Class

@@ -30,13 +30,13 @@ Public Class GatePassTests
         Assert.AreEqual("12 Park Street", TestDatabase.Scalar("Select AD.ExtCompanyAddress from TBL_Transaction TR join TBL_CompanyAddresses AD on AD.AddressId = TR.VisitorCompanyAddressId where TR.TranId = " & intTranId), "new address kept")
         Assert.AreEqual(intMeena, CInt(TestDatabase.Scalar("Select EmpToMeetId from TBL_TransactionEmp where TranId = " & intTranId)), "second person to meet")
         Assert.AreEqual("Printed", TestDatabase.Scalar("Select ResDescp from TBL_Response where TranId = " & intTranId))
-        Dim strPass As String = PrintedPassText(dtPrinted)
+        Dim strPass As String = PrintedText(dtPrinted)
         Assert.IsTrue(strPass.Contains("Ravi Kumar") AndAlso strPass.Contains("Meena Shah") AndAlso strPass.Contains("Gate Pass No " & intTranId), "name, hosts and pass number printed: " & strPass)
 
         TestDatabase.Execute("Update TBL_Parameters set VisitorPassFormat = 7")
         dtPrinted = Now
         frmGrid.mnuPrint.PerformClick()
-        strPass = PrintedPassText(dtPrinted)
+        strPass = PrintedText(dtPrinted)
         Assert.IsTrue(strPass.Contains("Ravi Kumar") AndAlso strPass.Contains("10:15"), "reprinted from the grid in the plain 37 x 40 format, with the visit time: " & strPass)
     End Sub
 
@@ -51,7 +51,7 @@ Public Class GatePassTests
         Dim intTranId As Integer = CInt(TestDatabase.Scalar("Select TR.TranId from TBL_Transaction TR join TBL_VisitorMaster VM on VM.VisitorId = TR.VisitorId join TBL_ExternalCompany EX on EX.ExtCompanyId = TR.VisitorCompanyId join TBL_CompanyAddresses AD on AD.AddressId = TR.VisitorCompanyAddressId " &
                                                                 "where VM.VisitorName = 'Anil Rao' and EX.ExtCompanyName = 'Zenith Labs' and AD.ExtCompanyAddress = '4 Hill Road' and TR.IssueGatePass = 1 and TR.MainEmpToMeetId = 1"))
         Assert.AreEqual("1", TestDatabase.Scalar("Select TokenNo from TBL_Transaction where TranId = " & intTranId), "first token")
-        Dim strPass As String = PrintedPassText(dtPrinted)
+        Dim strPass As String = PrintedText(dtPrinted)
         Assert.IsTrue(strPass.Contains("Anil Rao") AndAlso strPass.Contains("Gate Pass No " & intTranId), "name and pass number printed: " & strPass)
     End Sub
 
@@ -183,31 +183,5 @@ Public Class GatePassTests
         TestSession.Login("Admin", "admin")
         TestSession.MainForm.mnuGatePassEntry.PerformClick()
         Return Application.OpenForms.OfType(Of frm_MasterGrid)().First(Function(f) f.Text = "Gate Pass Entry")
-    End Function
-
-    ''' <summary>
-    ''' The text of the pass the PDF printer wrote after dtStart (cups-pdf writes to ~/PDF), read back
-    ''' by OCR from a 300 dpi image of its page.
-    ''' </summary>
-    Private Function PrintedPassText(ByVal dtStart As Date) As String
-        Dim strDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim fiPdf As FileInfo = Nothing
-        Dialogs.WaitFor(Function()
-                            If Not Directory.Exists(strDir) Then Return False
-                            fiPdf = New DirectoryInfo(strDir).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= dtStart.AddSeconds(-1)).OrderBy(Function(f) f.LastWriteTime).LastOrDefault()
-                            Return fiPdf IsNot Nothing AndAlso File.ReadAllText(fiPdf.FullName).TrimEnd().EndsWith("%%EOF")
-                        End Function)
-        Assert.IsTrue(fiPdf IsNot Nothing, "a pass printed to the PDF printer")
-        Dim strPng As String = Path.Combine(Path.GetTempPath(), "gatepass")
-        Run("pdftoppm", "-r 300 -gray -singlefile -png """ & fiPdf.FullName & """ " & strPng)
-        Return Run("tesseract", strPng & ".png stdout")
-    End Function
-
-    Private Function Run(ByVal strTool As String, ByVal strArgs As String) As String
-        Using prcTool As Process = Process.Start(New ProcessStartInfo(strTool, strArgs) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim strOut As String = prcTool.StandardOutput.ReadToEnd()
-            prcTool.WaitForExit()
-            Return strOut
-        End Using
     End Function
 End Class

@@ -364,30 +364,4 @@ Public Class MaterialTests
         End Using
         Return lstValues
     End Function
-
-    ''' <summary>
-    ''' The text of the page the PDF printer wrote after dtStart (cups-pdf writes to ~/PDF), read back
-    ''' by OCR from a 300 dpi image of it.
-    ''' </summary>
-    Private Function PrintedText(ByVal dtStart As Date) As String
-        Dim strDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim fiPdf As FileInfo = Nothing
-        Dialogs.WaitFor(Function()
-                            If Not Directory.Exists(strDir) Then Return False
-                            fiPdf = New DirectoryInfo(strDir).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= dtStart.AddSeconds(-1)).OrderBy(Function(f) f.LastWriteTime).LastOrDefault()
-                            Return fiPdf IsNot Nothing AndAlso File.ReadAllText(fiPdf.FullName).TrimEnd().EndsWith("%%EOF")
-                        End Function)
-        Assert.IsTrue(fiPdf IsNot Nothing, "printed to the PDF printer")
-        Dim strPng As String = Path.Combine(Path.GetTempPath(), "challan")
-        Run("pdftoppm", "-r 300 -gray -singlefile -png """ & fiPdf.FullName & """ " & strPng)
-        Return Run("tesseract", strPng & ".png stdout")
-    End Function
-
-    Private Function Run(ByVal strTool As String, ByVal strArgs As String) As String
-        Using prcTool As Process = Process.Start(New ProcessStartInfo(strTool, strArgs) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim strOut As String = prcTool.StandardOutput.ReadToEnd()
-            prcTool.WaitForExit()
-            Return strOut
-        End Using
-    End Function
 End Class

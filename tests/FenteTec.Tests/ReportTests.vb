@@ -209,20 +209,4 @@ Public Class ReportTests
         TestDatabase.Execute("INSERT INTO TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, VisitorCompanyAddressId, MainEmpToMeetId, InTime, OutTime, VisitorStatusId, ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose, IssueGatePass, GatePassID, SiteID, VisitorInTime, VisitorOutTime) " &
                              "SELECT VisitorId, '" & strDay & "', '" & CDate(strIn).ToString("hh:mm:ss tt") & "', CompanyId, CompanyId, " & intHost & ", '" & CDate(strIn).ToString("hh:mm:ss tt") & "', '" & CDate(strOut).ToString("hh:mm:ss tt") & "', 29, '08:00', 12, 16, 'Audit', 1, " & intPass & ", 22, '" & strDay & " " & strIn & "', '" & strDay & " " & strOut & "' FROM TBL_VisitorMaster WHERE VisitorId = " & intVisitor)
     End Sub
-
-    ''' <summary>The text of the page the PDF printer (cups-pdf, ~/PDF) wrote after dtStart, read by OCR.</summary>
-    Private Function PrintedText(ByVal dtStart As Date) As String
-        Dim strDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim fiPdf As FileInfo = Nothing
-        Dialogs.WaitFor(Function()
-                            fiPdf = New DirectoryInfo(strDir).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= dtStart.AddSeconds(-1)).OrderBy(Function(f) f.LastWriteTime).LastOrDefault()
-                            Return fiPdf IsNot Nothing AndAlso File.ReadAllText(fiPdf.FullName).TrimEnd().EndsWith("%%EOF")
-                        End Function)
-        Assert.IsTrue(fiPdf IsNot Nothing, "printed to the PDF printer")
-        Dim strPng As String = Path.Combine(Path.GetTempPath(), "reportcards")
-        Process.Start("pdftoppm", "-r 300 -gray -singlefile -png """ & fiPdf.FullName & """ " & strPng).WaitForExit()
-        Using prcOcr As Process = Process.Start(New ProcessStartInfo("tesseract", strPng & ".png stdout") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Return prcOcr.StandardOutput.ReadToEnd()
-        End Using
-    End Function
 End Class

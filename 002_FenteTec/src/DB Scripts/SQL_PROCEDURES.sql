@@ -926,7 +926,7 @@ BEGIN
     BEGIN
         SET @frmErrorMessage = 'Vehicle transaction ' + @uspTranName + ' already exists.'
         SET @RETURNVALUE = -9
-        SET @RETURNID = NULL
+        SET @RETURNID = @TranId
         RETURN
     END
     IF UPPER(@frmOperationMode) = 'M'
