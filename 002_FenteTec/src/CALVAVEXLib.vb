@@ -503,6 +503,27 @@ TryAgain:
         AddHandler Application.Idle, hndIdle
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a combo column shows the value its cell holds rather than its text in the list;
+    ''' the column's list gives the text.
+    ''' </summary>
+    Public Sub FormatComboCell(ByVal colCombo As DataGridViewComboBoxColumn, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex <> colCombo.Index OrElse Not IsNumeric(e.Value) OrElse colCombo.DataSource Is Nothing Then Exit Sub
+        Dim rowList() As DataRow = CType(colCombo.DataSource, DataTable).Select(colCombo.ValueMember & " = " & e.Value)
+        If rowList.Length > 0 Then e.Value = rowList(0)(colCombo.DisplayMember) : e.FormattingApplied = True
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono a value picked from a combo column's list arrives as the text of its row; the cell
+    ''' is given the row's value instead. True when it was, as that raises CellValueChanged again.
+    ''' </summary>
+    Public Function KeepComboValue(ByVal dtgGrid As DataGridView, ByVal colCombo As DataGridViewComboBoxColumn, ByVal intRow As Integer) As Boolean
+        Dim cmbEdit As ComboBox = TryCast(dtgGrid.EditingControl, ComboBox)
+        If IsNumeric(dtgGrid(colCombo.Index, intRow).Value) OrElse cmbEdit Is Nothing OrElse Not TypeOf cmbEdit.SelectedItem Is DataRowView Then Return False
+        dtgGrid(colCombo.Index, intRow).Value = CType(cmbEdit.SelectedItem, DataRowView)(colCombo.ValueMember)
+        Return True
+    End Function
+
     Public Function HasMenuItemVisible(ByVal Menu As ToolStripMenuItem) As Boolean
         Dim mnu As ToolStripMenuItem
         For Each mnu In Menu.DropDownItems

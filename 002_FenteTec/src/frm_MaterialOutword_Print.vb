@@ -281,13 +281,8 @@ Public Class frm_MaterialOutword_Print
         DisposeWhenClosed(Me)
     End Sub
 
-    ''' <summary>
-    ''' Under Mono the Item column shows the ItemID it holds rather than its name; the item list gives
-    ''' the name.
-    ''' </summary>
+    ''' <summary>The Item column shows the item's name.</summary>
     Private Sub dtgMainGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgMainGrid.CellFormatting
-        If e.ColumnIndex <> dtgMainGrid.Columns("Item").Index OrElse Not IsNumeric(e.Value) OrElse Item.DataSource Is Nothing Then Exit Sub
-        Dim rowItem() As DataRow = CType(Item.DataSource, DataTable).Select("ItemID = " & e.Value)
-        If rowItem.Length > 0 Then e.Value = rowItem(0)("Name") : e.FormattingApplied = True
+        FormatComboCell(Item, e)
     End Sub
 End Class
