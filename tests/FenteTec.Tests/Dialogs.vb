@@ -33,6 +33,23 @@ Public Class Dialogs
         colFormActions(strFormName) = actFill
     End Sub
 
+    ''' <summary>
+    ''' Runs actUse on the modal form strName from the form's own message loop, so the message boxes
+    ''' it raises are answered; the form is not cancelled while actUse runs.
+    ''' </summary>
+    Public Shared Sub OnModal(ByVal strName As String, ByVal actUse As Action(Of Form))
+        Dim blnDone As Boolean
+        Dim actKeep As Action(Of Form) = Nothing
+        actKeep = Sub(f) If Not blnDone Then OnForm(strName, actKeep)
+        OnForm(strName, Sub(f)
+                            actKeep(f)
+                            f.BeginInvoke(New MethodInvoker(Sub()
+                                                                actUse(f)
+                                                                blnDone = True
+                                                            End Sub))
+                        End Sub)
+    End Sub
+
     ''' <summary>Lets the UI run until blnDone returns True or the seconds pass.</summary>
     Public Shared Function WaitFor(ByVal blnDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20) As Boolean
         Dim dtEnd As Date = Now.AddSeconds(intSeconds)

@@ -21,23 +21,6 @@ Public Class UserTests
         grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = strName OrElse CStr(r.Cells(2).Value) = strName).Cells(intColumn).Value = True
     End Sub
 
-    ''' <summary>
-    ''' Runs actUse on the modal form strName from the form's own message loop, so the message boxes
-    ''' it raises are answered; the form is not cancelled while actUse runs.
-    ''' </summary>
-    Private Shared Sub OnModal(ByVal strName As String, ByVal actUse As Action(Of Form))
-        Dim blnDone As Boolean
-        Dim actKeep As Action(Of Form) = Nothing
-        actKeep = Sub(f) If Not blnDone Then Dialogs.OnForm(strName, actKeep)
-        Dialogs.OnForm(strName, Sub(f)
-                                    actKeep(f)
-                                    f.BeginInvoke(New MethodInvoker(Sub()
-                                                                        actUse(f)
-                                                                        blnDone = True
-                                                                    End Sub))
-                                End Sub)
-    End Sub
-
     Private Shared Sub AddUser(ByVal strName As String, ByVal strPassword As String)
         TestDatabase.Execute("Insert into tbl_Users (UserName, Password, EmpFullName, SiteID) values ('" & strName & "', '" & New clsFunctions().EncriptUsernamePassword(strPassword) & "', '" & strName & " Name', 22)")
     End Sub
@@ -89,7 +72,7 @@ Public Class UserTests
         TestSession.Login("Admin", "admin")
         TestSession.MainForm.mnuUsers.PerformClick()
         Dim blnOpen As Boolean
-        OnModal("frm_NewUsers", Sub(f)
+        Dialogs.OnModal("frm_NewUsers", Sub(f)
                                     Dim frmUser As frm_NewUsers = DirectCast(f, frm_NewUsers)
                                     frmUser.txtUserName.Text = "ADMIN"
                                     frmUser.txtPassword.Text = "x"
@@ -113,7 +96,7 @@ Public Class UserTests
         TestSession.MainForm.mnuUsers.PerformClick()
         For Each strName As String In {"user10", "user11"}
             Dim strNew As String = strName
-            OnModal("frm_NewUsers", Sub(f)
+            Dialogs.OnModal("frm_NewUsers", Sub(f)
                                         Dim frmUser As frm_NewUsers = DirectCast(f, frm_NewUsers)
                                         frmUser.txtUserName.Text = strNew
                                         frmUser.txtPassword.Text = "pw"
@@ -171,7 +154,7 @@ Public Class UserTests
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
         TestSession.MainForm.mnuGroupRights.PerformClick()
-        OnModal("frm_UserGroups", Sub(f)
+        Dialogs.OnModal("frm_UserGroups", Sub(f)
                                       Dim frmGroup As frm_UserGroups = DirectCast(f, frm_UserGroups)
                                       frmGroup.txtGroupName.Text = "User"
                                       frmGroup.btnSave.PerformClick()
@@ -186,7 +169,7 @@ Public Class UserTests
     Public Sub ChangePasswordStoresTheNewPassword()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
-        OnModal("frm_ChangePassword", Sub(f)
+        Dialogs.OnModal("frm_ChangePassword", Sub(f)
                                           Dim frmPassword As frm_ChangePassword = DirectCast(f, frm_ChangePassword)
                                           frmPassword.txtOldPassword.Text = "admin"
                                           frmPassword.txtNewPassword.Text = "Secret9"
@@ -204,7 +187,7 @@ Public Class UserTests
         Dim objStored As Object = TestDatabase.Scalar("Select Password from tbl_Users where UserName = 'Admin'")
         For Each strTry As String() In {New String() {"ADMIN", "new1", "new1"}, New String() {"admin", "new1", "new2"}}
             Dim strTexts() As String = strTry
-            OnModal("frm_ChangePassword", Sub(f)
+            Dialogs.OnModal("frm_ChangePassword", Sub(f)
                                               Dim frmPassword As frm_ChangePassword = DirectCast(f, frm_ChangePassword)
                                               frmPassword.txtOldPassword.Text = strTexts(0)
                                               frmPassword.txtNewPassword.Text = strTexts(1)
@@ -226,7 +209,7 @@ Public Class UserTests
         frmLogin.txtPassword.Text = "admin"
         frmLogin.chkAutoLogin.Checked = True
         frmLogin.cmdOK.PerformClick()
-        OnModal("frm_ChangePassword", Sub(f)
+        Dialogs.OnModal("frm_ChangePassword", Sub(f)
                                           Dim frmPassword As frm_ChangePassword = DirectCast(f, frm_ChangePassword)
                                           frmPassword.txtOldPassword.Text = "admin"
                                           frmPassword.txtNewPassword.Text = "Secret9"

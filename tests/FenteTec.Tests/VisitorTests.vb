@@ -54,23 +54,6 @@ Public Class VisitorTests
         Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    ''' <summary>
-    ''' Runs actUse on the modal form strName once it is shown, after the dialog watcher's tick, so the
-    ''' message boxes and dialogs it raises are answered; the watcher leaves the form alone until then.
-    ''' </summary>
-    Private Shared Sub OnModal(ByVal strName As String, ByVal actUse As Action(Of Form))
-        Dim blnDone As Boolean
-        Dim actKeep As Action(Of Form) = Nothing
-        actKeep = Sub(f) If Not blnDone Then Dialogs.OnForm(strName, actKeep)
-        Dialogs.OnForm(strName, Sub(f)
-                                    actKeep(f)
-                                    f.BeginInvoke(New MethodInvoker(Sub()
-                                                                        actUse(f)
-                                                                        blnDone = True
-                                                                    End Sub))
-                                End Sub)
-    End Sub
-
     ''' <summary>Raises a key event (OnKeyDown, OnKeyPress) on a control as the keyboard or a bar-code reader would.</summary>
     Private Shared Sub RaiseKey(ByVal ctl As Control, ByVal strEvent As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(strEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})
@@ -147,7 +130,7 @@ Public Class VisitorTests
         Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select ExitGate from TBL_Transaction where TranId = " & intToday)), "exit gate")
         Dim dtOut As Date = Now.Date.AddDays(-1).AddHours(23).AddMinutes(50)
         Dim strShown As String = ""
-        OnModal("frm_PostOutTime", Sub(f)
+        Dialogs.OnModal("frm_PostOutTime", Sub(f)
                                        Dim frmOut As frm_PostOutTime = DirectCast(f, frm_PostOutTime)
                                        strShown = frmOut.txtVisitorName.Text
                                        frmOut.txtPostOutDate.Text = dtOut.ToString("dd/MM/yyyy hh:mm tt")
@@ -170,7 +153,7 @@ Public Class VisitorTests
         Dim frmCur As frm_CurrentVisitors = Child(Of frm_CurrentVisitors)()
         frmCur.mnuYesterdayEntries.PerformClick()
         Dim blnOpen As Boolean
-        OnModal("frm_PostOutTime", Sub(f)
+        Dialogs.OnModal("frm_PostOutTime", Sub(f)
                                        Dim frmOut As frm_PostOutTime = DirectCast(f, frm_PostOutTime)
                                        frmOut.txtPostOutDate.Text = Now.Date.AddDays(-1).ToString("dd/MM/yyyy") & " 12:01 AM"
                                        frmOut.btnSave.PerformClick()
@@ -195,7 +178,7 @@ Public Class VisitorTests
         Dim intIn As Integer = AddVisit("Ravi Kumar", 28)
         LoginAtTheGate()
         Dim strShown As String = ""
-        OnModal("frm_VisitorExit", Sub(f)
+        Dialogs.OnModal("frm_VisitorExit", Sub(f)
                                        Dim frmExit As frm_VisitorExit = DirectCast(f, frm_VisitorExit)
                                        frmExit.txtGatePassID.Text = CStr(intIn)
                                        PressKey(frmExit.txtGatePassID, Keys.Enter)
@@ -218,7 +201,7 @@ Public Class VisitorTests
         Dim intLeft As Integer = AddVisit("Gone Away", 29)
         TestSession.Login("Admin", "admin")
         Dim strShown As String = ""
-        OnModal("frm_VisitorExit", Sub(f)
+        Dialogs.OnModal("frm_VisitorExit", Sub(f)
                                        Dim frmExit As frm_VisitorExit = DirectCast(f, frm_VisitorExit)
                                        frmExit.txtGatePassID.Text = "999"
                                        PressKey(frmExit.txtGatePassID, Keys.Enter)
@@ -269,7 +252,7 @@ Public Class VisitorTests
         TestSession.MainForm.mnuVisitorCompany.PerformClick()
         Dim frmGrid As frm_MasterGrid = Child(Of frm_MasterGrid)()
         Dim blnOpen As Boolean
-        OnModal("frm_Filter", Sub(f)
+        Dialogs.OnModal("frm_Filter", Sub(f)
                                   Dim frmFilter As frm_Filter = DirectCast(f, frm_Filter)
                                   frmFilter.dtgFilter("Check", 0).Value = True
                                   frmFilter.cmdOK.PerformClick()
@@ -338,7 +321,7 @@ Public Class VisitorTests
         Dim strPdfFolder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Directory.CreateDirectory(strPdfFolder)
         Dim colBefore As String() = Directory.GetFiles(strPdfFolder)
-        OnModal("frm_PrintParameter", Sub(f)
+        Dialogs.OnModal("frm_PrintParameter", Sub(f)
                                           Dim frmPrint As frm_PrintParameter = DirectCast(f, frm_PrintParameter)
                                           frmPrint.chkPrintHeader.Checked = True
                                           frmPrint.txtHeader.Text = "Visitors of the week"
