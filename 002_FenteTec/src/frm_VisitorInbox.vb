@@ -51,6 +51,11 @@ Public Class frm_VisitorInbox
         Dim intTranId As Integer = CInt(dtgVisitorInbox.Item(0, dtgVisitorInbox.CurrentRow.Index).Value)
         SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, "Update tbl_VisitorInbox set IsRead = 1 where UserId = @UserId and TranId = @TranId", _
                                   New SqlClient.SqlParameter("@UserId", myUserId), New SqlClient.SqlParameter("@TranId", intTranId))
+        ' The request's popup, still reminding, ends as it does when the request is opened from it, so it
+        ' neither reappears nor tells the gate that the employee is not available.
+        For Each frmMessage As frm_AuthorizationMessage In Application.OpenForms.OfType(Of frm_AuthorizationMessage)().Where(Function(f) Val(f.Tag) = intTranId).ToArray()
+            frmMessage.Close()
+        Next
         Dim frmRequest As New frm_AuthorizationRequest
         frmRequest.intTranId = intTranId
         frmRequest.StartPosition = FormStartPosition.CenterScreen

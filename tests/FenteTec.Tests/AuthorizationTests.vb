@@ -108,9 +108,11 @@ Public Class AuthorizationTests
     <Test()>
     Public Sub VisitorsInYourAbsenceListsTheRequestAndAnswersIt()
         TestDatabase.Create()
+        TestDatabase.Execute("Update TBL_Parameters set MessageDisplayTime = 2, MessageReminderCount = 1")
         ArrangeGateUser()
         TestSession.Login("Admin", "admin", "Main Gate")
         RaiseRequest("Ravi Kumar")
+        WaitForForm(Of frm_AuthorizationMessage)()
         TestSession.MainForm.mnuVisitorsInAbsence.PerformClick()
         Dim frmInbox As frm_VisitorInbox = Application.OpenForms.OfType(Of frm_VisitorInbox)().First()
         Assert.AreEqual("Ravi Kumar", frmInbox.dtgVisitorInbox.Item("Visitor Name", 0).Value)
@@ -123,6 +125,7 @@ Public Class AuthorizationTests
         Assert.AreEqual(True, objRead, "marked read when opened")
         Assert.AreEqual(0, frmInbox.dtgVisitorInbox.RowCount, "answered, so no longer in the list")
         Assert.AreEqual(False, TestDatabase.Scalar("Select AuthoRequest from TBL_Transaction"))
+        Assert.IsFalse(Dialogs.WaitFor(Function() Application.OpenForms.OfType(Of frm_ResponseMessage)().Any(Function(f) f.lblMessage.Text.EndsWith("not available")), 4), "its popup ended, so the gate hears only the answer")
     End Sub
 
     <Test()>
