@@ -204,8 +204,8 @@ Public Class SMSCOMMS
     End Function
 
     ''' <summary>
-    ''' Splits a +CMGR: response on commas. Field 2 carries the sender number and field 5 the text
-    ''' that is passed on for logging.
+    ''' Splits a +CMGR: response on commas. Field 2 carries the sender number; the text, passed on for
+    ''' logging, is the line after the +CMGR: line.
     ''' </summary>
     Private Function CheckReplay(ByVal ReplayMessage As String) As Boolean
         Dim _return As Boolean
@@ -234,7 +234,9 @@ Public Class SMSCOMMS
             If a = 5 Then
 
                 If ContinueSaving Then
-                    SaveSentMessage(CStr(_enum.Current), "M")
+                    ' Field 5 is only the time of day, since the time stamp "yy/MM/dd,hh:mm:ss+zz"
+                    ' holds a comma of its own; the text is the whole next line, commas and all.
+                    SaveSentMessage(Strings.Split(Mid(_trimmed, InStr(InStr(_trimmed, "+CMGR:"), _trimmed, vbCrLf) + 2), vbCrLf)(0), "M")
                 End If
 
             End If

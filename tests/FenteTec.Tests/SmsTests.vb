@@ -157,13 +157,13 @@ Public Class SmsTests
                        frmSMS.txtMessage.Text = "Ravi Kumar of Acme Tools is at the gate. Reply Yes to allow him in."
                        frmSMS.btnSave.PerformClick()
                        Assert.IsTrue(Dialogs.WaitFor(Function() File.Exists(strSentFile) AndAlso File.ReadAllLines(strSentFile).Length > intSent), "the modem sent it")
-                       File.WriteAllText(Path.Combine(strModemDir, "inbox", "reply.tmp"), "+919812345678" & vbLf & "Yes" & vbLf)
+                       File.WriteAllText(Path.Combine(strModemDir, "inbox", "reply.tmp"), "+919812345678" & vbLf & "Yes, let him in" & vbLf)
                        File.Move(Path.Combine(strModemDir, "inbox", "reply.tmp"), Path.Combine(strModemDir, "inbox", "reply.sms"))
                        Assert.IsTrue(Dialogs.WaitFor(Function() CInt(TestDatabase.Scalar("Select count(*) from TBL_SMSSent where GotReplay = 1")) > 0), "reply stored")
                    End Sub)
         Assert.AreEqual("9812345678" & vbTab & "Ravi Kumar of Acme Tools is at the gate. Reply Yes to allow him in.", String.Join(vbTab, File.ReadAllLines(strSentFile).Last().Split(ControlChars.Tab).Where(Function(s, i) i = 1 Or i = 3)))
         Assert.IsTrue(Dialogs.Texts.Contains("Messge Sent.......") AndAlso Dialogs.Texts.Contains("Message Received"), String.Join(" | ", Dialogs.Texts))
         Assert.AreEqual("9812345678|Ravi Kumar of Acme Tools is at the gate. Reply Yes to allow him in.", TestDatabase.Scalar("Select MobileNumber + '|' + SentMessage from TBL_SMSSent"))
-        Assert.IsTrue(CStr(TestDatabase.Scalar("Select ReplayMessage from TBL_SMSSent")).Contains(vbLf & "Yes" & vbCr), "the reply's text")
+        Assert.AreEqual("Yes, let him in", TestDatabase.Scalar("Select ReplayMessage from TBL_SMSSent"), "the reply's text")
     End Sub
 End Class
