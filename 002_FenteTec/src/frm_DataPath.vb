@@ -7,6 +7,8 @@ Public Class frm_DataPath
     Public blnCallByUser As Boolean
 
     ''' <summary>
+    ''' Nothing is written until the server lets the given user in: until then the window stays
+    ''' open after the program's server message (Cancel there ends the program, as it says).
     ''' On a first run the ini's last line is True, so CheckDatabase installs the database, and
     ''' FirstRun is set for the forms that follow.
     ''' </summary>
@@ -16,6 +18,15 @@ Public Class frm_DataPath
             txtServerName.Focus()
             Exit Sub
         End If
+        Try
+            Dim cnnServer As New SqlClient.SqlConnection("data source=" & Trim(txtServerName.Text) & ";User ID=" & Trim(txtUserID.Text) & ";Password=" & Trim(txtPassword.Text) & ";initial catalog=Master")
+            cnnServer.Open()
+            cnnServer.Close()
+        Catch ex As Exception
+            If MsgBox(strServerAndConnectionErrorMsg, MsgBoxStyle.RetryCancel, strGlbApplicationName) <> MsgBoxResult.Retry Then End
+            txtPassword.Focus()
+            Exit Sub
+        End Try
         WriteToINIFile(Trim(txtUserID.Text), txtPassword.Text, Trim(txtServerName.Text), Not blnCallByUser)
         If Not blnCallByUser Then FirstRun = True
         Me.Close()

@@ -6,17 +6,25 @@ Imports FenteTec
 ''' </summary>
 Public Class StartTests
 
+    ''' <summary>Fills the first run's Data Connection window with strServer and strPassword and presses OK.</summary>
+    Private Shared Sub SaveDataConnection(ByVal f As Form, ByVal strServer As String, ByVal strPassword As String)
+        Dim frmData As frm_DataPath = DirectCast(f, frm_DataPath)
+        frmData.txtServerName.Text = strServer
+        frmData.txtUserID.Text = TestDatabase.strUser
+        frmData.txtPassword.Text = strPassword
+        frmData.btnSave.PerformClick()
+    End Sub
+
+    ''' <summary>Starts a first run on strServer: the login window opened after the database was made.</summary>
+    Private Shared Function FirstRun(ByVal strServer As String) As frm_Enter
+        TestDatabase.Drop()
+        Dialogs.OnForm("frm_DataPath", Sub(f) SaveDataConnection(f, strServer, TestDatabase.strPassword))
+        Return TestSession.OpenLogin()
+    End Function
+
     <Test()>
     Public Sub FirstRunAsksForTheServerCreatesTheDatabaseAndShowsTheLogin()
-        TestDatabase.Drop()
-        Dialogs.OnForm("frm_DataPath", Sub(f)
-                                           Dim frmData As frm_DataPath = DirectCast(f, frm_DataPath)
-                                           frmData.txtServerName.Text = TestDatabase.strServer
-                                           frmData.txtUserID.Text = TestDatabase.strUser
-                                           frmData.txtPassword.Text = TestDatabase.strPassword
-                                           frmData.btnSave.PerformClick()
-                                       End Sub)
-        Dim frmLogin As frm_Enter = TestSession.OpenLogin()
+        Dim frmLogin As frm_Enter = FirstRun(TestDatabase.strServer)
         Assert.IsTrue(File.Exists(Path.Combine(Application.StartupPath, "GatePass.ini")), "GatePass.ini written")
         Assert.AreEqual("Data63", TestDatabase.Scalar("Select DataVersion from TBL_Parameters"))
         Assert.IsTrue(frmLogin.Visible, "login window shown")
@@ -55,6 +63,24 @@ Public Class StartTests
         Assert.AreEqual(1, CALVAVEXLib.intGateID, "gate chosen")
         Assert.IsTrue(CALVAVEXLib.blnIsGateUser, "gate user")
         Assert.IsFalse(TestSession.MainForm.mnuSystem.Visible, "the System menu is the administrators'")
+    End Sub
+
+    <Test()>
+    Public Sub AWrongPasswordAtTheFirstRunKeepsTheDataConnectionWindowOpen()
+        TestDatabase.Drop()
+        Dim blnKept As Boolean
+        Dialogs.Answer(DialogResult.Retry)
+        Dialogs.OnForm("frm_DataPath", Sub(f)
+                                           SaveDataConnection(f, TestDatabase.strServer, "wrong")
+                                           blnKept = f.Visible AndAlso Not File.Exists(Path.Combine(Application.StartupPath, "GatePass.ini"))
+                                           ' A wrong setting left behind would end the run: this test fails instead.
+                                           If Not blnKept Then CALVAVEXLib.WriteToINIFile(TestDatabase.strUser, TestDatabase.strPassword, TestDatabase.strServer, True)
+                                           SaveDataConnection(f, TestDatabase.strServer, TestDatabase.strPassword)
+                                       End Sub)
+        TestSession.OpenLogin()
+        Assert.IsTrue(blnKept, "nothing written, the window still open")
+        Assert.AreEqual(CALVAVEXLib.strServerAndConnectionErrorMsg, Dialogs.Texts.FirstOrDefault(), "the server message")
+        Assert.AreEqual("Data63", TestDatabase.Scalar("Select DataVersion from TBL_Parameters"), "made with the corrected password")
     End Sub
 
     <Test()>
