@@ -10,7 +10,7 @@ Public Class frm_DataPath
     ''' Nothing is written until the server lets the given user in: until then the window stays
     ''' open after the program's server message (Cancel there ends the program, as it says).
     ''' On a first run the ini's last line is True, so CheckDatabase installs the database, and
-    ''' FirstRun is set for the forms that follow.
+    ''' FirstRun is set until it has.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If Trim(txtServerName.Text) = "" Or Trim(txtUserID.Text) = "" Then

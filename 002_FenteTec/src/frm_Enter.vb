@@ -461,6 +461,7 @@ Public Class frm_Enter
                 Try
                     objInstall.InstallDB(strPassword, strDataBaseName, strServerName, strUserID, System.Windows.Forms.Application.StartupPath)
                     Call WriteToINIFile(strServerName, strUserID, strPassword, False)
+                    FirstRun = False
                 Catch ex As System.Exception
                     MsgBox("Err in Database Installtion:" & ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                     Exit Sub

@@ -22,6 +22,13 @@ Public Class StartTests
         Return TestSession.OpenLogin()
     End Function
 
+    ''' <summary>The gate user Guard (password guard) at Main Gate.</summary>
+    Private Shared Sub AddGateUser()
+        TestDatabase.Execute("Insert into tbl_Users (UserName, Password, IsGateUser, EmpFullName, SiteID) values ('Guard', '" & New clsFunctions().EncriptUsernamePassword("guard") & "', 1, 'Gate Guard', 22)")
+        TestDatabase.Execute("Insert into TBL_GroupUsers (GroupId, UserId) select 2, UserId from tbl_Users where UserName = 'Guard'")
+        TestDatabase.Execute("Insert into TBL_GateUser (GateID, UserID) select 1, UserId from tbl_Users where UserName = 'Guard'")
+    End Sub
+
     <Test()>
     Public Sub FirstRunAsksForTheServerCreatesTheDatabaseAndShowsTheLogin()
         Dim frmLogin As frm_Enter = FirstRun(TestDatabase.strServer)
@@ -55,14 +62,22 @@ Public Class StartTests
     <Test()>
     Public Sub AGateUserLogsInAtTheirGateAndSeesOnlyTheirMenus()
         TestDatabase.Create()
-        TestDatabase.Execute("Insert into tbl_Users (UserName, Password, IsGateUser, EmpFullName, SiteID) values ('Guard', '" & New clsFunctions().EncriptUsernamePassword("guard") & "', 1, 'Gate Guard', 22)")
-        TestDatabase.Execute("Insert into TBL_GroupUsers (GroupId, UserId) select 2, UserId from tbl_Users where UserName = 'Guard'")
-        TestDatabase.Execute("Insert into TBL_GateUser (GateID, UserID) select 1, UserId from tbl_Users where UserName = 'Guard'")
+        AddGateUser()
         TestSession.Login("Guard", "guard", "Main Gate")
         Assert.IsTrue(TestSession.MainForm.Visible, "main window shown")
         Assert.AreEqual(1, CALVAVEXLib.intGateID, "gate chosen")
         Assert.IsTrue(CALVAVEXLib.blnIsGateUser, "gate user")
         Assert.IsFalse(TestSession.MainForm.mnuSystem.Visible, "the System menu is the administrators'")
+    End Sub
+
+    <Test()>
+    Public Sub AGateUserMadeInTheFirstRunFindsTheirGateAtTheNextLogin()
+        FirstRun(TestDatabase.strServer).Hide()
+        AddGateUser()
+        Dim frmLogin As frm_Enter = TestSession.Login("Guard", "guard")
+        Assert.AreEqual("Main Gate", frmLogin.cmbGate.Text, "the user's gate offered")
+        Assert.IsTrue(TestSession.MainForm.Visible, "main window shown")
+        Assert.AreEqual(1, CALVAVEXLib.intGateID, "gate chosen")
     End Sub
 
     <Test()>
@@ -140,9 +155,7 @@ Public Class StartTests
         frmLogin.cmdOK.PerformClick()
         Dialogs.CloseAll()
         TestDatabase.Execute("Update tbl_Users set StatusId = 2, IPAddress = '' where UserName = 'Admin'")
-        ' A new start: FirstRun is set only in the run that wrote GatePass.ini.
         CALVAVEXLib.myUserId = 0
-        CALVAVEXLib.FirstRun = False
         Dim dtGiveUp As Date = Now.AddSeconds(30)
         Dim tmrStop As New Timer With {.Interval = 200}
         AddHandler tmrStop.Tick, Sub()
