@@ -99,6 +99,14 @@ Public Class StartTests
     End Sub
 
     <Test()>
+    Public Sub TheFirstRunsServerNameFromTheReadmeOffersTheBackup()
+        FirstRun(Net.Dns.GetHostName())
+        TestSession.Login("Admin", "admin")
+        Assert.IsTrue(TestSession.MainForm.mnuBackupRestore.Available, "Utility > Backup/Restore Database")
+        Assert.IsTrue(TestSession.MainForm.tbBackupDatabase.Available, "the toolbar button")
+    End Sub
+
+    <Test()>
     Public Sub LogOffMarksTheUserOfflineAndShowsTheLogin()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
