@@ -36,6 +36,8 @@ export TDS_PGDATA=/tmp/fentetec-tests/pgdata TDS_RUN_DIR=/tmp/fentetec-tests/sql
 mkdir -p /tmp/fentetec-tests
 exec ${SUDO:+sudo -E} unshare --net --pid --fork --mount --mount-proc bash -c '
 ip link set lo up
+# The README's first-run server is this PC's name: in the tests it names 127.0.0.1, where the stand-in listens.
+getent hosts "$(hostname)" | grep -q "^127\.0\.0\.1 " || { (echo "127.0.0.1 $(hostname)"; cat /etc/hosts) > /tmp/fentetec-tests/hosts; mount --bind /tmp/fentetec-tests/hosts /etc/hosts; }
 bash "$ROOT/stubs/start.sh" 9>&- >/dev/null
 cd "$ROOT/tests/FenteTec.Tests/bin/Debug/net48"
 MONO_IOMAP=all timeout 3600 xvfb-run -a -s "-screen 0 1280x1024x24" mono FenteTec.Tests.exe "$@"
