@@ -60,7 +60,7 @@ Public Class MainGrid
                     If .Cells("ControlType1").Value = "LABEL" Then
                         ChangeColourProperty(iRow, .Cells("CompulsaryField1").Value, .Cells("VisibleName").Value, True)
                     End If
-                    If .Cells("ControlType2").Value = "TEXTBOX" Then
+                    If .Cells("ControlType2").Value = "TEXTBOX" Or .Cells("ControlType2").Value = "DATETIMEPICKER" Then
                         ChangeColourProperty(iRow, .Cells("CompulsaryField2").Value, .Cells("VisibleValue").Value)
                     End If
                     If .Cells("ControlType2").Value = "COMBOBOX" Then
@@ -699,6 +699,16 @@ Public Class MainGrid
                 End If
             End If
         End If
+    End Sub
+    Private Sub DataGridView1_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
+        AddHandler DataGridView1.Rows(e.RowIndex).Cells.CollectionChanged, AddressOf Cells_CollectionChanged
+    End Sub
+    ''' <summary>
+    ''' Under Mono a cell set into a row is inserted before the cell it replaces, which moves the
+    ''' row's later cells one column on; the replaced cell is taken out.
+    ''' </summary>
+    Private Sub Cells_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add And sender.Count > DataGridView1.Columns.Count Then sender.RemoveAt(e.Element.ColumnIndex + 1)
     End Sub
     Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
         If DataGridView1.IsCurrentCellDirty Then

@@ -435,6 +435,36 @@ Public Class MasterTests
     End Sub
 
     <Test()>
+    Public Sub ALongDurationCaptionIsSavedInItsColumnAndDrawnOnThePass()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.LongDurationGatepassToolStripMenuItem.PerformClick()
+        Dim frmPref As MainGrid = Child(Of MainGrid)()
+        Dim rowPurpose As DataGridViewRow = frmPref.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ControlId").Value) = "1")
+        Dim rowDate As DataGridViewRow = frmPref.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ControlId").Value) = "7")
+        Assert.AreEqual("Purpose", rowPurpose.Cells("Name1").Value, "caption in its column")
+        Assert.AreEqual(True, rowDate.Cells("VisibleValue").Value, "a date field's box ticked, its flag read as a Boolean")
+        rowPurpose.Cells("Name1").Value = "Visit Reason"
+        frmPref.btnUpdate.PerformClick()
+        Assert.AreEqual("Visit Reason", TestDatabase.Scalar("Select Name1 from tblDynamicControlSettings where ControlID = 1"), "caption saved")
+        Dim strShown As String = ""
+        Dim intInked As Integer
+        ' Under Mono a label lower than its font's line draws none of its text: the caption's dark pixels are counted.
+        OnDialog("frm_GatePassIssue", Sub(f)
+                                          Dim lblPurpose As Label = DirectCast(f, frm_GatePassIssue).lblPurpose
+                                          Dim bmpCaption As New Bitmap(lblPurpose.Width, lblPurpose.Height)
+                                          lblPurpose.DrawToBitmap(bmpCaption, New Rectangle(Point.Empty, lblPurpose.Size))
+                                          intInked = Enumerable.Range(0, bmpCaption.Width * bmpCaption.Height).Count(Function(i) bmpCaption.GetPixel(i Mod bmpCaption.Width, i \ bmpCaption.Width).GetBrightness() < 0.3)
+                                          strShown = lblPurpose.Text
+                                          f.Close()
+                                      End Sub)
+        TestSession.MainForm.mnuPreapprovedGatePass.PerformClick()
+        Grid("Long duration Gatepass").mnuNew.PerformClick()
+        Assert.AreEqual("Visit Reason", strShown, "caption applied to the pass")
+        Assert.IsTrue(intInked > 0, "caption drawn")
+    End Sub
+
+    <Test()>
     Public Sub PersonalSettingsAreSavedToTheUserTheRegistryAndAutostart()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
