@@ -35,7 +35,9 @@ Public Class frm_About
 
     Private Sub lblClose_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblClose.LinkClicked
         Forms.Remove(Me)
-        Me.Dispose()
+        ' Closed, not only disposed: under Mono only closing gives the main window back.
+        DisposeWhenClosed(Me)
+        Close()
     End Sub
 
     Private Sub frm_About_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

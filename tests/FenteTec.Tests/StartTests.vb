@@ -123,10 +123,12 @@ Public Class StartTests
         Dim blnAbout As Boolean = False
         Dialogs.OnForm("frm_About", Sub(f)
                                         blnAbout = True
-                                        f.Close()
+                                        Dim lblClose As LinkLabel = DirectCast(f, frm_About).lblClose
+                                        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lblClose, {New LinkLabelLinkClickedEventArgs(lblClose.Links(0))})
                                     End Sub)
         TestSession.MainForm.mnuExitAboutUs.PerformClick()
         Assert.IsTrue(blnAbout, "About shown")
+        Assert.IsTrue(TestSession.MainForm.Enabled, "About's Close link hands the main window back")
         TestSession.MainForm.mnuHistory.PerformClick()
         TestSession.MainForm.mnuCategories.PerformClick()
         Dim frmChildren() As Form = TestSession.MainForm.MdiChildren
