@@ -57,7 +57,8 @@ Public Class frmUpdateAgp
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         'Used to Browse AGP Folder
-        AGPFolderBrowser.RootFolder = Environment.SpecialFolder.ProgramFiles
+        ' Where there is no Program Files folder (under Mono) the dialog starts at its default root, the desktop.
+        If Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) <> "" Then AGPFolderBrowser.RootFolder = Environment.SpecialFolder.ProgramFiles
         ' The dialog result is not checked, so txtAGPPath takes whatever SelectedPath holds; an
         ' empty path is then caught by the Directory.Exists check in btnStartUpdate_Click.
         AGPFolderBrowser.ShowDialog()
