@@ -514,13 +514,26 @@ TryAgain:
     End Sub
 
     ''' <summary>
-    ''' Under Mono a value picked from a combo column's list arrives as the text of its row; the cell
-    ''' is given the row's value instead. True when it was, as that raises CellValueChanged again.
+    ''' Under Mono a value picked from a combo column's list arrives as the text of its row, read with
+    ''' the converter of the value the cell holds, so a cell holding a number takes no other pick. The
+    ''' cell is given the row's value, or a number set from code, as text, which its Tag remembers.
+    ''' True when it was, as that raises CellValueChanged again, and when the value given back is the
+    ''' one it had, as nothing changed.
     ''' </summary>
     Public Function KeepComboValue(ByVal dtgGrid As DataGridView, ByVal colCombo As DataGridViewComboBoxColumn, ByVal intRow As Integer) As Boolean
         Dim cmbEdit As ComboBox = TryCast(dtgGrid.EditingControl, ComboBox)
-        If IsNumeric(dtgGrid(colCombo.Index, intRow).Value) OrElse cmbEdit Is Nothing OrElse Not TypeOf cmbEdit.SelectedItem Is DataRowView Then Return False
-        dtgGrid(colCombo.Index, intRow).Value = CType(cmbEdit.SelectedItem, DataRowView)(colCombo.ValueMember)
+        Dim celCombo As DataGridViewCell = dtgGrid(colCombo.Index, intRow)
+        Dim objValue As Object = celCombo.Value
+        If TypeOf objValue Is String AndAlso IsNumeric(objValue) Then
+            KeepComboValue = objValue.Equals(celCombo.Tag)
+            celCombo.Tag = objValue
+            Return KeepComboValue
+        End If
+        If Not IsNumeric(objValue) Then
+            If cmbEdit Is Nothing OrElse Not TypeOf cmbEdit.SelectedItem Is DataRowView Then Return False
+            objValue = CType(cmbEdit.SelectedItem, DataRowView)(colCombo.ValueMember)
+        End If
+        celCombo.Value = CStr(objValue)
         Return True
     End Function
 

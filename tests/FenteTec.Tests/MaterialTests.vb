@@ -96,6 +96,32 @@ Public Class MaterialTests
     End Sub
 
     <Test()>
+    Public Sub ASecondLineOfTheOutwardTakesAnotherItemFromTheList()
+        TestDatabase.Create()
+        Dim intLaptop As Integer = ArrangeItem("Laptop", False)
+        Dim intDrum As Integer = ArrangeItem("Cable Drum 50m", False)
+        ArrangeVendor()
+        Dim frmGrid As frm_grid_4_Material = OpenGrid("Outward Entry")
+        Dialogs.OnForm("frm_MaterialOutword_Entry", Sub(f)
+                                                        Dim frmEntry As frm_MaterialOutword_Entry = DirectCast(f, frm_MaterialOutword_Entry)
+                                                        Dim dtgLines As DataGridView = frmEntry.dtgMainGrid
+                                                        FillOutwardHeader(frmEntry.cmbDepartment, frmEntry.cmbOrganization, frmEntry.cmbVisitor)
+                                                        Later(f, Sub()
+                                                                     PickItem(dtgLines, 0, "Laptop")
+                                                                     dtgLines("Ret", 0).Value = "Returnable" : dtgLines("Qty", 0).Value = "1"
+                                                                     ' Enter in Remarks opens the next line.
+                                                                     dtgLines.CurrentCell = dtgLines("Descr", 0)
+                                                                     VisitorTests.PressKey(dtgLines, Keys.Enter)
+                                                                     PickItem(dtgLines, 1, "Cable Drum 50m")
+                                                                     dtgLines("Ret", 1).Value = "Returnable" : dtgLines("Qty", 1).Value = "1"
+                                                                     frmEntry.btnSave.PerformClick()
+                                                                 End Sub)
+                                                    End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual(intLaptop & "," & intDrum, String.Join(",", SqlColumn("Select CONVERT(varchar, ItemID) from TBL_OutwardSubTran order by SubTranID")), "the items picked")
+    End Sub
+
+    <Test()>
     Public Sub TheCreatorAuthorizesHisOwnEntryWhenTheParametersSaySo()
         TestDatabase.Create()
         TestDatabase.Execute("Update TBL_Parameters set CreatorISAuth = 1")
@@ -327,6 +353,15 @@ Public Class MaterialTests
                                                   actClick()
                                                   If frmOpen.Visible Then frmOpen.DialogResult = DialogResult.Cancel
                                               End Sub))
+    End Sub
+
+    ''' <summary>Opens the Item list of a line, picks strItem in it and leaves the cell with Tab, as a user does.</summary>
+    Private Sub PickItem(ByVal dtgLines As DataGridView, ByVal intRow As Integer, ByVal strItem As String)
+        dtgLines.CurrentCell = dtgLines("Item", intRow)
+        dtgLines.BeginEdit(True)
+        Dim cmbList As ComboBox = DirectCast(dtgLines.EditingControl, ComboBox)
+        cmbList.SelectedIndex = cmbList.FindStringExact(strItem)
+        VisitorTests.PressKey(dtgLines, Keys.Tab)
     End Sub
 
     ''' <summary>Selects the grid row of the record, as a right-click on it does.</summary>

@@ -59,7 +59,7 @@ Public Class VisitorTests
         GetType(Control).GetMethod(strEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})
     End Sub
 
-    Private Shared Sub PressKey(ByVal ctl As Control, ByVal keyPressed As Keys)
+    Friend Shared Sub PressKey(ByVal ctl As Control, ByVal keyPressed As Keys)
         RaiseKey(ctl, "OnKeyDown", New KeyEventArgs(keyPressed))
     End Sub
 
