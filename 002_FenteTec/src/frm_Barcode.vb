@@ -107,7 +107,7 @@ Public Class frm_Barcode
 
     ''' <summary>
     ''' Returns True unless the text is blank after trimming (H201) or is not numeric (H202); in the
-    ''' second case the box is cleared for a rescan.
+    ''' second case the box is cleared for a rescan. A refused entry leaves the box writable again.
     ''' </summary>
     Private Function ValidateControls() As Boolean
         ValidateControls = True
@@ -121,6 +121,7 @@ Public Class frm_Barcode
             txtVisitorNo.Focus()
             ValidateControls = False
         End If
+        If Not ValidateControls Then txtVisitorNo.ReadOnly = False
     End Function
 
     ''' <summary>

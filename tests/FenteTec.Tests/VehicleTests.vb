@@ -80,6 +80,17 @@ Public Class VehicleTests
     End Sub
 
     <Test()>
+    Public Sub AScanRefusedForItsLettersLeavesTheBoxReadyForTheNextScan()
+        TestDatabase.Create()
+        ArrangeGate()
+        Dim intVisit As Integer = AddVisit("Ravi Kumar")
+        LoginAtTheGate()
+        Scan("ABC12X", "Visitor Check Out", intVisit)
+        Assert.IsTrue(Dialogs.Texts.Contains(New clsFunctions().GetErrorMsg("H202")), "letters refused")
+        Assert.AreEqual(29, CInt(TestDatabase.Scalar("Select VisitorStatusId from TBL_Transaction where TranId = " & intVisit)), "the next scan checks the visitor out")
+    End Sub
+
+    <Test()>
     Public Sub AScannedVehicleOpensAtTheGateOnceItsRegistrationIsEnteredAgain()
         TestDatabase.Create()
         ArrangeGate()
@@ -180,16 +191,20 @@ Public Class VehicleTests
 
     ''' <summary>
     ''' Opens the bar-code utility as F10 does at the login gate, lets the scanner type the number
-    ''' (six digits) into it, and runs strTransaction with Ok; a refused scan is closed.
+    ''' (six digits) into its box, key by key, and runs strTransaction with Ok; a refused scan is
+    ''' scanned again as each next number, then closed.
     ''' </summary>
-    Private Sub Scan(ByVal objNumber As Object, ByVal strTransaction As String)
+    Private Sub Scan(ByVal objNumber As Object, ByVal strTransaction As String, ByVal ParamArray objNext() As Object)
         Dialogs.OnForm("frm_Barcode", Sub(f)
                                           Dim frmScan As frm_Barcode = DirectCast(f, frm_Barcode)
-                                          For Each chrKey As Char In If(TypeOf objNumber Is Integer, CInt(objNumber).ToString("000000"), CStr(objNumber))
-                                              frmScan.txtVisitorNo.Text &= chrKey
+                                          For Each objScanned As Object In {objNumber}.Concat(objNext).TakeWhile(Function(o) Not frmScan.IsDisposed)
+                                              For Each chrKey As Char In If(TypeOf objScanned Is Integer, CInt(objScanned).ToString("000000"), CStr(objScanned))
+                                                  ' A character typed through the box's own handling (WM_CHAR), which a read-only box refuses.
+                                                  GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScan.txtVisitorNo, {Message.Create(frmScan.txtVisitorNo.Handle, &H102, New IntPtr(AscW(chrKey)), IntPtr.Zero)})
+                                              Next
+                                              frmScan.cmbTransaction.SelectedItem = strTransaction
+                                              frmScan.cmdOk.PerformClick()
                                           Next
-                                          frmScan.cmbTransaction.SelectedItem = strTransaction
-                                          frmScan.cmdOk.PerformClick()
                                           If Not frmScan.IsDisposed Then frmScan.cmdCancel.PerformClick()
                                       End Sub)
         FenteTec.My.MyProject.Forms.frm_Barcode.ShowDialog()
