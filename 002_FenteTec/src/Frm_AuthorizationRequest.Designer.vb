@@ -303,6 +303,7 @@ Partial Class frm_AuthorizationRequest
         '
         'txtExpectedDuration
         '
+        Me.txtExpectedDuration.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtExpectedDuration.Location = New System.Drawing.Point(270, 154)
         Me.txtExpectedDuration.Mask = "00:00"
         Me.txtExpectedDuration.Name = "txtExpectedDuration"

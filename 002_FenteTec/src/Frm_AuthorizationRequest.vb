@@ -437,7 +437,6 @@ Public Class frm_AuthorizationRequest
     ''' </summary>
     Private Sub txtExpectedDuration_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExpectedDuration.GotFocus
         txtExpectedDuration.SelectionStart = 0
-        txtExpectedDuration.SelectedText = txtExpectedDuration.Text
         txtExpectedDuration.SelectionLength = Len(txtExpectedDuration.Text)
     End Sub
 

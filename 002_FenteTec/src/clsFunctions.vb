@@ -876,7 +876,6 @@ Public Class clsFunctions
         End If
         txtExpectedDuration.Text = Format(intHour, "00") & ":" & Format(intMin, "00")
         txtExpectedDuration.SelectionStart = 0
-        txtExpectedDuration.SelectedText = txtExpectedDuration.Text
         txtExpectedDuration.SelectionLength = Len(txtExpectedDuration.Text)
     End Sub
 #End Region

@@ -303,6 +303,7 @@ Partial Class frm_Appointment
         '
         'txtExpectedDuration
         '
+        Me.txtExpectedDuration.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtExpectedDuration.Location = New System.Drawing.Point(106, 65)
         Me.txtExpectedDuration.Mask = "00:00"
         Me.txtExpectedDuration.Name = "txtExpectedDuration"
@@ -342,6 +343,7 @@ Partial Class frm_Appointment
         '
         'txtAppTime
         '
+        Me.txtAppTime.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtAppTime.Location = New System.Drawing.Point(106, 42)
         Me.txtAppTime.Mask = "00:00"
         Me.txtAppTime.Name = "txtAppTime"

@@ -104,7 +104,6 @@ Public Class frm_Appointment
 
     Private Sub txtExpectedDuration_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExpectedDuration.GotFocus
         txtExpectedDuration.SelectionStart = 0
-        txtExpectedDuration.SelectedText = txtExpectedDuration.Text
         txtExpectedDuration.SelectionLength = Len(txtExpectedDuration.Text)
         clsFuncObj.GetHelpMsg("H66", Me.lblMessage, Me.pnlMessage)
 
@@ -524,7 +523,6 @@ Public Class frm_Appointment
 
     Private Sub txtAppTime_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAppTime.GotFocus
         txtAppTime.SelectionStart = 0
-        txtAppTime.SelectedText = txtAppTime.Text
         txtAppTime.SelectionLength = Len(txtAppTime.Text)
     End Sub
 

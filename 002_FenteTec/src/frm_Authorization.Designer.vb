@@ -250,6 +250,7 @@ Partial Class frm_Authorization
         '
         'txtExpectedDuration
         '
+        Me.txtExpectedDuration.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtExpectedDuration.Location = New System.Drawing.Point(117, 107)
         Me.txtExpectedDuration.Mask = "00:00"
         Me.txtExpectedDuration.Name = "txtExpectedDuration"

@@ -372,7 +372,6 @@ Public Class frm_Authorization
 
     Private Sub txtExpectedDuration_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExpectedDuration.GotFocus
         Me.txtExpectedDuration.SelectionStart = 0
-        Me.txtExpectedDuration.SelectedText = Me.txtExpectedDuration.Text
         Me.txtExpectedDuration.SelectionLength = Len(Me.txtExpectedDuration.Text)
 
         ' Shows help text H66 in the message panel; LostFocus hides the panel again.

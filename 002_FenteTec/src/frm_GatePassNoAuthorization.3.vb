@@ -237,7 +237,6 @@ Partial Public Class frm_GatePassNoAuthorization
         ' On focus the duration text is selected and help message H66 is shown in the message
         ' panel.
         txtExpectedDuration.SelectionStart = 0
-        txtExpectedDuration.SelectedText = txtExpectedDuration.Text
         txtExpectedDuration.SelectionLength = Len(txtExpectedDuration.Text)
         clsFuncObj.GetHelpMsg("H66", lblMessage, pnlMessage)
 

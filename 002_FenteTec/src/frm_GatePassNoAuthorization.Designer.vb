@@ -888,6 +888,7 @@ Partial Class frm_GatePassNoAuthorization
         'txtExpectedDuration
         '
         Me.txtExpectedDuration.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.txtExpectedDuration.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtExpectedDuration.Location = New System.Drawing.Point(119, 107)
         Me.txtExpectedDuration.Mask = "00:00"
         Me.txtExpectedDuration.Name = "txtExpectedDuration"

@@ -110,6 +110,7 @@ Partial Class frm_PostOutTime
         '
         'txtPostOutDate
         '
+        Me.txtPostOutDate.InsertKeyMode = System.Windows.Forms.InsertKeyMode.Overwrite
         Me.txtPostOutDate.Location = New System.Drawing.Point(96, 135)
         Me.txtPostOutDate.Name = "txtPostOutDate"
         Me.txtPostOutDate.Size = New System.Drawing.Size(191, 21)
