@@ -255,8 +255,10 @@ Public Class AppointmentTests
                                       Sub(frmApp)
                                           actVisitor(frmApp)
                                           frmApp.dtAppDate.Value = dtApp
-                                          frmApp.txtAppTime.Text = "10:30"
-                                          frmApp.txtExpectedDuration.Text = "01:00"
+                                          Dialogs.TypeInto(frmApp.txtAppTime, "1030")
+                                          ' The time is reached by a click, the duration by the keyboard as Tab reaches it.
+                                          frmApp.txtExpectedDuration.Focus()
+                                          Dialogs.TypeInto(frmApp.txtExpectedDuration, "0100")
                                           frmApp.cmbVisitType.SelectedValue = 12
                                           frmApp.cmbVisitorType.SelectedValue = 16
                                           frmApp.cmbPurpose.Text = "Audit"

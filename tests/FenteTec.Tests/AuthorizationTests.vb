@@ -205,7 +205,7 @@ Public Class AuthorizationTests
                                                 frmAuth.cmbOrganization.Text = "Acme Tools"
                                                 frmAuth.cmbVisitorName.Text = strVisitor
                                                 frmAuth.cmbPersonTomeet.SelectedValue = intPersonToMeet
-                                                frmAuth.txtExpectedDuration.Text = "01:00"
+                                                Dialogs.TypeInto(frmAuth.txtExpectedDuration, "0100")
                                                 frmAuth.cmbVisitType.SelectedValue = 12
                                                 frmAuth.cmbVisitorType.SelectedValue = 16
                                                 frmAuth.cmbPurpose.Text = "Audit"

@@ -62,6 +62,17 @@ Public Class Dialogs
     End Function
 
     ''' <summary>
+    ''' Types strText into ctlBox as a person does, through the X server (xdotool): a click on the
+    ''' box's left edge first, unless it has the focus already; the UI then runs a second to take
+    ''' the keys in.
+    ''' </summary>
+    Public Shared Sub TypeInto(ByVal ctlBox As Control, ByVal strText As String)
+        Dim ptAt As Point = ctlBox.PointToScreen(New Point(3, ctlBox.Height \ 2))
+        Process.Start("xdotool", "mousemove " & ptAt.X & " " & ptAt.Y & If(ctlBox.Focused, "", " click 1") & " sleep 0.3 key --delay 50 " & String.Join(" ", strText.Select(Function(c) CStr(c)))).WaitForExit()
+        WaitFor(Function() False, 1)
+    End Sub
+
+    ''' <summary>
     ''' Closes every form a test left open; the main window's message listener is stopped first,
     ''' so the next test's main window can listen on port 9500 again.
     ''' </summary>

@@ -137,13 +137,15 @@ Public Class GatePassTests
 
     ''' <summary>Fills the walk-in form: a new visitor of a new company at a new address, to meet the Administrator.</summary>
     Private Sub FillWalkIn(ByVal frmWalkIn As frm_GatePassNoAuthorization, ByVal strVisitor As String, ByVal blnPrint As Boolean, Optional ByVal intHost As Integer = 1)
+        ' Typed first: the click on the duration takes the focus from the organization, whose
+        ' Validating would load a known company's visitors over the name.
+        Dialogs.TypeInto(frmWalkIn.txtExpectedDuration, "0100")
         frmWalkIn.cmbOrganization.Text = "Zenith Labs"
         frmWalkIn.cmbAddress.Text = "4 Hill Road"
         frmWalkIn.cmbCity.Text = "Nashik"
         frmWalkIn.cmbVisitorName.Text = strVisitor
         If intHost > 0 Then frmWalkIn.cmbPersonTomeet.SelectedValue = intHost Else frmWalkIn.cmbPersonTomeet.SelectedIndex = -1
         frmWalkIn.cmbDepartment.SelectedValue = 3
-        frmWalkIn.txtExpectedDuration.Text = "01:00"
         frmWalkIn.cmbVisitType.SelectedValue = 12
         frmWalkIn.cmbVisitorType.SelectedValue = 16
         frmWalkIn.cmbPurpose.Text = "Audit"

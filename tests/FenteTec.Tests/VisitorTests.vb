@@ -133,7 +133,7 @@ Public Class VisitorTests
         Dialogs.OnModal("frm_PostOutTime", Sub(f)
                                        Dim frmOut As frm_PostOutTime = DirectCast(f, frm_PostOutTime)
                                        strShown = frmOut.txtVisitorName.Text
-                                       frmOut.txtPostOutDate.Text = dtOut.ToString("dd/MM/yyyy hh:mm tt")
+                                       Dialogs.TypeInto(frmOut.txtPostOutDate, dtOut.ToString("ddMMyyyyhhmm") & "p")
                                        frmOut.btnSave.PerformClick()
                                    End Sub)
         frmCur.mnuYesterdayEntries.PerformClick()
