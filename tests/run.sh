@@ -36,7 +36,7 @@ export TDS_PGDATA=/tmp/fentetec-tests/pgdata TDS_RUN_DIR=/tmp/fentetec-tests/sql
 mkdir -p /tmp/fentetec-tests
 exec ${SUDO:+sudo -E} unshare --net --pid --fork --mount --mount-proc bash -c '
 ip link set lo up
-# The README's first-run server is this PC's name: in the tests it names 127.0.0.1, where the stand-in listens.
+# The first-run server name the README gives, this PC name, stands for 127.0.0.1 here, where the stand-in listens.
 getent hosts "$(hostname)" | grep -q "^127\.0\.0\.1 " || { (echo "127.0.0.1 $(hostname)"; cat /etc/hosts) > /tmp/fentetec-tests/hosts; mount --bind /tmp/fentetec-tests/hosts /etc/hosts; }
 bash "$ROOT/stubs/start.sh" 9>&- >/dev/null
 cd "$ROOT/tests/FenteTec.Tests/bin/Debug/net48"
