@@ -514,11 +514,23 @@ TryAgain:
     End Sub
 
     ''' <summary>
+    ''' Under Mono every list opened in a combo column is bound to the grid's one CurrencyManager of
+    ''' the column's list, so it opens on the row last picked in any cell. The list is given one of
+    ''' its own and opened on the cell's item, or on none.
+    ''' </summary>
+    Public Sub ShowComboValue(ByVal dtgGrid As DataGridView, ByVal colCombo As DataGridViewComboBoxColumn)
+        Dim cmbEdit As ComboBox = TryCast(dtgGrid.EditingControl, ComboBox)
+        If cmbEdit Is Nothing OrElse dtgGrid.CurrentCell.ColumnIndex <> colCombo.Index Then Exit Sub
+        cmbEdit.BindingContext = New BindingContext
+        cmbEdit.SelectedIndex = cmbEdit.FindStringExact(CStr(dtgGrid.CurrentCell.FormattedValue))
+    End Sub
+
+    ''' <summary>
     ''' Under Mono a value picked from a combo column's list arrives as the text of its row, read with
     ''' the converter of the value the cell holds, so a cell holding a number takes no other pick. The
     ''' cell is given the row's value, or a number set from code, as text, which its Tag remembers.
-    ''' True when it was, as that raises CellValueChanged again, and when the value given back is the
-    ''' one it had, as nothing changed.
+    ''' True when it was, as that raises CellValueChanged again, when the value given back is the
+    ''' one it had, as nothing changed, and when no row is picked, as there is no item.
     ''' </summary>
     Public Function KeepComboValue(ByVal dtgGrid As DataGridView, ByVal colCombo As DataGridViewComboBoxColumn, ByVal intRow As Integer) As Boolean
         Dim cmbEdit As ComboBox = TryCast(dtgGrid.EditingControl, ComboBox)
@@ -530,7 +542,7 @@ TryAgain:
             Return KeepComboValue
         End If
         If Not IsNumeric(objValue) Then
-            If cmbEdit Is Nothing OrElse Not TypeOf cmbEdit.SelectedItem Is DataRowView Then Return False
+            If cmbEdit Is Nothing OrElse Not TypeOf cmbEdit.SelectedItem Is DataRowView Then Return True
             objValue = CType(cmbEdit.SelectedItem, DataRowView)(colCombo.ValueMember)
         End If
         celCombo.Value = CStr(objValue)

@@ -660,4 +660,9 @@ Public Class frm_MaterialOutword_Authorization
     Private Sub dtgMainGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgMainGrid.CellFormatting
         FormatComboCell(Item, e)
     End Sub
+
+    ''' <summary>An Item list opens on the line's own item, a new line's on none.</summary>
+    Private Sub dtgMainGrid_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dtgMainGrid.EditingControlShowing
+        ShowComboValue(dtgMainGrid, Item)
+    End Sub
 End Class

@@ -102,22 +102,28 @@ Public Class MaterialTests
         Dim intDrum As Integer = ArrangeItem("Cable Drum 50m", False)
         ArrangeVendor()
         Dim frmGrid As frm_grid_4_Material = OpenGrid("Outward Entry")
+        Dim strOpenedOn As String = ""
         Dialogs.OnForm("frm_MaterialOutword_Entry", Sub(f)
                                                         Dim frmEntry As frm_MaterialOutword_Entry = DirectCast(f, frm_MaterialOutword_Entry)
                                                         Dim dtgLines As DataGridView = frmEntry.dtgMainGrid
                                                         FillOutwardHeader(frmEntry.cmbDepartment, frmEntry.cmbOrganization, frmEntry.cmbVisitor)
                                                         Later(f, Sub()
-                                                                     PickItem(dtgLines, 0, "Laptop")
+                                                                     ' The new line's list is left first without a pick.
+                                                                     strOpenedOn = PickItem(dtgLines, 0, "")
+                                                                     strOpenedOn &= "|" & PickItem(dtgLines, 0, "Laptop")
                                                                      dtgLines("Ret", 0).Value = "Returnable" : dtgLines("Qty", 0).Value = "1"
                                                                      ' Enter in Remarks opens the next line.
                                                                      dtgLines.CurrentCell = dtgLines("Descr", 0)
                                                                      VisitorTests.PressKey(dtgLines, Keys.Enter)
-                                                                     PickItem(dtgLines, 1, "Cable Drum 50m")
+                                                                     strOpenedOn &= "|" & PickItem(dtgLines, 1, "Cable Drum 50m")
                                                                      dtgLines("Ret", 1).Value = "Returnable" : dtgLines("Qty", 1).Value = "1"
+                                                                     ' The first line's list opened again and left without a pick.
+                                                                     strOpenedOn &= "|" & PickItem(dtgLines, 0, "")
                                                                      frmEntry.btnSave.PerformClick()
                                                                  End Sub)
                                                     End Sub)
         frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual("|||Laptop", strOpenedOn, "each list opened on its line's item, a new line's on none, and left by Tab")
         Assert.AreEqual(intLaptop & "," & intDrum, String.Join(",", SqlColumn("Select CONVERT(varchar, ItemID) from TBL_OutwardSubTran order by SubTranID")), "the items picked")
     End Sub
 
@@ -355,14 +361,19 @@ Public Class MaterialTests
                                               End Sub))
     End Sub
 
-    ''' <summary>Opens the Item list of a line, picks strItem in it and leaves the cell with Tab, as a user does.</summary>
-    Private Sub PickItem(ByVal dtgLines As DataGridView, ByVal intRow As Integer, ByVal strItem As String)
+    ''' <summary>
+    ''' Opens the Item list of a line, picks strItem in it (none when "") and leaves the cell with Tab,
+    ''' as a user does. Returns the item the list opened on.
+    ''' </summary>
+    Private Function PickItem(ByVal dtgLines As DataGridView, ByVal intRow As Integer, ByVal strItem As String) As String
         dtgLines.CurrentCell = dtgLines("Item", intRow)
         dtgLines.BeginEdit(True)
         Dim cmbList As ComboBox = DirectCast(dtgLines.EditingControl, ComboBox)
-        cmbList.SelectedIndex = cmbList.FindStringExact(strItem)
+        PickItem = cmbList.Text
+        If strItem <> "" Then cmbList.SelectedIndex = cmbList.FindStringExact(strItem)
         VisitorTests.PressKey(dtgLines, Keys.Tab)
-    End Sub
+        Assert.AreEqual("Ret", dtgLines.CurrentCell.OwningColumn.Name, "Tab leaves the Item cell")
+    End Function
 
     ''' <summary>Selects the grid row of the record, as a right-click on it does.</summary>
     Private Sub SelectRow(ByVal frmGrid As frm_grid_4_Material, ByVal strKey As String, ByVal intID As Integer)
