@@ -90,7 +90,7 @@ Public Class VisitorTests
         Assert.AreEqual("Wait Ing", grd("Visitor Name", grd.CurrentCell.RowIndex).Value, "typing finds the visitor")
         ' Timer1 (10 s) fills the time spans, Timer2 (20 s) reloads the grid with the new status.
         Assert.IsTrue(Dialogs.WaitFor(Function() grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Status").Value) = "Overstaying") _
-                                          AndAlso CStr(grd("Time Span", 0).Value) <> "", 30), "refreshed by the timers")
+                                          AndAlso grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Name").Value) = "Ravi Kumar" AndAlso CStr(r.Cells("Time Span").Value) <> ""), 30), "refreshed by the timers")
     End Sub
 
     <Test()>
