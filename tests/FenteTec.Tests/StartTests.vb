@@ -23,7 +23,7 @@ Public Class StartTests
     End Function
 
     ''' <summary>The gate user Guard (password guard) at Main Gate.</summary>
-    Private Shared Sub AddGateUser()
+    Friend Shared Sub AddGateUser()
         TestDatabase.Execute("Insert into tbl_Users (UserName, Password, IsGateUser, EmpFullName, SiteID) values ('Guard', '" & New clsFunctions().EncriptUsernamePassword("guard") & "', 1, 'Gate Guard', 22)")
         TestDatabase.Execute("Insert into TBL_GroupUsers (GroupId, UserId) select 2, UserId from tbl_Users where UserName = 'Guard'")
         TestDatabase.Execute("Insert into TBL_GateUser (GateID, UserID) select 1, UserId from tbl_Users where UserName = 'Guard'")
