@@ -490,8 +490,9 @@ TryAgain:
     End Sub
 
     ''' <summary>
-    ''' Disposes a closed form at the first idle moment after its dialog has ended. Mono's
-    ''' ShowDialog never returns for a dialog disposed while its message loop still runs.
+    ''' Disposes a closed form at the first idle moment after its dialog has ended. Under Mono a
+    ''' dialog disposed while it is still modal, with no DialogResult set, ends its ShowDialog but
+    ''' leaves the other windows disabled; closing it first gives them back.
     ''' </summary>
     Public Sub DisposeWhenClosed(ByVal frmClosed As Form)
         Dim hndIdle As EventHandler = Nothing

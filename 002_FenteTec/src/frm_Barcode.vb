@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Pass lookup dialog whose only state is the two helper objects; every completed path ends with
-''' Me.Dispose, so the dialog is used once per scan.
+''' Me.Close and its disposal, so the dialog is used once per scan.
 ''' </summary>
 Public Class frm_Barcode
     Dim clsFuncObj As New clsFunctions
@@ -60,9 +60,10 @@ Public Class frm_Barcode
                     If Not IsDBNull(intStatus) Then
                         If Convert.ToInt32(intStatus) = 2 Then
                             MsgBox("Selected Vehicle is Checked out." & vbCrLf & "Record cannot be modified.", MsgBoxStyle.Information, strGlbApplicationName)
-                            Me.Dispose()
-                            ' Exit Sub skips the Dispose at the end of the Try, so the form is
-                            ' disposed once.
+                            DisposeWhenClosed(Me)
+                            Me.Close()
+                            ' Exit Sub skips the Close at the end of the Try, so the form is
+                            ' closed once.
                             Exit Sub
                         End If
                     End If
@@ -77,8 +78,10 @@ Public Class frm_Barcode
                     objFrmGatePassValue.Show()
                 End If
                 ' Reached only after validation passed, so an empty or non-numeric entry leaves
-                ' the dialog open for another try.
-                Me.Dispose()
+                ' the dialog open for another try. Closed, not only disposed: under Mono only
+                ' closing gives the main window back.
+                DisposeWhenClosed(Me)
+                Me.Close()
             End If
         Catch ex As Exception
             ' Any failure is shown as a message and leaves the dialog open.

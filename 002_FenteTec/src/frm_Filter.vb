@@ -285,7 +285,8 @@ Public Class frm_Filter
                 ' When no criteria come back, the dialog closes without reloading the screen's
                 ' grid.
                 If strFilter = "" Then
-                    Dispose()
+                    DisposeWhenClosed(Me)
+                    Close()
                     Exit Sub
                 End If
 
@@ -301,7 +302,9 @@ Public Class frm_Filter
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 Exit Sub
             End Try
-            Dispose()
+            ' Closed, not only disposed: under Mono only closing gives the main window back.
+            DisposeWhenClosed(Me)
+            Close()
         Else
             Exit Sub
         End If

@@ -190,14 +190,14 @@ Public Class VehicleTests
     End Sub
 
     ''' <summary>
-    ''' Opens the bar-code utility as F10 does at the login gate, lets the scanner type the number
+    ''' Opens the bar-code utility with F10's menu item at the login gate, lets the scanner type the number
     ''' (six digits) into its box, key by key, and runs strTransaction with Ok; a refused scan is
     ''' scanned again as each next number, then closed.
     ''' </summary>
     Private Sub Scan(ByVal objNumber As Object, ByVal strTransaction As String, ByVal ParamArray objNext() As Object)
         Dialogs.OnForm("frm_Barcode", Sub(f)
                                           Dim frmScan As frm_Barcode = DirectCast(f, frm_Barcode)
-                                          For Each objScanned As Object In {objNumber}.Concat(objNext).TakeWhile(Function(o) Not frmScan.IsDisposed)
+                                          For Each objScanned As Object In {objNumber}.Concat(objNext).TakeWhile(Function(o) frmScan.Visible)
                                               For Each chrKey As Char In If(TypeOf objScanned Is Integer, CInt(objScanned).ToString("000000"), CStr(objScanned))
                                                   ' A character typed through the box's own handling (WM_CHAR), which a read-only box refuses.
                                                   GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScan.txtVisitorNo, {Message.Create(frmScan.txtVisitorNo.Handle, &H102, New IntPtr(AscW(chrKey)), IntPtr.Zero)})
@@ -205,10 +205,13 @@ Public Class VehicleTests
                                               frmScan.cmbTransaction.SelectedItem = strTransaction
                                               frmScan.cmdOk.PerformClick()
                                           Next
-                                          If Not frmScan.IsDisposed Then frmScan.cmdCancel.PerformClick()
+                                          If frmScan.Visible Then frmScan.cmdCancel.PerformClick()
                                       End Sub)
-        FenteTec.My.MyProject.Forms.frm_Barcode.ShowDialog()
+        ' Enabled as SetMainFormRights leaves it when the vehicle and bar-code modules are licensed.
+        TestSession.MainForm.mnuBarCodeReading.Enabled = True
+        TestSession.MainForm.mnuBarCodeReading.PerformClick()
         Application.RaiseIdle(EventArgs.Empty)
+        Assert.IsTrue(TestSession.MainForm.Enabled, "the bar-code utility gives the main window back")
     End Sub
 
     ''' <summary>

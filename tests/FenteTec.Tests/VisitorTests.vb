@@ -234,6 +234,7 @@ Public Class VisitorTests
                                      End Sub)
         frmHistory.mnuFilter.PerformClick()
         Assert.AreEqual("Asha Rao", Names(frmHistory.dtgVisitorHistory), "filtered")
+        Assert.IsTrue(TestSession.MainForm.Enabled, "the filter's Ok gives the main window back")
         frmHistory.Close()
         TestSession.MainForm.mnuHistory.PerformClick()
         frmHistory = Child(Of frm_VisitorHistory)()
@@ -257,9 +258,11 @@ Public Class VisitorTests
                                   frmFilter.dtgFilter("Condition", 0).Value = "="
                                   frmFilter.cmdOK.PerformClick()
                                   blnOpen = frmFilter.Visible
-                                  frmFilter.cmdCancel.PerformClick()
+                                  frmFilter.dtgFilter("Check", 0).Value = False
+                                  frmFilter.cmdOK.PerformClick()
                               End Sub)
         frmGrid.mnuFilter.PerformClick()
+        Assert.IsTrue(TestSession.MainForm.Enabled, "Ok with nothing ticked gives the main window back")
         Assert.IsTrue(blnOpen, "the dialog stays open")
         Dim objFunc As New clsFunctions
         Assert.AreEqual(objFunc.GetErrorMsg("E32") & "|" & objFunc.GetErrorMsg("E33"), String.Join("|", Dialogs.Texts.Skip(1)), "condition, then value")
