@@ -86,9 +86,9 @@ Public Class VisitorTests
         Assert.IsTrue(frmCur.stbCurrentVisitors.Panels(1).Text.StartsWith("Inside : "), "counts in the status bar")
         RaiseKey(grd, "OnKeyPress", New KeyPressEventArgs("w"c))
         Assert.AreEqual("Wait Ing", grd("Visitor Name", grd.CurrentCell.RowIndex).Value, "typing finds the visitor")
-        ' Timer1 (10 s) fills the time spans, Timer2 (20 s) reloads the grid with the new status.
-        Assert.IsTrue(Dialogs.WaitFor(Function() grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Status").Value) = "Overstaying") _
-                                          AndAlso grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Name").Value) = "Ravi Kumar" AndAlso CStr(r.Cells("Time Span").Value) <> ""), 30), "refreshed by the timers")
+        ' Timer2 (20 s) reloads the grid with the new status; Timer1 (10 s) then fills the reloaded time spans.
+        Assert.IsTrue(Dialogs.WaitFor(Function() grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Status").Value) = "Overstaying"), 30), "reloaded by Timer2")
+        Assert.IsTrue(Dialogs.WaitFor(Function() grd.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("Visitor Name").Value) = "Ravi Kumar" AndAlso CStr(r.Cells("Time Span").Value) <> ""), 15), "spans filled by Timer1")
     End Sub
 
     <Test()>
