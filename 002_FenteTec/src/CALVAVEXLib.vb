@@ -100,7 +100,10 @@ Public Module CALVAVEXLib
             blnRelease = False
             strDataBaseName = "FenteTecDB"
         End If
-        If My.Settings.IP = "" Then My.Settings.IP = Dns.GetHostEntry(Dns.GetHostName).AddressList(0).ToString
+        If My.Settings.IP = "" Then
+            Dim hostAddrs() As IPAddress = Dns.GetHostEntry(Dns.GetHostName).AddressList
+            My.Settings.IP = If(Array.Find(hostAddrs, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork), hostAddrs(0)).ToString
+        End If
         blnServer = False
 
         blnBarcodeVersion = True
@@ -113,7 +116,7 @@ Public Module CALVAVEXLib
             End If
             ReadFromFile.Close()
         Else
-            System.IO.File.Create(Application.StartupPath + "\Customer.ini")
+            System.IO.File.Create(Application.StartupPath + "\Customer.ini").Close()
         End If
 
         Dim objEnter As New frm_Enter
@@ -142,6 +145,8 @@ Public Module CALVAVEXLib
                     strCurrentUser = clsFuncObj.DecriptUserName(regkey.GetValue("LOCK"))
                     strName = clsFuncObj.FindFieldValue("select Password from tbl_users where username = '" + Replace(strCurrentUser.Trim, "'", "''") + "'", "Password")
                     clsProcObj.SaveUserNamePasswordToRegistry(True, strCurrentUser.Trim, clsFuncObj.DecriptUsernamePassword(strName), intGateID)
+                Else
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 End If
             End Try
             myUserId = clsFuncObj.FindFieldValue("Select userid from tbl_Users where upper(UserName) = '" & Replace(UCase(strCurrentUser), "'", "''") & "'", "UserId")
@@ -190,6 +195,7 @@ Public Module CALVAVEXLib
     Public Sub GetOptionalParameters()
         Dim rdr As SqlClient.SqlDataReader
         rdr = clsFuncObj.GetDataReader("Select * from tbl_Parameters")
+        Try
         If rdr.HasRows Then
             rdr.Read()
             blnAuthorizationRequired = rdr("AuthorizationRequired")
@@ -202,7 +208,9 @@ Public Module CALVAVEXLib
             blnAutoAuthorizeIfOffline = IIf(IsDBNull(rdr("AutoAuthorizeIfoffline")), False, rdr("AutoAuthorizeIfoffline"))
             blnShowSecurityInUserList = IIf(IsDBNull(rdr("ShowSecurityInUserList")), True, rdr("ShowSecurityInUserList"))
         End If
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
         rdr = Nothing
     End Sub
 
@@ -551,9 +559,9 @@ TryAgain:
     End Function
 
     Public Function HasMenuItemVisible(ByVal Menu As ToolStripMenuItem) As Boolean
-        Dim mnu As ToolStripMenuItem
+        Dim mnu As ToolStripItem
         For Each mnu In Menu.DropDownItems
-            If mnu.Visible Then Return True
+            If TypeOf mnu Is ToolStripMenuItem AndAlso mnu.Visible Then Return True
         Next
         Return False
     End Function
