@@ -16,11 +16,11 @@ Public Class CalendarColumn
             Return MyBase.CellTemplate
         End Get
         Set(ByVal value As DataGridViewCell)
-            ' Accepts Nothing, or a template whose runtime type is CalendarCell or one of its base
-            ' types. Any other type raises InvalidCastException.
+            ' Accepts Nothing, or a template whose runtime type is CalendarCell or a type derived
+            ' from it. Any other type raises InvalidCastException.
             If value IsNot Nothing AndAlso _
-                    Not value.[GetType].IsAssignableFrom( _
-                    GetType(CalendarCell)) Then
+                    Not GetType(CalendarCell).IsAssignableFrom( _
+                    value.[GetType]) Then
                 Throw New InvalidCastException("Must be a CalendarCell")
             End If
             MyBase.CellTemplate = value
@@ -52,8 +52,12 @@ Public Class CalendarCell
             CType(Me.DataGridView.EditingControl, _
             CalendarEditingControl)
 
-        ' Me.Value must convert to Date. New rows start from DefaultNewRowValue.
-        ctl.Value = CType(Me.Value, Date)
+        ' An empty Me.Value starts from DefaultNewRowValue; otherwise it must convert to Date.
+        If Me.Value Is Nothing OrElse TypeOf Me.Value Is DBNull Then
+            ctl.Value = CType(Me.DefaultNewRowValue, Date)
+        Else
+            ctl.Value = CType(Me.Value, Date)
+        End If
 
     End Sub
 
