@@ -136,7 +136,7 @@ Public Class ControlClass
 
     'fill combobox by enumeration
     Public Shared Sub FillComboByEnum(ByRef objCombo As ComboBox, ByVal objEnum As Type)
-        Dim objVals() As Object
+        Dim objVals As Array
         Dim objDtTab As DataTable
         Dim i As Short
         Dim objDorw As DataRow
@@ -298,9 +298,9 @@ Public Class ControlClass
             ' At 00:00 there is nothing to step back, so the box is left unchanged.
             If txtTime.Text = "00:00" Then Exit Sub
             strMin = strMin - 10
-            ' Borrows an hour when the minutes drop to zero or below: 10:05 gives -5, then 55 and
+            ' Borrows an hour when the minutes drop below zero: 10:05 gives -5, then 55 and
             ' hour 9, so 09:55.
-            If strMin <= 0 Then
+            If strMin < 0 Then
                 strMin = 60 - Math.Abs(strMin)
                 If strHr > 0 Then
                     strHr = strHr - 1
@@ -351,10 +351,10 @@ Public Class ControlClass
 
     Public Shared Sub ShowHideMenu(Menu As MenuStrip, show As Boolean)
         Try
-            ' The loop walks frm_Main.mnuMain and types its variable as ToolStripMenuItem, so a
+            ' The loop walks the given Menu and types its variable as ToolStripMenuItem, so a
             ' top-level item of another type raises a cast error; the Catch shows it in a message
             ' box and ends the loop.
-            For Each ctrl As ToolStripMenuItem In frm_Main.mnuMain.Items
+            For Each ctrl As ToolStripMenuItem In Menu.Items
                 If TypeOf ctrl Is ToolStripMenuItem Then
                     CType(ctrl, ToolStripMenuItem).Visible = show
                     CType(ctrl, ToolStripMenuItem).Enabled = show
@@ -439,21 +439,26 @@ Public Class ControlClass
             ' in the dialog.
             myExcelApplication.ActiveWorkbook.SaveAs(SFD.FileName)
             myExcelApplication.ActiveWorkbook.Close()
+            myExcelApplication.Quit()
             myExcelApplication = Nothing
         Else
             Application.DoEvents()
             ArgForm.Cursor = Cursors.WaitCursor
             For rws = 0 To ArgDGV.Rows.Count - 1
-                ' The division gives a floating-point result, which equals 0 only when rws is 0,
-                ' so Excel is started and the header written once, before the first row.
-                If rws / RowsPerSheet = 0 Then
-                    ' CreateObject starts Excel through late binding, unlike the typed New in the
-                    ' other branch.
-                    myExcelApplication = CreateObject("Excel.Application")
-                    myExcelWorkbook = myExcelApplication.Workbooks.Add
-                    myExcelWorkbook = myExcelApplication.ActiveWorkbook
-                    myExcelWorkbook.Worksheets("Sheet1").Select()
-                    myExcelWorksheet = myExcelWorkbook.Worksheets("Sheet1")
+                ' Each run of RowsPerSheet rows starts a new worksheet with its own header; Excel
+                ' is started only before the first row.
+                If rws Mod RowsPerSheet = 0 Then
+                    If rws = 0 Then
+                        ' CreateObject starts Excel through late binding, unlike the typed New in the
+                        ' other branch.
+                        myExcelApplication = CreateObject("Excel.Application")
+                        myExcelWorkbook = myExcelApplication.Workbooks.Add
+                        myExcelWorkbook = myExcelApplication.ActiveWorkbook
+                        myExcelWorkbook.Worksheets("Sheet1").Select()
+                        myExcelWorksheet = myExcelWorkbook.Worksheets("Sheet1")
+                    Else
+                        myExcelWorksheet = myExcelWorkbook.Worksheets.Add(After:=myExcelWorksheet)
+                    End If
                     For Col As Integer = 1 To ArgDGV.ColumnCount - 1
                         myExcelWorksheet.Cells.Item(1, Col).Value2 = ArgDGV.Columns(Col).HeaderText.ToString
                         myExcelWorksheet.Cells(1, Col).Font.Bold = True
@@ -464,7 +469,7 @@ Public Class ControlClass
                 For Col As Integer = 1 To ArgDGV.ColumnCount - 1
                     ' The Mod expression sets the target row, so grid row 0 goes to Excel row 2,
                     ' the same as in the smaller branch.
-                    myExcelWorksheet.Cells(rws Mod 65000 + 2, Col).Value = ArgDGV.Rows(rws Mod 65000).Cells(Col).Value
+                    myExcelWorksheet.Cells(rws Mod RowsPerSheet + 2, Col).Value = ArgDGV.Rows(rws).Cells(Col).Value
                 Next
             Next
 
@@ -496,9 +501,10 @@ Public Class ControlClass
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' WriteXml writes every table in the DataSet as XML data, without a schema.
             ArgDataset.WriteXml(sfd.FileName)
+            ArgForm.Cursor = Cursors.Default
+            MessageBox.Show("Data exported sucessfully.", "Exporting done", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         ArgForm.Cursor = Cursors.Default
-        MessageBox.Show("Data exported sucessfully.", "Exporting done", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
     ''' <summary>
     ''' Writes the header texts separated by commas, then one line per grid row in which every value
@@ -521,6 +527,7 @@ Public Class ControlClass
                     sw.Write(ArgDGV.Columns(head).HeaderText)
                 End If
             Next
+            sw.WriteLine()
             For r = 0 To ArgDGV.Rows.Count - 1
                 For c = 0 To ArgDGV.Columns.Count - 1
                     sw.Write(ArgDGV.Rows(r).Cells(c).Value & ",")
@@ -543,7 +550,7 @@ Public Class ControlClass
         Dim ds As New DataSet
         Dim cnt As Integer
         Dim currControl As Control
-        ' The Catch is empty, so any error silently ends processing, and the rows already applied
+        ' Any error ends processing and is shown in a message box, and the rows already applied
         ' stay applied.
         Try
 
@@ -578,6 +585,7 @@ Public Class ControlClass
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error in Loading Control Settings")
         End Try
 
     End Sub

@@ -101,6 +101,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Sub New(ByVal books As Workbooks, ByVal intSheets As Integer)
             objWorkbooks = books
+            objSheets.Workbook = Me
             For i As Integer = 1 To Math.Max(intSheets, 1)
                 objSheets.Add(New Worksheet(Me, objPackage.Workbook.Worksheets.Add("Sheet" & i)))
             Next
@@ -112,6 +113,10 @@ Namespace Microsoft.Office.Interop.Excel
                 Return objSheets
             End Get
         End Property
+
+        Friend Function NewSheet(ByVal strName As String) As Worksheet
+            Return New Worksheet(Me, objPackage.Workbook.Worksheets.Add(strName))
+        End Function
 
         Public Sub SaveAs(ByVal Filename As String)
             objPackage.SaveAs(New FileInfo(Filename))
@@ -128,10 +133,21 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Sheets
         Private ReadOnly lstSheets As New List(Of Worksheet)
+        Friend Workbook As Workbook
 
         Friend Sub Add(ByVal ws As Worksheet)
             lstSheets.Add(ws)
         End Sub
+
+        ''' <summary>
+        ''' Adds a new sheet (SheetN) at the end of the workbook, the place that After names in
+        ''' ExportToExcel, and returns it.
+        ''' </summary>
+        Public Function Add(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing) As Worksheet
+            Dim ws As Worksheet = Workbook.NewSheet("Sheet" & (lstSheets.Count + 1))
+            lstSheets.Add(ws)
+            Return ws
+        End Function
 
         ''' <summary>
         ''' A sheet by its number (from 1) or by its name.
