@@ -52,7 +52,7 @@ Public Class frm_Authorization_Custom
         Try
             Dim strSql As String = ""
             Dim mds As New DataSet
-            strSql = " Select * from tblDynamicControlSettings where ISDELETED=0 AND FormID = 2 "
+            strSql = " Select * from tblDynamicControlSettings where ISDELETED=0 AND FormID = 2 ORDER BY CASE WHEN ControlName2 IN ('CMBMainDepartment', 'cmbOrganization') THEN 0 ELSE 1 END "
             mds = clsFunctions.FillDataset(strSql)
             If Not mds Is Nothing Then
                 If mds.Tables.Count > 0 Then
@@ -112,9 +112,9 @@ Public Class frm_Authorization_Custom
                         ' item, so nothing is selected.
                         ctrl.SelectedValue = IIf(.Rows(vrow)(vDataConcat) = "", -1, .Rows(vrow)(vDataConcat))
                         ' Rebuilds the person-to-meet list from the chosen department: index 0
-                        ' (<ALL>) or no selection loads every active user. The settings query has
-                        ' no ORDER BY, so a row selecting cmbPersonTomeet only lands in the
-                        ' filtered list if it is processed after this one.
+                        ' (<ALL>) or no selection loads every active user. The settings query
+                        ' orders the department row first, so a row selecting cmbPersonTomeet
+                        ' lands in the filtered list.
                         If mCtrl.Name = "CMBMainDepartment" Then
                             If ctrl.SelectedIndex > 0 Then
                                 ControlClass.FillComboBox(cmbPersonTomeet, "Select UserId, EmpFullName from tbl_Users where isActive = 'True' AND dEPARTMENTID = " & CMBMainDepartment.SelectedValue & "  Order by EmpFullName", "EmpFullName", "UserId")
@@ -123,11 +123,11 @@ Public Class frm_Authorization_Custom
                                 ControlClass.FillComboBox(cmbPersonTomeet, "Select UserId, EmpFullName from tbl_Users where isActive = 'True'  Order by EmpFullName", "EmpFullName", "UserId")
                             End If
                         End If
-                        ' Rebuilds the visitor-name list in the same way. When the organization
-                        ' index is above 0 the list is filtered by that company id; otherwise it
-                        ' holds every visitor that has a matching company.
+                        ' Rebuilds the visitor-name list in the same way, and the query orders this
+                        ' row first too. When an organization is selected the list is filtered by
+                        ' that company id; otherwise it holds every visitor that has a matching company.
                         If mCtrl.Name = "cmbOrganization" Then
-                            If ctrl.SelectedIndex > 0 Then
+                            If ctrl.SelectedIndex >= 0 Then
                                 ControlClass.FillComboBox(cmbVisitorName, "select VM.VisitorId,VM.VisitorName from tbl_VisitorMaster VM ,tbl_ExternalCompany EC where VM.CompanyId = EC.ExtCompanyId and EC.ExtCompanyId=" & Me.cmbOrganization.SelectedValue, "VisitorName", "VisitorId")
                             Else
                                 ControlClass.FillComboBox(cmbVisitorName, "select VM.VisitorId,VM.VisitorName from tbl_VisitorMaster VM ,tbl_ExternalCompany EC where VM.CompanyId = EC.ExtCompanyId ", "VisitorName", "VisitorId")
