@@ -454,10 +454,11 @@ Public Class Frm_GenReport
                         struseralevelfilter = struseralevelfilter & " AND TR.VisitorCompanyId IN (" & stremployees & ")"
                     End If
 
-                    ' The subquery counts each visitor's rows in the whole TBL_Transaction table,
-                    ' with no date, site or InTime test. With a count of 3, a visitor with one
-                    ' visit in range and five in total still appears.
+                    ' The subquery counts each visitor's rows with the same date, site and InTime
+                    ' tests as the main query. With a count of 3, a visitor with one visit in
+                    ' range and five in total does not appear.
                     struseralevelfilter = struseralevelfilter & " And TR.VisitorID in (Select VisitorID From TBL_Transaction " & _
+                        "WHERE VISITDATE >= '" & Format(dtStartDate.Value, "dd-MMM-yyyy") & "' AND VISITDATE <= '" & Format(dtEndDate.Value, "dd-MMM-yyyy") & "' and Siteid = " & GI_SiteID & " and InTime IS NOT NULL " & _
                         "Group by VisitorID HAVING COUNT(TranId) >= " & numVisitorCount.Value & ")"
                 ' Inner joins drop any visit lacking a company, address, host user, visit type or
                 ' gate pass issue row. The pass number reads P, the GatePassID, a dash, then

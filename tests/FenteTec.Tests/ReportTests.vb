@@ -65,22 +65,24 @@ Public Class ReportTests
     End Sub
 
     <Test()>
-    Public Sub FrequentVisitorDetailsListsTheVisitsInRangeOfVisitorsFrequentOverAllTime()
+    Public Sub FrequentVisitorDetailsListsTheVisitsInRangeOfVisitorsFrequentInThatRange()
         TestDatabase.Create()
         Dim intCompany As Integer = ArrangeCompany("Acme Tools", "12 Park Street", "Pune")
         Dim intRavi As Integer = ArrangeVisitor("Ravi Kumar", intCompany)
         ArrangeVisit(intRavi, 1, 0)
         ArrangeVisit(intRavi, 1, 1)
-        ArrangeVisit(intRavi, 1, 30)
+        ArrangeVisit(intRavi, 1, 2)
         Dim intAnil As Integer = ArrangeVisitor("Anil Rao", intCompany)
         ArrangeVisit(intAnil, 1, 0)
         ArrangeVisit(intAnil, 1, 1)
+        ArrangeVisit(intAnil, 1, 30)
         Dim lstShown As List(Of String) = RunReport(3, Sub(f)
                                                            f.numVisitorCount.Value = 3
                                                            f.CmdPrint.PerformClick()
                                                        End Sub)
         Assert.AreEqual("Frequent Visitor Details" & vbLf &
                         "Visitor Name | Organization | Address | Visit Date | Person To Meet | Department | Visit Type | Purpose | In Time | Out Time" & vbLf &
+                        "Ravi Kumar | Acme Tools | 12 Park Street, Pune | " & DateText(2) & " | Administrator | Administration | Official | Audit | 10:15:00 AM | 11:00:00 AM" & vbLf &
                         "Ravi Kumar | Acme Tools | 12 Park Street, Pune | " & DateText(1) & " | Administrator | Administration | Official | Audit | 10:15:00 AM | 11:00:00 AM" & vbLf &
                         "Ravi Kumar | Acme Tools | 12 Park Street, Pune | " & DateText(0) & " | Administrator | Administration | Official | Audit | 10:15:00 AM | 11:00:00 AM", String.Join(vbLf, lstShown))
     End Sub
