@@ -656,7 +656,7 @@ Public Class MainGrid
                             If DataGridView1.Columns.Item(e.ColumnIndex).Name = "Value" And .Cells("ControlName2").Value = "CMBMainDepartment" Then
                                 'Change the Person To Meet Picklist
                                 FilterCondition = " "
-                                If .Cells("Value").Tag <> "" Or .Cells("Value").Tag <> "0" Then
+                                If Convert.ToString(.Cells("Value").Value) <> "0" Then
                                     If Long.TryParse(Convert.ToString(.Cells("Value").Value), vSelectedId) Then
                                         FilterCondition = " and DepartmentID = " & vSelectedId.ToString()
                                     End If
@@ -680,7 +680,7 @@ Public Class MainGrid
                         If .Cells("CompulsaryField2").Value = "3" Or .Cells("CompulsaryField2").Value = "4" Then
                             If DataGridView1.Columns.Item(e.ColumnIndex).Name = "Value" And .Cells("ControlName2").Value = "cmbOrganization" Then
                                 FilterCondition = " "
-                                If .Cells("Value").Tag <> "" Or .Cells("Value").Tag <> "0" Then
+                                If Convert.ToString(.Cells("Value").Value) <> "0" Then
                                     If Long.TryParse(Convert.ToString(.Cells("Value").Value), vSelectedId) Then
                                         FilterCondition = " WHERE COMPANYid = " & vSelectedId.ToString()
                                     End If
@@ -803,7 +803,9 @@ Public Class MainGrid
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            mIsEdit = False
         End Try
     End Sub
 
@@ -840,6 +842,8 @@ Public Class MainGrid
 
         Catch ex As Exception
 
+        Finally
+            mIsEdit = False
         End Try
     End Sub
 
