@@ -96,6 +96,9 @@ Public Class SMSCOMMS
     Public Sub Open()
         If IsOpen = False Then
             SMSPort.Open()
+            If (ReadThread.ThreadState And ThreadState.Unstarted) = 0 Then
+                ReadThread = New Thread(AddressOf ReadPort)
+            End If
             ReadThread.Start()
         End If
     End Sub
@@ -137,6 +140,7 @@ Public Class SMSCOMMS
             ' prompt by the time the write returned.
             If _ContSMS = True Then
                 SaveSentMessage(MessageToSent, "A")
+                _SentMessage = True
                 MessageBox.Show("Messge Sent.......")
             End If
             RaiseEvent Sending(False)
@@ -179,9 +183,10 @@ Public Class SMSCOMMS
             cmd.Parameters.Add(New SqlParameter("@ReplayMessage", DBNull.Value))
             cmd.Parameters.Add(New SqlParameter("@OperationMode", OprationMode))
             rowsAffected = cmd.ExecuteNonQuery
-            Cnn.Close()
         Catch ex As Exception
             Throw ex
+        Finally
+            Cnn.Close()
         End Try
     End Sub
 
@@ -222,7 +227,7 @@ Public Class SMSCOMMS
                 _one = CStr(_enum.Current)
                 ' Takes the 10 characters that end one before the last, which drops the closing
                 ' quote of a quoted number. CBool needs them to read as a non-zero number.
-                If CBool(_one.Substring(_one.Length - 11, 10)) Then
+                If _one.Length >= 11 AndAlso IsNumeric(_one.Substring(_one.Length - 11, 10)) AndAlso CBool(_one.Substring(_one.Length - 11, 10)) Then
                     ' A reply is saved only when some message to that number is still waiting for
                     ' a reply.
                     If CountPendingReplies(_one.Substring(_one.Length - 11, 10)) > 0 Then
@@ -273,8 +278,8 @@ Public Class SMSCOMMS
         Do While SMSPort.IsOpen
             If SMSPort.BytesToRead <> 0 And SMSPort.IsOpen = True Then
                 Do While SMSPort.BytesToRead <> 0
-                    SMSPort.Read(BufferingArray, 0, SMSPort.ReadBufferSize)
-                    ReceivingString += Text.Encoding.ASCII.GetString(BufferingArray)
+                    Dim BytesRead As Integer = SMSPort.Read(BufferingArray, 0, SMSPort.ReadBufferSize)
+                    ReceivingString += Text.Encoding.ASCII.GetString(BufferingArray, 0, BytesRead)
                     ' ">" is the modem's prompt for the message body that SendSMS writes.
                     If ReceivingString.Contains(">") Then
                         _ContSMS = True
@@ -305,12 +310,11 @@ Public Class SMSCOMMS
                             MsgBox("Message Received")
                         End If
                     End If
-                    ' CheckReplay runs on each pass of the inner loop while the text still holds
-                    ' +CMGR:, and stops once the text is cleared.
-                    If ReceivingString.Contains("+CMGR:") Then
-                        CheckReplay(ReceivingString.ToString)
-                    End If
                 Loop
+                ' CheckReplay runs once per burst, on all the text gathered in it.
+                If ReceivingString.Contains("+CMGR:") Then
+                    CheckReplay(ReceivingString.ToString)
+                End If
                 ' The gathered text is raised and then discarded, so a marker split across two
                 ' bursts is never joined.
                 RaiseEvent DataReceived(ReceivingString)
