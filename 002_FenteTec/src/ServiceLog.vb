@@ -1,6 +1,8 @@
 Imports System.IO
 Public Class ServiceLog
 
+    <ThreadStatic()> Private Shared inInfo As Boolean
+
     ''' <summary>
     ''' Single writer for every log line; text exactly equal to the ten-dash separator is written
     ''' bare, and anything else is prefixed with the current local time.
@@ -8,6 +10,8 @@ Public Class ServiceLog
     Private Shared Sub Info(ByVal info)
         Dim itemloc As String = Application.StartupPath + "\logfile.txt"
 
+        If inInfo Then Return
+        inInfo = True
         Try
             Dim fs As FileStream
             If (IO.File.Exists(itemloc)) Then
@@ -15,18 +19,23 @@ Public Class ServiceLog
             Else
                 fs = File.Create(itemloc)
             End If
+            Try
             Dim sw As New StreamWriter(fs)
             ' For example, LogInfo("disk full") is written as the current time, a space, then
             ' "Message : disk full".
             sw.WriteLine(IIf(info.ToString = "----------", info.ToString, CType(DateTime.Now, String) & " " & info.ToString))
             sw.Close()
+            Finally
             fs.Close()
+            End Try
         Catch ex As DirectoryNotFoundException
             LogInfo(ex)
         Catch ex As FileNotFoundException
             LogInfo(ex)
         Catch ex As Exception
             LogInfo(ex)
+        Finally
+            inInfo = False
         End Try
     End Sub
 
