@@ -233,6 +233,8 @@ Public Class clsDateTime
             ' example, 15 becomes 3, padded to "03".
             If hr_stdTo1 > 12 Then
                 hr_stdTo1 = hr_stdTo1 - 12
+            ElseIf hr_stdTo1 = 0 Then
+                hr_stdTo1 = 12
             End If
             hr_stdTo1 = hr_stdTo1.PadLeft(2, "0")
             min_stdTo1 = DateAndTime.Minute(vDate)
@@ -255,7 +257,7 @@ Public Class clsDateTime
         Dim ctrl As New Control
         Dim mstr As String
         Try
-            If ctrl.Text = gs_DefaultMaskedFormat And ctrl.Tag = "N" Then
+            If mCtrl.Text = gs_DefaultMaskedFormat And mCtrl.Tag = "N" Then
                 IsDateValidate_For_LongDate = True
             Else
                 If mCtrl.Text.Length = 19 Then
@@ -279,7 +281,7 @@ Public Class clsDateTime
                     End If
 
                     mstr = mCtrl.Text.Substring(14, 2)
-                    If mstr > 60 Then
+                    If mstr > 59 Then
                         MessageBox.Show("Minute part of Date  is in Invalid date format.")
                         mCtrl.Select()
                         IsDateValidate_For_LongDate = False
@@ -294,23 +296,23 @@ Public Class clsDateTime
                 With ctrl
                     If .Text.Length < 10 Then
                         MessageBox.Show(" Date is in Invalid Format .")
-                        ctrl.Select()
+                        mCtrl.Select()
                         IsDateValidate_For_LongDate = False
                     ElseIf Convert.ToInt16(.Text.Substring(6, 4)) < 1900 Then
                         MessageBox.Show(" Invalid Date Format .Year part of Date cannot be less than 1900. ")
-                        ctrl.Select()
+                        mCtrl.Select()
                         IsDateValidate_For_LongDate = False
                     ElseIf .Text.Length = 10 Then
                         If Convert.ToInt16(.Text.Substring(3, 2)) < 1 Or Convert.ToInt16(.Text.Substring(3, 2)) > 12 Then
                             MessageBox.Show(" Date month must be between 1 to 12.")
-                            ctrl.Select()
+                            mCtrl.Select()
                             IsDateValidate_For_LongDate = False
                         ElseIf Convert.ToInt16(.Text.Substring(3, 2)) >= 1 Or Convert.ToInt16(.Text.Substring(3, 2)) <= 12 Then
                             Dim mintMonthDays As Integer
                             mintMonthDays = DateTime.DaysInMonth(Convert.ToInt16(.Text.Substring(6, 4)), Convert.ToInt16(.Text.Substring(3, 2)))
                             If Convert.ToInt16(.Text.Substring(0, 2)) < 1 Or Convert.ToInt16(.Text.Substring(0, 2)) > mintMonthDays Then
                                 MessageBox.Show(" Invalid month .")
-                                ctrl.Select()
+                                mCtrl.Select()
                                 IsDateValidate_For_LongDate = False
                             Else
                                 IsDateValidate_For_LongDate = True
