@@ -47,7 +47,7 @@ Partial Public Class clsGatePass
         drPage = New DataView
 
         'Drawing the SideLines
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), intXMargin + 1, intYMargin - 4, intPageWidth, intPageHeight - 2)
+        e.Graphics.DrawRectangle(Pens.Black, intXMargin + 1, intYMargin - 4, intPageWidth, intPageHeight - 2)
 
         ' Used both for the centred address block and for point-anchored captions, where Center
         ' places the text centred on the given x.
@@ -107,7 +107,9 @@ Partial Public Class clsGatePass
                     fsSigstream = New MemoryStream(signaturedata)
 
                     ' The logo is scaled to 50 by 50 in the top-left corner, at y 2.
-                    e.Graphics.DrawImage(Image.FromStream(fsSigstream), intXMargin + 5, intYMargin + 2 - 5, 50, 50)
+                    Using imgLogo As Image = Image.FromStream(fsSigstream)
+                        e.Graphics.DrawImage(imgLogo, intXMargin + 5, intYMargin + 2 - 5, 50, 50)
+                    End Using
 
                 End If
 
@@ -136,11 +138,11 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 3, 1, Format(CDate(drPage(0).Item("VisitDate")), "dd/MM/yyyy").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 160, intTopMargin, intXMargin + 215, intTopMargin, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined into one string so CDate can parse them
                 ' together, and only hours and minutes are printed.
-                PrintField(GPID, 20, 1, Format(CDate(drPage(0).Item("VisitDate") & " " & drPage(0).Item("VisitTime")), "hh:mm"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 275, intTopMargin, intXMargin + 275, intTopMargin, 0, 0, False, True, 0, 0)
+                PrintField(GPID, 20, 1, Format(CDate(drPage(0).Item("VisitDate") & " " & drPage(0).Item("VisitTime")), "HH:mm"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 275, intTopMargin, intXMargin + 275, intTopMargin, 0, 0, False, True, 0, 0)
 
                 ' With intTopMargin at 50 the rule is at y 65, and the next section starts at y
                 ' 68.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intXMargin + 1, intTopMargin + (1 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (1 * strSideMargin))
+                e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (1 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (1 * strSideMargin))
 
                 intTopMargin = intTopMargin + (1 * strSideMargin) + 3
 
@@ -153,7 +155,9 @@ Partial Public Class clsGatePass
 
                     ' With a 100-wide photo the image goes at x 239 (340 - 100 - 1), two units
                     ' below the visitor name row, so it sits beside the next rows.
-                    PrintField(GPID, 19, 2, Image.FromStream(fsSigstream), grdFont, e, intXMargin + intPageWidth - (intWidth) - 1, intTopMargin + 2, intXMargin + intPageWidth - (intWidth) - 2, intTopMargin + 2, intWidth, intHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(fsSigstream)
+                        PrintField(GPID, 19, 2, imgPhoto, grdFont, e, intXMargin + intPageWidth - (intWidth) - 1, intTopMargin + 2, intXMargin + intPageWidth - (intWidth) - 2, intTopMargin + 2, intWidth, intHeight, False, True, 0, 0)
+                    End Using
 
                     ' The photo stream is closed only after PrintField has been handed the image.
                     fsSigstream.Close()
@@ -189,7 +193,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 9, 1, drPage(0).Item("VisitType").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 ' The rule falls at y 183 and the next section begins at 186.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intXMargin + 1, intTopMargin + (3 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (3 * strSideMargin))
+                e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (3 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (3 * strSideMargin))
 
                 intTopMargin = intTopMargin + (3 * strSideMargin) + 3
 
@@ -197,7 +201,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 11, 1, drPage(0).Item("PersonsAccompanying").ToString(), grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (1 * strSideMargin))
-                PrintField(GPID, 12, 1, drPage(0).Item("EmpToMeet"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 1, drPage(0).Item("EmpToMeet").ToString, New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 ' The query wraps MeetingLocation in Isnull(...,''), so comparing it to an empty
                 ' string never meets DBNull; when set, " at" and the location are placed to the
@@ -213,7 +217,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (3 * strSideMargin))
                 PrintField(GPID, 10, 1, drPage(0).Item("Purpose").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (3 * strSideMargin), intXMargin + 100, intTopMargin + (3 * strSideMargin), 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intXMargin + 1, intTopMargin + (4 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (4 * strSideMargin))
+                e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (4 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (4 * strSideMargin))
 
                 ' From 186 the rule sits at 246 and the material section starts at 249.
                 intTopMargin = intTopMargin + (4 * strSideMargin) + 3
@@ -231,7 +235,7 @@ Partial Public Class clsGatePass
 
                 ' The rule falls at y 289, which bounds the material box, and the caption section
                 ' begins at 294.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intXMargin + 1, intTopMargin + (1 * strSideMargin) + 25, intXMargin + intPageWidth, intTopMargin + (1 * strSideMargin) + 25)
+                e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (1 * strSideMargin) + 25, intXMargin + intPageWidth, intTopMargin + (1 * strSideMargin) + 25)
 
                 intTopMargin = intTopMargin + (1 * strSideMargin) + 30
 
@@ -247,7 +251,7 @@ Partial Public Class clsGatePass
                 ' joined with " , ", for example "Manager , Finance".
                 e.Graphics.DrawString(IIf(IsDBNull(drPage(0).Item("Designation")), "", drPage(0).Item("Designation") & " , ") & drPage(0).Item("Department"), NarrowfntStd, Brushes.Black, (intXMargin + intPageWidth / 2), intTopMargin + (1 * strSideMargin) + 3, fmtCentResms)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intXMargin + 1, intTopMargin + (2 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (2 * strSideMargin))
+                e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (2 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (2 * strSideMargin))
 
                 ' From 294 the rule is at 324 and the barcode row starts at 329.
                 intTopMargin = intTopMargin + (2 * strSideMargin) + 5
@@ -255,9 +259,8 @@ Partial Public Class clsGatePass
                 'Pass ID
                 Dim strBarCode As String = drPage(0).Item("TranId").ToString()
                 ' The id is zero-padded to six digits and wrapped in asterisks, so TranId 42
-                ' becomes "*000042*"; with more than six digits Mid gets a negative length,
-                ' throws, and the Catch block logs it.
-                strBarCode = "*" & Mid("000000", 1, 6 - Len(strBarCode)).ToString() & strBarCode & "*"
+                ' becomes "*000042*"; an id of six or more digits gets no zeros.
+                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))).ToString() & strBarCode & "*"
                 ' The barcode starts at x 100 (340 / 2 - 70).
                 PrintField(GPID, 22, 3, strBarCode, New Font("Arial", 7, FontStyle.Regular), e, intXMargin + 2, intTopMargin, CInt(intXMargin + ((intPageWidth / 2) - 70)), intTopMargin, 0, 0, False, True, 0, 0)
 
