@@ -111,8 +111,9 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 If Not IsDBNull(ds.Item(0)("CompanyLogo")) Then
                     Dim photo() As Byte = ds.Item(0)("CompanyLogo")
 
-                    Dim ms As New System.IO.MemoryStream(photo)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(ms), LeftMargin + 2, TopMargin - 10, 65, 50)
+                    Using ms As New System.IO.MemoryStream(photo), imgLogo As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        e.Graphics.DrawImage(imgLogo, LeftMargin + 2, TopMargin - 10, 65, 50)
+                    End Using
 
                 End If
 
@@ -130,9 +131,9 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 PrintField(GPID, 3, 1, Format((CDate(ds.Item(0)("VisitDate"))), "dd/MM/yyyy").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 160, PrintY, LeftMargin + 215, PrintY, 0, 0, True, False, 0, 0)
 
                 ' The date and time are joined into one string before CDate, so both parts must
-                ' together form a parseable date. "hh" is a 12-hour clock with no AM/PM marker, so
-                ' a 14:30 visit prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds.Item(0)("VisitDate") & " " & ds.Item(0)("VisitTime")), "hh:mm"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 275, PrintY, LeftMargin + 275, PrintY, 0, 0, False, True, 0, 0)
+                ' together form a parseable date. "HH" is a 24-hour clock, so a 14:30 visit prints
+                ' as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(ds.Item(0)("VisitDate") & " " & ds.Item(0)("VisitTime")), "HH:mm"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 275, PrintY, LeftMargin + 275, PrintY, 0, 0, False, True, 0, 0)
 
                 ' Separator at y = 65 + 15 = 80, spanning x = 5 to 345, which is the divider.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin - 5, PrintY + (1 * MoveSpace), LeftMargin + rWidth + 15, PrintY + (1 * MoveSpace))
@@ -153,7 +154,9 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                     ' The photo is placed at the panel's right edge, at x = 10 + 320 − 95 − 1 =
                     ' 234, one pitch below the date. The stream is closed only after PrintField
                     ' returns, because the image is read from it.
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(ms), fnt8, e, LeftMargin + rWidth - PointY - 1, PrintY + 2, LeftMargin + rWidth - PointY + 10, PrintY + 2, PointY, PointWidth, False, True, 0, 0)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(GPID, 19, 2, imgPhoto, fnt8, e, LeftMargin + rWidth - PointY - 1, PrintY + 2, LeftMargin + rWidth - PointY + 10, PrintY + 2, PointY, PointWidth, False, True, 0, 0)
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
 
@@ -201,7 +204,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 PrintY = PrintY + (4 * MoveSpace) + 3
 
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
-                PrintField(GPID, 12, 4, ds.Item(0)("EmpToMeet"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 4, ds.Item(0)("EmpToMeet").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
 
                 'meeting location
                 If ds.Item(0)("MeetingLocation") <> "" Then
@@ -246,9 +249,8 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 strSQL = ds.Item(0)("TranId").ToString
                 ' strSQL now holds barcode text. TranId is left-padded with zeros to six digits
                 ' and wrapped in asterisks, the delimiter form used for Code 39 barcodes. For
-                ' example, 427 gives "*000427*". An id longer than six digits gives Mid a negative
-                ' length, which throws and is logged by the Catch.
-                strSQL = "*" & Mid("000000", 1, 6 - Len(strSQL)).ToString & strSQL & "*"
+                ' example, 427 gives "*000427*". An id longer than six digits is kept whole.
+                strSQL = "*" & strSQL.PadLeft(6, "0"c) & "*"
                 ' The barcode value is placed at x = 10 + (160 − 70) = 100, 10 pixels below the
                 ' last separator.
                 PrintField(GPID, 22, 3, strSQL, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, PrintY + 10, LeftMargin + (rWidth / 2 - 70), PrintY + 10, 0, 0, False, True, 0, 0)
@@ -336,6 +338,8 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
             ' single-quoted SQL literal.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName).AddressList(0).ToString & "')")
         End Try
+        fnt8.Dispose()
+        fnt7.Dispose()
 
 
     End Sub
