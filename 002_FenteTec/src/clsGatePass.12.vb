@@ -39,6 +39,9 @@ Partial Public Class clsGatePass
         ' font is used for the designation line.
         LinePrintFont = New Font("Arial", 8, FontStyle.Regular)
         NonReturnableFont = New Font("Arial", 7, FontStyle.Regular)
+        Dim BoldPrintFont As New System.Drawing.Font(LinePrintFont, FontStyle.Bold)
+        Dim HeaderFont As New Font("Verdana", 9, FontStyle.Bold)
+        Dim BlackPen As New System.Drawing.Pen(System.Drawing.Brushes.Black)
         Top = 20
         Left = 10
         ' The panel is 340 wide with a 10 margin on each side, so Width is 320. Height is 394
@@ -65,10 +68,10 @@ Partial Public Class clsGatePass
 
         'Rectangle
         '----------
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(System.Drawing.Brushes.Black), Top - 15, Left - 5, (Width * 2) + 40, Height + 10)
+        e.Graphics.DrawRectangle(BlackPen, Top - 15, Left - 5, (Width * 2) + 40, Height + 10)
 
         'Rectangle
-        e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), Width + 25, Top - 15, Width + 25, Height + 15)
+        e.Graphics.DrawLine(BlackPen, Width + 25, Top - 15, Width + 25, Height + 15)
 
         ' Near line alignment anchors the text's top at the given y, and Center alignment centres
         ' it on the given x.
@@ -125,12 +128,15 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(rdo(0)("CompanyLogo")) Then
                     ImageData = rdo(0)("CompanyLogo")
                     mstream = New System.IO.MemoryStream(ImageData)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(mstream), Left + 2, Top - 10, 65, 50)
+                    Using logoImage As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                        e.Graphics.DrawImage(logoImage, Left + 2, Top - 10, 65, 50)
+                    End Using
+                    mstream.Close()
                 End If
                 ' The name is clipped to a 15-high box starting 84 right of the margin, so it
                 ' stays clear of the 65-wide logo.
-                e.Graphics.DrawString(rdo(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New System.Drawing.RectangleF(Left + 84, Top - 5, Width - 88, 15))
-                e.Graphics.DrawString("Visitor Pass", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New System.Drawing.RectangleF(Left + 130, Top + 10, Width - 88, 15))
+                e.Graphics.DrawString(rdo(0)("CompanyName").ToString, HeaderFont, Brushes.Black, New System.Drawing.RectangleF(Left + 84, Top - 5, Width - 88, 15))
+                e.Graphics.DrawString("Visitor Pass", HeaderFont, Brushes.Black, New System.Drawing.RectangleF(Left + 130, Top + 10, Width - 88, 15))
 
                 ' Visitor_Top = 20+45 = 65, below the logo and title. The first row holds visit
                 ' number, date and time.
@@ -139,22 +145,22 @@ Partial Public Class clsGatePass
                 ' The colon is drawn at Left+85 and the value at Left+90 just after it, while the
                 ' first coordinate pair passed to PrintField is the label's left-margin position.
                 ' The same layout repeats for each row below.
-                PrintField(GPID, 1, 1, rdo(0)("TranId").ToString, New System.Drawing.Font(LinePrintFont, FontStyle.Bold), e, Left + 2, Visitor_Top, Left + 90, Visitor_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 1, 1, rdo(0)("TranId").ToString, BoldPrintFont, e, Left + 2, Visitor_Top, Left + 90, Visitor_Top, 0, 0, True, False, 0, 0)
 
                 '2. Date----------------------------------------------------------------------------------------------
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 210, Visitor_Top)
                 ' CDate throws if VisitDate is DBNull, which lands in the Catch. The time call
-                ' after this joins the VisitDate and VisitTime text before parsing. Its "hh"
-                ' pattern is a 12-hour clock with no AM/PM marker, so 14:05 prints as 02:05.
-                PrintField(GPID, 3, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy").ToString, New System.Drawing.Font(LinePrintFont, FontStyle.Bold), e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
+                ' after this joins the VisitDate and VisitTime text before parsing. Its "HH"
+                ' pattern is a 24-hour clock, so 14:05 prints as 14:05.
+                PrintField(GPID, 3, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy").ToString, BoldPrintFont, e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
                 '3. Time----------------------------------------------------------------------------------------------
-                PrintField(GPID, 20, 1, Format(CDate(rdo(0)("VisitDate") & " " & rdo(0)("VisitTime")), "hh:mm"), New System.Drawing.Font(LinePrintFont, FontStyle.Bold), _
+                PrintField(GPID, 20, 1, Format(CDate(rdo(0)("VisitDate") & " " & rdo(0)("VisitTime")), "HH:mm"), BoldPrintFont, _
                 e, Left + 275, Visitor_Top, Left + 275, Visitor_Top, 0, 0, False, True, 0, 0)
 
 
                 'Line
                 '----
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), Left - 5, Visitor_Top + (1 * VerticalGap), Left + Width + 15, Visitor_Top + (1 * VerticalGap))
+                e.Graphics.DrawLine(BlackPen, Left - 5, Visitor_Top + (1 * VerticalGap), Left + Width + 15, Visitor_Top + (1 * VerticalGap))
 
                 ' 65 + 15 + 3 = 83: one row below the visit line, plus 3 so the text clears the
                 ' rule just drawn.
@@ -164,7 +170,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top)
                 ' Name and organization get a 125×12 box, which leaves horizontal room for the
                 ' photo on the right.
-                PrintField(GPID, 4, 4, rdo(0)("VisitorName").ToString, New System.Drawing.Font(LinePrintFont, FontStyle.Bold), e, Left + 2, Text_Top, Left + 90, Text_Top, 125, 12, True, False, 0, 0)
+                PrintField(GPID, 4, 4, rdo(0)("VisitorName").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 125, 12, True, False, 0, 0)
 
                 ' A count above zero prints as a suffix such as "+2" at Left+215, on the same row
                 ' as the visitor name.
@@ -177,7 +183,9 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(rdo(0)("VisitorPhoto")) Then
                     ImageData = rdo(0)("VisitorPhoto")
                     mstream = New System.IO.MemoryStream(ImageData)
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(mstream), LinePrintFont, e, Left + Width - ImgWidth - 1, Text_Top + 2, Left + Width - ImgWidth + 10, Text_Top + 2, ImgWidth, ImgHeight, False, True, 0, 0)
+                    Using photoImage As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                        PrintField(GPID, 19, 2, photoImage, LinePrintFont, e, Left + Width - ImgWidth - 1, Text_Top + 2, Left + Width - ImgWidth + 10, Text_Top + 2, ImgWidth, ImgHeight, False, True, 0, 0)
+                    End Using
                     mstream.Close()
                 End If
 
@@ -185,7 +193,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (1 * VerticalGap))
                 ' The organization row is one gap below the name, on the same rows as the photo to
                 ' its right.
-                PrintField(GPID, 5, 4, rdo(0)("Organization").ToString, New System.Drawing.Font(LinePrintFont, FontStyle.Bold), e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 125, 12, True, False, 0, 0)
+                PrintField(GPID, 5, 4, rdo(0)("Organization").ToString, BoldPrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 125, 12, True, False, 0, 0)
                 'Address
                 Dim strSeperatorForAddCityComp As String
                 strSeperatorForAddCityComp = ""
@@ -231,20 +239,20 @@ Partial Public Class clsGatePass
                 ''----------------
                 ''Line(One More)
                 ''----
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), Left - 5, Text_Top + (4 * VerticalGap), Left + Width + 15, Text_Top + (4 * VerticalGap))
+                e.Graphics.DrawLine(BlackPen, Left - 5, Text_Top + (4 * VerticalGap), Left + Width + 15, Text_Top + (4 * VerticalGap))
 
                 ' 153 + 60 + 3 = 216 is the start of the host section, just below the second rule.
                 Text_Top = Text_Top + (4 * VerticalGap) + 3
                 'Employee to meet
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top)
-                ' EmpToMeet is passed without ToString, so a DBNull value from the left join
-                ' reaches PrintField as DBNull.
-                PrintField(GPID, 12, 4, rdo(0)("EmpToMeet"), New System.Drawing.Font(LinePrintFont, FontStyle.Bold), e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a DBNull value from the left join
+                ' prints as an empty name.
+                PrintField(GPID, 12, 4, rdo(0)("EmpToMeet").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
 
                 ' MeetingLocation is never DBNull because of the query's Isnull, so the comparison
                 ' with "" decides whether " at <location>" prints beside the host.
                 If rdo(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & rdo(0)("MeetingLocation"), New System.Drawing.Font(LinePrintFont, FontStyle.Regular), e, Left + 2, Text_Top, Left + 220, Text_Top, 105, 15, False, False, 0, 0)
+                    PrintField(GPID, 35, 4, " at " & rdo(0)("MeetingLocation"), LinePrintFont, e, Left + 2, Text_Top, Left + 220, Text_Top, 105, 15, False, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (1 * VerticalGap))
@@ -257,7 +265,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, 10, 1, rdo(0)("Purpose").ToString, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 0, 0, False, False, 0, 0)
 
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), Left - 5, Text_Top + (3 * VerticalGap), Left + Width + 15, Text_Top + (3 * VerticalGap))
+                e.Graphics.DrawLine(BlackPen, Left - 5, Text_Top + (3 * VerticalGap), Left + Width + 15, Text_Top + (3 * VerticalGap))
 
                 'DL and DOB
                 e.Graphics.DrawString("Driving License ", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (3 * VerticalGap) + 5)
@@ -291,7 +299,7 @@ Partial Public Class clsGatePass
 
                 'Line
                 '----
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), Left - 5, Text_Top + (2 * VerticalGap), Left + Width + 15, Text_Top + (2 * VerticalGap))
+                e.Graphics.DrawLine(BlackPen, Left - 5, Text_Top + (2 * VerticalGap), Left + Width + 15, Text_Top + (2 * VerticalGap))
                 ' The cursor moves to the last rule at 289 + 30 = 319, and the barcode row is
                 ' placed 10 below it.
                 Text_Top = Text_Top + (2 * VerticalGap)
@@ -300,10 +308,9 @@ Partial Public Class clsGatePass
                 strTicketId = rdo(0)("TranId").ToString()
                 ' Left-pads the visit number with zeros to six digits and wraps it in asterisks.
                 ' For example, "123" gets Mid("000000",1,3) = "000", giving "*000123*". A
-                ' six-digit id gets no padding. A seven-digit id asks Mid for length −1, which
-                ' raises an exception that the Catch logs.
-                strTicketId = "*" & Mid("000000", 1, 6 - Len(strTicketId)).ToString() & strTicketId & "*"
-                PrintField(GPID, 22, 3, strTicketId, New System.Drawing.Font("Arial", 7, FontStyle.Regular), e, Left + 2, Text_Top + 10, Left + (Width / 2 - 70), Text_Top + 10, 0, 0, False, True, 0, 0)
+                ' six-digit or longer id gets no padding.
+                strTicketId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTicketId))).ToString() & strTicketId & "*"
+                PrintField(GPID, 22, 3, strTicketId, NonReturnableFont, e, Left + 2, Text_Top + 10, Left + (Width / 2 - 70), Text_Top + 10, 0, 0, False, True, 0, 0)
 
                 ' Every database value has been read by this point. CompanyName holds the only
                 ' value the instruction panel needs.
@@ -323,6 +330,7 @@ Partial Public Class clsGatePass
                 ' heights for the heading and body text.
                 Dim DescribtionFont As New System.Drawing.Font("Verdana", 10, FontStyle.Bold Or FontStyle.Underline, GraphicsUnit.Pixel)
                 e.Graphics.DrawString("General Instructions", DescribtionFont, System.Drawing.Brushes.Black, Left - 5, Text_Top - 3)
+                DescribtionFont.Dispose()
                 DescribtionFont = New System.Drawing.Font("Verdana", 9.5, FontStyle.Regular, GraphicsUnit.Pixel)
 
                 ' A 4-wide pen around a 2×2 rectangle draws a small solid-looking dot, which
@@ -367,6 +375,8 @@ Partial Public Class clsGatePass
                 Elipse = New Rectangle(Left, Text_Top + 19 * VerticalGap + 5, 2, 2)
                 e.Graphics.DrawEllipse(draw, Elipse)
                 e.Graphics.DrawString("This pass is non transferable and valid for a Day only.", DescribtionFont, System.Drawing.Brushes.Black, New System.Drawing.RectangleF(Left + 10, Text_Top + 19 * VerticalGap, 325, VerticalGap * 2))
+                draw.Dispose()
+                DescribtionFont.Dispose()
 
 
             Else
@@ -383,6 +393,12 @@ Partial Public Class clsGatePass
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & ex.Message.Replace("'", "''") & "'," _
             & "'PrintGatePass Procedure','" & ex.StackTrace.Replace("'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName()).AddressList(0).ToString() & "')")
+        Finally
+            BlackPen.Dispose()
+            HeaderFont.Dispose()
+            BoldPrintFont.Dispose()
+            NonReturnableFont.Dispose()
+            LinePrintFont.Dispose()
         End Try
     End Sub
 
