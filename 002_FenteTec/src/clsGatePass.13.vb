@@ -110,7 +110,9 @@ Partial Public Class clsGatePass
                     ' The logo bytes are read as an image and stretched to 50 by 40 at (12,10).
                     imgbytearray = CType(DtView(0).Item("CompanyLogo"), Byte())
                     Dim logo As New System.IO.MemoryStream(imgbytearray)
-                    e.Graphics.DrawImage(Image.FromStream(logo), x + 2, y - 10, 50, 40)
+                    Using logoImage As Image = Image.FromStream(logo)
+                        e.Graphics.DrawImage(logoImage, x + 2, y - 10, 50, 40)
+                    End Using
                 End If
 
                 ' The name is clipped to a 232 by 15 box starting at 94, so a long name shows only
@@ -162,7 +164,7 @@ Partial Public Class clsGatePass
                 New Font(Labelfont, FontStyle.Bold), Brushes.Black, x + 215, z)
 
                 'print pass validity to
-                e.Graphics.DrawString(SplitTime(CDate(Format(CDate(DtView(0).Item("VisitDate") & " " & DtView(0).Item("VisitTime")), "hh:mm")), DtView(0).Item("ExpectedDuration")), New Font(Labelfont, FontStyle.Bold), Brushes.Black, x + 275, z)
+                e.Graphics.DrawString(SplitTime(CDate(Format(CDate(DtView(0).Item("VisitDate") & " " & DtView(0).Item("VisitTime")), "HH:mm")), DtView(0).Item("ExpectedDuration")), New Font(Labelfont, FontStyle.Bold), Brushes.Black, x + 275, z)
                 '/////////////Section1 Ends
                 e.Graphics.DrawLine(New Pen(Brushes.Black), x - 5, z + (1 * q), x + n + 15, z + (1 * q))
 
@@ -192,11 +194,13 @@ Partial Public Class clsGatePass
 
                     ' The photo top is z + 2 = 85 and it is 100 high. It therefore covers the
                     ' name, company, address and phone rows down to about 185.
-                    PrintField(GPID, 19, 2, Image.FromStream(strImage), Labelfont, e, x + n - imgwdth - 1, _
+                    Dim photoImage As Image = Image.FromStream(strImage)
+                    PrintField(GPID, 19, 2, photoImage, Labelfont, e, x + n - imgwdth - 1, _
                         z + 2, x + n - imgwdth + 10, z + 2, imgwdth, imght, False, True, 0, 0)
 
                     ' The stream is closed only after PrintField has been given the image.
                     strImage.Close()
+                    photoImage.Dispose()
                 End If
 
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 1 * q)
@@ -246,7 +250,7 @@ Partial Public Class clsGatePass
                 '/////////Draw Employee to meet and details
                 z = z + (4 * q) + 3
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z)
-                PrintField(GPID, 12, 4, DtView(0).Item("EmpToMeet"), New Font(Labelfont, FontStyle.Bold), e, x + 2, _
+                PrintField(GPID, 12, 4, DtView(0).Item("EmpToMeet").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
                     z, x + 90, z, 0, 0, True, False, 0, 0)
 
 
@@ -298,10 +302,9 @@ Partial Public Class clsGatePass
                 Dim WidthTotal As Double
                 str = DtView(0).Item("TranId").ToString
                 ' The id is zero-padded to six digits and wrapped in asterisks, so TranId 123
-                ' gives "*000123*". For an id of exactly six digits the pad length is 0. For seven
-                ' or more it is negative, and Mid then raises an ArgumentException, which the
-                ' Catch below logs.
-                strval = "*" & Mid("000000", 1, 6 - Len(str)).ToString & str & "*"
+                ' gives "*000123*". For an id of six or more digits the pad length is 0, so no
+                ' zeros are added.
+                strval = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(str))).ToString & str & "*"
                 ' (320 / 2) - 70 = 90, so the second x passed to PrintField is 100.
                 WidthTotal = (n / 2) - 70
                 'Draw bar code along with text.
