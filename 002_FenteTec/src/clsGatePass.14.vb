@@ -25,6 +25,7 @@ Partial Public Class clsGatePass
         Dim intTopIncrement As Integer
         Dim intBlankLines As Integer
         Dim sf As Drawing.StringFormat
+        Dim penBlack As New Pen(Brushes.Black)
 
         intTopMargin = 20
         intLeftMargin = 10
@@ -54,7 +55,7 @@ Partial Public Class clsGatePass
         Dim ds As New DataView
 
         '' Draw Information box
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), intLeftMargin, intTopMargin, intPageWidth, intPageHeight)
+        e.Graphics.DrawRectangle(penBlack, intLeftMargin, intTopMargin, intPageWidth, intPageHeight)
         ' From here on, sngBoxHeight is passed as the width argument and sngBoxWidth as the
         ' height, so each holds the opposite telvonex from its name.
         sngBoxWidth = 94.4875  'More for logo
@@ -62,19 +63,19 @@ Partial Public Class clsGatePass
         sngTop = intTopMargin
         sngLeft = intLeftMargin
         ''Outer LOgo
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+        e.Graphics.DrawRectangle(penBlack, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
         ' The header box starts where the 94.4875 logo square ends, at x 104.4875, and its 559.366
         ' span ends at 663.8535, just inside the 664 outer edge.
         sngLeft = intLeftMargin + sngBoxHeight
         sngBoxHeight = 559.366
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+        e.Graphics.DrawRectangle(penBlack, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
         ' A 22.677 gap separates the boxes, so the field box starts at 20 + 94.4875 + 22.677 =
         ' 137.1645 and ends at 277.006.
         sngTop = sngTop + sngBoxWidth + 22.677
         sngLeft = intLeftMargin
         sngBoxWidth = 139.8415
         sngBoxHeight = 653.8535
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+        e.Graphics.DrawRectangle(penBlack, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
 
         ' The same gap repeats, so the lower box runs from 299.683 to 394.1705 and holds the time
         ' and officer rows. The signature label sits in the gap above it and the notes line below
@@ -83,7 +84,7 @@ Partial Public Class clsGatePass
         sngLeft = intLeftMargin
         sngBoxWidth = 94.4875
         sngBoxHeight = 653.8535
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+        e.Graphics.DrawRectangle(penBlack, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
         ' DrawLine takes two points, so here sngBoxHeight is the end x and sngBoxWidth the end y.
         ' Both y values are 159.8415, which gives a horizontal rule across the field box just
         ' below the Number and Date row.
@@ -91,7 +92,7 @@ Partial Public Class clsGatePass
         sngLeft = intLeftMargin
         sngBoxWidth = intTopMargin + 139.8415
         sngBoxHeight = 661.4125
-        e.Graphics.DrawLine(New Pen(Brushes.Black), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+        e.Graphics.DrawLine(penBlack, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
 
 
 
@@ -148,8 +149,11 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(ds(0).Item("CompanyLogo")) Then
                     Dim imageByte As Byte()
                     imageByte = ds(0).Item("CompanyLogo")
-                    Dim stream As New MemoryStream(imageByte)
-                    e.Graphics.DrawImage(Image.FromStream(stream), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+                    Using stream As New MemoryStream(imageByte)
+                        Using imgLogo As Image = Image.FromStream(stream)
+                            e.Graphics.DrawImage(imgLogo, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+                        End Using
+                    End Using
                 End If
 
                 ' Names longer than 30 characters are cut, so a 42-character name prints only its
@@ -255,7 +259,9 @@ Partial Public Class clsGatePass
                 sngLeft = intLeftMargin + 20
                 sngBoxHeight = 653.8535
                 sngBoxWidth = 22.677
-                e.Graphics.DrawString("Signature of Person Visited", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                Using fntSign As New Font("Verdana", 9, FontStyle.Bold)
+                    e.Graphics.DrawString("Signature of Person Visited", fntSign, Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                End Using
 
 
                 ' Time rows start at y 352.596 inside the lower box. Time Out is printed 20 below
@@ -302,10 +308,14 @@ Partial Public Class clsGatePass
                 sngLeft = intLeftMargin + 20
                 sngBoxWidth = 18.8975
                 sngBoxHeight = 653.8535
-                e.Graphics.DrawString("Notes", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                Using fntNotes As New Font("Verdana", 9, FontStyle.Bold)
+                    e.Graphics.DrawString("Notes", fntNotes, Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                End Using
                 ' The note text starts at x 110 because intValueLeft is added to the margin here.
                 sngLeft = intLeftMargin + intValueLeft
-                e.Graphics.DrawString("This past must be deposited with receptionist after the visit.", New Font("Verdana", 9, FontStyle.Regular), Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                Using fntNoteText As New Font("Verdana", 9, FontStyle.Regular)
+                    e.Graphics.DrawString("This past must be deposited with receptionist after the visit.", fntNoteText, Brushes.Black, New RectangleF(sngLeft, sngTop, sngBoxHeight, sngBoxWidth))
+                End Using
                 '<---------Field Printing END----------->
 
                 sngTop = intTopMargin + 147.4005
@@ -317,9 +327,12 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(ds(0).Item("VisitorPhoto")) Then
                     Dim imageByte As Byte()
                     imageByte = ds(0).Item("VisitorPhoto")
-                    Dim stream As New MemoryStream(imageByte)
-                    e.Graphics.DrawImage(Image.FromStream(stream), sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
-                    stream.Close()
+                    Using stream As New MemoryStream(imageByte)
+                        Using imgPhoto As Image = Image.FromStream(stream)
+                            e.Graphics.DrawImage(imgPhoto, sngLeft, sngTop, sngBoxHeight, sngBoxWidth)
+                        End Using
+                        stream.Close()
+                    End Using
                 End If
 
                 ds.Dispose()
@@ -336,6 +349,12 @@ Partial Public Class clsGatePass
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'" & "Printing the Gate Pass Header" & "','" & Replace(ex.Message, "'", "''") & "','" & "PrintGatePass Procedure" & "','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName).AddressList(0).ToString() & "')")
         End Try
+        penBlack.Dispose()
+        font8reg.Dispose()
+        font10bold.Dispose()
+        font9bold.Dispose()
+        font8bold.Dispose()
+        font7reg.Dispose()
 
     End Sub
 
