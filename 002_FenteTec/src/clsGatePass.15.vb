@@ -78,9 +78,9 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 210, y)
                 PrintField(GPID, 3, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 160, y, MLeft + 215, y)
-                ' VisitDate and VisitTime are joined into one string before CDate parses it. "hh"
-                ' is the 12-hour hour with no AM/PM marker, so 14:30 prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate") & " " & dvTemp.Item(0).Item("VisitTime")), "hh:mm"), New Font(NewFont, FontStyle.Bold), e, MLeft + 275, y, MLeft + 275, y, , , False, True)
+                ' VisitDate and VisitTime are joined into one string before CDate parses it. "HH"
+                ' is the 24-hour hour, so 14:30 prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate") & " " & dvTemp.Item(0).Item("VisitTime")), "HH:mm"), New Font(NewFont, FontStyle.Bold), e, MLeft + 275, y, MLeft + 275, y, , , False, True)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), MLeft - 5, y + 1 * rowheight, MLeft + PgUW + 15, y + 1 * rowheight)
                 ' Each band moves y past its divider plus 3 pixels of padding. Here y becomes 65 +
@@ -95,7 +95,9 @@ Partial Public Class clsGatePass
                     Dim ms As New System.IO.MemoryStream(arrImage)
                     ' The photo box is UW by PW (100 by 100) and starts at x = 10 + 320 - 100 - 1
                     ' = 229, to the right of the 125-wide text fields.
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(ms), NewFont, e, MLeft + PgUW - UW - 1, y + 2, MLeft + PgUW - UW + 10, y + 2, UW, PW, False, True)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(GPID, 19, 2, imgPhoto, NewFont, e, MLeft + PgUW - UW - 1, y + 2, MLeft + PgUW - UW + 10, y + 2, UW, PW, False, True)
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
 
@@ -128,7 +130,7 @@ Partial Public Class clsGatePass
                 ' The host band starts at y = 153 + 45 + 3 = 201.
                 y = y + 3 * rowheight + 3
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y)
-                PrintField(GPID, 12, 1, dvTemp.Item(0).Item("EmpToMeet"), New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
+                PrintField(GPID, 12, 1, dvTemp.Item(0).Item("EmpToMeet").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
                 ' The query wraps MeetingLocation in Isnull, so the value here is a string,
                 ' possibly empty, and never DBNull. The " at ..." suffix is placed at MLeft + 220,
                 ' after the host name.
@@ -159,11 +161,13 @@ Partial Public Class clsGatePass
                     ' from a fixed offset, 12 or 11, which is the marker's length, so they rely on
                     ' the marker opening the remarks. For "Helmet No. : 15 Box No. : 7", "box no."
                     ' is at 16, Substring(12, 4) is " 15 " and Trim gives "15".
+                    Dim BoxPos As Integer = RmarkStr.ToLower.IndexOf("box no.")
+                    If BoxPos < 0 Then BoxPos = RmarkStr.Length
                     If RmarkStr.ToLower.Contains("helmet no. :") Then
-                        HelmetNumber = RmarkStr.Substring(12, RmarkStr.ToLower.IndexOf("box no.") - 12).Trim
+                        HelmetNumber = RmarkStr.Substring(12, BoxPos - 12).Trim
                     End If
                     If RmarkStr.ToLower.Contains("helmet no.:") Then
-                        HelmetNumber = RmarkStr.Substring(11, RmarkStr.ToLower.IndexOf("box no.") - 11)
+                        HelmetNumber = RmarkStr.Substring(11, BoxPos - 11)
                     End If
                     ' The camera number is everything after the box marker. In the same example
                     ' IndexOf gives 16, the start is 25 and the length is 27 - 16 - 9 = 2, giving
@@ -206,11 +210,10 @@ Partial Public Class clsGatePass
                 y = y + 2 * rowheight
                 ' The barcode text is the TranId left-padded with zeros to six digits and wrapped
                 ' in asterisks, the start and stop characters used by Code 39 barcode fonts.
-                ' TranId 42 gives "*000042*". A TranId longer than six digits makes Mid's length
-                ' negative, and that exception goes to the outer Catch.
+                ' TranId 42 gives "*000042*". A TranId longer than six digits is used unpadded.
                 St = dvTemp.Item(0).Item("TranId").ToString
 
-                St = "*" & Mid("000000", 1, 6 - Len(St)).ToString & St & "*"
+                St = "*" & St.PadLeft(6, "0"c) & "*"
                 'Print Day BarCode Area
                 PrintField(GPID, 22, 3, St, New Font("Arial", 7, FontStyle.Regular), e, MLeft + 7, y + 5, MLeft + (PgUW / 2 - 65), y + 5, , , False, True)
 
