@@ -73,8 +73,8 @@ where TR.TranId=" & intRowid
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 210, TopStart)
                 PrintField(GPID, 3, 1, Format(CDate(MyDV(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 160, TopStart, rect_xstart + 215, TopStart, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined with a space and parsed by CDate. The
-                ' "hh:mm" format gives a 12-hour clock with no AM/PM marker.
-                PrintField(GPID, 20, 1, Format(CDate(MyDV(0)("VisitDate") & " " & MyDV(0)("VisitTime")), "hh:mm"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 275, TopStart, rect_xstart + 275, TopStart, 0, 0, False, True, 0, 0)
+                ' "HH:mm" format gives a 24-hour clock.
+                PrintField(GPID, 20, 1, Format(CDate(MyDV(0)("VisitDate") & " " & MyDV(0)("VisitTime")), "HH:mm"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 275, TopStart, rect_xstart + 275, TopStart, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), rect_xstart - 5, TopStart + (1 * RowDistance), rect_xstart + (rect_xsize) + 15, TopStart + (1 * RowDistance))
                 ' Moves past the header row and its separator: 65 + 15 + 3 = 83.
                 TopStart += (1 * RowDistance) + 3
@@ -88,9 +88,11 @@ where TR.TranId=" & intRowid
                     ' The stream stays open until PrintField has drawn the image, because an image
                     ' from Image.FromStream reads its stream. The stream is closed right after.
                     Dim Stream As New MemoryStream(bytes)
+                    Dim VisitorImage As Image = Image.FromStream(Stream)
                     ' The photo uses the 100 by 100 logo size and sits against the right edge: 10
                     ' + 320 - 100 - 1 = 229.
-                    PrintField(GPID, 19, 2, Image.FromStream(Stream), myFont, e, rect_xstart + rect_xsize - CompanyLogoWidth - 1, TopStart + 2, rect_xstart + rect_xsize - CompanyLogoWidth + 10, TopStart + 2, CompanyLogoWidth, CompanyLogoHeight, False, True, 0, 0)
+                    PrintField(GPID, 19, 2, VisitorImage, myFont, e, rect_xstart + rect_xsize - CompanyLogoWidth - 1, TopStart + 2, rect_xstart + rect_xsize - CompanyLogoWidth + 10, TopStart + 2, CompanyLogoWidth, CompanyLogoHeight, False, True, 0, 0)
+                    VisitorImage.Dispose()
                     Stream.Close()
                 End If
                 'Company Name
@@ -133,7 +135,7 @@ where TR.TranId=" & intRowid
                 TopStart += (4 * RowDistance) + 3
                 'To Meet 
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
-                PrintField(GPID, 12, 1, MyDV(0)("EmpToMeet"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 1, MyDV(0)("EmpToMeet").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
                 ' The query wraps MeetingLocation and Department in Isnull(...,''), so these
                 ' columns hold strings rather than DBNull. The location is appended at x + 220
                 ' only when one is set.
@@ -141,7 +143,7 @@ where TR.TranId=" & intRowid
                     PrintField(GPID, 35, 1, " at " & MyDV(0)("MeetingLocation"), New Font(myFont, FontStyle.Regular), e, rect_xstart + 2, TopStart, rect_xstart + 220, TopStart, 0, 0, True, False, 0, 0)
                 End If
                 'Department
-                e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (2 * RowDistance))
+                e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (1 * RowDistance))
                 PrintField(GPID, 13, 1, MyDV(0)("Department"), myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 0, 0, True, False, 0, 0)
 
 
@@ -170,7 +172,7 @@ where TR.TranId=" & intRowid
                 ' Pads the number with leading zeros to six digits and wraps it in asterisks. For
                 ' example, TranId "123" has length 3, so Mid takes "000" and the result is
                 ' "*000123*".
-                strTranId = "*" & Mid("000000", 1, 6 - Len(strTranId)).ToString & strTranId & "*"
+                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))).ToString & strTranId & "*"
                 ' The x position uses half the inner width: 10 + (160 - 70) = 100.
                 PrintField(GPID, 22, 3, strTranId, New Font("Arial", 7, FontStyle.Regular), e, rect_xstart + 2, TopStart + 10, rect_xstart + ((rect_xsize / 2) - 70), TopStart + 10, 0, 0, False, True, 0, 0)
                 MyDV.Dispose()
