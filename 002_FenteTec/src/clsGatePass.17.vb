@@ -89,8 +89,11 @@ Partial Public Class clsGatePass
                     Dim byteImage() As Byte
                     byteImage = objDS(0).Item("CompanyLogo")
                     imageStream = New MemoryStream(byteImage)
-                    e.Graphics.DrawImage(Image.FromStream(imageStream), _
+                    Using imgLogo As Image = Image.FromStream(imageStream)
+                        e.Graphics.DrawImage(imgLogo, _
                                     xStart + 2, yStart - 10, 65, 50)
+                    End Using
+                    imageStream.Close()
                 End If
 
                 e.Graphics.DrawString(objDS(0).Item("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), _
@@ -111,10 +114,9 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 3, 1, Format(CDate(objDS(0).Item("VisitDate")), "dd/MM/yyyy").ToString, _
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 160, yNext, xStart + 215, yNext, 0, 0, True, False, 0, 0)
 
-                ' The date and time columns are joined into one string before parsing. The "hh"
-                ' pattern is a 12-hour clock with no AM/PM marker, so a visit time of 14:30 prints
-                ' as "02:30".
-                PrintField(GPID, 20, 1, Format(CDate(objDS(0).Item("VisitDate") & " " & objDS(0).Item("VisitTime")), "hh:mm"), _
+                ' The date and time columns are joined into one string before parsing. The "HH"
+                ' pattern is a 24-hour clock, so a visit time of 14:30 prints as "14:30".
+                PrintField(GPID, 20, 1, Format(CDate(objDS(0).Item("VisitDate") & " " & objDS(0).Item("VisitTime")), "HH:mm"), _
                                    New Font(fontCommon, FontStyle.Bold), e, xStart + 275, yNext, xStart + 275, yNext, 0, 0, False, True, 0, 0)
 
 
@@ -145,8 +147,10 @@ Partial Public Class clsGatePass
                     ' The photo sits against the right edge of the left half, at x = 10 + 320 - 95
                     ' - 1 = 234 and y = 85. At 95x100 it reaches down to about y = 185, so it sits
                     ' beside the organisation, address, phone, vehicle and material rows.
-                    PrintField(GPID, 19, 2, Image.FromStream(imageStream), _
-                                                      fontCommon, e, xStart + PrntWidth - PhotoWidth - 1, yNext + 2, xStart + PrntWidth - PhotoWidth + 10, yNext + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(imageStream)
+                        PrintField(GPID, 19, 2, imgPhoto, _
+                                                          fontCommon, e, xStart + PrntWidth - PhotoWidth - 1, yNext + 2, xStart + PrntWidth - PhotoWidth + 10, yNext + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
+                    End Using
                     ' The stream is closed only after PrintField returns, because an image from
                     ' Image.FromStream needs its stream open while it is drawn.
                     imageStream.Close()
@@ -206,7 +210,7 @@ Partial Public Class clsGatePass
                 ' 216, with department at 231 and purpose at 246.
                 yNext = yNext + (4 * fldHeight) + 3
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext)
-                PrintField(GPID, 12, 4, objDS(0).Item("EmpToMeet"), _
+                PrintField(GPID, 12, 4, objDS(0).Item("EmpToMeet").ToString, _
                                           New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext, xStart + 90, yNext, 0, 0, True, False, 0, 0)
                 ' MeetingLocation is never DBNull because of Isnull in the query, so an empty
                 ' string is the only "no location" case. When set, it is appended as " at ..." at
@@ -256,9 +260,8 @@ Partial Public Class clsGatePass
                 yNext = yNext + 2 * fldHeight
                 Dim strtranID As String = objDS(0).Item("TranId").ToString
                 ' The TranId is left-padded with zeros to six digits and wrapped in asterisks, so
-                ' 42 becomes "*000042*". A seven-digit id makes the Mid length negative, and Mid
-                ' throws an ArgumentException, which lands in the Catch below.
-                strtranID = "*" & Mid("000000", 1, 6 - Len(strtranID)).ToString & strtranID & "*"
+                ' 42 becomes "*000042*". An id of six or more digits gets no padding.
+                strtranID = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strtranID))).ToString & strtranID & "*"
                 PrintField(GPID, 22, 3, strtranID, _
                        New Font("Arial", 7, FontStyle.Regular), e, xStart + 2, yNext + 10, CInt(xStart + (PrntWidth / 2 - 70)), yNext + 10, 0, 0, False, True, 0, 0)
 
