@@ -94,7 +94,10 @@ Partial Public Class clsGatePass
                     ms = New System.IO.MemoryStream(PhotoData)
                     ' The logo is scaled into a 65x50 box at (12,10), in the top-left corner of
                     ' the panel.
-                    e.Graphics.DrawImage(Image.FromStream(ms), Width + 2, Height - 10, 65, 50)
+                    Using logo As Image = Image.FromStream(ms)
+                        e.Graphics.DrawImage(logo, Width + 2, Height - 10, 65, 50)
+                    End Using
+                    ms.Close()
                 End If
 
                 ' The company name is clipped to a 232-wide, 15-high box starting at x 94, to the
@@ -112,9 +115,9 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 210, Height)
                 PrintField(GPID, 3, 1, Format(CDate(data(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 160, Height, Width + 215, Height, 0, 0, True, False, 0, 0)
-                ' Date and time are joined into one string and parsed, then formatted with hh, a
-                ' 12-hour hour; for example, a visit at 14:05 prints as 02:05.
-                PrintField(GPID, 20, 1, Format(CDate(data(0)("VisitDate") & " " & data(0)("VisitTime")), "hh:mm"), New Font(Fontheader, FontStyle.Bold), e, Width + 275, Height, Width + 275, Height, 0, 0, False, True, 0, 0)
+                ' Date and time are joined into one string and parsed, then formatted with HH, a
+                ' 24-hour hour; for example, a visit at 14:05 prints as 14:05.
+                PrintField(GPID, 20, 1, Format(CDate(data(0)("VisitDate") & " " & data(0)("VisitTime")), "HH:mm"), New Font(Fontheader, FontStyle.Bold), e, Width + 275, Height, Width + 275, Height, 0, 0, False, True, 0, 0)
 
                 ' Each rule line runs from x 5 to x 345, from the outer border to the divider;
                 ' this one is at y 80.
@@ -138,7 +141,9 @@ Partial Public Class clsGatePass
                     ms = New System.IO.MemoryStream(PhotoData)
                     ' The photo is placed at the right of the panel: x = 10+320-95-1 = 234, y 85,
                     ' size 95x100. The stream is closed after PrintField returns.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), Fontheader, e, Width + partwidth - PhotoWidth - 1, Height + 2, Width + partwidth - PhotoWidth + 10, Height + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(GPID, 19, 2, imgPhoto, Fontheader, e, Width + partwidth - PhotoWidth - 1, Height + 2, Width + partwidth - PhotoWidth + 10, Height + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
+                    End Using
                     ms.Close()
 
                 End If
@@ -184,8 +189,8 @@ Partial Public Class clsGatePass
 
                 Height = Height + (4 * Drinc) + 3
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height)
-                ' EmpToMeet is passed without ToString.
-                PrintField(GPID, 12, 4, data(0)("EmpToMeet"), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
+                PrintField(GPID, 12, 4, data(0)("EmpToMeet").ToString, New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
 
                 ' MeetingLocation and Department come out of the query through Isnull(...,''), so
                 ' the comparison with "" and the raw values never meet DBNull. When a location
@@ -223,7 +228,7 @@ Partial Public Class clsGatePass
                 strDet = data(0)("TranId").ToString()
                 ' TranId is zero-padded to six digits and wrapped in asterisks. For example, 123
                 ' gets Mid("000000",1,3) = "000", giving "*000123*"; a six-digit id gets no zeros.
-                strDet = "*" & Mid("000000", 1, 6 - (Len(strDet))).ToString() & strDet & "*"
+                strDet = "*" & Mid("000000", 1, Math.Max(0, 6 - (Len(strDet)))).ToString() & strDet & "*"
                 ' The barcode string is passed at x = 10+(160-70) = 100, y 329.
                 PrintField(GPID, 22, 3, strDet, New Font("Arial", 7, FontStyle.Regular), e, Width + 2, Height + 10, Width + ((partwidth / 2) - 70), Height + 10, 0, 0, False, True, 0, 0)
 
