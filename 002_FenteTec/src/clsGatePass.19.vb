@@ -24,7 +24,7 @@ Partial Public Class clsGatePass
         'String for Data Field Query
         Dim strDataField As String = ""
         'declaring font to be used for various data fields
-        Dim fntData, fntDataNew As Font
+        Dim fntData, fntDataNew, fntTitle As Font
         'Variables for Line spacing in form
         Dim nLeft, nCol1, nCol2, nCol3, nRowHeight, nMargin As Integer
         Dim intMargin As Int16, intFieldLeft As Int16, intColLeft As Int16, intRColRight As Int16
@@ -49,6 +49,7 @@ Partial Public Class clsGatePass
 
         fntData = New Font("Verdana", 8, FontStyle.Regular)
         fntDataNew = New Font("Arial", 7, FontStyle.Regular)
+        fntTitle = New Font("Verdana", 9, FontStyle.Bold)
         ' Layout worked through: nCol2 / 2 = 397, so the top border is drawn at x = 5, y = 5 and
         ' is 550 wide and 397 high. The lower border starts at y = 10 + 397 = 407 and is 382 high.
         nMargin = 20
@@ -67,7 +68,7 @@ Partial Public Class clsGatePass
         dvModule = New DataView
 
         'print outer border
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), nMargin - 15, nLeft - 5, nCol1 - 10, Convert.ToInt32(nCol2 / 2))
+        e.Graphics.DrawRectangle(Pens.Black, nMargin - 15, nLeft - 5, nCol1 - 10, Convert.ToInt32(nCol2 / 2))
 
         sFormatInstruction = New StringFormat
         sFormatInstruction.LineAlignment = StringAlignment.Near
@@ -116,12 +117,15 @@ Partial Public Class clsGatePass
                 If IsDBNull(dvModule(0)("CompanyLogo")) <> True Then
                     arrImage = dvModule(0)("CompanyLogo")
                     mstream = New MemoryStream(arrImage)
-                    e.Graphics.DrawImage(System.Drawing.Bitmap.FromStream(mstream), nLeft + nCol1 - 90, nSpaceFromTop - 10, 65, 70)
+                    Using imgLogo As System.Drawing.Image = System.Drawing.Bitmap.FromStream(mstream)
+                        e.Graphics.DrawImage(imgLogo, nLeft + nCol1 - 90, nSpaceFromTop - 10, 65, 70)
+                    End Using
+                    mstream.Close()
                 End If
 
 
-                e.Graphics.DrawString(dvModule(0)("CompanyName").ToString(), New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(nLeft + 174, nSpaceFromTop - 5, nCol1 - 88, 15))
-                e.Graphics.DrawString("VISITOR'S PASS", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(nLeft + 210, nSpaceFromTop + 30, nCol1 - 88, 15))
+                e.Graphics.DrawString(dvModule(0)("CompanyName").ToString(), fntTitle, Brushes.Black, New RectangleF(nLeft + 174, nSpaceFromTop - 5, nCol1 - 88, 15))
+                e.Graphics.DrawString("VISITOR'S PASS", fntTitle, Brushes.Black, New RectangleF(nLeft + 210, nSpaceFromTop + 30, nCol1 - 88, 15))
 
 
                 ' This is the base of the field grid: intRow = 85. Row n sits at 85 + 18n, so row
@@ -140,7 +144,9 @@ Partial Public Class clsGatePass
                 If IsDBNull(dvModule(0)("VisitorPhoto")) <> True Then
                     arrImage = dvModule(0)("VisitorPhoto")
                     mstream = New MemoryStream(arrImage)
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(mstream), fntData, e, nLeft + nCol1 - intFieldLeft - 1, intRow + 2, nLeft + nCol1 - intFieldLeft - 20, intRow + 2, intFieldLeft, intColLeft, False, True)
+                    Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                        PrintField(GPID, 19, 2, imgPhoto, fntData, e, nLeft + nCol1 - intFieldLeft - 1, intRow + 2, nLeft + nCol1 - intFieldLeft - 20, intRow + 2, intFieldLeft, intColLeft, False, True)
+                    End Using
                     ' The stream is closed only after PrintField has used the image built from it.
                     mstream.Close()
                 End If
@@ -163,7 +169,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 7, 1, dvModule(0)("VisitorPhone").ToString(), fntData, e, nLeft + 2, intRow + (4 * nRowHeight), nLeft + 90 + 7, intRow + (4 * nRowHeight))
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (5 * nRowHeight))
-                PrintField(GPID, 12, 4, dvModule(0)("EmpToMeet"), fntData, e, nLeft + 2, intRow + (5 * nRowHeight), nLeft + 90 + 7, intRow + (5 * nRowHeight))
+                PrintField(GPID, 12, 4, dvModule(0)("EmpToMeet").ToString, fntData, e, nLeft + 2, intRow + (5 * nRowHeight), nLeft + 90 + 7, intRow + (5 * nRowHeight))
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (6 * nRowHeight))
                 PrintField(GPID, 13, 1, dvModule(0)("Department"), fntData, e, nLeft + 2, intRow + (6 * nRowHeight), nLeft + 90 + 7, intRow + (6 * nRowHeight))
@@ -174,9 +180,9 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Time In", fntData, Brushes.Black, nLeft + 2, intRow + (8 * nRowHeight))
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (8 * nRowHeight))
                 ' VisitDate and VisitTime are joined with a space and parsed by CDate. If the
-                ' result cannot be parsed, an exception goes to the Catch. The "hh:mm" format is a
-                ' 12-hour clock with no AM/PM, so 14:30 prints as "02:30".
-                PrintField(GPID, 20, 1, Format(CDate(dvModule(0)("VisitDate") & " " & dvModule(0)("VisitTime")), "hh:mm"), fntData, e, nLeft + 2, intRow + (8 * nRowHeight), nLeft + 90 + 7, intRow + (8 * nRowHeight), , -1, False, True)
+                ' result cannot be parsed, an exception goes to the Catch. The "hh:mm tt" format is a
+                ' 12-hour clock with AM/PM, so 14:30 prints as "02:30 PM".
+                PrintField(GPID, 20, 1, Format(CDate(dvModule(0)("VisitDate") & " " & dvModule(0)("VisitTime")), "hh:mm tt"), fntData, e, nLeft + 2, intRow + (8 * nRowHeight), nLeft + 90 + 7, intRow + (8 * nRowHeight), , -1, False, True)
 
                 ' No value is printed after "Out Time", which leaves the space blank to be filled
                 ' in by hand at x = 260.
@@ -186,23 +192,25 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (11 * nRowHeight))
                 ' The disclaimer wraps inside a box that is 472 wide and 40 high. That box takes
                 ' up rows 11 and 12, just above the first banner rule.
-                e.Graphics.DrawString("The Management does not hold any responsibility for any accident, or damage to the visitor or his property for any reason whatsoever.", New Font("Verdana", 8, FontStyle.Regular), Brushes.Black, New RectangleF(nLeft + 97, intRow + (11 * nRowHeight), nCol1 - 88, 40))
+                e.Graphics.DrawString("The Management does not hold any responsibility for any accident, or damage to the visitor or his property for any reason whatsoever.", fntData, Brushes.Black, New RectangleF(nLeft + 97, intRow + (11 * nRowHeight), nCol1 - 88, 40))
 
                 'PASS TO RETURNED AT THE GATE WHILE LEAVING
-                e.Graphics.DrawLine(New Pen(Brushes.Black), nLeft - 5, intRow + (13 * nRowHeight), nLeft + nCol1 - 15, intRow + (13 * nRowHeight))
+                e.Graphics.DrawLine(Pens.Black, nLeft - 5, intRow + (13 * nRowHeight), nLeft + nCol1 - 15, intRow + (13 * nRowHeight))
                 ' The banner sits between the rule at y = 85 + 234 = 319 and the one at y = 345.
                 ' Its top is at 85 + 252 - 10 = 327.
-                e.Graphics.DrawString("PASS TO RETURNED AT THE GATE WHILE LEAVING", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(nLeft + 115, intRow + (14 * nRowHeight) - 10, nCol1 - 88, 15))
-                e.Graphics.DrawLine(New Pen(Brushes.Black), nLeft - 5, intRow + (15 * nRowHeight) - 10, nLeft + nCol1 - 15, intRow + (15 * nRowHeight) - 10)
+                e.Graphics.DrawString("PASS TO RETURNED AT THE GATE WHILE LEAVING", fntTitle, Brushes.Black, New RectangleF(nLeft + 115, intRow + (14 * nRowHeight) - 10, nCol1 - 88, 15))
+                e.Graphics.DrawLine(Pens.Black, nLeft - 5, intRow + (15 * nRowHeight) - 10, nLeft + nCol1 - 15, intRow + (15 * nRowHeight) - 10)
 
                 'print outer border
-                e.Graphics.DrawRectangle(New Pen(Brushes.Black), nMargin - 15, nLeft + Convert.ToInt32(nCol2 / 2), nCol1 - 10, Convert.ToInt32(nCol2 / 2) - 15)
+                e.Graphics.DrawRectangle(Pens.Black, nMargin - 15, nLeft + Convert.ToInt32(nCol2 / 2), nCol1 - 10, Convert.ToInt32(nCol2 / 2) - 15)
 
                 'print logo
                 If File.Exists(Application.StartupPath & "\sterling.jpg") = True Then
                     ' This draws only if the file exists. The image fills the lower half, starting
                     ' at y = 10 + 397 + 10 = 417, at a size of 535 by 367.
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromFile(Application.StartupPath & "\sterling.jpg"), fntData, e, nLeft + 2, intRow + 2, nLeft + 2, nLeft + Convert.ToInt32(nCol2 / 2) + 10, nCol1 - 25, Convert.ToInt32(nCol2 / 2) - 30, False, True)
+                    Using imgLower As System.Drawing.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\sterling.jpg")
+                        PrintField(GPID, 19, 2, imgLower, fntData, e, nLeft + 2, intRow + 2, nLeft + 2, nLeft + Convert.ToInt32(nCol2 / 2) + 10, nCol1 - 25, Convert.ToInt32(nCol2 / 2) - 30, False, True)
+                    End Using
                 End If
 
             Else 'IF NO RECORD FOR HEADER
@@ -220,6 +228,12 @@ Partial Public Class clsGatePass
             ' message and stack trace are doubled so they fit inside the SQL string literals.
             MsgBox(objException.Message, MsgBoxStyle.Critical, strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(objException.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(objException.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString() & "')")
+        Finally
+            fntData.Dispose()
+            fntDataNew.Dispose()
+            fntTitle.Dispose()
+            sFormatInstruction.Dispose()
+            sFormatInstructionRight.Dispose()
         End Try
 
 
