@@ -64,10 +64,11 @@ Partial Public Class clsGatePass
                 If IsDBNull(dvGPHeader(0)("CompanyLogo")) = False Then
                     Dim arrImage As Byte()
                     arrImage = dvGPHeader(0)("CompanyLogo")
-                    Dim mstream As New System.IO.MemoryStream(arrImage)
-                    ' The logo is scaled into a 50 by 50 square at 98,33, inside the logo cell
-                    ' bounded by x 75 to 167 and y 30 to 90.
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(mstream), 98, 33, 50, 50)
+                    Using mstream As New System.IO.MemoryStream(arrImage), imgLogo As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                        ' The logo is scaled into a 50 by 50 square at 98,33, inside the logo cell
+                        ' bounded by x 75 to 167 and y 30 to 90.
+                        e.Graphics.DrawImage(imgLogo, 98, 33, 50, 50)
+                    End Using
                 End If
 
                 ' With pHeight 30 the name starts at y 30. The address follows at 30 + 15 + 6 =
@@ -107,9 +108,9 @@ Partial Public Class clsGatePass
                     strpCode = dvGPHeader(0)("TranId").ToString
                 End If
                 PrintField(GPID, CommonConstants.enumGPField.VisitDate, 1, Format(CDate(dvGPHeader(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font("Verdana", 9, FontStyle.Bold), e, 585, pHeight + 4 * pheader + 5, 595, pHeight + 4 * pheader + 5, , , True, True, StringFormatFlags.DirectionRightToLeft)
-                ' Joins the visit date and in-time into one string before converting. The hh
-                ' format is a 12-hour clock, so an in-time of 14:30 prints as 02:30.
-                PrintField(GPID, CommonConstants.enumGPField.VisitTime, 1, Format(CDate(dvGPHeader(0)("VisitDate") & " " & dvGPHeader(0)("InTime")), "hh:mm"), New Font("Verdana", 9, FontStyle.Bold), e, 555, pHeight + 4 * pheader + 5, 690, pHeight + 4 * pheader + 5)
+                ' Joins the visit date and in-time into one string before converting. The HH
+                ' format is a 24-hour clock, so an in-time of 14:30 prints as 14:30.
+                PrintField(GPID, CommonConstants.enumGPField.VisitTime, 1, Format(CDate(dvGPHeader(0)("VisitDate") & " " & dvGPHeader(0)("InTime")), "HH:mm"), New Font("Verdana", 9, FontStyle.Bold), e, 555, pHeight + 4 * pheader + 5, 690, pHeight + 4 * pheader + 5)
                 ' Visitor, organisation, address, phone and vehicle take rows at y 120, 135, 150,
                 ' 165 and 180, one pheader apart, all above the line at 200.
                 PrintField(GPID, CommonConstants.enumGPField.VisitorsName, 1, dvGPHeader(0)("VisitorName").ToString, fntContent, e, 77, pHeight + 6 * pheader, 248, pHeight + 6 * pheader, , , True)
@@ -125,7 +126,9 @@ Partial Public Class clsGatePass
                     Dim mstream As New System.IO.MemoryStream(arrImage)
                     ' The photo cell starts at x 592, y 113 and is 181 by 170, filling the column
                     ' right of the line at 590 down to the line at 285.
-                    PrintField(GPID, CommonConstants.enumGPField.Photo, 2, System.Drawing.Image.FromStream(mstream), fntContent, e, 77, pHeight + 11 * pheader, 592, 113, 181, 170)
+                    Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                        PrintField(GPID, CommonConstants.enumGPField.Photo, 2, imgPhoto, fntContent, e, 77, pHeight + 11 * pheader, 592, 113, 181, 170)
+                    End Using
                     mstream.Close()
                 End If
                 ' Moves the next three rows down by 5. Visit type, purpose and persons
@@ -172,9 +175,8 @@ Partial Public Class clsGatePass
                 PrintField(GPID, CommonConstants.enumGPField.PersontoMeetwithNames, 1, dvGPHeader(i)("EmpFullName"), fntContent, e, 77, pHeight + 15 * pheader, left, pHeight + 15 * pheader, , , drawline, True)
                 PrintField(GPID, CommonConstants.enumGPField.PersontoMeetwithDepartments, 1, dvGPHeader(i)("CategoryName"), fntContent, e, 77, pHeight + 16 * pheader, left, pHeight + 16 * pheader, , , drawline, True)
 
-                ' Each pass overwrites tempval(0), so after the loop it holds the last name drawn,
-                ' in brackets.
-                tempval(0) = "(" & dvGPHeader(i)("EmpFullName") & ")"
+                ' Each pass stores the name drawn in its column slot of tempval, in brackets.
+                tempval(lineno - 1) = "(" & dvGPHeader(i)("EmpFullName") & ")"
                 left = left + 155
                 If lineno = 3 Then Exit For
                 lineno += 1
@@ -197,8 +199,8 @@ Partial Public Class clsGatePass
         'Signature ,security-entry-visitor-sign
         pHeight = pHeight + 5
         PrintField(GPID, CommonConstants.enumGPField.AuthSign, 1, "Signature", New System.Drawing.Font("Verdana", 8, FontStyle.Bold), e, 77, pHeight + 19 * pheader, 77, pHeight + 19 * pheader)
-        ' Prints the bracketed name kept from the people-to-meet loop. The two Nothing entries
-        ' leave only the separating spaces.
+        ' Prints the bracketed names kept from the people-to-meet loop. Unused entries stay
+        ' Nothing and leave only the separating spaces.
         PrintField(GPID, CommonConstants.enumGPField.AuthSign, 1, tempval(0) & "     " & tempval(1) & "     " & tempval(2), fntContent, e, 77, pHeight + 10 + 20 * pheader, 77, pHeight + 10 + 20 * pheader)
 
         PrintField(GPID, CommonConstants.enumGPField.AuthSign, 1, "(Security/Entry By)", fntContent, e, 630, pHeight + 10 + 20 * pheader, 630, pHeight + 10 + 20 * pheader)
@@ -220,10 +222,9 @@ Partial Public Class clsGatePass
         'Print Barcode
         Try
             ' Left-pads the TranId with zeros to six digits and wraps it in asterisks; for TranId
-            ' 42, Len is 2, Mid gives "0000" and the code becomes "*000042*". An id longer than
-            ' six characters makes the length argument negative, Mid throws, and the Catch below
-            ' shows and logs it. If strpCode is Nothing, the result is "*000000*".
-            strpCode = "*" & Mid("000000", 1, 6 - Len(strpCode)).ToString & strpCode & "*"
+            ' 42, Len is 2, Mid gives "0000" and the code becomes "*000042*". An id of six or
+            ' more characters gets no zeros. If strpCode is Nothing, the result is "*000000*".
+            strpCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strpCode))).ToString & strpCode & "*"
             ' Field kind 3 is drawn at 540,448, right of the vertical line at 490 in the bottom
             ' band.
             PrintField(GPID, CommonConstants.enumGPField.BarcodeID, 3, strpCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448)

@@ -41,6 +41,35 @@ Public Class GatePassTests
     End Sub
 
     <Test()>
+    Public Sub APassNumberedPastSixDigitsIsIssuedAndReprintedWithItsAfternoonTime()
+        TestDatabase.Create()
+        ' The numbering has passed a million: an earlier visit is numbered 1234566, so the next pass is 1234567.
+        ArrangeAuthorizedVisit("Anil Rao")
+        TestDatabase.Execute("SET IDENTITY_INSERT TBL_Transaction ON; INSERT INTO TBL_Transaction (TranId, VisitorId, VisitDate, VisitorStatusId, SiteID) SELECT 1234566, VisitorId, VisitDate, VisitorStatusId, SiteID FROM TBL_Transaction; SET IDENTITY_INSERT TBL_Transaction OFF; DELETE FROM TBL_Transaction WHERE TranId < 1234566")
+        Dim intTranId As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
+        TestDatabase.Execute("Update TBL_Transaction set VisitTime = '02:15:00 PM' where TranId = " & intTranId)
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
+        Dim dtPrinted As Date = Now
+        Dialogs.OnForm("frm_GatePassEntry", Sub(f)
+                                                Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
+                                                frmEntry.cmbAddress.Text = "12 Park Street"
+                                                frmEntry.cmbCity.Text = "Pune"
+                                                frmEntry.cmdPrint.PerformClick()
+                                            End Sub)
+        SelectRow(frmGrid, intTranId)
+        frmGrid.mnuModify.PerformClick()
+        Dim strPass As String = PrintedText(dtPrinted)
+        Assert.IsTrue(strPass.Contains("Gate Pass No " & intTranId), "issued and printed in the default format: " & strPass)
+        TestDatabase.Execute("Update TBL_Parameters set VisitorPassFormat = 7")
+        dtPrinted = Now
+        SelectRow(frmGrid, intTranId)
+        frmGrid.mnuPrint.PerformClick()
+        strPass = PrintedText(dtPrinted)
+        Assert.IsTrue(strPass.Contains("14:15"), "reprinted with the afternoon visit time on a 24-hour clock: " & strPass)
+        Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from tbl_ErrorLog where ErrorMessage <> '' and TranId = " & intTranId)), "both passes printed whole: " & CStr(TestDatabase.Scalar("Select max(ErrorMessage) from tbl_ErrorLog")))
+    End Sub
+
+    <Test()>
     Public Sub AWalkInVisitorIsRegisteredWithHisCompanyAndPrintedWithoutAuthorization()
         TestDatabase.Create()
         TestDatabase.Execute("Update TBL_Parameters set AuthorizationRequired = 0")
