@@ -25,6 +25,8 @@ Partial Public Class clsGatePass
         Dim dsPrintGatePassHdr As DataView
         Dim fontHeading As New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         Dim fontSmall As New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        Dim fontBold As New System.Drawing.Font(fontHeading, FontStyle.Bold)
+        Dim penRule As New Pen(Brushes.Black)
         Dim strSql As String
         Dim PrintWidth As Int32
         Dim PrintHeight As Int32
@@ -91,7 +93,7 @@ Partial Public Class clsGatePass
 
             If dsPrintGatePassHdr.Table.Rows.Count > 0 Then
 
-                Call PrintField(GPID, 2, 1, dsPrintGatePassHdr(0).Item("TokenNo").ToString, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 225, BorderYTop + 1 * iSpace + 10, BorderXLft + 285, BorderYTop + 1 * iSpace + 10, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, 2, 1, dsPrintGatePassHdr(0).Item("TokenNo").ToString, fontBold, e, BorderXLft + 225, BorderYTop + 1 * iSpace + 10, BorderXLft + 285, BorderYTop + 1 * iSpace + 10, 0, 0, True, False, 0, 0)
 
                 ' The first detail row sits at 22 + 45 = 67, below the token printed near the top
                 ' right.
@@ -100,36 +102,37 @@ Partial Public Class clsGatePass
                 ' The colon is drawn separately at x 95, between the two x positions given to
                 ' PrintField (2 and 100), so all labels line up on one column.
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 1, 1, dsPrintGatePassHdr(0).Item("TranId").ToString, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, 1, 1, dsPrintGatePassHdr(0).Item("TranId").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 210, YPos)
-                Call PrintField(GPID, 3, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, 3, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy").ToString, fontBold, e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
 
                 ' The date and the VisitTime text are joined and parsed together, then formatted
-                ' as "hh:mm". That is a 12-hour clock with no AM/PM marker, so 14:30 prints as
-                ' 02:30.
-                Call PrintField(GPID, 20, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate") & " " & dsPrintGatePassHdr(0).Item("VisitTime")), "hh:mm"), New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 275, YPos, BorderXLft + 275, YPos, 0, 0, False, True, 0, 0)
+                ' as "HH:mm". That is a 24-hour clock, so 14:30 prints as
+                ' 14:30.
+                Call PrintField(GPID, 20, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate") & " " & dsPrintGatePassHdr(0).Item("VisitTime")), "HH:mm"), fontBold, e, BorderXLft + 275, YPos, BorderXLft + 275, YPos, 0, 0, False, True, 0, 0)
 
                 ' The rule sits at 67 + 15 = 82. The next block starts 3 pixels lower, at 85.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), BorderXLft, YPos + 1 * iSpace, BorderXLft + PrintWidth, YPos + 1 * iSpace)
+                e.Graphics.DrawLine(penRule, BorderXLft, YPos + 1 * iSpace, BorderXLft + PrintWidth, YPos + 1 * iSpace)
 
                 YPos = YPos + 1 * iSpace + 3
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 4, 4, dsPrintGatePassHdr(0).Item("VisitorName").ToString, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 125, 12, True, False, 0, 0)
+                Call PrintField(GPID, 4, 4, dsPrintGatePassHdr(0).Item("VisitorName").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 125, 12, True, False, 0, 0)
 
                 ' The photo is drawn only when the column holds data. The bytes are decoded into
                 ' an Image through a MemoryStream, and the stream is closed only after PrintField
                 ' has returned.
                 If Not IsDBNull(dsPrintGatePassHdr(0).Item("VisitorPhoto")) Then
                     Dim arrImage() As Byte = CType(dsPrintGatePassHdr(0).Item("VisitorPhoto"), Byte())
-                    Dim ms As IO.MemoryStream
-                    ms = New IO.MemoryStream(arrImage)
-                    Call PrintField(GPID, 19, 2, Image.FromStream(ms), fontHeading, e, BorderXLft + PrintWidth - picSignImgWidth - 1, YPos + 2, BorderXLft + PrintWidth - picSignImgWidth - 2, YPos + 2, picSignImgWidth, picSignImgHeight, False, True, 0, 0)
-                    ms.Close()
+                    Using ms As New IO.MemoryStream(arrImage)
+                        Using imgPhoto As Image = Image.FromStream(ms)
+                            Call PrintField(GPID, 19, 2, imgPhoto, fontHeading, e, BorderXLft + PrintWidth - picSignImgWidth - 1, YPos + 2, BorderXLft + PrintWidth - picSignImgWidth - 2, YPos + 2, picSignImgWidth, picSignImgHeight, False, True, 0, 0)
+                        End Using
+                    End Using
                 End If
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 1 * iSpace)
-                Call PrintField(GPID, 5, 4, dsPrintGatePassHdr(0).Item("Organization").ToString, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 125, 12, True, False, 0, 0)
+                Call PrintField(GPID, 5, 4, dsPrintGatePassHdr(0).Item("Organization").ToString, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 125, 12, True, False, 0, 0)
 
                 Dim A As String = ""
                 ' The comma separator is used only when both parts are non-empty. For example
@@ -152,7 +155,7 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 9, 1, dsPrintGatePassHdr(0).Item("VisitType").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 155 + 45 = 200, and the next block starts at 203.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), BorderXLft, YPos + 3 * iSpace, BorderXLft + PrintWidth, YPos + 3 * iSpace)
+                e.Graphics.DrawLine(penRule, BorderXLft, YPos + 3 * iSpace, BorderXLft + PrintWidth, YPos + 3 * iSpace)
 
                 YPos = YPos + 3 * iSpace + 3
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
@@ -160,20 +163,20 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 1 * iSpace)
                 Dim sEmpName As String = ""
-                ' EmpToMeet is read without ToString, so a null host raises an exception that ends
-                ' in the Catch branch.
-                sEmpName = dsPrintGatePassHdr(0).Item("EmpToMeet")
-                ' Names longer than 17 characters are cut to their first 16. A name of exactly 17
+                ' EmpToMeet is read with ToString, so a null host gives an empty
+                ' name.
+                sEmpName = dsPrintGatePassHdr(0).Item("EmpToMeet").ToString
+                ' Names longer than 17 characters are cut to their first 17. A name of exactly 17
                 ' characters is printed whole.
                 If sEmpName.Length > 17 Then
-                    sEmpName = sEmpName.Substring(0, 16)
+                    sEmpName = sEmpName.Substring(0, 17)
                 End If
-                Call PrintField(GPID, 12, 1, sEmpName, New Font(fontHeading, FontStyle.Bold), e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, 12, 1, sEmpName, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The Isnull in the query makes this value a string, never DBNull. When it is
                 ' non-empty, " at location" is printed on the host's row starting at x 220.
                 If dsPrintGatePassHdr(0).Item("MeetingLocation") <> "" Then
-                    Call PrintField(GPID, 35, 1, " at " & dsPrintGatePassHdr(0).Item("MeetingLocation"), New Font(fontHeading, FontStyle.Regular), e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 220, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
+                    Call PrintField(GPID, 35, 1, " at " & dsPrintGatePassHdr(0).Item("MeetingLocation"), fontHeading, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 220, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 2 * iSpace)
@@ -183,7 +186,7 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 10, 1, dsPrintGatePassHdr(0).Item("Purpose").ToString, fontHeading, e, BorderXLft + 2, YPos + 3 * iSpace, BorderXLft + 100, YPos + 3 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 203 + 60 = 263, and the material block starts at 266.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), BorderXLft, YPos + 4 * iSpace, BorderXLft + PrintWidth, YPos + 4 * iSpace)
+                e.Graphics.DrawLine(penRule, BorderXLft, YPos + 4 * iSpace, BorderXLft + PrintWidth, YPos + 4 * iSpace)
 
                 YPos = YPos + 4 * iSpace + 3
                 strLine = "Material with the visitor : " & dsPrintGatePassHdr(0).Item("MaterialWithVisitor").ToString
@@ -197,7 +200,7 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 36, 1, dsPrintGatePassHdr(0).Item("Remarks").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace - 5, BorderXLft + 125, YPos + 2 * iSpace - 5, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 266 + 40 = 306, and the signature block starts at 311.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), BorderXLft, YPos + iSpace + 25, BorderXLft + PrintWidth, YPos + iSpace + 25)
+                e.Graphics.DrawLine(penRule, BorderXLft, YPos + iSpace + 25, BorderXLft + PrintWidth, YPos + iSpace + 25)
 
                 YPos = YPos + iSpace + 30
 
@@ -213,7 +216,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(IIf(IsDBNull(dsPrintGatePassHdr(0).Item("Designation")), "", dsPrintGatePassHdr(0).Item("Designation") & " , ") & dsPrintGatePassHdr(0).Item("Department"), fontSmall, Brushes.Black, BorderXLft + PrintWidth / 2, YPos + iSpace + 3, p_style)
 
                 ' The final rule sits at 311 + 30 = 341, and the barcode row starts at 346.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), BorderXLft, YPos + 2 * iSpace, BorderXLft + PrintWidth, YPos + 2 * iSpace)
+                e.Graphics.DrawLine(penRule, BorderXLft, YPos + 2 * iSpace, BorderXLft + PrintWidth, YPos + 2 * iSpace)
 
                 YPos = YPos + 2 * iSpace + 5
 
@@ -224,7 +227,7 @@ Partial Public Class clsGatePass
                 strPrintidline = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(strPrintidline))).ToString & strPrintidline & "*"
 
                 ' The second x is 0 + (340 / 2 - 70) = 100.
-                Call PrintField(GPID, 22, 3, strPrintidline, New Font("Arial", 7, FontStyle.Regular), e, BorderXLft + 2, YPos, BorderXLft + (PrintWidth / 2 - 70), YPos, 0, 0, False, True, 0, 0)
+                Call PrintField(GPID, 22, 3, strPrintidline, fontSmall, e, BorderXLft + 2, YPos, BorderXLft + (PrintWidth / 2 - 70), YPos, 0, 0, False, True, 0, 0)
 
                 ' The view is disposed only on this successful path.
                 dsPrintGatePassHdr.Dispose()
@@ -240,6 +243,11 @@ Partial Public Class clsGatePass
             ' the stack trace are doubled so they stay inside the SQL string literals.
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
+        Finally
+            fontHeading.Dispose()
+            fontSmall.Dispose()
+            fontBold.Dispose()
+            penRule.Dispose()
         End Try
     End Sub
 #End Region
