@@ -78,10 +78,13 @@ Partial Public Class clsGatePass
                 If Not (IsDBNull(ds(0)("CompanyLogo"))) Then
                     Dim imgSig() As Byte
                     imgSig = ds(0)("CompanyLogo")
-                    Dim ms As New MemoryStream(imgSig)
-                    ' The logo is drawn at a fixed 50 by 50 in the top-left corner, whatever its
-                    ' own size.
-                    e.Graphics.DrawImage(Image.FromStream(ms), leftMargin + 5, topMargin + 2 - 5, 50, 50)
+                    Using ms As New MemoryStream(imgSig)
+                        ' The logo is drawn at a fixed 50 by 50 in the top-left corner, whatever its
+                        ' own size.
+                        Using imgLogo As Image = Image.FromStream(ms)
+                            e.Graphics.DrawImage(imgLogo, leftMargin + 5, topMargin + 2 - 5, 50, 50)
+                        End Using
+                    End Using
                 End If
                 e.Graphics.DrawString(ds(0)("CompanyName").ToString, New Font("Arial", 13, FontStyle.Bold), Brushes.Black, New RectangleF(leftMargin + 105, topMargin - 4, totalWidth - 88, 18))
                 e.Graphics.DrawString(ds(0)("CompanyAddress").ToString, FontFld, Brushes.Black, New RectangleF(leftMargin + 60, topMargin + ht - 2, totalWidth - 112, 34), sf)
@@ -99,9 +102,9 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 210, LineTop)
                 PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 160, LineTop, leftMargin + 215, LineTop)
-                ' Date and time are joined into one string before CDate. The "hh" pattern gives a
-                ' 12-hour clock without AM or PM, so a visit at 14:30 prints 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "hh:mm"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 275, LineTop, leftMargin + 275, LineTop, 0, 0, False, True)
+                ' Date and time are joined into one string before CDate. The "HH" pattern gives a
+                ' 24-hour clock, so a visit at 14:30 prints 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 275, LineTop, leftMargin + 275, LineTop, 0, 0, False, True)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), leftMargin + 1, LineTop + (1 * ht), leftMargin + totalWidth, LineTop + (1 * ht))
                 ' Moves to y 68 for the visitor block: 50 + 15 + 3.
@@ -117,7 +120,9 @@ Partial Public Class clsGatePass
 
                     ' The photo is placed 100 by 100 against the right border, from x 239 to 339,
                     ' so it sits beside the visitor rows.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), FontLbl, e, leftMargin + totalWidth - intMaxImgwidth - 1, LineTop + 2, leftMargin + totalWidth - intMaxImgwidth - 2, LineTop + 2, intMaxImgwidth, intMaxImgheight, False, True)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(GPID, 19, 2, imgPhoto, FontLbl, e, leftMargin + totalWidth - intMaxImgwidth - 1, LineTop + 2, leftMargin + totalWidth - intMaxImgwidth - 2, LineTop + 2, intMaxImgwidth, intMaxImgheight, False, True)
+                    End Using
 
                     ms.Close()
                 End If
@@ -152,12 +157,12 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (1 * ht))
                 Dim strNew As String = ""
-                ' CStr on a DBNull host raises an exception, which ends up in the Catch block.
+                ' A DBNull host gives an empty name through ToString.
                 ' Names of 17 characters or fewer pass whole, while longer ones keep their first
-                ' 16, so a 20-character name prints 16.
-                strNew = CStr(ds(0)("EmpToMeet"))
+                ' 17, so a 20-character name prints 17.
+                strNew = ds(0)("EmpToMeet").ToString
                 If strNew.Length > 17 Then
-                    strNew = strNew.Substring(0, 16)
+                    strNew = strNew.Substring(0, 17)
                 End If
                 PrintField(GPID, 12, 1, strNew, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht))
                 ' MeetingLocation and Department come from Isnull(...,'') in the query, so they
@@ -204,9 +209,9 @@ Partial Public Class clsGatePass
                 LineTop = LineTop + (2 * ht) + 5
                 strSql = ds(0)("TranId").ToString
                 ' The TranId is left-padded with zeros to six digits and wrapped in asterisks, so
-                ' 427 becomes "*000427*". A TranId longer than six digits gives Mid a negative
-                ' length, which throws, and the Catch block logs it.
-                strSql = "*" & (Mid("000000", 1, (6 - Len(strSql)))).ToString & strSql & "*"
+                ' 427 becomes "*000427*". A TranId of six digits or more gets no padding and is
+                ' kept whole.
+                strSql = "*" & (Mid("000000", 1, Math.Max(0, 6 - Len(strSql)))).ToString & strSql & "*"
                 ' The barcode starts 70 units left of the card's centre, at y 329 below the last
                 ' divider.
                 PrintField(GPID, 22, 3, strSql, New Font("Arial", 7, FontStyle.Regular), e, leftMargin + 2, LineTop, leftMargin + (totalWidth / 2 - 70), LineTop, 0, 0, False, True)
