@@ -16,11 +16,13 @@ Partial Public Class clsGatePass
         Dim strSqlQry As String = ""
         Dim stringtemp As String = ""
         Dim datviewGatePass As New DataView
-        ' drawFont8 is the body font; it is wrapped in New Font(..., FontStyle.Bold) wherever a
+        ' drawFont8 is the body font; its bold form drawFont8B is used wherever a
         ' value must stand out.
         Dim drawFont8 As New Font("Arial", 8, FontStyle.Regular)
         Dim drawFont7 As New Font("Arial", 7, FontStyle.Regular)
         Dim drawFont75 As New Font("Arial", 7, FontStyle.Regular)
+        Dim drawFont8B As New Font(drawFont8, FontStyle.Bold)
+        Dim penBlack As New Pen(Brushes.Black)
         Dim intMarginTopP As Integer = 5
         Dim intMarginLeftP As Integer = 0
         ' With both margins the card area is 340 wide and 394 - 10 = 384 high.
@@ -37,7 +39,7 @@ Partial Public Class clsGatePass
         Dim intMaxPhotoWidth As Int16 = 100
 
         ' Border at x = 1, y = 1, 340 wide and 382 high, framing the whole card.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), intMarginLeftP + 1, intMarginTopP - 4, intWidthP, intHeightP - 2)
+        e.Graphics.DrawRectangle(penBlack, intMarginLeftP + 1, intMarginTopP - 4, intWidthP, intHeightP - 2)
 
         ' Centred, top-aligned layout shared by the company address, host name and designation
         ' lines; FitBlackBox lets glyphs overhang the layout box.
@@ -87,7 +89,9 @@ Partial Public Class clsGatePass
                     Dim mstream As New System.IO.MemoryStream(data)
                     ' Logo is squeezed into 50 by 50 at x = 5, y = 5 + 2 - 5 = 2, left of the
                     ' company name.
-                    e.Graphics.DrawImage(Image.FromStream(mstream), intMarginLeftP + 5, intMarginTopP + 2 - 5, 50, 50)
+                    Using imgLogo As Image = Image.FromStream(mstream)
+                        e.Graphics.DrawImage(imgLogo, intMarginLeftP + 5, intMarginTopP + 2 - 5, 50, 50)
+                    End Using
                 End If
 
                 'Print Company name
@@ -98,37 +102,39 @@ Partial Public Class clsGatePass
 
 
                 'Print TokenNo
-                PrintField(GPID, 2, 1, datviewGatePass(0)("TokenNo").ToString, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 225, intMarginTopP + (1 * VerticalFactor) + 18, intMarginLeftP + 285, intMarginTopP + (1 * VerticalFactor) + 18)
+                PrintField(GPID, 2, 1, datviewGatePass(0)("TokenNo").ToString, drawFont8B, e, intMarginLeftP + 225, intMarginTopP + (1 * VerticalFactor) + 18, intMarginLeftP + 285, intMarginTopP + (1 * VerticalFactor) + 18)
                 intYST = intMarginTopP + 45
                 ' Each colon is drawn at x = 95, between the two x positions given to the
                 ' following PrintField (2 and 100).
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 1, 1, datviewGatePass(0)("TranId").ToString, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
+                PrintField(GPID, 1, 1, datviewGatePass(0)("TranId").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 210, intYST)
                 ' Visit date printed day first, e.g. 7 March 2024 becomes "07/03/2024".
-                PrintField(GPID, 3, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
+                PrintField(GPID, 3, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, drawFont8B, e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
 
-                ' Date and time strings are joined and parsed as one value; "hh" is a 12-hour hour
-                ' with no AM/PM, so 14:30 prints as "02:30".
-                PrintField(GPID, 20, 1, Format(CDate(datviewGatePass(0)("VisitDate") & " " & datviewGatePass(0)("VisitTime")), "hh:mm"), New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 275, intYST, intMarginLeftP + 275, intYST, 0, 0, False, True)
+                ' Date and time strings are joined and parsed as one value; "HH" is a 24-hour hour,
+                ' so 14:30 prints as "14:30".
+                PrintField(GPID, 20, 1, Format(CDate(datviewGatePass(0)("VisitDate") & " " & datviewGatePass(0)("VisitTime")), "HH:mm"), drawFont8B, e, intMarginLeftP + 275, intYST, intMarginLeftP + 275, intYST, 0, 0, False, True)
 
                 ' Separator at y = 65; the cursor then moves to 68 for the visitor block.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intMarginLeftP + 1, intYST + (1 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (1 * VerticalFactor))
+                e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + (1 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (1 * VerticalFactor))
                 intYST = intYST + (1 * VerticalFactor) + 3
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 4, 4, datviewGatePass(0)("VisitorName").ToString, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST, 125, 12)
+                PrintField(GPID, 4, 4, datviewGatePass(0)("VisitorName").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST, 125, 12)
 
                 If Not IsDBNull(datviewGatePass(0)("VisitorPhoto")) Then
                     Dim data As Byte() = CType(datviewGatePass(0)("VisitorPhoto"), Byte())
                     Dim mstream As New System.IO.MemoryStream(data)
                     ' The stream is closed as soon as PrintField returns, so the photo has to be
                     ' drawn within that call.
-                    PrintField(GPID, 19, 2, Image.FromStream(mstream), drawFont8, e, intMarginLeftP + intWidthP - intMaxPhotoWidth - 1, intYST + 2, intMarginLeftP + intWidthP - intMaxPhotoWidth - 2, intYST + 2, intMaxPhotoWidth, intMaxPhotoHeight, False, True)
+                    Using imgPhoto As Image = Image.FromStream(mstream)
+                        PrintField(GPID, 19, 2, imgPhoto, drawFont8, e, intMarginLeftP + intWidthP - intMaxPhotoWidth - 1, intYST + 2, intMarginLeftP + intWidthP - intMaxPhotoWidth - 2, intYST + 2, intMaxPhotoWidth, intMaxPhotoHeight, False, True)
+                    End Using
                     mstream.Close()
                 End If
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (1 * VerticalFactor))
-                PrintField(GPID, 5, 4, datviewGatePass(0)("Organization").ToString, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor), 125, 12)
+                PrintField(GPID, 5, 4, datviewGatePass(0)("Organization").ToString, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor), 125, 12)
 
                 Dim temp As String = ""
                 ' The ", " separator is used only when both address and city are present; with
@@ -153,7 +159,7 @@ Partial Public Class clsGatePass
 
                 ' Separator at 138 + 45 = 183, closing the phone, vehicle and visit-type rows; the
                 ' cursor then moves to 186.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intMarginLeftP + 1, intYST + (3 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (3 * VerticalFactor))
+                e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + (3 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (3 * VerticalFactor))
 
                 intYST = intYST + (3 * VerticalFactor) + 3
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
@@ -161,17 +167,17 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (1 * VerticalFactor))
                 Dim Remp As String = ""
-                Remp = datviewGatePass(0)("EmpToMeet")
-                ' Names longer than 17 characters are cut to their first 16, e.g. a 20-character
-                ' name prints 16; a name of exactly 17 is kept whole.
+                Remp = datviewGatePass(0)("EmpToMeet").ToString
+                ' Names longer than 17 characters are cut to their first 17, e.g. a 20-character
+                ' name prints 17; a name of exactly 17 is kept whole.
                 If Remp.Length > 17 Then
-                    Remp = Remp.Substring(0, 16)
+                    Remp = Remp.Substring(0, 17)
                 End If
-                PrintField(GPID, 12, 1, Remp, New Font(drawFont8, FontStyle.Bold), e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
+                PrintField(GPID, 12, 1, Remp, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
                 ' The query turns a missing location into "", so " at ..." is added only when a
                 ' location is set, to the right at x = 220.
                 If datviewGatePass(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & datviewGatePass(0)("MeetingLocation"), New Font(drawFont8, FontStyle.Regular), e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 220, intYST + (1 * VerticalFactor), 125, 10, False, True)
+                    PrintField(GPID, 35, 4, " at " & datviewGatePass(0)("MeetingLocation"), drawFont8, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 220, intYST + (1 * VerticalFactor), 125, 10, False, True)
                 End If
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (2 * VerticalFactor))
@@ -183,7 +189,7 @@ Partial Public Class clsGatePass
 
                 ' Separator at 186 + 60 = 246; the cursor then moves to 249 for the material
                 ' block.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intMarginLeftP + 1, intYST + (4 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (4 * VerticalFactor))
+                e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + (4 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (4 * VerticalFactor))
 
                 intYST = intYST + (4 * VerticalFactor) + 3
 
@@ -195,7 +201,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 119, intYST + (2 * VerticalFactor) - 5)
                 PrintField(GPID, 36, 1, datviewGatePass(0)("Remarks").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor) - 5, intMarginLeftP + 125, intYST + (2 * VerticalFactor) - 5)
                 ' Separator at 249 + 40 = 289, just under the remarks line.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intMarginLeftP + 1, intYST + VerticalFactor + 25, intMarginLeftP + intWidthP, intYST + VerticalFactor + 25)
+                e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + VerticalFactor + 25, intMarginLeftP + intWidthP, intYST + VerticalFactor + 25)
 
                 ' Cursor moves to 249 + 45 = 294, so the signature captions print at 302.
                 intYST = intYST + VerticalFactor + 30
@@ -210,18 +216,17 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(IIf(IsDBNull(datviewGatePass(0)("Designation")), "", datviewGatePass(0)("Designation") & " , ") & datviewGatePass(0)("Department"), drawFont75, Brushes.Black, intMarginLeftP + (intWidthP / 2), intYST + VerticalFactor + 3, strFormat)
 
                 ' Separator at 294 + 30 = 324; the barcode row then starts at 329.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intMarginLeftP + 1, intYST + (2 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (2 * VerticalFactor))
+                e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + (2 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (2 * VerticalFactor))
 
                 intYST = intYST + (2 * VerticalFactor) + 5
 
                 'Print BarCode
                 Dim strBarCode As String = datviewGatePass(0)("TranId").ToString
                 ' Transaction id is left-padded with zeros to six digits and framed by asterisks,
-                ' e.g. 123 becomes "*000123*". An id longer than six digits makes Mid's length
-                ' negative, which raises an error handled by the Catch block.
-                strBarCode = "*" & Mid("000000", 1, 6 - Len(strBarCode)).ToString & strBarCode & "*"
+                ' e.g. 123 becomes "*000123*". An id longer than six digits is used as it is.
+                strBarCode = "*" & strBarCode.PadLeft(6, "0"c) & "*"
                 ' intWidthP / 2 is a Double, so the x is CInt(170 - 70) = 100.
-                PrintField(GPID, 22, 3, strBarCode, New Font("Arial", 7, FontStyle.Regular), e, intMarginLeftP + 2, intYST, CInt(intMarginLeftP + ((intWidthP / 2) - 70)), intYST, 0, 0, False, True)
+                PrintField(GPID, 22, 3, strBarCode, drawFont7, e, intMarginLeftP + 2, intYST, CInt(intMarginLeftP + ((intWidthP / 2) - 70)), intYST, 0, 0, False, True)
 
                 'disposing code
                 datviewGatePass.Dispose()
@@ -237,6 +242,11 @@ Partial Public Class clsGatePass
             'code for writing all the errors that occurs during the program execution to the table ErrorLog with the error and other information.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
         End Try
+        drawFont8.Dispose()
+        drawFont7.Dispose()
+        drawFont75.Dispose()
+        drawFont8B.Dispose()
+        penBlack.Dispose()
 
 
     End Sub
