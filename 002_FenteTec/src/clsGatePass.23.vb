@@ -49,25 +49,26 @@ Partial Public Class clsGatePass
             "left join tbl_Categories ML on ML.CategoryId = TR.MeetingLocation and ML.CategoryType='Meeting Location' " & vbNewLine & _
             "where TR.TranId=" & intRowid
             ' tbl_Parameters is joined by a comma, so every parameter row pairs with the
-            ' transaction, and each left join can add rows when it matches more than once. The
-            ' Rows.Count = 1 test below therefore needs one parameter row and at most one match
-            ' per join. VisitDate comes back as dd/mm/yyyy text (style 103).
+            ' transaction, and each left join can add rows when it matches more than once. Only
+            ' the first row is printed. VisitDate comes back as dd/mm/yyyy text (style 103).
             Dim dtPrintDetailsM As DataTable = clsFuncObj.GetDataset(strSqlM).Tables(0)
-            ' A result of two or more rows matches neither branch, so nothing is printed and
-            ' nothing is logged.
-            If dtPrintDetailsM.Rows.Count = 1 Then
+            ' At least one row is required to print; zero rows are logged below.
+            If dtPrintDetailsM.Rows.Count >= 1 Then
                 ''Meeting Details 
                 If Not (IsDBNull(dtPrintDetailsM.Rows(0).Item("VisitorPhoto"))) Then
                     ''----------- Print the Photo ----------
                     Dim b() As Byte = dtPrintDetailsM.Rows(0).Item("VisitorPhoto")
                     ' The stream stays open until PrintField returns, because an Image made by
                     ' Image.FromStream needs its source stream for as long as it is drawn.
-                    Dim mstream As New System.IO.MemoryStream(b)
-                    ' The photo is 75 by 75 with its first point at (610, 100) and its second at
-                    ' (425, 19). With no photo stored, this call is skipped and the rest of the
-                    ' pass still prints.
-                    PrintField(GPID, 19, 2, Image.FromStream(mstream), ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 415, 19, ImgWt, ImgHt, False, True, 0, 0)
-                    mstream.Close()
+                    Using mstream As New System.IO.MemoryStream(b)
+                        ' The photo is 75 by 75 with its first point at (610, 100) and its second at
+                        ' (425, 19). With no photo stored, this call is skipped and the rest of the
+                        ' pass still prints.
+                        Using img As Image = Image.FromStream(mstream)
+                            PrintField(GPID, 19, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 415, 19, ImgWt, ImgHt, False, True, 0, 0)
+                        End Using
+                        mstream.Close()
+                    End Using
                 End If
                 ' Label calls give the first coordinate pair y = 5 + 1 * 15 + 10 = 30 and put the
                 ' row's y in the second pair, while value calls carry the row's y in both.
@@ -102,9 +103,8 @@ Partial Public Class clsGatePass
 
                 ' This pads the id to six digits and wraps it in asterisks. For TranId 42, Len is
                 ' 2, Mid("000000", 1, 4) gives "0000" and the result is "*000042*". A six-digit id
-                ' gets no padding. A longer id makes the Mid length negative, Mid raises an
-                ' exception, and control moves to the Catch block.
-                TranNo = "*" & Mid("000000", 1, 6 - Len(TranNo)).ToString & TranNo & "*"
+                ' gets no padding, and neither does a longer id, which is kept whole.
+                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))).ToString & TranNo & "*"
 
                 ' The padded number is placed at (355, 194), below the right-hand block and the
                 ' photo, and it is passed the 7-point Arial font.
@@ -171,17 +171,20 @@ Partial Public Class clsGatePass
             "left join tbl_Categories ML on ML.CategoryId = TR.MeetingLocation and ML.CategoryType='Meeting Location' " & vbNewLine & _
             "where TR.TranId=" & intRowid
             Dim dtPrintDetailsM As DataTable = clsFuncObj.GetDataset(strSqlM).Tables(0)
-            If dtPrintDetailsM.Rows.Count = 1 Then
+            If dtPrintDetailsM.Rows.Count >= 1 Then
                 ''Meeting Details 
                 If Not (IsDBNull(dtPrintDetailsM.Rows(0).Item("CompanyLogo"))) Then
                     ''----------- Print the company logo ----------
                     Dim b() As Byte = dtPrintDetailsM.Rows(0).Item("CompanyLogo")
-                    ' This logo stream is never closed, while the photo streams below are closed
-                    ' after PrintField.
-                    Dim mstream As New System.IO.MemoryStream(b)
-                    ' The logo is drawn at (208, 10), 85 by 85, which fills the space above the
-                    ' first row at y 98. With no logo stored, the frame and fields still print.
-                    e.Graphics.DrawImage(Image.FromStream(mstream), 208, 10, 85, 85)
+                    ' This logo stream is closed once the logo is drawn, as the photo streams
+                    ' below are closed after PrintField.
+                    Using mstream As New System.IO.MemoryStream(b)
+                        ' The logo is drawn at (208, 10), 85 by 85, which fills the space above the
+                        ' first row at y 98. With no logo stored, the frame and fields still print.
+                        Using logo As Image = Image.FromStream(mstream)
+                            e.Graphics.DrawImage(logo, 208, 10, 85, 85)
+                        End Using
+                    End Using
                 End If
 
                 ' The frame starts at (5, 5) and ends at x 515 and y 372, which encloses every
@@ -199,7 +202,9 @@ Partial Public Class clsGatePass
                     Dim mstream As New System.IO.MemoryStream(b)
                     ' It is the same photo placement as the other layout, except the second
                     ' coordinate pair is (410, 10) instead of (425, 19).
-                    PrintField(GPID, 19, 2, Image.FromStream(mstream), ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 400, 10, ImgWt, ImgHt, False, True, 0, 0)
+                    Using img As Image = Image.FromStream(mstream)
+                        PrintField(GPID, 19, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 400, 10, ImgWt, ImgHt, False, True, 0, 0)
+                    End Using
                     mstream.Close()
                 End If
                 PrintField(GPID, 4, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
@@ -222,8 +227,8 @@ Partial Public Class clsGatePass
                 TranNo = dtPrintDetailsM.Rows(0).Item("TranId").ToString
 
                 ' It is the same six-digit padding as before: "7" becomes "*000007*", and an id of
-                ' more than six characters raises the exception handled below.
-                TranNo = "*" & Mid("000000", 1, 6 - Len(TranNo)).ToString & TranNo & "*"
+                ' more than six characters is kept whole.
+                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))).ToString & TranNo & "*"
 
                 PrintField(GPID, 22, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
 
@@ -248,8 +253,8 @@ Partial Public Class clsGatePass
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
             ' This is the same logging as the other layout's handler, with quotes doubled in the
-            ' message and stack trace. The logo stream is left open when an exception is raised
-            ' after it is created.
+            ' message and stack trace. The logo stream is closed even when an exception is raised
+            ' while the logo is drawn.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString() & "')")
         End Try
     End Sub
