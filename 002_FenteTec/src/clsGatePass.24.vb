@@ -52,15 +52,18 @@ Partial Public Class clsGatePass
             ' Only the first table of the returned dataset is used.
             dtTable = clsFuncObj.GetDataset(strQry).Tables(0)
 
-            ' Exactly one row is required to print. Zero rows are logged below. Two or more rows
-            ' fall through both branches, so the page stays blank and nothing is logged.
-            If dtTable.Rows.Count = 1 Then
+            ' At least one row is required to print, and only the first row is used. Zero rows
+            ' are logged below.
+            If dtTable.Rows.Count >= 1 Then
                 If Not (IsDBNull(dtTable.Rows(0)("CompanyLogo"))) Then
                     img = DirectCast(dtTable.Rows(0)("CompanyLogo"), Byte())
                     Dim memlog = New MemoryStream(img)
                     ' The logo is scaled into an 85 by 85 square at x 155, near the middle of the
                     ' 370-wide border.
-                    e.Graphics.DrawImage(Image.FromStream(memlog), 155, 5, 85, 85)
+                    Using imgLogo As Image = Image.FromStream(memlog)
+                        e.Graphics.DrawImage(imgLogo, 155, 5, 85, 85)
+                    End Using
+                    memlog.Close()
                 End If
 
                 ' The border is 370 by 515, starting at (5, 1).
@@ -75,7 +78,9 @@ Partial Public Class clsGatePass
                     Dim memlog = New MemoryStream(img)
                     ' The photo position works out to x 5 + 400 - 75 - 5 = 325 and y 98 + 2 = 100,
                     ' with a size of 75 by 75.
-                    PrintField(GPID, 19, 2, Image.FromStream(memlog), font, e, intY + intWidth - intPhotoImgWidth - 5, intTopMargin + 2, intY + 290, 10, intPhotoImgWidth, intPhotoImgHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(memlog)
+                        PrintField(GPID, 19, 2, imgPhoto, font, e, intY + intWidth - intPhotoImgWidth - 5, intTopMargin + 2, intY + 290, 10, intPhotoImgWidth, intPhotoImgHeight, False, True, 0, 0)
+                    End Using
                     ' The stream is closed only after PrintField has used the image, because an
                     ' image made by Image.FromStream needs its stream open while it is drawn.
                     memlog.Close()
@@ -132,9 +137,9 @@ Partial Public Class clsGatePass
                 strBarCode = dtTable.Rows(0)("TranId").ToString
                 ' The id is left-padded with zeros to six digits and wrapped in asterisks, the
                 ' start and stop character used by Code 39. Example: TranId 4521 has length 4, so
-                ' Mid("000000", 1, 2) gives "00" and the result is "*004521*". A seven-digit id
-                ' makes the length -1, Mid throws, and the Catch block logs it.
-                strBarCode = "*" & Mid("000000", 1, 6 - Len(strBarCode)).ToString & strBarCode & "*"
+                ' Mid("000000", 1, 2) gives "00" and the result is "*004521*". Ids of seven or
+                ' more digits get no padding.
+                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))).ToString & strBarCode & "*"
 
                 ' The barcode text is passed with field number 22 and mode 3, in Arial 7 bold at y
                 ' 348.
