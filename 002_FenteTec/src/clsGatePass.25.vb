@@ -84,9 +84,9 @@ Partial Public Class clsGatePass
             ' per TranId.
             oDS = clsFuncObj.GetDataset(sSQL).Tables(0)
 
-            ' The pass is drawn only when exactly one row comes back; zero rows is logged below,
-            ' and more than one row draws nothing and logs nothing.
-            If oDS.Rows.Count = 1 Then
+            ' The pass is drawn from the first row when at least one row comes back; zero rows
+            ' is logged below.
+            If oDS.Rows.Count >= 1 Then
 
                 ' The logo is skipped when the column is null and drawn at x 10, y 4, scaled to 85
                 ' by 80.
@@ -94,7 +94,10 @@ Partial Public Class clsGatePass
                     bytImage = oDS.Rows(0).Item("CompanyLogo")
                     oStream = New System.IO.MemoryStream(bytImage)
                     '-- drawimage This image variable of type Bitmap can be returned from a function and also set to a Picturebox
-                    e.Graphics.DrawImage(System.Drawing.Bitmap.FromStream(oStream), LM + 5, 4, 85, 80)
+                    Using imgLogo As System.Drawing.Image = System.Drawing.Bitmap.FromStream(oStream)
+                        e.Graphics.DrawImage(imgLogo, LM + 5, 4, 85, 80)
+                    End Using
+                    oStream.Close()
                 End If
 
                 'Header
@@ -147,7 +150,9 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(oDS.Rows(0).Item("VisitorPhoto")) Then
                     bytImage = oDS.Rows(0).Item("VisitorPhoto")
                     oStream = New System.IO.MemoryStream(bytImage)
-                    PrintField(GPID, 19, 2, Bitmap.FromStream(oStream), myFont, e, LM + PW - IW - 5, HMargin + 2, LM + 275, HMargin + 30, IW, IH, False, True, 0, 0)
+                    Using imgPhoto As System.Drawing.Image = Bitmap.FromStream(oStream)
+                        PrintField(GPID, 19, 2, imgPhoto, myFont, e, LM + PW - IW - 5, HMargin + 2, LM + 275, HMargin + 30, IW, IH, False, True, 0, 0)
+                    End Using
                     ' The stream is closed once PrintField has been given the bitmap built from
                     ' it.
                     oStream.Close()
@@ -212,9 +217,8 @@ Partial Public Class clsGatePass
                 strToken = oDS.Rows(0).Item("TranId").ToString
                 ' Left pads the transaction number to six digits and wraps it in asterisks, e.g.
                 ' TranId 123 gives Len 3, Mid("000000", 1, 3) = "000", so the token is "*000123*".
-                ' Six digits give no padding, and seven or more make the Mid length negative,
-                ' which throws into the Catch block.
-                strToken = "*" + Mid("000000", 1, 6 - Len(strToken)).ToString + strToken + "*"
+                ' Six or more digits give no padding.
+                strToken = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(strToken))).ToString + strToken + "*"
 
 
                 ' The token is printed in a 7 point bold font at x 125, y 468, below the last
