@@ -83,8 +83,9 @@ where TR.TranId=" & intRowid
                 ' from the top-left corner.
                 If Not IsDBNull(dsDetails(0)("CompanyLogo")) Then
                     Dim LogoData As Byte() = CType(dsDetails(0)("CompanyLogo"), Byte())
-                    Dim Logo_Streaming_Data As New System.IO.MemoryStream(LogoData)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(Logo_Streaming_Data), PicMarginLeft, PicMarginTop, PicRectHeight, PicRectWidth)
+                    Using Logo_Streaming_Data As New System.IO.MemoryStream(LogoData), LogoImage As System.Drawing.Image = System.Drawing.Image.FromStream(Logo_Streaming_Data)
+                        e.Graphics.DrawImage(LogoImage, PicMarginLeft, PicMarginTop, PicRectHeight, PicRectWidth)
+                    End Using
                 End If
 
                 PicMarginLeft = intMarginLeft + 10
@@ -141,7 +142,7 @@ where TR.TranId=" & intRowid
                 PicMarginTop = PicMarginTop + 1.5 * intFontHt
                 ' A null VisitDate or InTime turns into an empty string, so CDate throws and the
                 ' catch block logs the error.
-                e.Graphics.DrawString(Format(CDate(dsDetails(0)("VisitDate").ToString), "dd/MM/yyyy") + " - " + Format(CDate(dsDetails(0)("InTime").ToString), "HH:mm tt"), fr_int_normal, Brushes.Black, intLineSpace, PicMarginTop)
+                e.Graphics.DrawString(Format(CDate(dsDetails(0)("VisitDate").ToString), "dd/MM/yyyy") + " - " + Format(CDate(dsDetails(0)("InTime").ToString), "hh:mm tt"), fr_int_normal, Brushes.Black, intLineSpace, PicMarginTop)
 
 
                 PicRectWidth = 113.385
@@ -156,7 +157,9 @@ where TR.TranId=" & intRowid
                 If Not IsDBNull(dsDetails(0)("VisitorPhoto")) Then
                 Dim MyData As Byte() = CType(dsDetails(0)("VisitorPhoto"), Byte())
                 Dim Streaming_Data As New System.IO.MemoryStream(MyData)
-                e.Graphics.DrawImage(System.Drawing.Image.FromStream(Streaming_Data), PicMarginLeft, PicMarginTop, PicRectHeight, PicRectWidth)
+                Using VisitorImage As System.Drawing.Image = System.Drawing.Image.FromStream(Streaming_Data)
+                    e.Graphics.DrawImage(VisitorImage, PicMarginLeft, PicMarginTop, PicRectHeight, PicRectWidth)
+                End Using
                 Streaming_Data.Close()
                 End If
                 dsDetails.Dispose()
@@ -172,6 +175,10 @@ where TR.TranId=" & intRowid
             ' Apostrophes in the message and the stack trace are doubled so that the text stays
             ' inside its SQL string literals.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString() & "')")
+        Finally
+            fr_int_normal.Dispose()
+            fr_int_Tiny.Dispose()
+            fr_int_bold.Dispose()
         End Try
     End Sub
 
