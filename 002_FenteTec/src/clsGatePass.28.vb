@@ -104,7 +104,10 @@ Partial Public Class clsGatePass
                     Dim ms As New MemoryStream(byteImg)
                     ' The logo is stretched into a fixed 100 x 50 box at (12, 10), to the left of
                     ' the centred title.
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(ms), LeftX + 2, StartY - 10, 100, 50)
+                    Dim imgLogo As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    e.Graphics.DrawImage(imgLogo, LeftX + 2, StartY - 10, 100, 50)
+                    imgLogo.Dispose()
+                    ms.Close()
                 End If
 
                 ' The title rectangle starts at x 110 and is PageWidth - 70 = 290 wide, so the
@@ -121,9 +124,9 @@ Partial Public Class clsGatePass
                 ' The date carries its own colon and is placed at x 220/275, further right on the
                 ' same row as the pass number.
                 PrintField(GPID, 3, 1, ": " & Format(CDate(rsGPPrint.Item(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 160 + 50, StartYC, LeftX + 215 + 50, StartYC, 0, 0, True, False, 0, 0)
-                ' VisitDate and VisitTime are joined into one string and parsed with CDate. "hh"
-                ' is the 12-hour clock and no AM/PM is printed, so 14:30 prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(rsGPPrint.Item(0).Item("VisitDate") & " " & rsGPPrint.Item(0).Item("VisitTime")), "hh:mm"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 275 + 60, StartYC, LeftX + 275 + 60, StartYC, 0, 0, False, True, 0, 0)
+                ' VisitDate and VisitTime are joined into one string and parsed with CDate. "HH"
+                ' is the 24-hour clock, so 14:30 prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(rsGPPrint.Item(0).Item("VisitDate") & " " & rsGPPrint.Item(0).Item("VisitTime")), "HH:mm"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 275 + 60, StartYC, LeftX + 275 + 60, StartYC, 0, 0, False, True, 0, 0)
                 ' This separator spans the left half from x 5 to 385 at y 65 + 15 = 80. The next
                 ' row starts 3 pixels lower, at 83.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), LeftX - 5, StartYC + 1 * Space, LeftX + PageWidth + 15, StartYC + 1 * Space)
@@ -160,7 +163,9 @@ Partial Public Class clsGatePass
                     ' The photo's left edge is 10 + 360 - 95 - 1 = 274, and it starts 2 pixels
                     ' below the name row. PicLeft (95) and PicTop (100) are passed as the box size
                     ' arguments. The stream is closed only after PrintField returns.
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(ms), fntGPName, e, LeftX + PageWidth - PicLeft - 1, StartYC + 2, LeftX + PageWidth - PicLeft + 10, StartYC + 2, PicLeft, PicTop, False, True, 0, 0)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(GPID, 19, 2, imgPhoto, fntGPName, e, LeftX + PageWidth - PicLeft - 1, StartYC + 2, LeftX + PageWidth - PicLeft + 10, StartYC + 2, PicLeft, PicTop, False, True, 0, 0)
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 1 * Space)
@@ -207,9 +212,8 @@ Partial Public Class clsGatePass
                 StartYC = StartYC + 4 * Space + 3
 
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC)
-                ' EmpToMeet is passed as the raw column value rather than a string, unlike most
-                ' other fields.
-                PrintField(GPID, 12, 4, rsGPPrint.Item(0).Item("EmpToMeet"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
+                PrintField(GPID, 12, 4, rsGPPrint.Item(0).Item("EmpToMeet").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
                 ' Because the query ISNULLs MeetingLocation to '', this comparison is false when
                 ' no location is set. Otherwise " at <location>" is drawn at x 230 in a 140 x 15
                 ' box on the host row.
