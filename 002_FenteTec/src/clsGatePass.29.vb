@@ -98,7 +98,10 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(DV(0)("CompanyLogo")) Then
                     bytImgContent = CType(DV(0)("CompanyLogo"), Byte())
                     mem = New System.IO.MemoryStream(bytImgContent)
-                    e.Graphics.DrawImage(Bitmap.FromStream(mem), intWidth + 2, CInt(intHeight - 10), 65, 50)
+                    Using imgLogo As Image = Bitmap.FromStream(mem)
+                        e.Graphics.DrawImage(imgLogo, intWidth + 2, CInt(intHeight - 10), 65, 50)
+                    End Using
+                    mem.Close()
                 End If
 
                 e.Graphics.DrawString(DV(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(intWidth + 84, CInt(intHeight - 5), intLabelWidth - 88, 15))
@@ -116,9 +119,9 @@ Partial Public Class clsGatePass
                 ' The date is printed as day/month/year, for example 05/03/2024 for 5 March.
                 PrintField(GPID, 3, 1, Format(CDate(DV(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 160, intTopPosition, intWidth + 215, intTopPosition, 0, 0, True)
 
-                ' Date and time are joined and parsed together, then formatted with "hh:mm". That
-                ' is a 12-hour clock with no AM/PM marker, so 14:30 prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(DV(0)("VisitDate") & " " & DV(0)("VisitTime")), "hh:mm"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 275, intTopPosition, intWidth + 275, intTopPosition, 0, 0, False, True)
+                ' Date and time are joined and parsed together, then formatted with "HH:mm". That
+                ' is a 24-hour clock, so 14:30 prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(DV(0)("VisitDate") & " " & DV(0)("VisitTime")), "HH:mm"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 275, intTopPosition, intWidth + 275, intTopPosition, 0, 0, False, True)
 
                 ' The separator spans x 5 to 345 (10 + 320 + 15), matching the border and the
                 ' divider, at y 80.
@@ -148,7 +151,9 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(DV(0)("VisitorPhoto")) Then
                     bytImgContent = CType(DV(0)("VisitorPhoto"), Byte())
                     mem = New System.IO.MemoryStream(bytImgContent)
-                    PrintField(GPID, 19, 2, Bitmap.FromStream(mem), fntLabelFont, e, intWidth + intLabelWidth - intImgWidth - 1, intTopPosition + 2, intWidth + intLabelWidth - intImgWidth + 10, intTopPosition + 2, intImgWidth, intImgHeight, False, True)
+                    Using imgPhoto As Image = Bitmap.FromStream(mem)
+                        PrintField(GPID, 19, 2, imgPhoto, fntLabelFont, e, intWidth + intLabelWidth - intImgWidth - 1, intTopPosition + 2, intWidth + intLabelWidth - intImgWidth + 10, intTopPosition + 2, intImgWidth, intImgHeight, False, True)
+                    End Using
                     ' The stream is closed only after the drawing call has finished with the
                     ' bitmap.
                     mem.Close()
@@ -197,7 +202,7 @@ Partial Public Class clsGatePass
 
                 intTopPosition = intTopPosition + (4 * intSpace) + 3
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition)
-                PrintField(GPID, 12, 4, DV(0)("EmpToMeet"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
+                PrintField(GPID, 12, 4, DV(0)("EmpToMeet").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
 
                 ' MeetingLocation is never DBNull because of the Isnull in the query. An empty
                 ' string suppresses the " at ..." suffix, which would otherwise sit at x 230 on
@@ -244,6 +249,7 @@ Partial Public Class clsGatePass
                 Dim LSF As New Font("Verdana", 10, FontStyle.Bold Or FontStyle.Underline, GraphicsUnit.Pixel)
                 e.Graphics.DrawString("General Instructions", LSF, Brushes.Black, intWidth - 5, CInt(intHeight - 3))
 
+                LSF.Dispose()
                 LSF = New Font("Verdana", 9.5, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' A 4-wide pen drawn around a 2 x 2 rectangle produces a solid dot, which serves
                 ' as the bullet.
@@ -299,6 +305,8 @@ Partial Public Class clsGatePass
                 ' The last box starts at y 15 + 21 * 14 = 309 and ends at 337, above the border's
                 ' bottom edge at 349.
                 e.Graphics.DrawString("This pass is non transferable and valid for a Day only.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (21 * intSpace), 325, CInt(intSpace * 2)))
+                LSF.Dispose()
+                penDarkGray.Dispose()
             Else
                 ' Records the empty result with the server time, myUserId, intRowid, fixed
                 ' description texts and the machine's first resolved address. The values are
