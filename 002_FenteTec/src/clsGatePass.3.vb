@@ -57,7 +57,7 @@ Partial Public Class clsGatePass
                 'Material carrying
                 PrintField(GPID, 14, 1, dv(0)("Materialwithvisitor").ToString, font, e, 50, intYStart + intYAdd * 10, 165, intYStart + intYAdd * 10, , , True, True)
                 'Expected Duration
-                PrintField(GPID, 23, 1, dv(0)("ExpectedDuration").ToString, font, e, 50, intYStart + intYAdd * 11, 140, intYStart + intYAdd * 10, , , True, True)
+                PrintField(GPID, 23, 1, dv(0)("ExpectedDuration").ToString, font, e, 50, intYStart + intYAdd * 11, 140, intYStart + intYAdd * 11, , , True, True)
 
             Else
                 ' A missing transaction is only logged, without a message box, and execution
@@ -72,6 +72,7 @@ Partial Public Class clsGatePass
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
 
             ' Leaving here skips both the employee step and the barcode step.
+            font.Dispose()
             Exit Sub
         End Try
 
@@ -120,6 +121,7 @@ Partial Public Class clsGatePass
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Employee Table','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
+            font.Dispose()
             Exit Sub
         End Try
 
@@ -127,18 +129,19 @@ Partial Public Class clsGatePass
             Try
 
                 ' Pads the id with leading zeros to six digits between asterisks: "123" gives
-                ' Mid("000000", 1, 3) = "000" and then "*000123*". A seven-digit id makes the Mid
-                ' length negative, which raises an ArgumentException that the handler below
-                ' catches and logs.
-                strTranId = "*" & Mid("000000", 1, 6 - Len(strTranId)).ToString & strTranId & "*"
+                ' Mid("000000", 1, 3) = "000" and then "*000123*". An id of seven or more digits
+                ' gets no padding and is used as it is.
+                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))).ToString & strTranId & "*"
                 ' The barcode uses 3 in the slot where every text field passes 1, and both of its
                 ' coordinate pairs are (90, 460).
                 PrintField(GPID, 22, 3, strTranId, font, e, 90, 460, 90, 460, , , False, True)
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Barcode in Gate Pass','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
+                font.Dispose()
                 Exit Sub
             End Try
         End If
+        font.Dispose()
     End Sub
 End Class
