@@ -30,6 +30,10 @@ Partial Public Class clsGatePass
         Dim oGateFont As New Font("Arial", 8, FontStyle.Regular)
         Dim FontCommon As New Font("Arial", 10, FontStyle.Regular)
         Dim Fontsmall As New Font("Arial", 7, FontStyle.Regular)
+        Dim FontHeader As New Font("Verdana", 10, FontStyle.Bold)
+        Dim FontVisitorType As New Font("Verdana", 9, FontStyle.Regular)
+        Dim FontTitle As New Font("Verdana", 9, FontStyle.Bold)
+        Dim oLinePen As New Pen(Brushes.Black)
 
         Dim TopMargin As Single
         Dim LeftMargin As Single
@@ -69,8 +73,8 @@ Partial Public Class clsGatePass
         dsData = New DataView
         ' The frame is two half-widths wide (740). The line at x = 370 splits it: text goes in the
         ' left half and the background bitmap in the right.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), LeftMargin, TopMargin, PrintWidth * 2 + LeftMargin, PrintHeight)
-        e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin + PrintWidth, TopMargin, PrintWidth + LeftMargin, TopMargin + PrintHeight)
+        e.Graphics.DrawRectangle(oLinePen, LeftMargin, TopMargin, PrintWidth * 2 + LeftMargin, PrintHeight)
+        e.Graphics.DrawLine(oLinePen, LeftMargin + PrintWidth, TopMargin, PrintWidth + LeftMargin, TopMargin + PrintHeight)
         Dim StrFormat1 As New StringFormat
         StrFormat1.LineAlignment = StringAlignment.Near
         ' Centred horizontally and top-aligned inside its rectangle; used for the company name,
@@ -131,7 +135,7 @@ Partial Public Class clsGatePass
 
                 ' The text box is PrintWidth minus the photo width, 370 - 100 = 270 wide and 25
                 ' tall, with the text centred in it.
-                e.Graphics.DrawString(StrContent, New Font("verdana", 10, FontStyle.Bold), Brushes.Black, _
+                e.Graphics.DrawString(StrContent, FontHeader, Brushes.Black, _
                 New RectangleF(LeftMargin, FromY, PrintWidth - (VisitorPhotoWidht), 25), StrFormat1)
 
                 ' The photo is optional, and a DBNull leaves its box blank. Otherwise it covers x
@@ -139,8 +143,11 @@ Partial Public Class clsGatePass
                 ' throw, which ends the drawing in the Catch.
                 If Not IsDBNull(dsData.Item(0)("VisitorPhoto")) Then
                     myByte = dsData.Item(0)("VisitorPhoto")
-                    Dim mystream As New MemoryStream(myByte)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(mystream), PrintSpan3, FromY, VisitorPhotoWidht, VisitorPhotoHeight)
+                    Using mystream As New MemoryStream(myByte)
+                        Using myPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mystream)
+                            e.Graphics.DrawImage(myPhoto, PrintSpan3, FromY, VisitorPhotoWidht, VisitorPhotoHeight)
+                        End Using
+                    End Using
                 End If
 
                 ' **************************************
@@ -152,17 +159,17 @@ Partial Public Class clsGatePass
                     StrContent = dsData.Item(0)("CompanyAddress").ToString
                 End If
 
-                e.Graphics.DrawString(StrContent, New Font("Verdana", 10, FontStyle.Bold), Brushes.Black, _
+                e.Graphics.DrawString(StrContent, FontHeader, Brushes.Black, _
                 New RectangleF(LeftMargin, FromY, PrintWidth - (VisitorPhotoWidht), 25), StrFormat1)
                 ' Running Y so far: 7.5 for the name and 30 for the address. Then 60 for the
                 ' visitor type, 75 for the title, and 115 for the gate and date row.
                 FromY = FromY + VerSpace * 2
 
-                e.Graphics.DrawString(dsData.Item(0)("Visitortype").ToString, New Font("Verdana", 9, FontStyle.Regular), Brushes.Black, _
+                e.Graphics.DrawString(dsData.Item(0)("Visitortype").ToString, FontVisitorType, Brushes.Black, _
                 New RectangleF(LeftMargin, FromY, PrintWidth, 15))
                 FromY = FromY + VerSpace * 1
 
-                e.Graphics.DrawString("Visitor Gate Pass", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, _
+                e.Graphics.DrawString("Visitor Gate Pass", FontTitle, Brushes.Black, _
                  New RectangleF(LeftMargin, FromY, PrintWidth - 20, 15), StrFormat1)
                 FromY = FromY + VerSpace * 2 + 10
 
@@ -195,16 +202,15 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("TIME", oGateFont, Brushes.Black, PrintSpan, FromY)
                 e.Graphics.DrawString(":", oGateFont, Brushes.Black, PrintSpan2, FromY)
                 ' The date and time texts are joined and reparsed under the current culture. The
-                ' result is shown with hh, a 12-hour clock with no AM/PM, so 14:30 prints as
-                ' 02:30.
-                e.Graphics.DrawString(Format(CDate(dsData.Item(0)("VisitDate") & " " & dsData.Item(0)("VisitTime")), "hh:mm"), oGateFont, Brushes.Black, PrintSpan3, FromY)
+                ' result is shown with HH, a 24-hour clock, so 14:30 prints as 14:30.
+                e.Graphics.DrawString(Format(CDate(dsData.Item(0)("VisitDate") & " " & dsData.Item(0)("VisitTime")), "HH:mm"), oGateFont, Brushes.Black, PrintSpan3, FromY)
 
                 ' VerSpace * 2 - 15 is one row of 15, which puts the first rule at 145, under the
                 ' 130 row.
                 FromY = FromY + VerSpace * 2 - 15
                 myUnderLine = 8
                 myUnderline2 = 100
-                e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
+                e.Graphics.DrawLine(oLinePen, LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
 
 
                 FromY = FromY + VerSpace * 1
@@ -238,7 +244,7 @@ Partial Public Class clsGatePass
 
                 FromY = FromY + VerSpace * 2 - 15
                 ' The second rule falls at 235, one row below the contact line at 220.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
+                e.Graphics.DrawLine(oLinePen, LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
                 FromY = FromY + VerSpace * 1
 
                 ' The host block fills rows 250, 265, 280 and 295.
@@ -266,7 +272,7 @@ Partial Public Class clsGatePass
 
                 FromY = FromY + VerSpace * 1
                 ' The third rule is at 310.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
+                e.Graphics.DrawLine(oLinePen, LeftMargin, FromY, LeftMargin + PrintWidth, FromY)
 
                 ' Adding 40 puts the signature labels at 350, 15 above the 365 bottom edge.
                 FromY = FromY + VerSpace * 2 + 10
@@ -274,10 +280,10 @@ Partial Public Class clsGatePass
                 getString = dsData.Item(0)("tranid").ToString
                 ' Pads the TranId with leading zeros to six characters and wraps it in asterisks.
                 ' For TranId 123, Mid("000000", 1, 3) gives "000", so the result is "*000123*".
-                myBarcode1 = "*" & Mid$("000000", 1, (6 - Len(getString))).ToString & getString & "*"
+                myBarcode1 = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(getString))).ToString & getString & "*"
                 ' The barcode text goes to PrintField at x 105, y 330, which is 20 above the
                 ' signature row.
-                PrintField(GPID, 22, 3, myBarcode1, New Font("arial", 7, FontStyle.Regular), e, Left2, FromY - 20, Left2, FromY - 20, 0, 0, False, True, 0, 0)
+                PrintField(GPID, 22, 3, myBarcode1, Fontsmall, e, Left2, FromY - 20, Left2, FromY - 20, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("VISITOR SIGN", oGateFont, Brushes.Black, PrintSpan3, FromY)
 
                 ' The view is disposed once the fields are drawn; nothing below reads it.
@@ -292,7 +298,9 @@ Partial Public Class clsGatePass
                 cropbaground = Application.StartupPath & "\Excel_Crop.BMP"
                 If System.IO.File.Exists(cropbaground) Then
                     ' Inset 5 units from the frame, at x 375 and y 5, and stretched to 360 by 355.
-                    e.Graphics.DrawImage(Image.FromFile(cropbaground), LeftMargin + PrintWidth + 5, TopMargin + 5, PrintWidth - 10, PrintHeight - 10)
+                    Using bgImage As Image = Image.FromFile(cropbaground)
+                        e.Graphics.DrawImage(bgImage, LeftMargin + PrintWidth + 5, TopMargin + 5, PrintWidth - 10, PrintHeight - 10)
+                    End Using
                 End If
 
             Else
@@ -310,6 +318,16 @@ Partial Public Class clsGatePass
             ' Single quotes in the message and stack trace are doubled so each stays inside its
             ' quoted SQL literal.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString & "')")
+        Finally
+            oGateFont.Dispose()
+            FontCommon.Dispose()
+            Fontsmall.Dispose()
+            FontHeader.Dispose()
+            FontVisitorType.Dispose()
+            FontTitle.Dispose()
+            oLinePen.Dispose()
+            StrFormat1.Dispose()
+            strFormat2.Dispose()
         End Try
 
     End Sub
