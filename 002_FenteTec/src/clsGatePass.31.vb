@@ -97,9 +97,9 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 210, intLastY)
                 ' CDate throws if VisitDate is DBNull, and control then goes to the Catch.
                 PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 160, intLastY, intStartX + 215, intLastY, 0, 0, True, False, 0, 0)
-                ' The date and VisitTime are joined into one string and parsed again. "hh" gives a
-                ' 12-hour clock with no AM/PM marker, so 14:30 prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm"), New Font(MyFont, FontStyle.Bold), e, intStartX + 275, intLastY, intStartX + 275, intLastY, 0, 0, False, True, 0, 0)
+                ' The date and VisitTime are joined into one string and parsed again. "HH" gives a
+                ' 24-hour clock, so 14:30 prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "HH:mm"), New Font(MyFont, FontStyle.Bold), e, intStartX + 275, intLastY, intStartX + 275, intLastY, 0, 0, False, True, 0, 0)
                 ' This separator falls at 50 + 15 = 65.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intStartX, intLastY + (1 * intLineHeight), intStartX + intPageWidth, intLastY + (1 * intLineHeight))
 
@@ -116,7 +116,9 @@ Partial Public Class clsGatePass
                     imgData = DirectCast(myDataView(0)("VisitorPhoto"), Byte())
                     Dim mstream As New System.IO.MemoryStream(imgData)
 
-                    PrintField(GPID, 19, 2, Bitmap.FromStream(mstream), MyFont, e, intStartX + intPageWidth - imgWidth - 1, intLastY + 2, intStartX + intPageWidth - imgWidth - 2, intLastY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                    Using bmpPhoto As Image = Bitmap.FromStream(mstream)
+                        PrintField(GPID, 19, 2, bmpPhoto, MyFont, e, intStartX + intPageWidth - imgWidth - 1, intLastY + 2, intStartX + intPageWidth - imgWidth - 2, intLastY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                    End Using
 
                     ' The stream is closed only after PrintField has returned, so the bitmap is
                     ' drawn while its source is still open.
@@ -157,7 +159,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 11, 1, myDataView(0)("PersonsAccompanying").ToString(), MyFont, e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (1 * intLineHeight))
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet"), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
                 ' This comparison works because the query uses Isnull to map a missing meeting
                 ' location to "". The " at ..." text is placed at x = 220 on the same row as the
                 ' host's name.
@@ -210,9 +212,8 @@ Partial Public Class clsGatePass
 
                 PassNo = myDataView(0)("TranId").ToString()
                 ' TranId is left-padded to six digits and wrapped in asterisks, so "123" becomes
-                ' "*000123*" and a six-digit id gets no padding. Seven or more digits make the Mid
-                ' length negative, which raises an exception that goes to the Catch.
-                PassNo = "*" + Mid("000000", 1, 6 - (Len(PassNo))).ToString() + PassNo + "*"
+                ' "*000123*" and an id of six or more digits gets no padding.
+                PassNo = "*" + Mid("000000", 1, Math.Max(0, 6 - (Len(PassNo)))).ToString() + PassNo + "*"
                 ' Dividing by 2 gives a Double, so CInt turns x = 0 + (170 - 70) = 100 back into
                 ' an integer.
                 PrintField(GPID, 22, 3, PassNo, New Font("Arial", 7, FontStyle.Regular), e, intStartX + 2, intLastY, CInt(intStartX + ((intPageWidth / 2) - 70)), intLastY, 0, 0, False, True, 0, 0)
@@ -254,6 +255,7 @@ Partial Public Class clsGatePass
                     ' Val turns the GatePassID value into a number before CInt.
                     GPID = CInt(Val(dr("GatePassID")))
                 End If
+                dr.Close()
             End If
 
             ' When no format row was found, GPID stays 0 and matches no branch, so nothing is
