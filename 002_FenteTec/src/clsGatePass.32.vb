@@ -100,7 +100,7 @@ Where TR.GatepassID = " & intRowid
                 PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Full-width rule from x = 0 to 340 at y = 50 + 15 = 65 closes the header block.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
 
                 ' Next block starts at 65 + 3 = 68, leaving a small gap below the rule.
                 CurrentY = CurrentY + 1 * CurrentLine + 3
@@ -120,7 +120,9 @@ Where TR.GatepassID = " & intRowid
                     Dim ms As MemoryStream = New MemoryStream(arrImage)
                     ' The 100 by 100 photo sits flush with the right edge: x = 340 - 100 - 1 =
                     ' 239, y = 68 + 2 = 70.
-                    PrintField(FormatId, 19, 2, System.Drawing.Image.FromStream(ms), TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(FormatId, 19, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
 
@@ -149,15 +151,15 @@ Where TR.GatepassID = " & intRowid
                 PrintField(FormatId, 9, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 ' Rule at 153 + 30 = 183 under phone and visit type.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
 
                 ' Host block starts at 183 + 3 = 186.
                 CurrentY = CurrentY + 2 * CurrentLine + 3
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                ' EmpToMeet is passed as the raw column value, without ToString, unlike most other
-                ' fields.
-                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, like most other fields, so a missing host
+                ' prints an empty name.
+                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
                 ' Department is never null here, because of the ISNULL in the query.
@@ -175,7 +177,7 @@ Where TR.GatepassID = " & intRowid
                 PrintField(FormatId, 3, 1, "From " & Format(drsTemp(0).Item("ValidFrom"), "dd/MM/yyyy") & "  To " & Format(drsTemp(0).Item("ValidUpto"), "dd/MM/yyyy"), TextFont, e, TopMargin + 2, CurrentY + 3 * CurrentLine, TopMargin + 100, CurrentY + 3 * CurrentLine, 0, 0, False, False, 0, 0)
 
                 ' Rule at 186 + 60 = 246 closes the host and validity block.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 4 * CurrentLine, TopMargin + PageWidth, CurrentY + 4 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 4 * CurrentLine, TopMargin + PageWidth, CurrentY + 4 * CurrentLine)
 
                 ' Signature block starts at 246 + 10 = 256, so the caption row below falls at 271.
                 CurrentY = CurrentY + 4 * CurrentLine + 10
@@ -187,7 +189,7 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString("(" & drsTemp(0).Item("EmpToMeet") & ")", TextFont, Brushes.Black, TopMargin + PageWidth - 5, CurrentY + CurrentLine, fmtRight)
 
                 ' Rule at 256 + 30 = 286 under the signature captions.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
 
                 ' Barcode row starts at 286 + 5 = 291.
                 CurrentY = CurrentY + 2 * CurrentLine + 5
@@ -286,7 +288,7 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 210, CurrentY)
                 PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
 
                 CurrentY = CurrentY + 1 * CurrentLine + 3
 
@@ -296,7 +298,9 @@ Where TR.GatepassID = " & intRowid
                 If Not IsDBNull(drsTemp(0).Item("VisitorPhoto")) Then
                     Dim arrImage() As Byte = CType(drsTemp(0).Item("VisitorPhoto"), Byte())
                     Dim ms As MemoryStream = New MemoryStream(arrImage)
-                    PrintField(FormatId, 19, 2, System.Drawing.Image.FromStream(ms), TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(FormatId, 19, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
 
@@ -317,12 +321,12 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
                 PrintField(FormatId, 9, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
 
                 CurrentY = CurrentY + 2 * CurrentLine + 3
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
                 PrintField(FormatId, 13, 1, drsTemp(0).Item("Department"), TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
@@ -334,7 +338,7 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 3 * CurrentLine)
                 PrintField(FormatId, 3, 1, "From " & Format(drsTemp(0).Item("ValidFrom"), "dd/MM/yyyy") & "  To " & Format(drsTemp(0).Item("ValidUpto"), "dd/MM/yyyy"), TextFont, e, TopMargin + 2, CurrentY + 3 * CurrentLine, TopMargin + 100, CurrentY + 3 * CurrentLine, 0, 0, False, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 4 * CurrentLine, TopMargin + PageWidth, CurrentY + 4 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 4 * CurrentLine, TopMargin + PageWidth, CurrentY + 4 * CurrentLine)
 
                 CurrentY = CurrentY + 4 * CurrentLine + 10
 
@@ -353,7 +357,7 @@ Where TR.GatepassID = " & intRowid
                 ' 168. A null Designation prints only the Department; otherwise the text is
                 ' "<designation> , <department>".
                 e.Graphics.DrawString(IIf(IsDBNull(drsTemp(0).Item("Designation")), "", drsTemp(0).Item("Designation") & " , ") & drsTemp(0).Item("Department"), TextFont7, Brushes.Black, TopMargin + (PageWidth / 2) - 2, CurrentY + CurrentLine + 3, fmt)
-                e.Graphics.DrawLine(New Pen(Brushes.Black), TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
+                e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
 
                 CurrentY = CurrentY + 2 * CurrentLine + 5
 
