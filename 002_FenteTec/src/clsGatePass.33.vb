@@ -34,7 +34,7 @@ Partial Public Class clsGatePass
         Dim strSQLQuery, strMessage, strPrint, strIDCardNo As String
         Dim StrFormat As StringFormat
         Dim dtvGatepassIssue As DataView
-        Dim dbfont, dbFontSmall As Font
+        Dim dbfont, dbFontSmall, dbFontBold As Font
         Dim iStartY, intTmpY, iStartX, iBreadth, iHeight, iMargin, iLeft As Integer
         Dim iHeaderDetailLen As Integer
         ' The photo is drawn as a 100 by 100 box against the right edge of the card.
@@ -47,6 +47,7 @@ Partial Public Class clsGatePass
 
         dbfont = New Font("Arial", 8, FontStyle.Regular)
         dbFontSmall = New Font("Arial", 7, FontStyle.Regular)
+        dbFontBold = New Font(dbfont, FontStyle.Bold)
         ' Layout units: iStartY 20 and iBreadth 10, so iHeight is 320 (used as the content width)
         ' and iMargin is 354 (used as the card height); iLeft 14 is the row spacing.
         iStartY = 20 'To store the Printed Y Coordinate
@@ -60,7 +61,7 @@ Partial Public Class clsGatePass
 
         ' With the values above, the border is the rectangle at (5,5), 340 wide and 364 high;
         ' iStartY is used as X and iBreadth as Y here.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), iStartY - 15, iBreadth - 5, iHeight + 20, iMargin + 10)
+        e.Graphics.DrawRectangle(Pens.Black, iStartY - 15, iBreadth - 5, iHeight + 20, iMargin + 10)
         StrFormat = New StringFormat
         StrFormat.LineAlignment = StringAlignment.Near
         ' Centre alignment places text centred on the X it is drawn at, which is how the host name
@@ -106,36 +107,38 @@ Partial Public Class clsGatePass
                 ' Header row at Y 65 (iStartY + 45); the colon at X 105 sits between the two X
                 ' positions given to PrintField (12 and 110); with GatepassID 42 and IssuedPassNo
                 ' 7 the text is "P42 - 7".
-                PrintField(FormatId, 1, 1, "P" & dtvGatepassIssue(0)("GatepassID").ToString & " - " & dtvGatepassIssue(0)("IssuedPassNo").ToString, New Font(dbfont, FontStyle.Bold), e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 1, 1, "P" & dtvGatepassIssue(0)("GatepassID").ToString & " - " & dtvGatepassIssue(0)("IssuedPassNo").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 210, intvGetValue)
                 ' CDate throws on a null IssDate, which sends control to the outer Catch and stops
                 ' the rest of the card.
-                PrintField(FormatId, 3, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(dbfont, FontStyle.Bold), e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy").ToString, dbFontBold, e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
 
                 ' The rule runs from X 5 to X 345, matching the border's left and right edges, one
                 ' row below the header (Y 79).
-                e.Graphics.DrawLine(New Pen(Brushes.Black), iBreadth - 5, intvGetValue + 1 * iLeft, iBreadth + iHeight + 15, intvGetValue + 1 * iLeft)
+                e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 1 * iLeft, iBreadth + iHeight + 15, intvGetValue + 1 * iLeft)
 
                 ' Next block starts 17 below the header row (one row plus a 3 pixel gap).
                 intvGetValue += ((1 * iLeft) + 3)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue)
-                PrintField(FormatId, 4, 4, dtvGatepassIssue(0)("VisitorName").ToString, New Font(dbfont, FontStyle.Bold), e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, 4, 4, dtvGatepassIssue(0)("VisitorName").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(dtvGatepassIssue(0)("VisitorPhoto")) Then
                     Dim bytes As Byte() = DirectCast(dtvGatepassIssue(0)("VisitorPhoto"), Byte())
                     ImageStream = New MemoryStream(bytes)
                     ' The photo's left edge is X 235 (10 + 320 - 100 + 5), so it ends at X 335
                     ' inside the border and shares rows with the name, organization and address.
-                    PrintField(FormatId, 19, 2, Image.FromStream(ImageStream), dbfont, e, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, intPhotoWidth, intPhotoHeight, False, True, 0, 0)
+                    Dim imgPhoto As Image = Image.FromStream(ImageStream)
+                    PrintField(FormatId, 19, 2, imgPhoto, dbfont, e, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, intPhotoWidth, intPhotoHeight, False, True, 0, 0)
+                    imgPhoto.Dispose()
                     ' The stream is closed only after PrintField returns, because an Image created
                     ' from a stream needs that stream open while it is drawn.
                     ImageStream.Close()
                 End If
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
-                PrintField(FormatId, 5, 4, dtvGatepassIssue(0)("Organization").ToString, New Font(dbfont, FontStyle.Bold), e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, 5, 4, dtvGatepassIssue(0)("Organization").ToString, dbFontBold, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 125, 12, True, False, 0, 0)
 
                 Dim CommaSepration As String = ""
                 ' The comma goes in only when both parts are present, so "Plot 5" and "Town" give
@@ -157,12 +160,12 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
                 PrintField(FormatId, 9, 1, dtvGatepassIssue(0)("VisitType").ToString, dbfont, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), iBreadth - 5, intvGetValue + 2 * iLeft, (iBreadth) + iHeight + 15, (intvGetValue + 2 * iLeft))
+                e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 2 * iLeft, (iBreadth) + iHeight + 15, (intvGetValue + 2 * iLeft))
 
 
                 intvGetValue = intvGetValue + (2 * iLeft) + 3
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue)
-                PrintField(FormatId, 12, 1, dtvGatepassIssue(0)("EmpToMeet"), New Font(dbfont, FontStyle.Bold), e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 12, 1, dtvGatepassIssue(0)("EmpToMeet").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
                 ' Department cannot be DBNull because the query wraps it in Isnull(..., '').
@@ -178,7 +181,7 @@ Partial Public Class clsGatePass
                 ' label is drawn directly just above instead of through PrintField.
                 PrintField(FormatId, 3, 1, "From " & Format(dtvGatepassIssue(0)("ValidFrom"), "dd/MM/yyyy") & "  To " & Format(dtvGatepassIssue(0)("ValidUpto"), "dd/MM/yyyy"), dbfont, e, iBreadth + 2, intvGetValue + 3 * iLeft, iBreadth + 100, intvGetValue + 3 * iLeft, 0, 0, False, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), iBreadth - 5, intvGetValue + 4 * iLeft, iBreadth + iHeight + 15, intvGetValue + 4 * iLeft)
+                e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 4 * iLeft, iBreadth + iHeight + 15, intvGetValue + 4 * iLeft)
 
                 ' Moves down 61 (4 rows plus 5) past the validity row and its rule.
                 intvGetValue = intvGetValue + (4 * iLeft + 5)
@@ -194,11 +197,11 @@ Partial Public Class clsGatePass
                         ' Assumes the label starts the remark, since "helmet no. :" is 12
                         ' characters; for "Helmet No. : H12 Box No. : B7" the next label is at
                         ' index 17, so Substring(12, 5) gives " H12 ", trimmed to "H12".
-                        HelmetNo = remark.Substring(12, remark.ToLower.IndexOf("box no.") - 12).Trim
+                        HelmetNo = remark.Substring(12, If(remark.ToLower.IndexOf("box no.") < 0, remark.Length, remark.ToLower.IndexOf("box no.")) - 12).Trim
                     End If
 
                     If remark.ToLower.Contains("helmet no.:") Then
-                        HelmetNo = remark.Substring(11, remark.ToLower.IndexOf("box no.") - 11)
+                        HelmetNo = remark.Substring(11, If(remark.ToLower.IndexOf("box no.") < 0, remark.Length, remark.ToLower.IndexOf("box no.")) - 11)
                     End If
 
                     If remark.ToLower.Contains("box no. :") Then
@@ -217,7 +220,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(HelmetNo, dbfont, Brushes.Black, iBreadth + 67, intvGetValue)
                 e.Graphics.DrawString("Camera Mobile Box No. : ", dbfont, Brushes.Black, iBreadth + 130, intvGetValue)
                 e.Graphics.DrawString(BoxNo, dbfont, Brushes.Black, iBreadth + 258, intvGetValue)
-                e.Graphics.DrawLine(New Pen(Brushes.Black), iBreadth - 5, intvGetValue + 1 * iLeft, iBreadth + iHeight + 15, intvGetValue + 1 * iLeft)
+                e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 1 * iLeft, iBreadth + iHeight + 15, intvGetValue + 1 * iLeft)
 
                 ' Moves down 38 (2 rows plus 10), leaving blank space above the captions for
                 ' handwritten signatures.
@@ -235,7 +238,7 @@ Partial Public Class clsGatePass
                 ' drawn in the 7 point font under the host name.
                 e.Graphics.DrawString(IIf(IsDBNull(dtvGatepassIssue(0)("Designation")), "", dtvGatepassIssue(0)("Designation") & " , ") & dtvGatepassIssue(0)("Department"), dbFontSmall, Brushes.Black, iBreadth + (iHeight / 2), intvGetValue + iLeft + 3, StrFormat)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), iBreadth - 5, intvGetValue + 2 * iLeft, iBreadth + iHeight + 15, intvGetValue + 2 * iLeft)
+                e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 2 * iLeft, iBreadth + iHeight + 15, intvGetValue + 2 * iLeft)
 
                 intvGetValue += (2 * iLeft) + 5
 
@@ -246,7 +249,7 @@ Partial Public Class clsGatePass
 
                 ' The barcode's second X is CInt(10 + (160 - 90)) = 80, drawn 5 below the current
                 ' row.
-                PrintField(FormatId, 22, 3, strGatePass, New Font("Arial", 7, FontStyle.Regular), e, iBreadth + 2, intvGetValue, CInt(iBreadth + (iHeight / 2 - 90)), intvGetValue + 5, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, 22, 3, strGatePass, dbFontSmall, e, iBreadth + 2, intvGetValue, CInt(iBreadth + (iHeight / 2 - 90)), intvGetValue + 5, 0, 0, False, True, 0, 0)
 
                 dtvGatepassIssue.Dispose()
             Else
@@ -267,6 +270,12 @@ Partial Public Class clsGatePass
             Me.clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & _
                             SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & _
                             Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName).AddressList(0).ToString() & "')")
+        Finally
+            dbFontBold.Dispose()
+            dbFontSmall.Dispose()
+            dbfont.Dispose()
+            StrFormat.Dispose()
+            strFormat2.Dispose()
         End Try
     End Sub
 
