@@ -79,7 +79,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 210, Y)
                 ' CDate throws on a null IssDate, which sends control to the Catch block and
                 ' leaves the card partly drawn.
-                PrintField(FormatId, 3, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy hh:mm").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
+                PrintField(FormatId, 3, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy HH:mm").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), startY - 5, Y + (1 * Offset), startY + pageWidth + 15, Y + (1 * Offset))
 
@@ -95,7 +95,9 @@ Partial Public Class clsGatePass
                     ' The photo box is 100 x 100 at x 10 + 320 - 100 - 1 = 229, reaching x 329,
                     ' and from y 85 to 185, so it sits beside the visitor, organisation and
                     ' address rows; the stream is closed once PrintField returns.
-                    PrintField(FormatId, 19, 2, System.Drawing.Image.FromStream(ms), printFont, e, startY + pageWidth - width - 1, Y + 2, startY + pageWidth - width - 2, Y + 2, width, height, False, True)
+                    Dim VisitorPic As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                    PrintField(FormatId, 19, 2, VisitorPic, printFont, e, startY + pageWidth - width - 1, Y + 2, startY + pageWidth - width - 2, Y + 2, width, height, False, True)
+                    VisitorPic.Dispose()
                     ms.Close()
                 End If
 
@@ -127,7 +129,7 @@ Partial Public Class clsGatePass
                 Y = Y + (2 * Offset) + 3
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y)
-                PrintField(FormatId, 12, 1, objReader(0).Item("EmpToMeet"), New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
+                PrintField(FormatId, 12, 1, objReader(0).Item("EmpToMeet").ToString, New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (1 * Offset))
                 PrintField(FormatId, 13, 1, objReader(0).Item("Department"), printFont, e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset))
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (2 * Offset))
