@@ -75,10 +75,13 @@ Partial Public Class clsGatePass
             If dtrPrint.Table.Rows.Count > 0 Then
                 If IsDBNull(dtrPrint(0)("CompanyLogo")) = False Then
                     Dim myData() As Byte = dtrPrint(0)("CompanyLogo")
-                    Dim ms As New IO.MemoryStream(myData)
-                    ' The logo is stretched into a fixed 65 x 50 box at (12, 10), in the top-left
-                    ' corner inside the border.
-                    e.Graphics.DrawImage(Image.FromStream(ms), iLeftMargin + 2, iTopMargin - 10, 65, 50)
+                    Using ms As New IO.MemoryStream(myData)
+                        Using imgLogo As Image = Image.FromStream(ms)
+                            ' The logo is stretched into a fixed 65 x 50 box at (12, 10), in the top-left
+                            ' corner inside the border.
+                            e.Graphics.DrawImage(imgLogo, iLeftMargin + 2, iTopMargin - 10, 65, 50)
+                        End Using
+                    End Using
                 End If
                 e.Graphics.DrawString(dtrPrint(0)("CompanyName").ToString, New Drawing.Font("Verdana", 9, FontStyle.Bold), System.Drawing.Brushes.Black, New RectangleF(iLeftMargin + 84, iTopMargin - 5, iFormWidth - 88, 15))
                 ' The title box starts at x = 140, y = 30, below the company name drawn at y = 15.
@@ -115,7 +118,9 @@ Partial Public Class clsGatePass
                     ' The photo's X is 10 + 320 - 100 - 1 = 229, so its 100-wide box ends at x =
                     ' 329, inside the divider. Starting at y = 85 and 100 high, it spans the name,
                     ' organisation, address, phone and ID proof rows.
-                    PrintField(FormatId, 19, 2, Image.FromStream(msImage), strFont, e, iLeftMargin + iFormWidth - iImageWidth - 1, iStartY + 2, iLeftMargin + iFormWidth - iImageWidth - 2, iStartY + 2, iImageWidth, iImageHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(msImage)
+                        PrintField(FormatId, 19, 2, imgPhoto, strFont, e, iLeftMargin + iFormWidth - iImageWidth - 1, iStartY + 2, iLeftMargin + iFormWidth - iImageWidth - 2, iStartY + 2, iImageWidth, iImageHeight, False, True, 0, 0)
+                    End Using
                     ' The stream is closed only after PrintField has drawn the image, because an
                     ' image loaded from a stream needs that stream open while it is used.
                     msImage.Close()
@@ -161,9 +166,9 @@ Partial Public Class clsGatePass
                 iStartY = iStartY + 2 * iLineSpacing + 3
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY)
-                ' The host name and department are passed as raw column objects, without ToString
-                ' like the other values.
-                PrintField(FormatId, 12, 1, dtrPrint(0)("EmpToMeet"), New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
+                ' The host name is passed through ToString, so a missing host prints an empty
+                ' name; the department is passed as the raw column object.
+                PrintField(FormatId, 12, 1, dtrPrint(0)("EmpToMeet").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 1 * iLineSpacing)
                 PrintField(FormatId, 13, 1, dtrPrint(0)("Department"), strFont, e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 0, 0, True, False, 0, 0)
