@@ -67,8 +67,9 @@ Partial Public Class clsGatePass
                     ' The logo bytes are decoded and stretched to 65 x 50 at (12, 10), whatever
                     ' the source image's aspect ratio.
                     Dim MyData() As Byte = ds(0)("CompanyLogo")
-                    Dim ms As New MemoryStream(MyData)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(ms), marginTop + 2, marginLeft - 10, 65, 50)
+                    Using ms As New MemoryStream(MyData), LogoImg As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        e.Graphics.DrawImage(LogoImg, marginTop + 2, marginLeft - 10, 65, 50)
+                    End Using
                 End If
                 ' The company name goes in a 232-wide (BoxWidth - 88), 15-high box at x = 94, to
                 ' the right of the logo.
@@ -103,12 +104,12 @@ Partial Public Class clsGatePass
                 ''***************photo
                 If Not IsDBNull(ds(0)("VisitorPhoto")) Then
                     Dim MyData() As Byte = ds(0)("VisitorPhoto")
-                    Dim ms As New MemoryStream(MyData)
+                    Using ms As New MemoryStream(MyData), PhotoImg As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
                     ' The photo is placed at x = 10 + 320 - 100 - 1 = 229, y = 85, at 100 x 100,
                     ' beside the name, organization and address rows. The stream is closed right
                     ' after PrintField returns, so the image has to be drawn within that call.
-                    PrintField(FormatId, 19, 2, System.Drawing.Image.FromStream(ms), Param_Font, e, (marginTop + BoxWidth - PicWidth - 1), objectGap + 2, marginTop + BoxWidth - PicWidth + 8, objectGap + 2, PicWidth, PicHeight, False, True, 0, 0)
-                    ms.Close()
+                    PrintField(FormatId, 19, 2, PhotoImg, Param_Font, e, (marginTop + BoxWidth - PicWidth - 1), objectGap + 2, marginTop + BoxWidth - PicWidth + 8, objectGap + 2, PicWidth, PicHeight, False, True, 0, 0)
+                    End Using
                 End If
                 
 
@@ -147,9 +148,9 @@ Partial Public Class clsGatePass
 
                 objectGap = objectGap + 2 * LineGap + 3
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap)
-                ' EmpToMeet is passed as the raw column value, so a pass with no matching host
-                ' hands PrintField a DBNull.
-                PrintField(FormatId, 12, 1, ds(0)("EmpToMeet"), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a pass with no matching host
+                ' prints an empty name.
+                PrintField(FormatId, 12, 1, ds(0)("EmpToMeet").ToString, New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 1 * LineGap)
                 ' Department is never DBNull here, because the query turns a missing department
@@ -319,7 +320,10 @@ Partial Public Class clsGatePass
                     Dim ms As New MemoryStream(MyData)
                     ' The logo is drawn 56 x 65 at x = 10 + 560 - 65 = 505, y = 10, which puts it
                     ' at the top right of the left half.
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(ms), marginTop + BoxWidth - 65, marginLeft - 10, 56, 65)
+                    Using LogoImg As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        e.Graphics.DrawImage(LogoImg, marginTop + BoxWidth - 65, marginLeft - 10, 56, 65)
+                    End Using
+                    ms.Dispose()
                 End If
                 
             Else
