@@ -91,8 +91,11 @@ Partial Public Class clsGatePass
                     ' The logo bytes are decoded by Image.FromStream and drawn at (5, 2), scaled
                     ' to 50 by 50, to the left of the company name, which starts at x 105.
                     ImgData = dvTempData(0)("CompanyLogo")
-                    Dim ms As New MemoryStream(ImgData)
-                    e.Graphics.DrawImage(Image.FromStream(ms), marginLeft + 5, marginTop + 2 - 5, 50, 50)
+                    Using ms As New MemoryStream(ImgData)
+                        Using imgLogo As Image = Image.FromStream(ms)
+                            e.Graphics.DrawImage(imgLogo, marginLeft + 5, marginTop + 2 - 5, 50, 50)
+                        End Using
+                    End Using
                 End If
 
                 'To Print CompanyName
@@ -133,7 +136,9 @@ Partial Public Class clsGatePass
                     ' The photo is right-aligned inside the border: x is 340 - 100 - 1 = 239 and y
                     ' is 70, and its 100 by 100 box covers the right side of the rows down to y
                     ' 170.
-                    PrintField(FormatId, 19, 2, Image.FromStream(ms), FieldFont, e, marginLeft + DW - PhotoWidth - 1, row0 + 2, marginLeft + DW - PhotoWidth - 2, row0 + 2, PhotoWidth, PhotoLength, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(FormatId, 19, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 1, row0 + 2, marginLeft + DW - PhotoWidth - 2, row0 + 2, PhotoWidth, PhotoLength, False, True, 0, 0)
+                    End Using
                     ' An image from Image.FromStream needs its stream open while it is used, so
                     ' the stream is closed only after PrintField has returned.
                     ms.Close()
@@ -169,9 +174,9 @@ Partial Public Class clsGatePass
                 'Print GatePass Details
                 row0 = row0 + (2 * Rectheight) + 3
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0)
-                ' EmpToMeet and Department are passed as raw column values, not as strings.
+                ' EmpToMeet is passed through ToString and Department as the raw column value.
                 ' Department cannot be null here because the query wraps it in Isnull.
-                PrintField(FormatId, 12, 1, dvTempData(0)("EmpToMeet"), New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 12, 1, dvTempData(0)("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (1 * Rectheight))
                 PrintField(FormatId, 13, 1, dvTempData(0)("Department"), FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 0, 0, True, False, 0, 0)
@@ -303,16 +308,17 @@ Partial Public Class clsGatePass
 
             dtTempData = clsFuncObj.GetDataset(strSQLQueryString).Tables(0)
 
-            ' Requires exactly one row. With two or more rows, for example from two tbl_Parameters
-            ' rows, nothing is drawn, and because the log below fires only for zero rows, nothing
-            ' is logged either.
-            If dtTempData.Rows.Count = 1 Then
+            ' Requires at least one row and prints the first. Two or more rows, for example from
+            ' two tbl_Parameters rows, still print; only zero rows are logged below.
+            If dtTempData.Rows.Count >= 1 Then
                 'Visitor's photo
                 If Not IsDBNull(dtTempData.Rows(0).Item("VisitorPhoto")) Then
                     ImgData = dtTempData.Rows(0).Item("VisitorPhoto")
                     ms = New MemoryStream(ImgData)
                     ' The photo is placed at (610, 100) in a 75 by 75 box.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), FieldFont, e, marginLeft + DW - PhotoWidth - 5, row0 + 2, marginLeft + 400, 19, PhotoWidth, PhotoLength, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(GPID, 19, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 5, row0 + 2, marginLeft + 400, 19, PhotoWidth, PhotoLength, False, True, 0, 0)
+                    End Using
                     ms.Close()
                 End If
 
