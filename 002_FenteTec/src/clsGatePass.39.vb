@@ -57,7 +57,7 @@ Partial Public Class clsGatePass
                  "TR.GatepassID,TR.IssDate, Convert(varchar,Convert(DateTime,TR.ValidFrom,103),103) as ValidFrom, " + _
                  " Convert(varchar,Convert(DateTime,TR.ValidUpto,103),103) as ValidUpto, " + _
                  "VM.VisitorID,VM.VisitorPhoto,VM.VisitorName, EX.ExtCompanyName as Organization, " + _
-                 "DT.CategoryName as Department,DT.CategoryName as Designation, tr.IssuedPassNo " + _
+                 "DT.CategoryName as Department,DN.CategoryName as Designation, tr.IssuedPassNo " + _
                  " From tbl_Parameters PR,tbl_GatepassIssue TR  " + _
                  "left join tbl_VisitorMaster VM on TR.VisitorId=VM.VisitorId " + _
                  " left join tbl_ExternalCompany EX on EX.ExtCompanyId = TR.CompanyId  " + _
@@ -69,9 +69,9 @@ Partial Public Class clsGatePass
             dt = clsFuncObj.GetDataset(str).Tables(0)
 
             ' tbl_Parameters is comma-joined with no condition, so one pass yields one row per
-            ' parameter row. Only a count of exactly one draws the pass; zero logs an error, and
-            ' more than one does nothing.
-            If dt.Rows.Count = 1 Then
+            ' parameter row. The first row draws the pass when there is at least one; zero logs
+            ' an error.
+            If dt.Rows.Count >= 1 Then
 
                 'Draw Rectangle----------------------
                 e.Graphics.DrawRectangle(New Pen(Brushes.Black), x, y, width, height)
@@ -81,9 +81,11 @@ Partial Public Class clsGatePass
                     ' The photo column holds raw image bytes that Image.FromStream decodes. The
                     ' stream is closed only after PrintField has returned.
                     ImageBytes = dt.Rows(0)("VisitorPhoto")
-                    Dim mstream As New System.IO.MemoryStream(ImageBytes)
-                    PrintField(GPID, 19, 2, Image.FromStream(mstream), myFont, e, x + width - myImageWidth - 5, Emp_Y1 + 2, y + 310, 15, myImageWidth, myImageHeight, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
-                    mstream.Close()
+                    Using mstream As New System.IO.MemoryStream(ImageBytes)
+                        Using photo As Image = Image.FromStream(mstream)
+                            PrintField(GPID, 19, 2, photo, myFont, e, x + width - myImageWidth - 5, Emp_Y1 + 2, y + 310, 15, myImageWidth, myImageHeight, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
+                        End Using
+                    End Using
                 End If
 
 
@@ -100,6 +102,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 3, 1, ": " + dt.Rows(0)("ValidFrom").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 132)
 
                 PrintField(GPID, 3, 1, " To", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 154)
+                PrintField(GPID, 3, 1, ": " + dt.Rows(0)("ValidUpto").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 154)
                 PrintField(GPID, 6, 1, "Department ", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 44)
                 ' The colon is drawn by itself because the department value goes through a sized
                 ' call (200 by 50) placed at x + 123, just right of the colon.
