@@ -22,6 +22,9 @@ Partial Public Class clsGatePass
         Dim istrBarText As String
         Dim prtFNT9 As New Font("Verdana", 9, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
         Dim prtFNT8 As New Font("Verdana", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        Dim prtFNT15B As New Font("Verdana", 15, FontStyle.Bold)
+        Dim prtFNT8B As New Font("Verdana", 8, FontStyle.Bold)
+        Dim prtPen As New Pen(Color.Black)
         Dim dtvGPDetail1 As New DataView
         ' These fixed sizes set only the outer border and the right ends of the rules and titles.
         ' The rest of the layout uses absolute coordinates.
@@ -36,6 +39,7 @@ Partial Public Class clsGatePass
         Dim lHeight As Int32 = 17
         ' Set True only on the first pass of the employee loop.
         Dim breaker As Boolean
+        Try
         Try
             ' Only row 0 of the result is read. Because of the left joins, a missing visitor,
             ' company, address or sub row leaves its columns DBNull, whose ToString is empty, so
@@ -58,13 +62,13 @@ Partial Public Class clsGatePass
                     ' after the grid has been drawn.
                     istrBarText = dtvGPDetail1(0)("TranId").ToString
                 End If
-                e.Graphics.DrawString("Visitor Entry Pass ", New Font("Verdana", 15, FontStyle.Bold), Brushes.Black, 10, 5) '(left,top)
-                e.Graphics.DrawString("Callalor ", New Font("Verdana", 15, FontStyle.Bold), Brushes.Black, lPageWidth - 120, 5) '(left,top)
-                e.Graphics.DrawString("Ixdalin Group ", New Font("Verdana", 8, FontStyle.Bold), Brushes.Gray, lPageWidth - 112, 30) '(left,top)
+                e.Graphics.DrawString("Visitor Entry Pass ", prtFNT15B, Brushes.Black, 10, 5) '(left,top)
+                e.Graphics.DrawString("Callalor ", prtFNT15B, Brushes.Black, lPageWidth - 120, 5) '(left,top)
+                e.Graphics.DrawString("Ixdalin Group ", prtFNT8B, Brushes.Gray, lPageWidth - 112, 30) '(left,top)
                 ' Border rectangle: x 3, y 2, width 537, height 788.
-                e.Graphics.DrawRectangle(New Pen(Brushes.Black), XTelvonex + 3, LineHeight - 3, lPageWidth - 23, lPageHeight - 6) ' (x,y,width,height)
+                e.Graphics.DrawRectangle(prtPen, XTelvonex + 3, LineHeight - 3, lPageWidth - 23, lPageHeight - 6) ' (x,y,width,height)
                 ' Rule at y 70 separating the titles from the field rows.
-                e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField - 5, lPageWidth - 21, iPrintField - 5)
+                e.Graphics.DrawLine(prtPen, 3, iPrintField - 5, lPageWidth - 21, iPrintField - 5)
                 PrintField(GPID, 1, 1, ": " & dtvGPDetail1(0)("TranId").ToString, prtFNT9, e, 10, iPrintField + 4, 170, iPrintField + 4, 0, 0, True, False, 0, 0) 'Row id
                 ' The request date is the server time at the moment of printing, not a stored
                 ' column.
@@ -102,15 +106,15 @@ Partial Public Class clsGatePass
         e.Graphics.DrawString("Person To Meet ", prtFNT9, Brushes.Black, 10, iPrintField + 13 * lHeight + 56) 'Person To Meet
         e.Graphics.DrawString(": ", prtFNT9, Brushes.Black, 170, iPrintField + 13 * lHeight + 56)
         ' Four horizontal rules at y 373, 390, 407 and 424 bound the Name, Dept. and Sign. rows.
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 14 * lHeight + 60, lPageWidth - 21, iPrintField + 14 * lHeight + 60)
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 15 * lHeight + 60, lPageWidth - 21, iPrintField + 15 * lHeight + 60)
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 16 * lHeight + 60, lPageWidth - 21, iPrintField + 16 * lHeight + 60)
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 17 * lHeight + 60, lPageWidth - 21, iPrintField + 17 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 14 * lHeight + 60, lPageWidth - 21, iPrintField + 14 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 15 * lHeight + 60, lPageWidth - 21, iPrintField + 15 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 16 * lHeight + 60, lPageWidth - 21, iPrintField + 16 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 17 * lHeight + 60, lPageWidth - 21, iPrintField + 17 * lHeight + 60)
         ' Vertical lines at x 100, 255 and 410 split the grid into a label column and three
         ' employee columns, each 155 wide.
-        e.Graphics.DrawLine(New Pen(Color.Black), 100, iPrintField + 14 * lHeight + 60, 100, iPrintField + 17 * lHeight + 60)
-        e.Graphics.DrawLine(New Pen(Color.Black), 255, iPrintField + 14 * lHeight + 60, 255, iPrintField + 17 * lHeight + 60)
-        e.Graphics.DrawLine(New Pen(Color.Black), 410, iPrintField + 14 * lHeight + 60, 410, iPrintField + 17 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 100, iPrintField + 14 * lHeight + 60, 100, iPrintField + 17 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 255, iPrintField + 14 * lHeight + 60, 255, iPrintField + 17 * lHeight + 60)
+        e.Graphics.DrawLine(prtPen, 410, iPrintField + 14 * lHeight + 60, 410, iPrintField + 17 * lHeight + 60)
         e.Graphics.DrawString("Name ", prtFNT8, Brushes.Black, 10, iPrintField + 14 * lHeight + 60)
         e.Graphics.DrawString("Dept. ", prtFNT8, Brushes.Black, 10, iPrintField + 15 * lHeight + 61)
         e.Graphics.DrawString("Sign. ", prtFNT8, Brushes.Black, 10, iPrintField + 16 * lHeight + 62)
@@ -159,15 +163,14 @@ Partial Public Class clsGatePass
             Exit Sub
         End Try
         ' Rules at y 608 and 646 frame the barcode band.
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 29 * lHeight + 40, lPageWidth - 21, iPrintField + 29 * lHeight + 40)
-        e.Graphics.DrawLine(New Pen(Color.Black), 3, iPrintField + 31 * lHeight + 44, lPageWidth - 21, iPrintField + 31 * lHeight + 44)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 29 * lHeight + 40, lPageWidth - 21, iPrintField + 29 * lHeight + 40)
+        e.Graphics.DrawLine(prtPen, 3, iPrintField + 31 * lHeight + 44, lPageWidth - 21, iPrintField + 31 * lHeight + 44)
         If blnBarcodeVersion = True Then
             Try
                 ' Pads the id to six digits and wraps it in asterisks, so id 42 becomes
                 ' "*000042*". If the header found no row, istrBarText is Nothing, its Len is 0,
-                ' and the result is "*000000*". An id longer than six digits makes the Mid length
-                ' negative, which raises an exception handled below.
-                istrBarText = "*" & Mid("000000", 1, 6 - Len(istrBarText)).ToString & istrBarText & "*"
+                ' and the result is "*000000*". An id of six or more digits gets no zeros.
+                istrBarText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(istrBarText))).ToString & istrBarText & "*"
                 PrintField(GPID, 22, 3, istrBarText, prtFNT9, e, 210, iPrintField + 30 * lHeight + 43, 210, iPrintField + 29 * lHeight + 43, 0, 0, False, True, 0, 0) 'Visitor Card Number'
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
@@ -177,6 +180,13 @@ Partial Public Class clsGatePass
         End If
         ' The footer sits at fixed y 770 and is reached only when no stage exited early.
         e.Graphics.DrawString("* Please read the instructions given overleaf carefully.", prtFNT9, Brushes.Black, 10, 770)
+        Finally
+            prtFNT9.Dispose()
+            prtFNT8.Dispose()
+            prtFNT15B.Dispose()
+            prtFNT8B.Dispose()
+            prtPen.Dispose()
+        End Try
     End Sub
 #End Region
 End Class
