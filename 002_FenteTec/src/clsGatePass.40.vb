@@ -95,8 +95,11 @@ Partial Public Class clsGatePass
                 ' drawn at 12,10, scaled to 50 x 40.
                 If IsDBNull(DtView(0)("CompanyLogo")) = False Then
                     imageData = DtView(0)("CompanyLogo")
-                    Dim ms As New MemoryStream(imageData)
-                    e.Graphics.DrawImage(Image.FromStream(ms), vPointX + 2, vPointY - 10, 50, 40)
+                    Using ms As New MemoryStream(imageData)
+                        Using imgLogo As Image = Image.FromStream(ms)
+                            e.Graphics.DrawImage(imgLogo, vPointX + 2, vPointY - 10, 50, 40)
+                        End Using
+                    End Using
                 End If
                 e.Graphics.DrawString(DtView(0)("CompanyName").ToString, New System.Drawing.Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(vPointX + 84, vPointY - 5, vWidth - 88, 15))
 
@@ -135,7 +138,9 @@ Partial Public Class clsGatePass
                     ' on the right of the left half. Name, organization and address are given a
                     ' width of 125 starting at x = 100, so they end at 225 and stay clear of the
                     ' photo.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), fnt, e, vPointX + vWidth - vPhotoWidth - 1, vInitailHeight + 2, vPointX + vWidth - vPhotoWidth + 10, vInitailHeight + 2, vPhotoWidth, vPhotoHeight, False, True)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(GPID, 19, 2, imgPhoto, fnt, e, vPointX + vWidth - vPhotoWidth - 1, vInitailHeight + 2, vPointX + vWidth - vPhotoWidth + 10, vInitailHeight + 2, vPhotoWidth, vPhotoHeight, False, True)
+                    End Using
                     ms.Close()
 
                 End If
@@ -168,9 +173,9 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), vPointX - 5, vInitailHeight + (4 * vGap), vPointX + vWidth + 15, vInitailHeight + (4 * vGap))
                 vInitailHeight = vInitailHeight + (4 * vGap) + 3
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight)
-                ' EmpToMeet and Department are passed as raw column values rather than strings.
+                ' EmpToMeet is passed through ToString and Department as the raw column value.
                 ' Department is already turned to an empty string by Isnull in the query.
-                PrintField(GPID, 12, 4, DtView(0)("EmpToMeet"), New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
+                PrintField(GPID, 12, 4, DtView(0)("EmpToMeet").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (1 * vGap))
                 PrintField(GPID, 13, 1, DtView(0)("Department"), fnt, e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 0, 0, True)
                 e.Graphics.DrawString("Purpose of visit", fnt, Brushes.Black, vPointX + 2, vInitailHeight + (2 * vGap))
@@ -203,9 +208,8 @@ Partial Public Class clsGatePass
                 strPhoto = DtView(0)("TranId").ToString
                 ' The pass number is left-padded with zeros to six digits and wrapped in
                 ' asterisks, for example 42 becomes "*000042*". An ID of seven or more digits
-                ' gives Mid a negative length, which raises an exception and ends up in the Catch
-                ' block.
-                strPhoto = "*" & Mid("000000", 1, 6 - Len(strPhoto)).ToString & strPhoto & "*"
+                ' is kept whole without padding.
+                strPhoto = "*" & strPhoto.PadLeft(6, "0"c) & "*"
                 ' Passed to PrintField at y = 329, below the closing line at 324, with a smaller
                 ' Arial 7 font.
                 PrintField(GPID, 22, 3, strPhoto, New Font("Arial", 7, FontStyle.Regular), e, vPointX + 2, vInitailHeight + 10, vPointX + ((vWidth / 2) - 70), vInitailHeight + 10, 0, 0, False, True)
