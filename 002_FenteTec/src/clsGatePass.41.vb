@@ -87,8 +87,11 @@ Partial Public Class clsGatePass
                 ' (12, 10), to the left of the name, which starts at x = 94.
                 If Not IsDBNull(oRecordSet(0)("CompanyLogo")) Then
                     Dim imageData As Byte() = oRecordSet(0)("CompanyLogo")
-                    Dim ms As New IO.MemoryStream(imageData)
-                    e.Graphics.DrawImage(Image.FromStream(ms), left + 2, top - 10, 65, 50)
+                    Using ms As New IO.MemoryStream(imageData)
+                        Using logoImg As Image = Image.FromStream(ms)
+                            e.Graphics.DrawImage(logoImg, left + 2, top - 10, 65, 50)
+                        End Using
+                    End Using
                 End If
                 e.Graphics.DrawString(oRecordSet(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(left + 84, top - 5, width_1 - 88, 15))
                 e.Graphics.DrawString("Visitor Pass", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(left + 130, top + 10, width_1 - 88, 15))
@@ -119,7 +122,9 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(oRecordSet(0)("VisitorPhoto")) Then
                     Dim imageData As Byte() = oRecordSet(0)("VisitorPhoto")
                     Dim ms As New IO.MemoryStream(imageData)
-                    PrintField(FormatId, 19, 2, Image.FromStream(ms), font4, e, left + width_1 - imageWd - 1, Ylevel + 2, left + width_1 - imageWd - 2, Ylevel + 2, imageWd, imageHt, False, True, 0, 0)
+                    Using photoImg As Image = Image.FromStream(ms)
+                        PrintField(FormatId, 19, 2, photoImg, font4, e, left + width_1 - imageWd - 1, Ylevel + 2, left + width_1 - imageWd - 2, Ylevel + 2, imageWd, imageHt, False, True, 0, 0)
+                    End Using
                     ms.Close()
                 End If
 
@@ -166,7 +171,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel)
                 ' Host name at 201, department at 216 and purpose at 231, all in the same
                 ' label/value columns.
-                PrintField(FormatId, 12, 1, oRecordSet(0)("EmpToMeet"), New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 12, 1, oRecordSet(0)("EmpToMeet").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (1 * PLheight))
                 PrintField(FormatId, 13, 1, oRecordSet(0)("Department"), font4, e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 0, 0, True, False, 0, 0)
