@@ -119,13 +119,17 @@ Partial Public Class clsGatePass
 
         ' The 6-pixel frame is centred on the card's edge. The fill drawn next covers its inner
         ' half, so swapping these two calls would change how thick the border looks.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Blue, 6), left, top, right, (mPageHeight))
+        Using framePen As New Pen(Brushes.Blue, 6)
+            e.Graphics.DrawRectangle(framePen, left, top, right, (mPageHeight))
+        End Using
         mBrushRect = New SolidBrush(Color.FromArgb(CByte(mColorRed), CByte(mColorGreen), CByte(mColorBlue)))
         e.Graphics.FillRectangle(mBrushRect, left, top, right, (mPageHeight))
 
         ' Thin outer border pushed out by mRowHeight on every side: origin 8,8 and size 360 by
         ' 447.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Blue, 1), left - mRowHeight, top - mRowHeight, right + (2 * mRowHeight), mPageHeight + (2 * mRowHeight))
+        Using outerPen As New Pen(Brushes.Blue, 1)
+            e.Graphics.DrawRectangle(outerPen, left - mRowHeight, top - mRowHeight, right + (2 * mRowHeight), mPageHeight + (2 * mRowHeight))
+        End Using
 
         ' With a point location, Center alignment centres the pass-number text horizontally on its
         ' x coordinate.
@@ -184,7 +188,9 @@ Partial Public Class clsGatePass
 
 
                 If System.IO.File.Exists(strLogoFile) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strLogoFile), mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                    Using logoImage As Image = Image.FromFile(strLogoFile)
+                        e.Graphics.DrawImage(logoImage, mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                    End Using
 
                 End If
 
@@ -199,14 +205,17 @@ Partial Public Class clsGatePass
                     ' DirectCast requires the column to hold a Byte array. Any other type raises
                     ' InvalidCastException, which ends in the Catch.
                     Dim data As Byte() = DirectCast(dv(0)("VisitorPhoto"), Byte())
-                    Dim mstream As New System.IO.MemoryStream(data)
-                    ' Shifts the photo right by 0.12 * 38 = 4.56 and restores x afterwards. The
-                    ' stream stays open until the image has been drawn.
-                    mPosHeight = mPosHeight + (0.12 * mPageWidth)
+                    Using mstream As New System.IO.MemoryStream(data)
+                        ' Shifts the photo right by 0.12 * 38 = 4.56 and restores x afterwards. The
+                        ' stream stays open until the image has been drawn.
+                        mPosHeight = mPosHeight + (0.12 * mPageWidth)
 
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(mstream), mPosHeight, mPosWidth, mLeftPos, mTopPos)
-                    mPosHeight = mPosHeight - (0.12 * mPageWidth)
-                    mstream.Close()
+                        Using photoImage As Image = System.Drawing.Image.FromStream(mstream)
+                            e.Graphics.DrawImage(photoImage, mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                        End Using
+                        mPosHeight = mPosHeight - (0.12 * mPageWidth)
+                        mstream.Close()
+                    End Using
                 End If
 
                 ' For Gatepass Id
@@ -224,7 +233,9 @@ Partial Public Class clsGatePass
                 mCenter = CShort(mPageHeight / 2 + 14)
                 Dim newRight As Integer
                 newRight = left
-                e.Graphics.DrawLine(New Pen(Color.Green, 2), newRight, mCenter, newRight + right, mCenter)
+                Using dividerPen As New Pen(Color.Green, 2)
+                    e.Graphics.DrawLine(dividerPen, newRight, mCenter, newRight + right, mCenter)
+                End Using
 
 
                 ' First text row at y = 15 + 216.5 + 10 = 241.5, with labels starting at x 25.
@@ -278,7 +289,9 @@ Partial Public Class clsGatePass
 
 
                 If System.IO.File.Exists(strLogoFile) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strLogoFile), op, mPosWidth, mLeftPos, mTopPos)
+                    Using bottomImage As Image = Image.FromFile(strLogoFile)
+                        e.Graphics.DrawImage(bottomImage, op, mPosWidth, mLeftPos, mTopPos)
+                    End Using
                 End If
 
                 ' "Blood Group" shows Purpose, cut to 10 characters.
@@ -322,6 +335,14 @@ Partial Public Class clsGatePass
             ' Quotes in the message and stack trace are doubled to keep the SQL literals valid. If
             ' this insert itself throws, that exception leaves the Catch and reaches the caller.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" + Replace(ex.Message, "'", "''") + "','PrintGatePass Procedure','" + Replace(ex.StackTrace, "'", "''") + "','" + Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString + "')")
+        Finally
+            fnt.Dispose()
+            fntBold.Dispose()
+            fntHead.Dispose()
+            mFontGatePass2.Dispose()
+            mFontGatePass.Dispose()
+            mFontFooter.Dispose()
+            mBrushRect.Dispose()
         End Try
 
 #End Region
@@ -371,7 +392,7 @@ Partial Public Class clsGatePass
         ' whole, since IndexOf returns -1. A short file reads Nothing, which Trim turns into "",
         ' and that offset is skipped.
         If System.IO.File.Exists(strIniFile) = True Then
-            Dim sr As New StreamReader(New FileStream(Application.StartupPath & "\NationalGames.ini", FileMode.Open, FileAccess.Read))
+            Using sr As New StreamReader(New FileStream(Application.StartupPath & "\NationalGames.ini", FileMode.Open, FileAccess.Read))
 
             sr.BaseStream.Seek(0, SeekOrigin.Begin)
             Dim line As String = ""
@@ -391,6 +412,7 @@ Partial Public Class clsGatePass
                 mGatePassTop = 0
                 mGatePassLeft = 0
             End Try
+            End Using
 
         End If
 
@@ -477,7 +499,9 @@ Partial Public Class clsGatePass
 
 
                 If System.IO.File.Exists(strIniFile) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strIniFile), mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                    Using backImage As Image = Image.FromFile(strIniFile)
+                        e.Graphics.DrawImage(backImage, mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                    End Using
                 End If
 
                 ' Photo at x 152.2 + left offset and y 89.9 + top offset, size 124.7 by 120.7. The
@@ -491,12 +515,15 @@ Partial Public Class clsGatePass
 
                 If Not IsDBNull(dv(0)("VisitorPhoto")) Then
                     Dim data As Byte() = DirectCast(dv(0)("VisitorPhoto"), Byte())
-                    Dim mstream As New System.IO.MemoryStream(data)
-                    mPosHeight = mPosHeight + (0.12 * mPageWidth)
+                    Using mstream As New System.IO.MemoryStream(data)
+                        mPosHeight = mPosHeight + (0.12 * mPageWidth)
 
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(mstream), mPosHeight, mPosWidth, mLeftPos, mTopPos)
-                    mPosHeight = mPosHeight - (0.12 * mPageWidth)
-                    mstream.Close()
+                        Using photoImage As Image = System.Drawing.Image.FromStream(mstream)
+                            e.Graphics.DrawImage(photoImage, mPosHeight, mPosWidth, mLeftPos, mTopPos)
+                        End Using
+                        mPosHeight = mPosHeight - (0.12 * mPageWidth)
+                        mstream.Close()
+                    End Using
                 End If
 
                 ' For Gatepass Id
@@ -569,6 +596,11 @@ Partial Public Class clsGatePass
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" + Replace(ex.Message, "'", "''") + "','PrintGatePass Procedure','" + Replace(ex.StackTrace, "'", "''") + "','" + Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString + "')")
+        Finally
+            fnt.Dispose()
+            fntBold.Dispose()
+            fntHead.Dispose()
+            mFontFooter.Dispose()
         End Try
 
 
