@@ -115,7 +115,10 @@ Partial Public Class clsGatePass
                     msImage = New MemoryStream(bytImage)
                     ' The logo is scaled to 100 x 50 at (12, 10), to the left of the title box,
                     ' which starts at x = 94.
-                    e.Graphics.DrawImage(Image.FromStream(msImage), intLeft + 2, intTop - 10, 100, 50)
+                    Using imgLogo As Image = Image.FromStream(msImage)
+                        e.Graphics.DrawImage(imgLogo, intLeft + 2, intTop - 10, 100, 50)
+                    End Using
+                    msImage.Close()
                 End If
 
                 ' The title box runs from x = 94 to 94 + 290 = 384, ending just before the divider
@@ -154,8 +157,10 @@ Partial Public Class clsGatePass
                     ' The photo is drawn at x = 10 + 360 - 100 - 1 = 269, two units below the
                     ' visitor-name row. This keeps its 100-unit width inside the panel, whose
                     ' right edge is at 370.
-                    PrintField(FormatId, 19, 2, Image.FromStream(msImage), fntArial8, e, intLeft + intWidth - shtPhotoWidth - 1, intY + 2, intLeft + intWidth - shtPhotoWidth - 2, intY + 2, shtPhotoWidth, shtPhotoHeight, False, True, 0, 0)
-                    ' Only the photo stream is closed here. The logo stream is left open.
+                    Using imgPhoto As Image = Image.FromStream(msImage)
+                        PrintField(FormatId, 19, 2, imgPhoto, fntArial8, e, intLeft + intWidth - shtPhotoWidth - 1, intY + 2, intLeft + intWidth - shtPhotoWidth - 2, intY + 2, shtPhotoWidth, shtPhotoHeight, False, True, 0, 0)
+                    End Using
+                    ' The photo stream is closed here, as the logo stream is above.
                     msImage.Close()
                 End If
 
@@ -205,9 +210,9 @@ Partial Public Class clsGatePass
 
                 'To Meet
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY)
-                ' EmpToMeet and Department are passed as raw column objects rather than strings,
-                ' unlike the other fields.
-                PrintField(FormatId, 12, 1, dvGeneral.Item(0).Item("EmpToMeet"), New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a missing host prints an empty name;
+                ' Department is passed as the raw column object.
+                PrintField(FormatId, 12, 1, dvGeneral.Item(0).Item("EmpToMeet").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
 
                 'Printing Department
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY + 1 * intLineGap)
