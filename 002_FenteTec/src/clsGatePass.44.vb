@@ -16,10 +16,12 @@ Partial Public Class clsGatePass
         Dim objDataView As DataView
         Dim sfC As System.Drawing.StringFormat
         Dim sfR As System.Drawing.StringFormat
-        ' Despite its name this font is regular 8pt; bold text is made as New Font(fontBold,
-        ' FontStyle.Bold).
+        ' Despite its name this font is regular 8pt; bold text uses fontBoldStyle, made as
+        ' New Font(fontBold, FontStyle.Bold).
         Dim fontBold As New Font("Arial", 8, FontStyle.Regular)
         Dim fontSmall As New Font("Arial", 7, FontStyle.Regular)
+        Dim fontBoldStyle As New Font(fontBold, FontStyle.Bold)
+        Dim fontTitle As New Font("Verdana", 9, FontStyle.Bold)
         Dim LeftMargin As Integer = 10
         Dim TopMargin As Integer = 20
         ' Half-card width: 170*2 - 20 = 320, so the left panel spans x 10..330 and the divider
@@ -36,10 +38,10 @@ Partial Public Class clsGatePass
 
         ' The x argument uses TopMargin-15 and the y argument uses LeftMargin-5, both 5; the width
         ' (320+20)*2 = 680 covers both panels.
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(System.Drawing.Brushes.Black), TopMargin - 15, LeftMargin - 5, (PageWidth + 20) * 2, PageHeight + 10)
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, TopMargin - 15, LeftMargin - 5, (PageWidth + 20) * 2, PageHeight + 10)
         ' Vertical divider at x 345 from y 5 to 369, separating the pass details from the
         ' instructions.
-        e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), PageWidth + 25, TopMargin - 15, PageWidth + 25, PageHeight + 15)
+        e.Graphics.DrawLine(System.Drawing.Pens.Black, PageWidth + 25, TopMargin - 15, PageWidth + 25, PageHeight + 15)
         sfC = New System.Drawing.StringFormat
         sfC.LineAlignment = StringAlignment.Near
         sfC.Alignment = StringAlignment.Center
@@ -74,30 +76,31 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(objDataView(0)("CompanyLogo")) Then
                     Dim img() As Byte
                     img = objDataView(0)("CompanyLogo")
-                    Dim ms As New MemoryStream(img)
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(ms), LeftMargin + 2, TopMargin - 10, 65, 50)
+                    Using ms As New MemoryStream(img), logo As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        e.Graphics.DrawImage(logo, LeftMargin + 2, TopMargin - 10, 65, 50)
+                    End Using
                 End If
-                e.Graphics.DrawString(objDataView(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), System.Drawing.Brushes.Black, New RectangleF(LeftMargin + 84, TopMargin - 5, PageWidth - 88, 15))
-                e.Graphics.DrawString("Visitor Pass", New Font("Verdana", 9, FontStyle.Bold), System.Drawing.Brushes.Black, New RectangleF(LeftMargin + 130, TopMargin + 10, PageWidth - 88, 15))
+                e.Graphics.DrawString(objDataView(0)("CompanyName").ToString, fontTitle, System.Drawing.Brushes.Black, New RectangleF(LeftMargin + 84, TopMargin - 5, PageWidth - 88, 15))
+                e.Graphics.DrawString("Visitor Pass", fontTitle, System.Drawing.Brushes.Black, New RectangleF(LeftMargin + 130, TopMargin + 10, PageWidth - 88, 15))
                 ' Header occupies y 20..65; the first data row starts at 65.
                 CurrentY = TopMargin + 45
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
                 ' Pass number is composed as "P" + GatepassID + " - " + IssuedPassNo, e.g. ID 57
                 ' and issued number 12 give "P57 - 12".
-                PrintField(FormatId, 1, 1, "P" & objDataView(0)("GatepassID").ToString & " - " & objDataView(0)("IssuedPassNo").ToString, New Font(fontBold, FontStyle.Bold), e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 1, 1, "P" & objDataView(0)("GatepassID").ToString & " - " & objDataView(0)("IssuedPassNo").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 210, CurrentY)
                 ' CDate will throw on a null IssDate, which sends control to the catch block.
-                PrintField(FormatId, 3, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(fontBold, FontStyle.Bold), e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy").ToString, fontBoldStyle, e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Rule under the pass-number row at y 65+15 = 80.
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), LeftMargin - 5, CurrentY + 1 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 1 * SmallHeight)
+                e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 1 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 1 * SmallHeight)
 
                 ' Next block starts 3 below the rule, at 83.
                 CurrentY = CurrentY + 1 * SmallHeight + 3
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
-                PrintField(FormatId, 4, 4, objDataView(0)("VisitorName").ToString, New Font(fontBold, FontStyle.Bold), e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, 4, 4, objDataView(0)("VisitorName").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(objDataView(0)("VisitorPhoto")) Then
                     Dim img() As Byte
@@ -105,12 +108,14 @@ Partial Public Class clsGatePass
                     Dim ms As New MemoryStream(img)
                     ' The photo is placed at the panel's right edge, x 10+320-100-1 = 229,
                     ' 100x100, beside the visitor name, organisation and address rows.
-                    PrintField(FormatId, 19, 2, System.Drawing.Image.FromStream(ms), fontBold, e, LeftMargin + PageWidth - imgWidth - 1, CurrentY + 2, LeftMargin + PageWidth - imgWidth - 2, CurrentY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                    Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        PrintField(FormatId, 19, 2, imgPhoto, fontBold, e, LeftMargin + PageWidth - imgWidth - 1, CurrentY + 2, LeftMargin + PageWidth - imgWidth - 2, CurrentY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                    End Using
                     ms.Close()
                 End If
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 1 * SmallHeight)
-                PrintField(FormatId, 5, 4, objDataView(0)("Organization").ToString, New Font(fontBold, FontStyle.Bold), e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, 5, 4, objDataView(0)("Organization").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 125, 12, True, False, 0, 0)
                 Dim AddComma As String = ""
                 ' A comma is only added when both parts are non-empty: "12 Main Rd" with "Pune"
                 ' gives "12 Main Rd, Pune", while an empty city gives "12 Main Rd " with a
@@ -142,14 +147,14 @@ Partial Public Class clsGatePass
                 PrintField(FormatId, 36, 1, IDProof.Trim, fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, False, False, 0, 0)
 
                 ' Rule at 168+30 = 198, closing the visitor section.
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)
+                e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)
 
                 ' Host section starts at 201.
                 CurrentY = CurrentY + 2 * SmallHeight + 3
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
-                ' EmpToMeet is passed without ToString, unlike the neighbouring fields.
-                PrintField(FormatId, 12, 1, objDataView(0)("EmpToMeet"), New Font(fontBold, FontStyle.Bold), e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, like the neighbouring fields.
+                PrintField(FormatId, 12, 1, objDataView(0)("EmpToMeet").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 1 * SmallHeight)
                 PrintField(FormatId, 13, 1, objDataView(0)("Department"), fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, True, False, 0, 0)
@@ -165,7 +170,7 @@ Partial Public Class clsGatePass
                 PrintField(FormatId, 3, 1, ("From " & Format(objDataView(0)("ValidFrom"), "dd/MM/yyyy") & "  To " & Format(objDataView(0)("ValidUpto"), "dd/MM/yyyy")), fontBold, e, LeftMargin + 2, CurrentY + 3 * SmallHeight, LeftMargin + 90, CurrentY + 3 * SmallHeight, 0, 0, False, False, 0, 0)
 
                 ' Rule at 201+60 = 261 under the validity row.
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), LeftMargin - 5, CurrentY + 4 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 4 * SmallHeight)
+                e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 4 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 4 * SmallHeight)
                 ' The driving licence and date-of-birth line is drawn only for the same specific
                 ' customer name; other customers get blank space here.
                 If CustomerCompName.ToLower = "pelbetra" Then
@@ -192,7 +197,7 @@ Partial Public Class clsGatePass
                 PrintField(FormatId, 16, 1, "Visitor Sign.", fontBold, e, LeftMargin, (CurrentY + SmallHeight), LeftMargin + 2, (CurrentY + SmallHeight) - 7, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("Security Sign.", fontBold, System.Drawing.Brushes.Black, LeftMargin + PageWidth + 5, (CurrentY + SmallHeight) - 7, sfR)
                 ' Final rule of the left panel at y 321.
-                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.Black), LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)
+                e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)
                 CurrentY = CurrentY + 2 * SmallHeight + 7
                 ' Row data is no longer read after this point; the right panel depends only on
                 ' CompName captured above.
@@ -208,6 +213,7 @@ Partial Public Class clsGatePass
                 ' panel fonts.
                 e.Graphics.DrawString("General Instructions", fontHeading, System.Drawing.Brushes.Black, LeftMargin - 5, CurrentY - 3)
 
+                fontHeading.Dispose()
                 fontHeading = New Font("Verdana", 9.5, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' A 4-unit-wide pen drawing a 2x2 ellipse yields a small filled-looking dot used
                 ' as a bullet.
@@ -270,6 +276,8 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawEllipse(sp, rect)
                 ' Last row ends at 15+21*14+28 = 337, inside the border bottom of 369.
                 e.Graphics.DrawString("This pass is non transferable.", fontHeading, System.Drawing.Brushes.Black, New RectangleF(LeftMargin + 10, CurrentY + 21 * SmallHeight, 325, SmallHeight * 2))
+                sp.Dispose()
+                fontHeading.Dispose()
 
             Else
                 ' Logged when the pass ID has no matching row: server time as MM/dd/yyyy hh:mm tt,
@@ -286,6 +294,11 @@ Partial Public Class clsGatePass
             ' Single quotes in the message and stack trace are doubled so they stay inside the SQL
             ' string literals of the insert.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName).AddressList(0).ToString & "')")
+        Finally
+            fontBold.Dispose()
+            fontSmall.Dispose()
+            fontBoldStyle.Dispose()
+            fontTitle.Dispose()
         End Try
 
     End Sub
