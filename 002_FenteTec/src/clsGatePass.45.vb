@@ -152,7 +152,9 @@ Partial Public Class clsGatePass
                     Dim mstream As New System.IO.MemoryStream(arrImage)
                     ' The photo is drawn at (239, 70) and stretched to 100 by 100 whatever its
                     ' aspect ratio. It spans the name, organization and address rows.
-                    PrintField(FormatId, 19, FieldType.fIMAGE, System.Drawing.Image.FromStream(mstream), oFont, e, PageLeftMargin + PrintWidth - PrintedWidth - 1, YStart + 2, PageLeftMargin + PrintWidth - PrintedWidth - 2, YStart + 2, PrintedWidth, PrintedHeight, False)
+                    Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
+                    PrintField(FormatId, 19, FieldType.fIMAGE, imgPhoto, oFont, e, PageLeftMargin + PrintWidth - PrintedWidth - 1, YStart + 2, PageLeftMargin + PrintWidth - PrintedWidth - 2, YStart + 2, PrintedWidth, PrintedHeight, False)
+                    imgPhoto.Dispose()
                     ' The stream is closed only after PrintField has drawn the image, since an
                     ' image created from a stream needs that stream open while it is used.
                     mstream.Close()
@@ -183,7 +185,7 @@ Partial Public Class clsGatePass
                 'Employee Name
                 YStart = YStart + 2 * YPlus + 3
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart)
-                PrintField(FormatId, 12, FieldType.fSTRING, dv(0)("EmpToMeet"), New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
+                PrintField(FormatId, 12, FieldType.fSTRING, dv(0)("EmpToMeet").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
                 'Department
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 1 * YPlus)
                 ' Department cannot be DBNull here because the query wraps it in Isnull.
