@@ -93,9 +93,11 @@ Partial Public Class clsGatePass
             If Not IsDBNull(dr("CompanyLogo")) Then
                 Dim LogoBytes As Byte() = CType(dr("CompanyLogo"), Byte())
                 Dim LogoMetaStream As New System.IO.MemoryStream(LogoBytes)
-                e.Graphics.DrawImage(System.Drawing.Image.FromStream(LogoMetaStream), 30, 30, 80, 65)
-                e.Graphics.DrawImage(System.Drawing.Image.FromStream(LogoMetaStream), 445, 30, 80, 65)
-                e.Graphics.DrawImage(System.Drawing.Image.FromStream(LogoMetaStream), 450, 455, 80, 65)
+                Using LogoImage As System.Drawing.Image = System.Drawing.Image.FromStream(LogoMetaStream)
+                    e.Graphics.DrawImage(LogoImage, 30, 30, 80, 65)
+                    e.Graphics.DrawImage(LogoImage, 445, 30, 80, 65)
+                    e.Graphics.DrawImage(LogoImage, 450, 455, 80, 65)
+                End Using
             End If
 
             ' The name and address print at the same height in both panels, to the right of each
@@ -107,9 +109,9 @@ Partial Public Class clsGatePass
             e.Graphics.DrawString(dr("CompanyAddress").ToString, Font, Brushes.Black, 541, 80)
             e.Graphics.DrawString(dr("CompanyName").ToString, New System.Drawing.Font("Vardana", 12, FontStyle.Bold), Brushes.Black, 565, 445)
 
-            dr.Close()
-            dr = Nothing
         End If
+        dr.Close()
+        dr = Nothing
         ' intRowid is an Integer, so only a number is joined into the SQL text. Only row 0 is
         ' printed, and an empty result leaves the frames and header with no fields.
         dvTemp = clsFuncObj.GetDataset("Select TranID,DriverName,CleanerName, PartyName,MaterialDescription,EntryDate, EntryTime,DCNo,DCDate,WeighBridgeNo, VehicleRegNo,OffLoadingPointNo From TBL_VehicleTransactionValue Where TranID = " & intRowid).Tables(0).DefaultView
@@ -129,6 +131,7 @@ Partial Public Class clsGatePass
                 If File.Exists("C:\samplephoto.jpg") Then
                     Dim bm As New Bitmap("C:\samplephoto.jpg")
                     PrintField(GPID, 19, 2, bm, Font, e, 0, 0, 275, 230, 90, 90, True, True, 0, 0)
+                    bm.Dispose()
                 End If
 
                 ' CDate throws on a null EntryDate or DCDate, and that stops the whole page. The
@@ -172,10 +175,9 @@ Partial Public Class clsGatePass
                     Dim strTranNoBarcode As String
                     strTranNoBarcode = Convert.ToString(dvTemp.Item(0).Item("TranID"))
                     ' TranID is zero-padded to six digits and wrapped in asterisks. For example,
-                    ' 42 has length 2, so Mid takes four zeros and gives *000042*. A six-digit id
-                    ' gets no padding, and seven or more digits make the Mid length negative,
-                    ' which throws ArgumentException.
-                    strTranNoBarcode = "*" + Mid("000000", 1, 6 - Len(strTranNoBarcode)).ToString + strTranNoBarcode + "*"
+                    ' 42 is padded with four zeros and gives *000042*. An id of six or more
+                    ' digits gets no padding.
+                    strTranNoBarcode = "*" + strTranNoBarcode.PadLeft(6, "0"c) + "*"
                     PrintField(GPID, 22, 3, strTranNoBarcode, Font, e, 80, 350, 80, 350, 0, 0, False, True, 0, 0)
                     PrintField(GPID, 22, 1, strTranNoBarcode, Font, e, 150, 390, 150, 390, 0, 0, False, True, 0, 0)
                     PrintField(GPID, 22, 3, strTranNoBarcode, Font, e, 495, 350, 495, 350, 0, 0, False, True, 0, 0)
@@ -249,7 +251,9 @@ Partial Public Class clsGatePass
                     Dim LogoBytes As Byte() = CType(dv(0)("CompanyLogo"), Byte())
                     Dim LogoMetaStream As New System.IO.MemoryStream(LogoBytes)
 
-                    e.Graphics.DrawImage(System.Drawing.Image.FromStream(LogoMetaStream), x + 2, y + 2, 50, 50)
+                    Using imgLogo As System.Drawing.Image = System.Drawing.Image.FromStream(LogoMetaStream)
+                        e.Graphics.DrawImage(imgLogo, x + 2, y + 2, 50, 50)
+                    End Using
 
                 End If
 
@@ -275,9 +279,9 @@ Partial Public Class clsGatePass
 
                 ' With these values, the host rows fall at y 138, 153, 168, 183 and 198.
                 n1_m = n1_m + 2 * IntRowHeight + 2
-                ' EmpToMeet and Department are passed without ToString. A null from the left join
-                ' therefore reaches PrintField as DBNull, not as an empty string.
-                PrintField(GPID, 12, 1, dv(0)("EmpToMeet"), font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
+                ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
+                ' Department is passed without ToString.
+                PrintField(GPID, 12, 1, dv(0)("EmpToMeet").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
                 PrintField(GPID, 10, 1, dv(0)("Purpose").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' VisitorPhoto holds the MaterialWithVisitor text here. The image comes from the
                 ' VisitorPhoto column further down.
@@ -294,7 +298,9 @@ Partial Public Class clsGatePass
                 If Not IsDBNull(dv(0)("VisitorPhoto")) Then
                     Dim VisitorPhotoBytes As Byte() = CType(dv(0)("VisitorPhoto"), Byte())
                     Dim VisitorPhotoMetaStream As New System.IO.MemoryStream(VisitorPhotoBytes)
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(VisitorPhotoMetaStream), font, e, x, n1_m + 5 * IntRowHeight, x + w - 105, y + 58, 100, 100, False, True, 0, 0)
+                    Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(VisitorPhotoMetaStream)
+                        PrintField(GPID, 19, 2, imgPhoto, font, e, x, n1_m + 5 * IntRowHeight, x + w - 105, y + 58, 100, 100, False, True, 0, 0)
+                    End Using
                     VisitorPhotoMetaStream.Close()
                 End If
 
