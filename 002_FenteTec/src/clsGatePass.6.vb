@@ -82,7 +82,10 @@ Partial Public Class clsGatePass
                     myStream = New System.IO.MemoryStream(byData)
                     ' The logo is squeezed into 50 by 35 at the top-left corner, just above the
                     ' header rule drawn at y=40.
-                    e.Graphics.DrawImage(Image.FromStream(myStream), StartXTkn + 1, StartYTkn + 1, 50, 35)
+                    Using logoImage As Image = Image.FromStream(myStream)
+                        e.Graphics.DrawImage(logoImage, StartXTkn + 1, StartYTkn + 1, 50, 35)
+                    End Using
+                    myStream.Close()
                 End If
                 ' The name box starts at x=54, past the logo, and is 222 wide (330-108), leaving
                 ' the right edge free for the "Visitor Pass" block at x=260.
@@ -104,7 +107,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), StartXTkn, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110, dblMainY + 2 * AuthSignHeight)
                 ' Next block starts at 66+2=68; its five rows fall at y=68, 80, 92, 104 and 116.
                 dblMainY = dblMainY + 2 * AuthSignHeight + 2
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet"), sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
+                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
                 PrintField(GPID, 10, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
                 MatWithVisitor = myDataView(0)("MaterialWithVisitor").tostring
                 PrintField(GPID, 14, 1, MatWithVisitor, sfont, e, StartXTkn + 1, dblMainY + 2 * AuthSignHeight, StartXTkn + 90, dblMainY + 2 * AuthSignHeight)
@@ -124,7 +127,9 @@ Partial Public Class clsGatePass
                     myStream = New System.IO.MemoryStream(byData)
                     ' The photo is placed at x=255, y=45 and sized 70 by 70, right of the rows and
                     ' below the header rule.
-                    PrintField(GPID, 19, 2, Image.FromStream(myStream), sfont, e, StartXTkn, dblMainY + 5 * AuthSignHeight, StartXTkn + width - 75, StartYTkn + 40 + 5, 70, 70, False, True)
+                    Using imgPhoto As Image = Image.FromStream(myStream)
+                        PrintField(GPID, 19, 2, imgPhoto, sfont, e, StartXTkn, dblMainY + 5 * AuthSignHeight, StartXTkn + width - 75, StartYTkn + 40 + 5, 70, 70, False, True)
+                    End Using
                     myStream.Close()
                 End If
 
@@ -259,7 +264,7 @@ Partial Public Class clsGatePass
                 ' Skips four rows, not two: 57+60+2 = 119 is where the host row starts.
                 dblMainY = dblMainY + 4 * AuthSignHeight + 2
 
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet"), sfont, e, StartXTkn + 2, dblMainY, StartXTkn + 100, dblMainY)
+                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 2, dblMainY, StartXTkn + 100, dblMainY)
                 ' Purpose gets a box 110 wide (350-110-30-100) and two rows high (30) so longer
                 ' text can wrap before the date rows.
                 PrintField(GPID, 10, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, StartXTkn + 100, dblMainY + 1 * AuthSignHeight, width - 110 - StartXTkn - 100, 2 * AuthSignHeight)
@@ -271,7 +276,9 @@ Partial Public Class clsGatePass
                     myStream = New System.IO.MemoryStream(byData)
                     ' Photo at x=275, y=35, 100 by 100, filling the right column above the date
                     ' and time.
-                    PrintField(GPID, 19, 2, Image.FromStream(myStream), sfont, e, StartXTkn, StartYTkn + 5, StartXTkn + width - 105, StartYTkn + 5, 100, 100, False, True)
+                    Using imgPhoto As Image = Image.FromStream(myStream)
+                        PrintField(GPID, 19, 2, imgPhoto, sfont, e, StartXTkn, StartYTkn + 5, StartXTkn + width - 105, StartYTkn + 5, 100, 100, False, True)
+                    End Using
                     myStream.Close()
                 End If
 
@@ -296,9 +303,8 @@ Partial Public Class clsGatePass
                 End If
                 ' Pads to six digits and wraps in asterisks, the Code 39 start and stop character;
                 ' TranId 457 gives "*000457*". If blnBarcodeVersion is False, bartext stays
-                ' Nothing and the result is "*000000*". Seven or more digits make the Mid length
-                ' negative, which throws, and the catch block logs it.
-                bartext = "*" + Mid("000000", 1, 6 - Len(bartext)).ToString + bartext + "*"
+                ' Nothing and the result is "*000000*". Seven or more digits get no padding.
+                bartext = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(bartext))).ToString + bartext + "*"
 
                 ' The barcode text goes in the right column at y=184, level with the company name.
                 PrintField(GPID, 22, 3, bartext, New Font("Arial", 7, FontStyle.Regular), e, StartXTkn + width - 105, dblMainY, StartXTkn + width - 105, dblMainY, 0, 0, False, True)
