@@ -78,9 +78,9 @@ Partial Public Class clsGatePass
                 ' VisitDate is parsed with CDate and shown as day/month/year.
                 PrintField(GPID, 3, 1, Format(CDate(dvGatePass.Item(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 160, TopYMargin, LeftMargin + 215, TopYMargin, 0, 0, True, False, 0, 0)
 
-                ' Date and time are joined with a space and parsed together. The hh:mm pattern is
-                ' a 12-hour clock with no AM/PM, so a 14:30 visit prints 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvGatePass.Item(0)("VisitDate") & " " & dvGatePass.Item(0)("VisitTime")), "hh:mm"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 275, TopYMargin, LeftMargin + 275, TopYMargin, 0, 0, False, True, 0, 0)
+                ' Date and time are joined with a space and parsed together. The HH:mm pattern is
+                ' a 24-hour clock, so a 14:30 visit prints 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(dvGatePass.Item(0)("VisitDate") & " " & dvGatePass.Item(0)("VisitTime")), "HH:mm"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 275, TopYMargin, LeftMargin + 275, TopYMargin, 0, 0, False, True, 0, 0)
 
                 ' Rule under the first block at 50+15=65; the next block starts 3 below it at 68.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, TopYMargin + (1 * PrintYDistance), LeftMargin + PrintableWidth, TopYMargin + (1 * PrintYDistance))
@@ -96,11 +96,13 @@ Partial Public Class clsGatePass
                     Dim ImageBytes() As Byte
                     ImageBytes = dvGatePass.Item(0)("VisitorPhoto")
                     Dim _MemoryStream As New IO.MemoryStream(ImageBytes)
+                    Dim _VisitorImage As Image = Image.FromStream(_MemoryStream)
                     ' Photo x is 0+340-100-1 = 239 and y is 68+2 = 70. At 100×100 it sits right of
                     ' the 125-wide value column, which ends at x=225, and reaches down to y=170.
-                    PrintField(GPID, 19, 2, Image.FromStream(_MemoryStream), PrintFont, e, (LeftMargin + PrintableWidth - ImageWidth - 1), TopYMargin + 2, (LeftMargin + PrintableWidth - ImageWidth - 2), TopYMargin + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    PrintField(GPID, 19, 2, _VisitorImage, PrintFont, e, (LeftMargin + PrintableWidth - ImageWidth - 1), TopYMargin + 2, (LeftMargin + PrintableWidth - ImageWidth - 2), TopYMargin + 2, ImageWidth, ImageHeight, False, True, 0, 0)
                     ' Closed only after PrintField returns, because an Image from Image.FromStream
                     ' needs its stream open while it is drawn.
+                    _VisitorImage.Dispose()
                     _MemoryStream.Close()
                 End If
 
@@ -134,7 +136,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 11, 1, dvGatePass.Item(0)("PersonsAccompanying").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (1 * PrintYDistance))
-                PrintField(GPID, 12, 1, dvGatePass.Item(0)("EmpToMeet"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 1, dvGatePass.Item(0)("EmpToMeet").ToString, New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 ' Isnull in the query means this is never null, so an empty string means no
                 ' location. Otherwise " at …" is appended on the host row at x=220.
@@ -173,7 +175,7 @@ Partial Public Class clsGatePass
                 strPassNo = dvGatePass.Item(0)("TranId").ToString()
                 ' TranId is left-padded with zeros to six digits and wrapped in asterisks. For 42,
                 ' Len is 2, Mid takes 4 zeros, and the result is "*000042*".
-                strPassNo = "*" & Mid("000000", 1, 6 - Len(strPassNo)).ToString & strPassNo & "*"
+                strPassNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPassNo))).ToString & strPassNo & "*"
 
                 PrintField(GPID, 22, 3, strPassNo, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, TopYMargin, LeftMargin + ((PrintableWidth / 2) - 70), TopYMargin, 0, 0, False, True, 0, 0)
 
