@@ -22,6 +22,7 @@ Partial Public Class clsGatePass
         Dim strMatVisitor As String = ""
         Dim font As New Font("Arial", 8, FontStyle.Regular)
         'Sets the font to 8 pt Arial
+        Dim boldFont As New Font(font, FontStyle.Bold)
         Dim Smallfont As New Font("Arial", 7, FontStyle.Regular)
         'Sets the font to 7 pt Arial
         Dim intTop As Integer = 5
@@ -82,42 +83,44 @@ Partial Public Class clsGatePass
 
                 ' The token sits near the top right: y = 5 + 15 + 10 = 30, with x values 225 and
                 ' 285 passed as the two coordinate pairs.
-                PrintField(GPID, 2, 1, ds(0)("TokenNo").ToString, New Font(font, FontStyle.Bold), e, intLeft + 225, intTop + 1 * intLineSpace + 10, intLeft + 285, intTop + 1 * intLineSpace + 10, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, 2, 1, ds(0)("TokenNo").ToString, boldFont, e, intLeft + 225, intTop + 1 * intLineSpace + 10, intLeft + 285, intTop + 1 * intLineSpace + 10, 0, 0, True, False, Nothing, Nothing)
                 'Token Number
                 posY = intTop + 45
                 ' Each label row draws its colon at x = 95 and hands the value x = 100, so all
                 ' values line up just after the colons.
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 1, 1, ds(0)("TranId").ToString, New Font(font, FontStyle.Bold), e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, 1, 1, ds(0)("TranId").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
                 'Slip Number
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 210, posY)
                 ' CDate raises on a DBNull visit date, and the exception handler then logs it and
                 ' shows a message.
-                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(font, FontStyle.Bold), e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
-                ' Date and time are joined into one string before parsing; "hh" is the 12-hour
-                ' clock with no AM/PM, so 14:30 prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "hh:mm"), New Font(font, FontStyle.Bold), e, intLeft + 275, posY, intLeft + 275, posY, 0, 0, False, True, Nothing, Nothing)
+                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy").ToString(), boldFont, e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
+                ' Date and time are joined into one string before parsing; "HH" is the 24-hour
+                ' clock, so 14:30 prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), boldFont, e, intLeft + 275, posY, intLeft + 275, posY, 0, 0, False, True, Nothing, Nothing)
                 ' With posY = 5 + 45 = 50, this rule is drawn at y = 65, and the next block starts
                 ' at 68.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft, posY + 1 * intLineSpace, intLeft + intWidth, posY + 1 * intLineSpace)
+                e.Graphics.DrawLine(Pens.Black, intLeft, posY + 1 * intLineSpace, intLeft + intWidth, posY + 1 * intLineSpace)
                 'Date Of Entry
 
                 posY = posY + 1 * intLineSpace + 3
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 4, 4, ds(0)("VisitorName").ToString, New Font(font, FontStyle.Bold), e, intLeft + 2, posY, intLeft + 100, posY, 125, 12, True, False, Nothing, Nothing)
+                PrintField(GPID, 4, 4, ds(0)("VisitorName").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 125, 12, True, False, Nothing, Nothing)
                 ' The photo is printed only when a value is stored; otherwise the area to the
                 ' right of the details stays blank.
                 If Not IsDBNull(ds.Item(0)("VisitorPhoto")) Then
                     Dim Imgbuffer() As Byte = CType(ds(0)("VisitorPhoto"), Byte())
                     Dim strm As New MemoryStream(Imgbuffer)
+                    Dim imgPhoto As Image = Image.FromStream(strm)
                     ' A 100 by 100 photo is right-aligned: x = 0 + 340 - 100 - 1 = 239.
-                    PrintField(GPID, 19, 2, Image.FromStream(strm), font, e, intLeft + intWidth - intImgWt - 1, posY + 2, intLeft + intWidth - intImgWt - 2, posY + 2, intImgWt, intImgHt, False, True, Nothing, Nothing)
+                    PrintField(GPID, 19, 2, imgPhoto, font, e, intLeft + intWidth - intImgWt - 1, posY + 2, intLeft + intWidth - intImgWt - 2, posY + 2, intImgWt, intImgHt, False, True, Nothing, Nothing)
                     ' The stream is closed only after PrintField has used the image created from
                     ' it.
+                    imgPhoto.Dispose()
                     strm.Close()
                 End If
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 1 * intLineSpace)
-                PrintField(GPID, 5, 4, ds(0)("Organization").ToString, New Font(font, FontStyle.Bold), e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 125, 12, True, False, Nothing, Nothing)
+                PrintField(GPID, 5, 4, ds(0)("Organization").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 125, 12, True, False, Nothing, Nothing)
                 'Organization
 
                 Dim strChar As String = ""
@@ -140,7 +143,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 2 * intLineSpace)
                 PrintField(GPID, 9, 1, ds(0)("VisitType").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Visit Type
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft, posY + 3 * intLineSpace, intLeft + intWidth, posY + 3 * intLineSpace)
+                e.Graphics.DrawLine(Pens.Black, intLeft, posY + 3 * intLineSpace, intLeft + intWidth, posY + 3 * intLineSpace)
 
                 ' The rule drawn above sits at 138 + 45 = 183, so this block starts at 186.
                 posY = posY + 3 * intLineSpace + 3
@@ -148,11 +151,11 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 11, 1, ds(0)("PersonsAccompanying").ToString, font, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
                 'Accompanied By
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 1 * intLineSpace)
-                PrintField(GPID, 12, 1, ds(0)("EmpToMeet"), New Font(font, FontStyle.Bold), e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, 12, 1, ds(0)("EmpToMeet").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Person to Meet Name
                 If ds(0)("MeetingLocation") <> "" Then
                     ' The location is appended on the host row at x = 220, after the host name.
-                    PrintField(GPID, 35, 1, " at " & ds(0)("MeetingLocation"), New Font(font, FontStyle.Regular), e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 220, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                    PrintField(GPID, 35, 1, " at " & ds(0)("MeetingLocation"), font, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 220, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 End If
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 2 * intLineSpace)
                 PrintField(GPID, 13, 1, ds(0)("Department"), font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
@@ -160,7 +163,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 3 * intLineSpace)
                 PrintField(GPID, 10, 1, ds(0)("Purpose").ToString, font, e, intLeft + 2, posY + 3 * intLineSpace, intLeft + 100, posY + 3 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Purpose of Visit
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft, posY + 4 * intLineSpace, intLeft + intWidth, posY + 4 * intLineSpace)
+                e.Graphics.DrawLine(Pens.Black, intLeft, posY + 4 * intLineSpace, intLeft + intWidth, posY + 4 * intLineSpace)
                 ' The rule drawn above sits at 186 + 60 = 246, so the material block starts at
                 ' 249.
                 posY = posY + 4 * intLineSpace + 3
@@ -172,7 +175,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 119, posY + 2 * intLineSpace - 5)
                 PrintField(GPID, 36, 1, ds(0)("Remarks").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace - 5, intLeft + 125, posY + 2 * intLineSpace - 5, 0, 0, True, False, Nothing, Nothing)
                 'Remarks
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft, posY + intLineSpace + 25, intLeft + intWidth, posY + intLineSpace + 25)
+                e.Graphics.DrawLine(Pens.Black, intLeft, posY + intLineSpace + 25, intLeft + intWidth, posY + intLineSpace + 25)
 
                 ' From 249 this gives 294, so the signature captions are drawn at 294 + 15 - 7 =
                 ' 302.
@@ -185,18 +188,17 @@ Partial Public Class clsGatePass
                 ' A null designation prints only the department; otherwise it prints, for example,
                 ' "Manager , Sales" in 7 pt.
                 e.Graphics.DrawString(IIf(IsDBNull(ds(0)("Designation")), "", ds(0)("Designation") & " , ") & ds(0)("Department"), Smallfont, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace + 3, StringFormat_LeftTop)
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft, posY + 2 * intLineSpace, intLeft + intWidth, posY + 2 * intLineSpace)
+                e.Graphics.DrawLine(Pens.Black, intLeft, posY + 2 * intLineSpace, intLeft + intWidth, posY + 2 * intLineSpace)
 
 
                 ' The rule drawn above sits at 294 + 30 = 324, so the barcode starts at y = 329.
                 posY = posY + 2 * intLineSpace + 5
                 Dim strThirdBarcode As String = ds(0)("TranId").ToString
                 ' TranId is left-padded with zeros to six digits and wrapped in asterisks, so 42
-                ' becomes "*000042*". A seven-digit id gives Mid a negative length, which raises
-                ' an exception that ends up in the handler below.
-                strThirdBarcode = "*" & Mid("000000", 1, 6 - Len(strThirdBarcode)).ToString & strThirdBarcode & "*"
+                ' becomes "*000042*". A longer id is wrapped in asterisks without padding.
+                strThirdBarcode = "*" & strThirdBarcode.PadLeft(6, "0"c) & "*"
                 ' The barcode x is 340 / 2 - 70 = 100.
-                PrintField(GPID, 22, 3, strThirdBarcode, New Font("Arial", 7, FontStyle.Regular), e, intLeft + 2, posY, intLeft + (intWidth / 2 - 70), posY, 0, 0, False, True, Nothing, Nothing)
+                PrintField(GPID, 22, 3, strThirdBarcode, Smallfont, e, intLeft + 2, posY, intLeft + (intWidth / 2 - 70), posY, 0, 0, False, True, Nothing, Nothing)
 
                 ds.Dispose()
 
@@ -215,6 +217,9 @@ Partial Public Class clsGatePass
             ' the SQL string literals.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Strings.Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Strings.Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")
         End Try
+        boldFont.Dispose()
+        Smallfont.Dispose()
+        font.Dispose()
     End Sub
 
 
