@@ -16,6 +16,7 @@ Partial Public Class clsGatePass
         Dim strPrintText As String = ""
         Dim FontAddress As New Font("Arial", 8, FontStyle.Regular)
         Dim FontAddressSmall As New Font("Arial", 7, FontStyle.Regular)
+        Dim FontBold As New Font(FontAddress, FontStyle.Bold)
         Dim intTopMargin As Integer = 5
         Dim intLeftMargin As Integer = 0
         ' With a zero left margin the printable width is 340 units, and the height is 394 - 10 =
@@ -58,43 +59,45 @@ Partial Public Class clsGatePass
             If dvGatePass.Table.Rows.Count > 0 Then
                 ' The token goes in the top band at y = 5 + 15 + 10 = 30, above the first section,
                 ' which starts at y = 50.
-                PrintField(GPID, 2, 1, dvGatePass(0)("TokenNo").ToString, New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 225, intTopMargin + 1 * intLineHeight + 10, intLeftMargin + 285, intTopMargin + 1 * intLineHeight + 10, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 2, 1, dvGatePass(0)("TokenNo").ToString, FontBold, e, intLeftMargin + 225, intTopMargin + 1 * intLineHeight + 10, intLeftMargin + 285, intTopMargin + 1 * intLineHeight + 10, 0, 0, True, False, 0, 0)
                 intNextLine = intTopMargin + 45
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
                 ' In each row the second coordinate pair is x + 100, just right of the colon drawn
                 ' at x + 95.
-                PrintField(GPID, 1, 1, dvGatePass(0)("TranId").ToString, New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 1, 1, dvGatePass(0)("TranId").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 210, intNextLine)
                 ' CDate on a NULL VisitDate throws an InvalidCastException, which sends the whole
                 ' page to the Catch block.
-                PrintField(GPID, 3, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
-                ' Date and time are joined before parsing, and "hh" is a 12-hour hour with no
-                ' AM/PM marker, so a 14:30 visit prints as 02:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvGatePass(0)("VisitDate") & " " & dvGatePass(0)("VisitTime")), "hh:mm"), New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 275, intNextLine, intLeftMargin + 275, intNextLine, 0, 0, False, True, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, FontBold, e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
+                ' Date and time are joined before parsing, and "HH" is a 24-hour hour, so a
+                ' 14:30 visit prints as 14:30.
+                PrintField(GPID, 20, 1, Format(CDate(dvGatePass(0)("VisitDate") & " " & dvGatePass(0)("VisitTime")), "HH:mm"), FontBold, e, intLeftMargin + 275, intNextLine, intLeftMargin + 275, intNextLine, 0, 0, False, True, 0, 0)
 
                 ' The rule sits at 50 + 15 = 65, and the next section starts three units lower, at
                 ' 68.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeftMargin, intNextLine + 1 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 1 * intLineHeight)
+                e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 1 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 1 * intLineHeight)
                 intNextLine = intNextLine + 1 * intLineHeight + 3
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
-                PrintField(GPID, 4, 4, dvGatePass(0)("VisitorName").ToString, New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 125, 12, True, False, 0, 0)
+                PrintField(GPID, 4, 4, dvGatePass(0)("VisitorName").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 125, 12, True, False, 0, 0)
                 'Check whether photo exists
                 If Not IsDBNull(dvGatePass(0)("VisitorPhoto")) Then
                     Dim img As Byte() = CType(dvGatePass(0)("VisitorPhoto"), Byte())
                     Dim ms As New IO.MemoryStream(img)
+                    Dim imgPhoto As Image = Image.FromStream(ms)
                     ' The photo box is 100 by 100 and ends one unit short of the right edge: 340 -
                     ' 100 - 1 = 239 for its left side.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), FontAddress, e, intLeftMargin + intPageWidth - intImageLeft - 1, intNextLine + 2, intLeftMargin + intPageWidth - intImageLeft - 2, intNextLine + 2, intImageLeft, intImageTop, False, True, 0, 0)
+                    PrintField(GPID, 19, 2, imgPhoto, FontAddress, e, intLeftMargin + intPageWidth - intImageLeft - 1, intNextLine + 2, intLeftMargin + intPageWidth - intImageLeft - 2, intNextLine + 2, intImageLeft, intImageTop, False, True, 0, 0)
                     ' The stream is closed only after PrintField has drawn the image, because GDI+
                     ' needs a stream-backed Image's stream while the image is used.
+                    imgPhoto.Dispose()
                     ms.Close()
                 End If
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 1 * intLineHeight)
-                PrintField(GPID, 5, 4, dvGatePass(0)("Organization").ToString, New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 125, 12, True, False, 0, 0)
+                PrintField(GPID, 5, 4, dvGatePass(0)("Organization").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 125, 12, True, False, 0, 0)
                 Dim strComma As String = ""
                 ' "A" and "B" join as "A, B". If either part is empty they are joined by a single
                 ' space, so no stray comma is printed.
@@ -115,18 +118,18 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 9, 1, dvGatePass(0)("VisitType").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 0, 0, True, False, 0, 0)
 
                 ' The rule is drawn at 138 + 45 = 183, and the host section starts at 186.
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeftMargin, intNextLine + 3 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 3 * intLineHeight)
+                e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 3 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 3 * intLineHeight)
                 intNextLine = intNextLine + 3 * intLineHeight + 3
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
                 PrintField(GPID, 11, 1, dvGatePass(0)("PersonsAccompanying").ToString, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 1 * intLineHeight)
-                PrintField(GPID, 12, 1, dvGatePass(0)("EmpToMeet"), New Font(FontAddress, FontStyle.Bold), e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 12, 1, dvGatePass(0)("EmpToMeet").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
                 ' The comparison with "" is possible because the query wraps MeetingLocation in
                 ' Isnull, so this column is never DBNull.
                 If dvGatePass(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & dvGatePass(0)("MeetingLocation"), New Font(FontAddress, FontStyle.Regular), e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 220, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
+                    PrintField(GPID, 35, 1, " at " & dvGatePass(0)("MeetingLocation"), FontAddress, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 220, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 2 * intLineHeight)
@@ -137,7 +140,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 3 * intLineHeight)
                 PrintField(GPID, 10, 1, dvGatePass(0)("Purpose").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 3 * intLineHeight, intLeftMargin + 100, intNextLine + 3 * intLineHeight, 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeftMargin, intNextLine + 4 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 4 * intLineHeight)
+                e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 4 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 4 * intLineHeight)
                 ' The host section is four lines tall, so the rule falls at 186 + 60 = 246 and the
                 ' next section starts at 249.
                 intNextLine = intNextLine + 4 * intLineHeight + 3
@@ -152,7 +155,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 119, intNextLine + 2 * intLineHeight - 5)
                 PrintField(GPID, 36, 1, dvGatePass(0)("Remarks").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight - 5, intLeftMargin + 125, intNextLine + 2 * intLineHeight - 5, 0, 0, True, False, 0, 0)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeftMargin, intNextLine + intLineHeight + 25, intLeftMargin + intPageWidth, intNextLine + intLineHeight + 25)
+                e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + intLineHeight + 25, intLeftMargin + intPageWidth, intNextLine + intLineHeight + 25)
                 ' The rule is at 249 + 40 = 289, and the signature band starts at 249 + 45 = 294.
                 intNextLine = intNextLine + intLineHeight + 30
 
@@ -166,17 +169,16 @@ Partial Public Class clsGatePass
                 ' "Designation , Department".
                 e.Graphics.DrawString(IIf(IsDBNull(dvGatePass(0)("Designation")), "", dvGatePass(0)("Designation") & " , ") & dvGatePass(0)("Department"), FontAddressSmall, Brushes.Black, intLeftMargin + intPageWidth / 2, intNextLine + intLineHeight + 3, sf2)
 
-                e.Graphics.DrawLine(New Pen(Brushes.Black), intLeftMargin, intNextLine + 2 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 2 * intLineHeight)
+                e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 2 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 2 * intLineHeight)
                 ' The rule after the signatures is at 294 + 30 = 324, and the barcode starts at
                 ' 329, leaving 55 units of the 384-unit page.
                 intNextLine = intNextLine + 2 * intLineHeight + 5
                 strPrintText = dvGatePass(0)("TranId").ToString
                 ' The id is zero-padded to six digits and wrapped in asterisks, so 123 becomes
-                ' "*000123*". A seven-digit id makes the Mid length negative, and Mid rejects that
-                ' with an ArgumentException.
-                strPrintText = "*" & Mid("000000", 1, 6 - Len(strPrintText)).ToString & strPrintText & "*"
+                ' "*000123*". An id of seven or more digits gets no padding.
+                strPrintText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPrintText))).ToString & strPrintText & "*"
                 ' The barcode's second x position is 340 / 2 - 70 = 100.
-                PrintField(GPID, 22, 3, strPrintText, New Font("Arial", 7, FontStyle.Regular), e, intLeftMargin + 2, intNextLine, CInt(intLeftMargin + (intPageWidth / 2 - 70)), intNextLine, 0, 0, False, True, 0, 0)
+                PrintField(GPID, 22, 3, strPrintText, FontAddressSmall, e, intLeftMargin + 2, intNextLine, CInt(intLeftMargin + (intPageWidth / 2 - 70)), intNextLine, 0, 0, False, True, 0, 0)
                 dvGatePass.Dispose()
             Else
                 ' No row means nothing is drawn and no exception is raised. The miss is only
@@ -190,5 +192,8 @@ Partial Public Class clsGatePass
             ' string literals of the insert.
             clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime().ToString("MM/dd/yyyy hh:mm tt") & "'," & SMGLib.myUserId & "," & intRowid & ",'Printing the Gate Pass Header','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString & "')")
         End Try
+        FontBold.Dispose()
+        FontAddressSmall.Dispose()
+        FontAddress.Dispose()
     End Sub
 End Class
