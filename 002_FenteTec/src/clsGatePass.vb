@@ -66,6 +66,7 @@ Partial Public Class clsGatePass
                     PrintFormat = Trim(mdr("GatePassName"))
                     mPrintFormatID = Val(mdr("GatePassID"))
                 End If
+                mdr.Close()
             End If
             ' Each branch passes mPrintFormatID on as GPID, so the layout routine knows which
             ' format's field settings to print with.
@@ -107,6 +108,7 @@ Partial Public Class clsGatePass
                     PrintFormat = Trim(mdr("GatePassName"))
                     mPrintFormatID = Val(mdr("GatePassID"))
                 End If
+                mdr.Close()
             End If
             If mPrintFormatID = 1 Then
                 Print_standard_GP(intRowid, mPrintFormatID, e, PrintDoc)
@@ -307,7 +309,10 @@ Partial Public Class clsGatePass
                     ms = New System.IO.MemoryStream(mImg)
                     ' The 50×50 logo at (98,33) fits the cell bounded by the left edge, the
                     ' vertical at x = 167 and the line at y = 85.
-                    e.Graphics.DrawImage(Image.FromStream(ms), 98, 33, 50, 50)
+                    Using imgLogo As Image = Image.FromStream(ms)
+                        e.Graphics.DrawImage(imgLogo, 98, 33, 50, 50)
+                    End Using
+                    ms.Close()
                 End If
 
                 'Print Header
@@ -345,7 +350,9 @@ Partial Public Class clsGatePass
                     ms = New System.IO.MemoryStream(mImg)
                     ' Unlike the text rows, this call passes an explicit position and size
                     ' (675,125, 75×70) for the photo box at the right of the grid.
-                    PrintField(GPID, 19, 2, Image.FromStream(ms), fntDetails, e, 77, cooY + 11 * dis, 675, 125, 75, 70, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        PrintField(GPID, 19, 2, imgPhoto, fntDetails, e, 77, cooY + 11 * dis, 675, 125, 75, 70, False, True, 0, 0)
+                    End Using
                     ms.Close()
                 End If
 
@@ -453,9 +460,8 @@ Partial Public Class clsGatePass
         Try
             ' Left-pads the transaction id with zeros to six characters and wraps it in asterisks.
             ' For TranId 42, Mid("000000", 1, 4) gives "0000" and the result is "*000042*". An id
-            ' longer than six characters gives Mid a negative length, which throws and is logged
-            ' below.
-            bcCode = "*" & Mid("000000", 1, 6 - Len(bcCode)).ToString & bcCode & "*"
+            ' of six or more characters gets no zeros.
+            bcCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(bcCode))).ToString & bcCode & "*"
             ' Drawn at (540,448), inside the bottom strip right of the vertical at x = 490.
             PrintField(GPID, 22, 3, bcCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448, 0, 0, False, True, 0, 0)
 
