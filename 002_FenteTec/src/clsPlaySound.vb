@@ -34,7 +34,7 @@ Public Class clsPlaySound
     ''' </summary>
     Public Sub PlaySoundFile(Optional ByVal strFileName As String = "", _
                               Optional ByVal blnTestSound As Boolean = False)
-        Dim objAdmin As RegistryKey
+        Dim objAdmin As RegistryKey = Nothing
         Try
             If blnTestSound Then
                 PlaySound(strFileName, 0, SND_FILENAME Or SND_ASYNC) ' Play sound that user has selected in the file dialog
@@ -64,6 +64,8 @@ Public Class clsPlaySound
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName) ' Display any other error message
                 Exit Sub
             End If
+        Finally
+            If objAdmin IsNot Nothing Then objAdmin.Close()
         End Try
     End Sub
     ''' <summary>
@@ -79,7 +81,7 @@ Public Class clsPlaySound
         ' Set values of AA Registry.
         objAdmin.SetValue("Mute", blnMute)
         objAdmin.SetValue("PlayBeep", blnPlayBeep)
-        objAdmin.SetValue("FilePath", strFilePath)
+        If strFilePath IsNot Nothing Then objAdmin.SetValue("FilePath", strFilePath)
         objAdmin.Close()
     End Sub
 End Class
