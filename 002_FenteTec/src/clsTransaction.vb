@@ -71,16 +71,17 @@ Public Class clsTransaction
         End Try
     End Function
     ''' <summary>
-    ''' Returns True when no row in TBL_Transaction has this gate pass ID and status, meaning the
+    ''' Returns True when no row in TBL_Transaction has this gate pass ID, status and visit day, meaning the
     ''' entry is not a repeat.
     ''' </summary>
     Public Shared Function VerifyRepeatEntry(ByVal GatepassID As Integer, ByVal VisitDate As Date, ByVal status As VisitorStatus) As Boolean
         Dim CnnNew As New SqlConnection(Cnn.ConnectionString)
         Try
             ' Both values are integers joined into the SQL text, so only digits and a minus sign
-            ' reach it. The status enum is converted to its number first.
-            Dim STR As String = "select count(*) from TBL_Transaction Where  VisitorStatusID=" & CInt(status) & " and GatepassID=" & GatepassID
-            Dim someInteger As Short = SqlHelper.ExecuteScalar(CnnNew, CommandType.Text, STR)
+            ' reach it. The status enum is converted to its number first. The visit date is passed
+            ' as a parameter and only its day is compared.
+            Dim STR As String = "select count(*) from TBL_Transaction Where  VisitorStatusID=" & CInt(status) & " and GatepassID=" & GatepassID & " and DATEDIFF(day, VisitDate, @VisitDate)=0"
+            Dim someInteger As Short = SqlHelper.ExecuteScalar(CnnNew, CommandType.Text, STR, New SqlParameter("@VisitDate", VisitDate))
             If (someInteger = 0) Then
                 someInteger = 0
             End If

@@ -175,6 +175,9 @@ Public Class AppointmentTests
         Dim intAcme As Integer = ArrangeCompany("Acme Tools", 0)
         Dim intVisitor As Integer = ArrangeVisitor("Ravi Kumar", intAcme)
         Dim intPass As Integer = ArrangePass(intVisitor, intAcme, New Date(Today.Year + 1, 1, 15), 1, 1)
+        ' Yesterday's entry on the pass was never checked out; it does not make today's a repeat.
+        TestDatabase.Execute("INSERT INTO TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, MainEmpToMeetId, VisitorStatusId, ExpectedDuration, Purpose, IssueGatePass, SiteID, GatePassID) " &
+                             "VALUES (" & intVisitor & ", DATEADD(day, -1, CONVERT(datetime, CONVERT(varchar(10), GETDATE(), 101))), '10:15:00 AM', " & intAcme & ", 1, 28, '09:00:00', 'Audit', 1, 22, " & intPass & ")")
         TestSession.Login("Admin", "admin", "Main Gate")
         UseDialog(Of frm_VistorEntry)(Sub() TestSession.MainForm.mnuVisitorEntry.PerformClick(),
                                       Sub(frmEntry)
