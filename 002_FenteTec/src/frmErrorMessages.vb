@@ -43,7 +43,8 @@ Public Class frmErrorMessages
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Me.Text)
-            ' Leaving here skips the Save lock, the registration in Forms and the focus steps
+            If Not blnAllowModify Then btnSave.Enabled = False
+            ' Leaving here skips the registration in Forms and the focus steps
             ' below.
             Exit Sub
         End Try
@@ -83,7 +84,7 @@ Public Class frmErrorMessages
                 End With
 
                 'Add All Otherparmeters
-                .Add(New SqlParameter("@uspErrorId", SqlDbType.VarChar, 4)).Value = IIf(blnNewRec, "0", intRowId)
+                .Add(New SqlParameter("@uspErrorId", SqlDbType.VarChar, 11)).Value = IIf(blnNewRec, "0", intRowId)
                 .Add(New SqlParameter("@uspErrorCode", SqlDbType.VarChar, 20)).Value = txtErrorCode.Text.Trim
                 .Add(New SqlParameter("@uspErrorMsges", SqlDbType.VarChar, 500)).Value = txtErrorMessage.Text.Trim
                 .Add(New SqlParameter("@uspDefaultMsges", SqlDbType.VarChar, 500)).Value = txtDefaultMessage.Text.Trim

@@ -876,7 +876,7 @@ CREATE PROCEDURE dbo.usp_InsertErrorMsges
     @frmErrorMessage varchar(256) OUTPUT,
     @RETURNVALUE int OUTPUT,
     @RETURNID int OUTPUT,
-    @uspErrorId varchar(4) = '0',
+    @uspErrorId varchar(11) = '0',
     @uspErrorCode varchar(20),
     @uspErrorMsges varchar(500) = NULL,
     @uspDefaultMsges varchar(500) = NULL,
