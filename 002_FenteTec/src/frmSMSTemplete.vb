@@ -36,12 +36,13 @@ Public Class frmSMSTemplete
     End Sub
 
     Private Sub Utility()
-        ' Any exception here is swallowed, and a failure in FillCombo also skips
-        ' InitInsertFieldMenu, so the placeholder menu items would then do nothing.
+        ' Any exception here is shown to the user. The menu handlers are attached before
+        ' FillCombo, so the placeholder menu items still work if FillCombo fails.
         Try
-            FillCombo()
             InitInsertFieldMenu()
+            FillCombo()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
@@ -121,10 +122,14 @@ Public Class frmSMSTemplete
     End Sub
 
     Private Sub cmnuMessage_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmnuMessage.Opening
-        ' Menu items are chosen by the template's display text. Items not listed in a case keep
-        ' whatever visibility an earlier opening left them with.
+        ' Menu items are chosen by the template's display text. Each case sets every item that
+        ' another case hides, so no visibility is left over from an earlier opening.
         Select Case cmbTempleteName.Text
             Case "Appointment Information to Visitor", "Appointment Cancellation SMS to Visitor"
+                mnuDurationOfVisit.Visible = True
+                mnuMeetingLocation.Visible = True
+                mnuUserName.Visible = True
+                mnuVisitTime.Visible = True
                 mnuAppointmentID.Visible = True
                 mnuAppointmentDate.Visible = True
                 mnuAppointmentTime.Visible = True
@@ -139,6 +144,10 @@ Public Class frmSMSTemplete
                 mnuVisitTime.Visible = False
 
             Case Else
+                mnuDurationOfVisit.Visible = True
+                mnuMeetingLocation.Visible = True
+                mnuUserName.Visible = True
+                mnuVisitTime.Visible = True
                 mnuAppointmentID.Visible = False
                 mnuAppointmentDate.Visible = False
                 mnuAppointmentTime.Visible = False
