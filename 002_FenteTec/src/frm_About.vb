@@ -3,6 +3,8 @@ Imports System.Windows.Forms
 
 Public Class frm_About
 
+    Private imgReseller As Image
+
     Private Sub frm_About_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = strGlbApplicationName
         lblVersion.Text = "Version: 2.01 Release 19"
@@ -13,7 +15,8 @@ Public Class frm_About
         If Not strReseller = "" Then
             If System.IO.File.Exists(Application.StartupPath & "\Images\" & strReseller & "_About.jpg") = True Then
                 Me.BackgroundImage = Nothing
-                Me.BackgroundImage = Image.FromFile(Application.StartupPath & "\Images\" & strReseller & "_About.jpg")
+                imgReseller = Image.FromFile(Application.StartupPath & "\Images\" & strReseller & "_About.jpg")
+                Me.BackgroundImage = imgReseller
                 lblEmail.Visible = False
                 lblClose.Visible = False
                 lblVersion.Visible = False
@@ -42,6 +45,13 @@ Public Class frm_About
 
     Private Sub frm_About_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Forms.Remove(Me)
+    End Sub
+
+    Private Sub frm_About_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If imgReseller IsNot Nothing Then
+            imgReseller.Dispose()
+            imgReseller = Nothing
+        End If
     End Sub
 
     Private Sub lblEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblEmail.LinkClicked
