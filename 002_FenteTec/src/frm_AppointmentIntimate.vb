@@ -31,7 +31,7 @@ Public Class frm_AppointmentIntimate
 
         intReminderCount = clsFuncObj.FindFieldValue("Select MessageReminderCount from tbl_Parameters", "MessageReminderCount")
 
-        Dim intId As Integer = Int(Me.Tag)
+        Dim intId As Integer = Int(Me.Tag.ToString().Split(Chr(255))(0).Trim)
         Dim strVisitorName As String = clsFuncObj.FindFieldValue("SELECT VM.VisitorName FROM TBL_VisitorMaster VM LEFT OUTER JOIN TBL_Transaction TR ON VM.VisitorID = TR.VisitorID WHERE TR.TranID = " & intId, "VisitorName")
         lblMessage.Text = "Your Visitor " & strVisitorName & " is arrived at the Gate"
 
@@ -61,7 +61,7 @@ Public Class frm_AppointmentIntimate
         intDisplayed = 1
 
         ' Places the popup at the bottom-right corner of the primary screen's working area.
-        Me.Location = New System.Drawing.Point((workingRectangle.Width - Me.Width), (workingRectangle.Height - Me.Height))
+        Me.Location = New System.Drawing.Point((workingRectangle.Right - Me.Width), (workingRectangle.Bottom - Me.Height))
 
     End Sub
 
@@ -93,6 +93,7 @@ Public Class frm_AppointmentIntimate
 
     Private Sub NotifyIconMessage_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIconMessage.DoubleClick
         DisposeNotifyIconAndTimers()
+        Me.Dispose()
     End Sub
 
     Private Sub DisposeNotifyIconAndTimers()
