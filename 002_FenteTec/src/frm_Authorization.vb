@@ -300,7 +300,7 @@ Public Class frm_Authorization
         clsProcObj.FillStdComboValue(ds, cmbDepartment, "DepartmentId")
         ' Keeps the first five characters to fit the 00:00 mask; a stored 01:30:00 shows as 01:30,
         ' and the send path appends :00 again.
-        txtExpectedDuration.Text = IIf(IsDBNull(dtb.Rows(0).Item("ExpectedDuration")) = True, "", CStr(dtb.Rows(0).Item("ExpectedDuration")).Substring(0, 5))
+        txtExpectedDuration.Text = IIf(IsDBNull(dtb.Rows(0).Item("ExpectedDuration")) = True, "", Mid(dtb.Rows(0).Item("ExpectedDuration").ToString, 1, 5))
         clsProcObj.FillStdComboValue(ds, cmbMeetingLocation, "MeetingLocation")
         clsProcObj.FillStdComboValue(ds, cmbVisitorType, "VisitorTypeId")
         clsProcObj.FillStdComboValue(ds, cmbVisitType, "VisitTypeId")
@@ -418,6 +418,7 @@ Public Class frm_Authorization
     ''' </summary>
     Private Sub cmdSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Dim blnAuthorizationAllowed As Boolean
+        Dim blnWasNewRec As Boolean = blnNewRec
 
         ' No database work happens until every field passes validation.
         If ValidateControls() = False Then
@@ -533,7 +534,7 @@ Public Class frm_Authorization
                     Dim Img1 As Image = clsCapPhoto.GetThumbNail(picCardIMG.Image, 320, 240)
                     Img1.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
                     Dim FileContents1() As Byte
-                    FileContents1 = ms.GetBuffer()
+                    FileContents1 = ms.ToArray()
                     ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = FileContents1
                 Else
                     ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = Nothing
@@ -747,7 +748,7 @@ Public Class frm_Authorization
                 CmdLog.Parameters.AddWithValue("@LogEmpStatus", "Employee to meet Id : " & CStr(cmbPersonTomeet.SelectedValue) & ", Status : " & lblPersonStatus.Text)
                 CmdLog.Parameters.AddWithValue("@LogForm", "Authorization")
                 CmdLog.Parameters.AddWithValue("@LogAltStatus", "Alternate Person Id : " & CStr(txtAlternatePerson.Tag) & ", Status : " & lblAlternatePersonStatus.Text)
-                CmdLog.Parameters.AddWithValue("@LogMode", CStr(IIf(blnNewRec = True, "Add New Record", "Modify Record")))
+                CmdLog.Parameters.AddWithValue("@LogMode", CStr(IIf(blnWasNewRec = True, "Add New Record", "Modify Record")))
                 OpenConnection()
                 CmdLog.ExecuteNonQuery()
                 CmdLog.Dispose()
@@ -884,6 +885,7 @@ Public Class frm_Authorization
         ' network push and the log text.
         blnSave = True
         cmdSend_Click(sender, e)
+        blnSave = False
     End Sub
 
     ''' <summary>
@@ -1242,7 +1244,9 @@ Public Class frm_Authorization
       "Pictures Files(*.bmp;*.gif;*.jpg;*.jpeg;*.jpe)|*.bmp;*.gif;*.jpg;*.jpeg;*.jpe"
         If OpenDialog.ShowDialog = DialogResult.OK Then
             ' Image.FromFile keeps the chosen file open for as long as the image is in use.
+            Dim imgOld As Image = Me.PicVisitorPhoto.Image
             Me.PicVisitorPhoto.Image = System.Drawing.Image.FromFile(OpenDialog.FileName)
+            If imgOld Is Nothing = False Then imgOld.Dispose()
         End If
 
 
@@ -1270,6 +1274,8 @@ Public Class frm_Authorization
     Private Sub frm_Authorization_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         ' Disposing on close means a closed instance cannot be shown again; callers create a new
         ' form each time.
+        ' Releases display.jpeg so a later form can delete it.
+        If fs Is Nothing = False Then fs.Close()
         Me.Dispose()
     End Sub
 
@@ -1321,7 +1327,7 @@ Public Class frm_Authorization
         Else
             ' Each department category carries a MeetingLocationID, which becomes the default
             ' meeting location.
-            iMeetingLocationID = CInt(SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select Distinct MeetingLocationID from tbl_Categories where categorytype = 'Department' and CategoryId = " & CMBMainDepartment.SelectedValue))
+            iMeetingLocationID = CInt(SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select Distinct isnull(MeetingLocationID,0) from tbl_Categories where categorytype = 'Department' and CategoryId = " & CMBMainDepartment.SelectedValue))
             Me.cmbMeetingLocation.SelectedValue = iMeetingLocationID
         End If
 
