@@ -71,9 +71,9 @@ Public Class frm_AuthorizationMessage
             NotifyIconMessage.Text = lblMessage.Text
         End If
         intDisplayed = 1
-        ' Offsets by the working area's width and height so the popup sits against the lower
+        ' Offsets from the working area's right and bottom edges so the popup sits against the lower
         ' right, above the taskbar.
-        Me.Location = New Point(workingRectangle.Width - Me.Width, workingRectangle.Height - Me.Height)
+        Me.Location = New Point(workingRectangle.Right - Me.Width, workingRectangle.Bottom - Me.Height)
     End Sub
 
     Private Sub lblMessage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblMessage.LinkClicked
@@ -120,6 +120,8 @@ Public Class frm_AuthorizationMessage
             Forms.Remove(Me)
             Me.Hide()
             frm.ShowDialog()
+            frm.Dispose()
+            Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ShowAuthorizationRequestForm")
         End Try
