@@ -159,7 +159,7 @@ Partial Public Class frm_GatePassNoAuthorization
                         Dim ms As New MemoryStream
                         Dim imageToSave As Image = picCardIMG.Image
                         imageToSave.Save(ms, ImageFormat.Jpeg)
-                        Dim byteArray() As Byte = ms.GetBuffer
+                        Dim byteArray() As Byte = ms.ToArray
                         .Add(New SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = byteArray
                     Else
                         .Add(New SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = Nothing
