@@ -516,7 +516,7 @@ Partial Public Class frm_GatePassNoAuthorization
             If CMBMainDepartment.SelectedValue <= 0 Then
                 Me.cmbMeetingLocation.SelectedValue = -1
             Else
-                ReadObj = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select Distinct MeetingLocationID from tbl_Categories where categorytype = 'Department' and CategoryId = " & CMBMainDepartment.SelectedValue)
+                ReadObj = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select Distinct isnull(MeetingLocationID,0) from tbl_Categories where categorytype = 'Department' and CategoryId = " & CMBMainDepartment.SelectedValue)
                 ' ExecuteScalar returns Nothing when no row matches, and Convert.ToInt32(Nothing)
                 ' gives 0, so a department with no category row selects location value 0.
                 cmbMeetingLocation.SelectedValue = Convert.ToInt32(ReadObj)
