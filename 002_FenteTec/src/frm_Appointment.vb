@@ -533,7 +533,9 @@ Public Class frm_Appointment
     Private Sub btnAttachPhoto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAttachPhoto.Click
         OpenDialog.Filter = "Pictures Files(*.bmp;*.gif;*.jpg;*.jpeg;*.jpe)|*.bmp;*.gif;*.jpg;*.jpeg;*.jpe"
         If (OpenDialog.ShowDialog() = DialogResult.OK) Then
+            Dim imgOld As Image = PicVisitorPhoto.Image
             PicVisitorPhoto.Image = Image.FromFile(OpenDialog.FileName)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
         End If
     End Sub
 
