@@ -1022,7 +1022,11 @@ Public Class frm_GatePassEntry
     Private Sub btnBrowsePic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowsePic.Click
         OpenDialog.Filter = "Pictures Files(*.bmp;*.gif;*.jpg;*.jpeg;*.jpe)|*.bmp;*.gif;*.jpg;*.jpeg;*.jpe"
         ' Image.FromFile keeps the chosen file open for as long as the loaded image is in use.
-        If OpenDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then PicVisitorPhoto.Image = System.Drawing.Image.FromFile(OpenDialog.FileName)
+        If OpenDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim imgOld As Image = PicVisitorPhoto.Image
+            PicVisitorPhoto.Image = System.Drawing.Image.FromFile(OpenDialog.FileName)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
+        End If
     End Sub
 
     Private Sub cmbOrganization_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbOrganization.Validating
