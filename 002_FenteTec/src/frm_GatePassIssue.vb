@@ -200,7 +200,9 @@ Public Class frm_GatePassIssue
         If OpenDialog.ShowDialog = DialogResult.OK Then
             ' Image.FromFile keeps the chosen file open for as long as the image is alive, so that
             ' picture file stays locked while it is shown.
+            Dim imgOld As Image = PicVisitorPhoto.Image
             PicVisitorPhoto.Image = Image.FromFile(OpenDialog.FileName)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
         End If
     End Sub
 
