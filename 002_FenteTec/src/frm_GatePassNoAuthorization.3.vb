@@ -293,7 +293,9 @@ Partial Public Class frm_GatePassNoAuthorization
 
             ' The chosen file stays locked until the image is disposed, for example by the
             ' remove-photo menu item.
+            Dim imgOld As Image = PicVisitorPhoto.Image
             PicVisitorPhoto.Image = Image.FromFile(OpenDialog.FileName)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
 
         End If
     End Sub
