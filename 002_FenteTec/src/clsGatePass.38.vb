@@ -71,14 +71,13 @@ Partial Public Class clsGatePass
                            & "Where TR.GatepassID = " & intRowid
 
             ' The query cross joins tbl_Parameters with the gate pass row. More than one
-            ' parameters row yields several rows, which matches neither branch below, so nothing
-            ' is drawn and nothing is logged. The left joins leave missing visitor, company or
+            ' parameters row yields several rows, of which only the first is drawn. The left joins leave missing visitor, company or
             ' employee columns as DBNull, which print as an empty value after ": ".
             Dim dtGPHeader As DataTable = clsFuncObj.GetDataset(sql_GatePass).Tables(0)
 
-            ' Only an exact single-row result is printed. An empty result is logged in the ElseIf
-            ' branch.
-            If dtGPHeader.Rows.Count = 1 Then
+            ' The first row of a non-empty result is printed. An empty result is logged in the
+            ' ElseIf branch.
+            If dtGPHeader.Rows.Count >= 1 Then
 
                 ' The border spans 400 by 560 from (5, 5), so its right edge is at 405.
                 e.Graphics.DrawRectangle(New Pen(Brushes.Black), x, y, intWidth, intHeight)
@@ -91,7 +90,9 @@ Partial Public Class clsGatePass
                     Dim ms As New MemoryStream(img)
                     ' The first coordinate puts the photo's left edge at 5 + 400 - 75 - 5 = 325,
                     ' so a 75 pixel wide photo ends 5 pixels inside the 405 border.
-                    Call PrintField(GPID, 19, 2, Image.FromStream(ms), a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 310, 15, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        Call PrintField(GPID, 19, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 310, 15, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                    End Using
                     ' Image.FromStream needs its stream open while the image is in use, so the
                     ' stream is closed only after the PrintField call has returned.
                     ms.Close()
@@ -231,9 +232,8 @@ Partial Public Class clsGatePass
             ' above. Missing related rows print as empty values.
             Dim dtGPHeader As DataTable = clsFuncObj.GetDataset(sql_GatePass).Tables(0)
 
-            ' As above, only a single-row result is drawn and an empty one is logged. Several rows
-            ' fall through silently.
-            If dtGPHeader.Rows.Count = 1 Then
+            ' As above, the first row of a non-empty result is drawn and an empty one is logged.
+            If dtGPHeader.Rows.Count >= 1 Then
 
                 '' Visitors Photo Print
                 If Not IsDBNull(dtGPHeader.Rows(0)("VisitorPhoto")) Then
@@ -241,7 +241,9 @@ Partial Public Class clsGatePass
                     Dim ms As New MemoryStream(img)
                     ' The photo's left edge is 10 + 680 - 75 - 5 = 610, and the second coordinate
                     ' pair moves to y + 400 = 410.
-                    Call PrintField(GPID, 19, 2, Image.FromStream(ms), a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 400, 19, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                    Using imgPhoto As Image = Image.FromStream(ms)
+                        Call PrintField(GPID, 19, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 400, 19, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                    End Using
                     ms.Close()
                 End If
                 '' Visitors Photo Print
