@@ -76,10 +76,9 @@ Partial Public Class clsGatePass
             ' Only the first table of the returned set is used.
             PDt = clsFuncObj.GetDataset(sCommand).Tables(0)
 
-            ' Exactly one row is required to print. A count above one matches neither branch,
-            ' so nothing is printed and nothing is logged; for example, two rows in
-            ' tbl_Parameters double the result through the cross join.
-            If PDt.Rows.Count = 1 Then
+            ' At least one row is required to print, and only the first row is used; for
+            ' example, two rows in tbl_Parameters double the result through the cross join.
+            If PDt.Rows.Count >= 1 Then
 
                 ' A null photo is skipped and the text fields still print. The image bytes are
                 ' wrapped in a MemoryStream for Image.FromStream, and the stream is closed
@@ -87,7 +86,9 @@ Partial Public Class clsGatePass
                 If IsDBNull(PDt.Rows(0)("VisitorPhoto")) = False Then
                     VCardImgData = PDt.Rows(0)("VisitorPhoto")
                     Dim MStr As New System.IO.MemoryStream(VCardImgData)
-                    PrintField(GPID, 19, 2, System.Drawing.Image.FromStream(MStr), PFont, e, BLeftMargin + TSBorder - PWidth - 5, LineY + 2, BLeftMargin + 290, 10, PWidth, PHeight, False, True, 0, 0)
+                    Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(MStr)
+                        PrintField(GPID, 19, 2, imgPhoto, PFont, e, BLeftMargin + TSBorder - PWidth - 5, LineY + 2, BLeftMargin + 290, 10, PWidth, PHeight, False, True, 0, 0)
+                    End Using
                     MStr.Close()
                 End If
 
@@ -132,10 +133,9 @@ Partial Public Class clsGatePass
 
                 sTemp = PDt.Rows(0)("TranId").ToString
                 ' Left-pads TranId with zeros to six characters. For TranId 123, Len is 3, Mid
-                ' takes 3 zeros and the result is *000123*. A six-digit id gets no zeros. An
-                ' id longer than six digits makes the Mid length negative, which raises an
-                ' exception that the Catch below logs.
-                sTemp = "*" & Mid("000000", 1, 6 - Len(sTemp)).ToString & sTemp & "*"
+                ' takes 3 zeros and the result is *000123*. An id of six or
+                ' more digits gets no zeros.
+                sTemp = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(sTemp))).ToString & sTemp & "*"
 
                 ' Field 22 is drawn with its own 7-point bold Arial instead of PFont.
                 PrintField(GPID, 22, 3, sTemp, New Font("Arial", 7, FontStyle.Bold), e, BLeftMargin, LineY + 250, BLeftMargin + 10, LineX + 250, 0, 0, False, True, 0, 0)
@@ -270,7 +270,9 @@ Partial Public Class clsGatePass
                     LogoImgData = DPICard(0)("CompanyLogo")
                     Dim MStr As New System.IO.MemoryStream(LogoImgData)
 
-                    e.Graphics.DrawImage(Image.FromStream(MStr), CurX, CurY, rowHgt, ColHgt)
+                    Using imgLogo As Image = Image.FromStream(MStr)
+                        e.Graphics.DrawImage(imgLogo, CurX, CurY, rowHgt, ColHgt)
+                    End Using
 
                 End If
 
@@ -355,7 +357,9 @@ Partial Public Class clsGatePass
                     Dim VCardImgData As Byte()
                     VCardImgData = DPICard(0)("VisitorPhoto")
                     Dim MStr As New System.IO.MemoryStream(VCardImgData)
-                    e.Graphics.DrawImage(Image.FromStream(MStr), CurX, CurY, rowHgt, ColHgt)
+                    Using imgPhoto As Image = Image.FromStream(MStr)
+                        e.Graphics.DrawImage(imgPhoto, CurX, CurY, rowHgt, ColHgt)
+                    End Using
                     MStr.Close()
                 End If
 
