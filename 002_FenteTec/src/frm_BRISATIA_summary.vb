@@ -503,7 +503,9 @@ GoOut:
                     ' and XPhoto is put back afterwards.
                     XPhoto = XPhoto + 0.12 * conversion
                     'Logic for drawing the image from image file to print 
-                    e.Graphics.DrawImage(Drawing.Image.FromStream(mstream), XPhoto, YPhoto, WPhoto, HPhoto)
+                    Using imgPhoto As Drawing.Image = Drawing.Image.FromStream(mstream)
+                        e.Graphics.DrawImage(imgPhoto, XPhoto, YPhoto, WPhoto, HPhoto)
+                    End Using
                     XPhoto = XPhoto - 0.12 * conversion
                     mstream.Close()
                 End If
@@ -726,7 +728,9 @@ GoOut:
 
                     XPhoto = XPhoto + 0.12 * conversion
                     'Logic for drawing the image from image file to print 
-                    e.Graphics.DrawImage(Drawing.Image.FromStream(mstream), XPhoto, YPhoto, WPhoto, HPhoto)
+                    Using imgPhoto As Drawing.Image = Drawing.Image.FromStream(mstream)
+                        e.Graphics.DrawImage(imgPhoto, XPhoto, YPhoto, WPhoto, HPhoto)
+                    End Using
                     XPhoto = XPhoto - 0.12 * conversion
                     mstream.Close()
                 End If
@@ -931,7 +935,9 @@ GoOut:
 
                     XPhoto = XPhoto + 0.12 * conversion
                     'Logic for drawing the image from image file to print 
-                    e.Graphics.DrawImage(Drawing.Image.FromStream(mstream), XPhoto, YPhoto, WPhoto, HPhoto)
+                    Using imgPhoto As Drawing.Image = Drawing.Image.FromStream(mstream)
+                        e.Graphics.DrawImage(imgPhoto, XPhoto, YPhoto, WPhoto, HPhoto)
+                    End Using
                     XPhoto = XPhoto - 0.12 * conversion
                     mstream.Close()
                 End If
@@ -1135,7 +1141,9 @@ GoOut:
 
                     XPhoto = XPhoto + 0.12 * conversion
                     'Logic for drawing the image from image file to print 
-                    e.Graphics.DrawImage(Drawing.Image.FromStream(mstream), XPhoto, YPhoto, WPhoto, HPhoto)
+                    Using imgPhoto As Drawing.Image = Drawing.Image.FromStream(mstream)
+                        e.Graphics.DrawImage(imgPhoto, XPhoto, YPhoto, WPhoto, HPhoto)
+                    End Using
                     XPhoto = XPhoto - 0.12 * conversion
                     mstream.Close()
                 End If
