@@ -348,7 +348,7 @@ Public Class frm_Enter
             Dim strIP As String = ""
             strIP = clsFuncObj.FindFieldValue("select IPAddress From  TBL_USERS Where UserID=" & UserID & " and StatusID=1", "IPAddress")
             If Not IsDBNull(strIP) AndAlso Trim(strIP) <> "" AndAlso _
-            Trim(strIP) <> Dns.GetHostEntry(Dns.GetHostName()).AddressList(0).ToString Then
+            Trim(strIP) <> Trim(My.Settings.IP) Then
                 If MsgBox("You are already logged in or did not log out properly." & ControlChars.NewLine & _
                 "Log out previous instance?", MsgBoxStyle.YesNo, strGlbApplicationName) = MsgBoxResult.Yes Then
                     clsProcObj.ExecuteSQL("Update TBL_Users set StatusID = 2, IPAddress = NULL Where UserID = " & UserID)
