@@ -103,7 +103,7 @@ Namespace Microsoft.Office.Interop.Excel
             objWorkbooks = books
             objSheets.Workbook = Me
             For i As Integer = 1 To Math.Max(intSheets, 1)
-                objSheets.Add(New Worksheet(Me, objPackage.Workbook.Worksheets.Add("Sheet" & i)))
+                objSheets.Add(NewSheet("Sheet" & i))
             Next
             ActiveSheet = objSheets(1)
         End Sub
