@@ -75,9 +75,13 @@ Public Class frm_BackupRestore
         ' 12-hour time of 02:07:09 PM becomes "020709 PM", giving AGPBKP_dd-MM-yyyy_020709 PM with
         ' no extension.
         strFilePath = "AGPBKP_" & ControlClass.GetServerTime.ToString("dd-MM-yyyy") & "_" & Replace(ControlClass.GetServerTime.ToString("hh:mm:ss tt"), ":", "")
-        ' The typed folder goes through RemoveSlash before one backslash and the generated name
-        ' are appended.
-        strFilePath = clsFuncObj.RemoveSlash(txtBackupRestore.Text) + "\" + strFilePath
+        ' For a backup, the typed folder goes through RemoveSlash before one backslash and the
+        ' generated name are appended; a restore uses the chosen file as it is.
+        If optBackup.Checked Then
+            strFilePath = clsFuncObj.RemoveSlash(txtBackupRestore.Text) + "\" + strFilePath
+        Else
+            strFilePath = txtBackupRestore.Text
+        End If
         ' The form is removed and disposed after this call whatever it does, so it only closes if
         ' the call returns without an exception.
         clsProcObj.BackupDatabase(strFilePath, optBackup.Checked, True)
