@@ -17,19 +17,22 @@ Public Class frm_Barcode
             Dim intRowID As Integer
             Dim strRegNo As String
             If ValidateControls() = True Then
-                ' The Long is filled by implicit conversion of the trimmed text; text that passed
-                ' IsNumeric but does not fit a Long throws here and is reported by the Catch
-                ' block.
+                ' The Long is filled by implicit conversion of the trimmed text, which
+                ' ValidateControls has already found to be a whole number that fits a Long.
                 intRecCnt = Trim(txtVisitorNo.Text)
                 If cmbTransaction.Text = "Visitor Check Out" Then
-                    ' The update does not first check that the transaction exists, so the
-                    ' confirmation below is shown even when no row matched; the stored time comes
-                    ' from GetServerTime.
-                    Call clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime.ToString("hh:mm:ss tt") & "',VisitorStatusId = 29,ExitGate=" & intGateID & " where TranId = " & intRecCnt)
-                    strStatusMsg = clsFuncObj.FindFieldValue("Select VisitorName from tbl_visitormaster VM, tbl_Transaction TR where VM.VisitorId = TR.visitorId and TR.TranId = " & intRecCnt, "VisitorName")
-                    ' The displayed time is the local clock, not the server time written by the
-                    ' update above.
-                    MsgBox("Out time is posted for " & strStatusMsg & " at " & Format(Now, "hh:mm:ss tt"), MsgBoxStyle.Information, strGlbApplicationName)
+                    ' The update first checks that the transaction exists, so the confirmation
+                    ' below is shown only when a row matches; the stored time comes from
+                    ' GetServerTime.
+                    If clsFuncObj.getRecordCount("select Count(*) From tbl_Transaction Where TranId = " & intRecCnt) > 0 Then
+                        Call clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime.ToString("hh:mm:ss tt") & "',VisitorStatusId = 29,ExitGate=" & intGateID & " where TranId = " & intRecCnt)
+                        strStatusMsg = clsFuncObj.FindFieldValue("Select VisitorName from tbl_visitormaster VM, tbl_Transaction TR where VM.VisitorId = TR.visitorId and TR.TranId = " & intRecCnt, "VisitorName")
+                        ' The displayed time is the local clock, not the server time written by the
+                        ' update above.
+                        MsgBox("Out time is posted for " & strStatusMsg & " at " & Format(Now, "hh:mm:ss tt"), MsgBoxStyle.Information, strGlbApplicationName)
+                    Else
+                        MsgBox("No visitor entry was found with this number.", MsgBoxStyle.Information, strGlbApplicationName)
+                    End If
                 ElseIf cmbTransaction.Text = "Vehicle Check Out" Then
                     strRegNo = ""
                     intRowID = 0
@@ -109,8 +112,9 @@ Public Class frm_Barcode
     End Sub
 
     ''' <summary>
-    ''' Returns True unless the text is blank after trimming (H201) or is not numeric (H202); in the
-    ''' second case the box is cleared for a rescan. A refused entry leaves the box writable again.
+    ''' Returns True unless the text is blank after trimming (H201) or is not a whole number (H202);
+    ''' in the second case the box is cleared for a rescan. A refused entry leaves the box writable
+    ''' again.
     ''' </summary>
     Private Function ValidateControls() As Boolean
         ValidateControls = True
@@ -118,7 +122,7 @@ Public Class frm_Barcode
             MsgBox(clsFuncObj.GetErrorMsg("H201"), MsgBoxStyle.Information, strGlbApplicationName)
             txtVisitorNo.Focus()
             ValidateControls = False
-        ElseIf Not IsNumeric(txtVisitorNo.Text) Then
+        ElseIf Not Long.TryParse(txtVisitorNo.Text, Nothing) Then
             MsgBox(clsFuncObj.GetErrorMsg("H202"), MsgBoxStyle.Information, strGlbApplicationName)
             txtVisitorNo.Clear()
             txtVisitorNo.Focus()
