@@ -170,6 +170,7 @@ Public Class frm_CardScan
             cmbDATA4.Items.Clear()
             cmbDATA5.Items.Clear()
             cmbData6.Items.Clear()
+            cmbDATA7.Items.Clear()
 
             cmbDATA1.Items.AddRange(Fdata)
             cmbDATA2.Items.AddRange(Fdata)
@@ -213,7 +214,9 @@ Public Class frm_CardScan
         Dim file_name As String = Application.StartupPath & "\display.jpeg"
         If (ExportImage(file_name)) Then
             fs = New FileStream(file_name, FileMode.Open, FileAccess.Read)
-            PictureBox1.Image = Image.FromStream(fs)
+            Using img As Image = Image.FromStream(fs)
+                PictureBox1.Image = New Bitmap(img)
+            End Using
             fs.Close()
 
         End If
