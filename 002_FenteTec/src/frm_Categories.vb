@@ -72,11 +72,11 @@ Public Class frm_Categories
             Try
                 objCommand.ExecuteNonQuery()
 
-                ' With Option Compare Text, this test ignores case. It runs once the procedure
-                ' returns without throwing. For example, renaming "Interview" to "Job Interview"
+                ' With Option Compare Text, this test ignores case. It runs only when the procedure
+                ' returns status 0. For example, renaming "Interview" to "Job Interview"
                 ' rewrites every purpose equal to "Interview" in both tables. Doubling quotes lets
                 ' a name like O'Neil sit inside the SQL literal.
-                If (Not blnNewRec) And Trim(cmbCategoryType.Text) = "Visit Purpose" Then
+                If (Not blnNewRec) And Trim(cmbCategoryType.Text) = "Visit Purpose" And objCommand.Parameters("@RETURNVALUE").Value = 0 Then
                     'Updating Purposes to its child table'tbl_transaction' 
                     SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, " update tbl_transaction set purpose = '" & Replace(Trim(txtCategoryName.Text), "'", "''") & "' where purpose = '" & Replace(ScalarValue, "'", "''") & "'")
                     SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, " update TBL_GatePassIssue set purpose = '" & Replace(Trim(txtCategoryName.Text), "'", "''") & "' where purpose = '" & Replace(ScalarValue, "'", "''") & "'")
