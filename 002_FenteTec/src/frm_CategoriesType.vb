@@ -95,7 +95,7 @@ Public Class frm_CategoriesType
                 FillCategoryGrid("Visitor Type", clsFuncObj.GetFilterCriteria("Visitor Type"))
 
             Case TabPageSite.Name
-                FillCategoryGrid("Site", clsFuncObj.GetFilterCriteria("Field Type"))
+                FillCategoryGrid("Site", clsFuncObj.GetFilterCriteria("Site"))
 
             Case TabPageVisitorPage.Name
                 FillCategoryGrid("Visit Purpose", clsFuncObj.GetFilterCriteria("Visit Purpose"))
