@@ -15,6 +15,9 @@ Public Class frm_ChatClient
     Dim lngSessionId As Long
     Public blnNewRec As Boolean
     Dim blnMsgToComboFill As Boolean = False
+    ' The chat text keeps using these fonts, so they live as long as the window.
+    Dim fntBold As New Font("Arial", 8, FontStyle.Bold)
+    Dim fntRegular As New Font("Arial", 8, FontStyle.Regular)
 
     'MOving Form without Borders
     Private FormPosition As Point
@@ -77,6 +80,11 @@ Public Class frm_ChatClient
         Forms.Remove(Me)
     End Sub
 
+    Private Sub frm_ChatClient_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fntBold.Dispose()
+        fntRegular.Dispose()
+    End Sub
+
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Dim objStatus As Object
         Dim intUserStatus As Integer = 0
@@ -90,7 +98,7 @@ Public Class frm_ChatClient
 
         'Checking Target user Online
         objStatus = clsFuncObj.FindFieldValue("Select StatusId from tbl_Users where UserId = " & UCase(cmbMessageTo.SelectedValue), "StatusId")
-        intUserStatus = IIf(IsDBNull(objStatus), 0, Val(objStatus))
+        intUserStatus = If(IsDBNull(objStatus), 0, Val(objStatus))
         If intUserStatus = 2 Or intUserStatus = 0 Then
             MsgBox(cmbMessageTo.Text & " is offline", MsgBoxStyle.Information, strGlbApplicationName)
             Exit Sub
@@ -137,12 +145,12 @@ Public Class frm_ChatClient
         lngInsertionPoint = Len(RTBChat.Text)
         RTBChat.SelectionStart = lngInsertionPoint
 
-        RTBChat.SelectionFont = New Font("Arial", 8, FontStyle.Bold)
+        RTBChat.SelectionFont = fntBold
         RTBChat.SelectionColor = CType(IIf(blnLocalMessage, System.Drawing.Color.Black, Color.Blue), Color)
         RTBChat.AppendText(strUserName)
 
         RTBChat.SelectionStart = lngInsertionPoint + Len(strUserName)
-        RTBChat.SelectionFont = New Font("Arial", 8, FontStyle.Regular)
+        RTBChat.SelectionFont = fntRegular
         RTBChat.SelectionColor = System.Drawing.Color.Black
         RTBChat.SelectedText = strAdd & vbLf
         RTBChat.ScrollToCaret()
@@ -172,8 +180,8 @@ Public Class frm_ChatClient
                 dtrPointer = clsFuncObj.GetDataReader("Select IPAddress,UserName from tbl_Users where StatusId <> 2 and UserId = " & Val(cmbMessageTo.SelectedValue))
                 If dtrPointer.HasRows Then
                     dtrPointer.Read()
-                    strTargetIPAddress = dtrPointer("IPAddress")
-                    strClickedUser = dtrPointer("UserName")
+                    strTargetIPAddress = dtrPointer("IPAddress").ToString
+                    strClickedUser = dtrPointer("UserName").ToString
                 End If
                 dtrPointer.Close()
             End If
