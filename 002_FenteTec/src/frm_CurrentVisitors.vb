@@ -120,6 +120,7 @@ Public Class frm_CurrentVisitors
             DisplayVisitorCount()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
         End Try
     End Sub
 
@@ -189,6 +190,7 @@ Public Class frm_CurrentVisitors
 
         Try
             For i = 0 To dtgVisitorGrid.Rows.Count - 1
+              Try
 
                 vVisitorstatus = dtgVisitorGrid("VisitorStatusID", i).Value
                 Select Case vVisitorstatus
@@ -212,7 +214,7 @@ Public Class frm_CurrentVisitors
                         ' ExpectedDuration is read per row as h:m:s text, and blank parts count as
                         ' zero.
                         SplitValue = clsFuncObj.FindFieldValue("Select ExpectedDuration from tbl_Transaction where TranId = " & dtgVisitorGrid(0, i).Value, "ExpectedDuration")
-                        SplitReturn = Split(SplitValue, ":")
+                        SplitReturn = Split(SplitValue & "::", ":")
 
                         ' The expected duration is converted to seconds. For example, 01:30:00
                         ' gives 1 x 3600 + 30 x 60 + 0 = 5400.
@@ -226,6 +228,8 @@ Public Class frm_CurrentVisitors
                         dtgVisitorGrid("Time Span", i).Value = dtServerDate.Subtract(Date.Parse(dtgVisitorGrid("Visit Time", i).Value)).ToString.Substring(0, 8)
 
                 End Select
+              Catch exRow As Exception
+              End Try
             Next
 
         Catch ex As Exception
@@ -277,9 +281,12 @@ Public Class frm_CurrentVisitors
                 VCellIndex = -1
                 ReDim arrColumnWidths(dtgVisitorGrid.Columns.Count - 1)
 
-                ' An empty grid has no row, widths or sort to keep, so the tick returns before
-                ' reloading.
-                If dtgVisitorGrid.Rows.Count <= 0 Then Exit Sub
+                ' An empty grid has no row, widths or sort to keep, so the tick only reloads and
+                ' returns.
+                If dtgVisitorGrid.Rows.Count <= 0 Then
+                    RefreshFlexGrid()
+                    Exit Sub
+                End If
 
                 VRowIndex = 0
                 If Not dtgVisitorGrid.CurrentCell Is Nothing Then
@@ -299,14 +306,14 @@ Public Class frm_CurrentVisitors
                 For j = 0 To dtgVisitorGrid.Columns.Count - 1
                     dtgVisitorGrid.Columns(j).Width = arrColumnWidths(j)
                 Next
+                If VCellIndex >= 0 Then
+                    ' The sort is restored on the same column in ascending order.
+                    dtgVisitorGrid.Sort(dtgVisitorGrid.Columns(VCellIndex), System.ComponentModel.ListSortDirection.Ascending)
+                End If
                 If VRowIndex >= 0 Then
                     If dtgVisitorGrid.Rows.Count - 1 >= VRowIndex Then
                         dtgVisitorGrid.Rows(VRowIndex).Selected = True
                     End If
-                End If
-                If VCellIndex >= 0 Then
-                    ' The sort is restored on the same column in ascending order.
-                    dtgVisitorGrid.Sort(dtgVisitorGrid.Columns(VCellIndex), System.ComponentModel.ListSortDirection.Ascending)
                 End If
 
             End If
@@ -409,11 +416,11 @@ Public Class frm_CurrentVisitors
                 With ds.Tables(0)
                     diff = DateDiff(DateInterval.Second, Date.Parse(.Rows(0).Item("InTime").ToString), dtServerDate)
 
-                    SplitValue = .Rows(0).Item("ExpectedDuration")
-                    SplitReturn = Split(SplitValue, ":")
+                    SplitValue = .Rows(0).Item("ExpectedDuration").ToString
+                    SplitReturn = Split(SplitValue & "::", ":")
                     'SplitReturn:   0>> Hrs,  1>> Mins, 2>> Secs
 
-                    vDuration = ((SplitReturn(0) * 60) * 60) + IIf(SplitReturn(1).ToString.Trim.Length = 0, 0, SplitReturn(1)) * 60 + SplitReturn(2)
+                    vDuration = ((IIf(SplitReturn(0).ToString.Trim.Length = 0, 0, SplitReturn(0)) * 60) * 60) + IIf(SplitReturn(1).ToString.Trim.Length = 0, 0, SplitReturn(1)) * 60 + IIf(SplitReturn(2).ToString.Trim.Length = 0, 0, SplitReturn(2))
                     ' For example, an entry at 10:00 checked at 11:40 gives a diff of 6000
                     ' seconds; with an expected duration of 01:30:00 (5400 seconds), the result is
                     ' 600 and the visitor counts as overstaying.
