@@ -196,10 +196,10 @@ Public Class frm_Enter
                             Exit Sub
                         End Try
 
-                        myUserId = CInt(objCMDAdd.Parameters("@RETURNID").Value)
                         Try
 
                             If objCMDAdd.Parameters("@RETURNVALUE").Value = 0 Then
+                                myUserId = CInt(objCMDAdd.Parameters("@RETURNID").Value)
 
                                 Try
                                     OpenConnection()
@@ -223,6 +223,7 @@ Public Class frm_Enter
                                 If objCMDAdd.Parameters("@RETURNVALUE").Value = -9 Then
                                     MsgBox(objCMDAdd.Parameters("@frmErrorMessage").Value.ToString, MsgBoxStyle.Information, strGlbApplicationName)
                                 End If
+                                Exit Sub
                             End If
                         Catch ex2 As Exception
                             MsgBox(ex2.Message, MsgBoxStyle.Critical, Me.Text)
@@ -444,6 +445,7 @@ Public Class frm_Enter
             strUserID = clsFuncObj.DecriptUsernamePassword(strUserID)
             objFileRead.Close()
         Catch ex As System.Exception
+            If objFileRead IsNot Nothing Then objFileRead.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
             Exit Sub
         End Try
@@ -556,6 +558,7 @@ Public Class frm_Enter
             DatabaseExists = CInt(cmdDataBase.ExecuteScalar.ToString) > 0
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
+            If cnnt1.State = ConnectionState.Open Then cnnt1.Close()
             Exit Function
         End Try
 
@@ -635,6 +638,8 @@ Public Class frm_Enter
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
             Exit Function
+        Finally
+            reader.Close()
         End Try
         Dim strldap As String = "LDAP://" & LDAPServerIP.Trim
         If LDAPServerPort.Trim.Length > 0 Then
