@@ -212,8 +212,8 @@ Public Class frm_Filter
             For i = 0 To intCnt
                 If Not IsDBNull(dv(i)(strFieldName)) Then
                     If TypeOf dv(i)(strFieldName) Is Date Then
-                        ' Dates are listed as dd-MM-yyyy. A value is skipped when its text already
-                        ' appears anywhere in the accumulated string; the check ignores case, so
+                        ' Dates are listed as dd-MM-yyyy. A value is skipped when it is already one
+                        ' of the values listed; the check ignores case, so
                         ' "ABC" after "abc" is dropped.
                         If InStr(UCase(strFieldVal), Format(dv(i)(strFieldName), "dd-MM-yyyy")) > 0 Then
 
@@ -221,7 +221,7 @@ Public Class frm_Filter
                             strFieldVal = strFieldVal & Format(dv(i)(strFieldName), "dd-MM-yyyy") & "?<>@#<>?"
                         End If
                     Else
-                        If InStr(UCase(strFieldVal), UCase(dv(i)(strFieldName))) > 0 Then
+                        If InStr("?<>@#<>?" & UCase(strFieldVal), "?<>@#<>?" & UCase(dv(i)(strFieldName)) & "?<>@#<>?") > 0 Then
 
                         Else
                             strFieldVal = strFieldVal & dv(i)(strFieldName) & "?<>@#<>?"
@@ -282,9 +282,9 @@ Public Class frm_Filter
                     strFilter = clsFuncObj.GetFilterCriteria(frmActive.text)
                 End If
 
-                ' When no criteria come back, the dialog closes without reloading the screen's
-                ' grid.
-                If strFilter = "" Then
+                ' When no criteria come back, the dialog closes and the screen reloads its own grid;
+                ' the categories screen does not, so its grid is reloaded below.
+                If strFilter = "" And CType(frmActive, Form).Name <> "frm_CategoriesType" Then
                     DisposeWhenClosed(Me)
                     Close()
                     Exit Sub
