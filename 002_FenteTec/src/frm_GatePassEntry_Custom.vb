@@ -43,7 +43,7 @@ Public Class frm_GatePassEntry_Custom
     ''' </summary>
     Dim mCurrentCtrl As Windows.Forms.Control
     Public Sub FillForm_on_loading()
-        ' Any exception here ends the whole loop silently. Rows already processed stay applied,
+        ' Any exception here ends the whole loop and is reported. Rows already processed stay applied,
         ' and later rows are skipped.
         Try
             Dim str, vChange_Type As String
@@ -78,7 +78,7 @@ Public Class frm_GatePassEntry_Custom
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
