@@ -39,7 +39,7 @@ Public Class frm_GatePassFields
             ' non-empty modified label replaces the master label. Missing print flags become 0 and
             ' missing content becomes empty text. Column 0 is FieldID, which the double-click
             ' handler reads.
-            strSql = "Select FM.FieldID,(Case When DET.IsCustom=1 then 'Custom:' + IsNull(DET.modifiedLabel,'') Else FM.FieldName END) As FieldName,IsNull(DET.PrintField,0) As PrintField,(Case When IsNull(Det.ModifiedLabel,'')<>'' Then Det.ModifiedLabel Else FM.Label End) As Label,IsNull(Det.PrintLabel,0) As PrintLabel,FM.Content As HasContent,IsNull(Det.ModifiedContent,'') As Content " & _
+            strSql = "Select DET.FieldID,(Case When DET.IsCustom=1 then 'Custom:' + IsNull(DET.modifiedLabel,'') Else FM.FieldName END) As FieldName,IsNull(DET.PrintField,0) As PrintField,(Case When IsNull(Det.ModifiedLabel,'')<>'' Then Det.ModifiedLabel Else FM.Label End) As Label,IsNull(Det.PrintLabel,0) As PrintLabel,FM.Content As HasContent,IsNull(Det.ModifiedContent,'') As Content " & _
                 " FROM (Select * From TBL_GatePassFields where GatePassID=" & intId & ") As Det " & _
                 " LEFT JOIN TBL_GatePassFieldsList As FM On FM.FieldID=DET.FieldID "
             clsProc.FillGrid(dtgGPFields, strSql)
@@ -109,6 +109,7 @@ Public Class frm_GatePassFields
             MsgBox(clsFunc.GetErrorMsg("H205"), MsgBoxStyle.Information, strGlbApplicationName)
             txtFormatName.Focus()
         Else
+            Me.BindingContext(DsGPFormat.Tables(0)).EndCurrentEdit()
             If DsGPFormat.HasChanges Then
                 ' The command builder derives the update from this same single-table select, using
                 ' the table's primary key.
@@ -134,6 +135,7 @@ Public Class frm_GatePassFields
             ' is missing, any earlier image stays in the box, which is shown anyway.
             If Not IsDBNull(DsGPFormat.Tables(0).Rows(0).Item("ImagePath")) Then
                 If IO.File.Exists(Application.StartupPath & "\" & DsGPFormat.Tables(0).Rows(0).Item("ImagePath")) Then
+                    If pctPreview.Image IsNot Nothing Then pctPreview.Image.Dispose()
                     pctPreview.Image = Image.FromFile(Application.StartupPath & "\" & DsGPFormat.Tables(0).Rows(0).Item("ImagePath"))
                 End If
             End If
