@@ -66,10 +66,10 @@ Public Class frm_ImageCapture
 
         ' Show all Images...
         LoadImages(VTransID)
-        ' LoadImages already showed the last photo's title and description. Here they are replaced
-        ' by the first photo's, while the selection border stays on the last thumbnail.
+        ' LoadImages already showed the last photo's title and description. Here they are shown
+        ' again for the same last photo, which keeps the selection border and txtImgID.
         If VisitorImgs.Count > 0 Then
-            ShowImageDetail(VisitorImgs(0).Tag)
+            ShowImageDetail(VisitorImgs(VisitorImgs.Count - 1).Tag)
         End If
     End Sub
 
@@ -80,7 +80,7 @@ Public Class frm_ImageCapture
     ''' </summary>
     Private Sub LoadImages(ByVal VTransID As Integer)
         VisitorImgs = New ArrayList
-        Dim sqlRd As SqlDataReader
+        Dim sqlRd As SqlDataReader = Nothing
         Dim Visitorimg As PictureBox
         Dim imgID As Short
         Try
@@ -129,6 +129,10 @@ Public Class frm_ImageCapture
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
+        Finally
+            If sqlRd IsNot Nothing AndAlso Not sqlRd.IsClosed Then
+                sqlRd.Close()
+            End If
         End Try
     End Sub
 
@@ -287,6 +291,8 @@ Public Class frm_ImageCapture
                     ' copy nothing.
                     MS.Position = 0
                     MS.Read(ByteImg, 0, MS.Length)
+                    objImage.Dispose()
+                    MS.Dispose()
 
                     'Add the imagefile parameter...
                     Dim p As New SqlParameter("@Image", SqlDbType.Image)
