@@ -19,8 +19,8 @@ Partial Public Class frm_Main
             blnAuthorizationRequired = True
         End If
         '========================= Check AuthorizationRequired =======================
-        StartListner()
         Timer1.Enabled = True
+        StartListner()
         Timer2.Enabled = True
         Timer3.Enabled = True
 
@@ -144,6 +144,7 @@ L0:
             Resume Next
         End If
         MsgBox(CStr(Err.Number) & " " & Err.Description, MsgBoxStyle.Critical, strGlbApplicationName)
+        If sender IsNot Nothing Then sender.Close()
     End Sub
 
     Private Sub DataListener()
