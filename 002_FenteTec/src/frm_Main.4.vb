@@ -230,9 +230,8 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub mnuMaximizeAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMaximizeAll.Click
-        ' Passes Normal, so every child is restored from minimized or maximized to its normal
-        ' size.
-        SetWindowState(FormWindowState.Normal)
+        ' Passes Maximized, so every child is maximized.
+        SetWindowState(FormWindowState.Maximized)
     End Sub
 
     Private Sub mnuCloseAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCloseAll.Click
@@ -360,12 +359,13 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub cntxtExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntxtExit.Click
-        ' The status update and the broadcast run before the confirmation, so they take effect
-        ' even when the user then answers No and the window stays open.
-        clsProcObj.ExecuteSQL("Update tbl_Users set StatusId = 2,IPAddress='' where UserId = " & myUserId)
-        BroadcastLoginMessageToUsers()
-
-        If MsgBox(clsFuncObj.GetErrorMsg("E44"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, strGlbApplicationName) = MsgBoxResult.Yes Then Me.Close()
+        ' The status update and the broadcast run only after the user answers Yes, just before
+        ' the window closes.
+        If MsgBox(clsFuncObj.GetErrorMsg("E44"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, strGlbApplicationName) = MsgBoxResult.Yes Then
+            clsProcObj.ExecuteSQL("Update tbl_Users set StatusId = 2,IPAddress='' where UserId = " & myUserId)
+            BroadcastLoginMessageToUsers()
+            Me.Close()
+        End If
     End Sub
     Private Sub cntxtOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntxtOpen.Click
 
