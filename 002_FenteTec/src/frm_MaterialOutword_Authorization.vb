@@ -4,6 +4,7 @@ Public Class frm_MaterialOutword_Authorization
     Dim TranID As Decimal
     Dim Mode As String
     Dim clsProcObj As New clsProcedures
+    Dim SubSaveFailed As Boolean
 
     ''' <summary>
     ''' The arguments are stored after InitializeComponent, so they are already set when the Load
@@ -31,7 +32,7 @@ Public Class frm_MaterialOutword_Authorization
         If Mode = "A" Then
             ' A new entry takes its date from server time and gets one empty row, so the grid
             ' never opens with no rows.
-            txtDate.Text = ControlClass.GetServerTime.ToString("dd-MMM-yyyy hh:mm:ss")
+            txtDate.Text = ControlClass.GetServerTime.ToString("dd-MMM-yyyy HH:mm:ss")
             dtgMainGrid.Rows.Add()
             dtgMainGrid.ClearSelection()
             FlexNumbering()
@@ -191,13 +192,13 @@ Public Class frm_MaterialOutword_Authorization
         Dim dsData As DataSet = SqlHelper.ExecuteDataset(Cnn.ConnectionString, CommandType.Text, "Select *,empfullname from TBL_OutWardMainTran left outer join tbl_users on userid = entrybyid where TranID = " & TranID)
         Dim dsDataSub As DataSet = SqlHelper.ExecuteDataset(Cnn.ConnectionString, CommandType.Text, "Select * from TBL_OutwardSubTran where TranID = " & TranID & " Order by SubTranID")
 
-        txtEntryby.Text = dsData.Tables(0).Rows(0).Item("empfullname")
-        ' The Tag keeps the original entrybyid. SaveMainTransaction sends it back as @EntryByID,
-        ' so authorizing does not replace the creator with the current user.
-        txtEntryby.Tag = dsData.Tables(0).Rows(0).Item("entrybyid")
         Dim i As Integer
-        If Not dsData Is Nothing Then
-            txtDate.Text = Convert.ToDateTime(dsData.Tables(0).Rows(0).Item("EntryDateTime")).ToString("dd-MM-yyyy hh:mm:ss")
+        If Not dsData Is Nothing AndAlso dsData.Tables(0).Rows.Count > 0 Then
+            txtEntryby.Text = IIf(IsDBNull(dsData.Tables(0).Rows(0).Item("empfullname")), "", dsData.Tables(0).Rows(0).Item("empfullname"))
+            ' The Tag keeps the original entrybyid. SaveMainTransaction sends it back as @EntryByID,
+            ' so authorizing does not replace the creator with the current user.
+            txtEntryby.Tag = dsData.Tables(0).Rows(0).Item("entrybyid")
+            txtDate.Text = Convert.ToDateTime(dsData.Tables(0).Rows(0).Item("EntryDateTime")).ToString("dd-MM-yyyy HH:mm:ss")
             txtDocNo.Text = dsData.Tables(0).Rows(0).Item("DocNo")
             cmbDepartment.SelectedValue = dsData.Tables(0).Rows(0).Item("DeptID")
             cmbOrganization.SelectedValue = dsData.Tables(0).Rows(0).Item("VendorID")
@@ -278,7 +279,7 @@ Public Class frm_MaterialOutword_Authorization
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
 
         With dtgMainGrid
-            If .SelectedCells(0).RowIndex = 0 Then
+            If .SelectedCells.Count = 0 OrElse .SelectedCells(0).RowIndex = 0 Then
                 Exit Sub
             End If
             .Rows.RemoveAt(.SelectedCells(0).RowIndex)
@@ -372,12 +373,14 @@ Public Class frm_MaterialOutword_Authorization
                 qty = dtgMainGrid("Qty", e.RowIndex).Value - 1
                 dtgMainGrid("Qty", e.RowIndex).Value = 1
                 For i = 1 To qty
+                    Dim rowsBefore As Integer = dtgMainGrid.Rows.Count
                     AddRecord(dtgMainGrid)
+                    If dtgMainGrid.Rows.Count = rowsBefore Then dtgMainGrid.Rows.Add() : FlexNumbering()
                     ' Copies every column except srno (index 0, numbered by FlexNumbering),
                     ' including EDT at index 6. Copying Item (j = 1) raises CellValueChanged and
                     ' blanks ItemSrno, which is then re-copied at j = 4.
                     For j = 1 To dtgMainGrid.Columns.Count - 1
-                        dtgMainGrid(j, dtgMainGrid.Rows.Count - 1).Value = dtgMainGrid(j, dtgMainGrid.Rows.Count - 2).Value
+                        dtgMainGrid(j, dtgMainGrid.Rows.Count - 1).Value = dtgMainGrid(j, e.RowIndex).Value
                     Next
                 Next
 
@@ -424,8 +427,9 @@ Public Class frm_MaterialOutword_Authorization
                 .Add(New SqlParameter("@DeptID", SqlDbType.Int)).Value = cmbDepartment.SelectedValue
                 .Add(New SqlParameter("@VendorID", SqlDbType.Int)).Value = cmbOrganization.SelectedValue
                 .Add(New SqlParameter("@RespID", SqlDbType.Int)).Value = cmbVisitor.SelectedValue
-                ' Sends back the creator id kept in FillData, not the current user.
-                .Add(New SqlParameter("@EntryByID", SqlDbType.Int)).Value = txtEntryby.Tag
+                ' Sends back the creator id kept in FillData; a new entry, where FillData never ran,
+                ' uses the current user.
+                .Add(New SqlParameter("@EntryByID", SqlDbType.Int)).Value = IIf(txtEntryby.Tag Is Nothing, myUserId, txtEntryby.Tag)
                 .Add(New SqlParameter("@SiteID", SqlDbType.Int)).Value = GI_SiteID
                 .Add(New SqlParameter("@Remarks", SqlDbType.VarChar)).Value = txtRemarks.Text.Trim
 
@@ -466,7 +470,7 @@ Public Class frm_MaterialOutword_Authorization
                 ' The detail rows are written before AuthorizeData runs, so the authorization is
                 ' recorded after the final set of rows is stored.
                 SaveSubTransaction(TranID)
-                AuthorizeData()
+                If Not SubSaveFailed Then AuthorizeData()
             ElseIf SQLCommObj.Parameters("@RETURNVALUE").Value = -9 Then
                 MsgBox(SQLCommObj.Parameters("@frmErrorMessage").Value.ToString, vbInformation, strGlbApplicationName)
                 Exit Sub
@@ -486,6 +490,7 @@ Public Class frm_MaterialOutword_Authorization
     Private Sub SaveSubTransaction(ByVal Arg_tranID As Decimal)
 
         'Save to TBL_OutWardSubTran
+        SubSaveFailed = False
         Dim tranid1 As Int32 = 0
         Dim i As Integer
         For i = 0 To dtgMainGrid.Rows.Count - 1
@@ -532,6 +537,7 @@ Public Class frm_MaterialOutword_Authorization
 
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+                    SubSaveFailed = True
                     Exit Sub
                 End Try
 
@@ -540,6 +546,7 @@ Public Class frm_MaterialOutword_Authorization
                     Cnn.Close()
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+                    SubSaveFailed = True
                     Exit Sub
                 End Try
                 Try
@@ -551,6 +558,7 @@ Public Class frm_MaterialOutword_Authorization
 
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+                    SubSaveFailed = True
                     Exit Sub
                 End Try
 
