@@ -107,7 +107,7 @@ Public Class frm_MaterialOutword_Print
         Dim count As Integer
         If dsMainTRANData Is Nothing = False AndAlso dsMainTRANData.Tables(0).Rows.Count > 0 Then
 
-            txtDate.Text = Convert.ToDateTime(dsMainTRANData.Tables(0).Rows(0)("EntryDateTime")).ToString("dd-MM-yyyy hh:mm:ss")
+            txtDate.Text = Convert.ToDateTime(dsMainTRANData.Tables(0).Rows(0)("EntryDateTime")).ToString("dd-MM-yyyy HH:mm:ss")
             txtDocNo.Text = dsMainTRANData.Tables(0).Rows(0)("DocNo")
             cmbDepartment.SelectedValue = dsMainTRANData.Tables(0).Rows(0)("DeptID")
             ' The vendor must be set before the representative, because this assignment raises
@@ -115,7 +115,7 @@ Public Class frm_MaterialOutword_Print
             ' can RespID select an entry.
             cmbOrganization.SelectedValue = dsMainTRANData.Tables(0).Rows(0)("VendorID")
             cmbVisitor.SelectedValue = dsMainTRANData.Tables(0).Rows(0)("RespID")
-            txtEntryby.Text = dsMainTRANData.Tables(0).Rows(0)("empfullname")
+            txtEntryby.Text = dsMainTRANData.Tables(0).Rows(0)("empfullname").ToString()
             ' The user id is kept in Tag so that the save can send it back as @EntryByID.
             txtEntryby.Tag = dsMainTRANData.Tables(0).Rows(0)("entrybyid")
 
@@ -228,6 +228,7 @@ Public Class frm_MaterialOutword_Print
             End With
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+            Cnn.Close()
             Exit Sub
         End Try
 
@@ -244,6 +245,7 @@ Public Class frm_MaterialOutword_Print
             Cnn.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+            Cnn.Close()
             Exit Sub
         End Try
 
