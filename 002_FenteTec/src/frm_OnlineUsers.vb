@@ -28,7 +28,7 @@ Public Class frm_OnlineUsers
         ' area that is 576 pixels, and the next line puts the left edge at 1920 - 576 = 1344 so
         ' the form sits flush right.
         Me.Size = New Drawing.Size(30 * workingRectangle.Width / 100, workingRectangle.Height)
-        Me.Location = New Point(workingRectangle.Width - (30 * workingRectangle.Width / 100), 0)
+        Me.Location = New Point(workingRectangle.Right - (30 * workingRectangle.Width / 100), workingRectangle.Top)
 
         'Refresh the treeview content
         If clsFuncObj.FindFieldValue("Select IsGateUser from tbl_Users where UserName = '" & strCurrentUser.Trim.Replace("'", "''") & "'", "IsGateUser") Then
@@ -130,7 +130,7 @@ Public Class frm_OnlineUsers
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
             End Try
 
-            drLoadUsers.Close()
+            If drLoadUsers IsNot Nothing Then drLoadUsers.Close()
             drLoadUsers = Nothing
 
             Try
@@ -176,6 +176,8 @@ Public Class frm_OnlineUsers
                     TreeChat.Nodes(0).ExpandAll()
                 Next
             Catch ex As Exception
+                If drLoadUsers IsNot Nothing Then drLoadUsers.Close()
+                TreeChat.EndUpdate()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 Exit Sub
             End Try
@@ -206,6 +208,8 @@ Public Class frm_OnlineUsers
                 drLoadUsers.Close()
                 TreeChat.Nodes(0).ExpandAll()
             Catch ex As Exception
+                If drLoadUsers IsNot Nothing Then drLoadUsers.Close()
+                TreeChat.EndUpdate()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 Exit Sub
             End Try
@@ -222,7 +226,7 @@ Public Class frm_OnlineUsers
 
     Private Sub TreeChat_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeChat.DoubleClick
         ' Only person nodes open a chat; the root and department nodes are ignored.
-        If TreeChat.SelectedNode.SelectedImageIndex = 2 Then
+        If TreeChat.SelectedNode IsNot Nothing AndAlso TreeChat.SelectedNode.SelectedImageIndex = 2 Then
             ShowChatForm()
         End If
     End Sub
