@@ -10,7 +10,9 @@ Partial Public Class frm_Parameter
             openLogo.Filter = "Pictures Files(*.bmp;*.gif;*.jpg;*.jpeg;*.png)|*.bmp;*.gif;*.jpg;*.jpeg;*.png"
             If openLogo.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Image.FromFile keeps the chosen file open until the image is disposed.
+                Dim imgOld As Image = PicLogo.Image
                 PicLogo.Image = Image.FromFile(openLogo.FileName)
+                If imgOld IsNot Nothing Then imgOld.Dispose()
             End If
         Catch ex As Exception
             ' A file that cannot be read as a picture is reported here, and the current logo stays
