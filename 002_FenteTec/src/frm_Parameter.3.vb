@@ -101,7 +101,7 @@ Partial Public Class frm_Parameter
                     Dim fst As New FileStream(openLogo.FileName, FileMode.Open, FileAccess.Read)
                     Dim br As New BinaryReader(fst)
                     Dim img() As Byte
-                    ReDim img(fst.Length)
+                    ReDim img(fst.Length - 1)
                     br.Read(img, 0, fst.Length)
                     prmParameters.Add(New SqlParameter("@uspCompanyLogo", SqlDbType.Image)).Value = img
 
@@ -183,7 +183,6 @@ Partial Public Class frm_Parameter
                 ' This drops only the local reference; the collection stays attached to sqlComm,
                 ' which is executed later.
                 prmParameters = Nothing
-                tran.Commit()
 
             Catch ex As Exception
 
@@ -206,6 +205,7 @@ Partial Public Class frm_Parameter
                 ' The gate rows are written before the procedure runs, so they stay saved even if
                 ' this call throws.
                 sqlComm.ExecuteNonQuery()
+                tran.Commit()
 
                 ' The shared flags are updated only after the procedure call returns without an
                 ' exception, so a failed save leaves the current session's behaviour unchanged.
@@ -226,6 +226,7 @@ Partial Public Class frm_Parameter
 
             Catch ex As Exception
                 ' The form stays open here, so the user can correct the entries and save again.
+                If tran.Connection IsNot Nothing Then tran.Rollback()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 Exit Sub
             End Try
