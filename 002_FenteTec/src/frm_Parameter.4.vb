@@ -188,6 +188,7 @@ Partial Public Class frm_Parameter
                 End With
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
+                drTemp.Close()
                 Exit Sub
             End Try
             ' The logo comes from its own query and is loaded only when the row was read without
@@ -252,6 +253,8 @@ Partial Public Class frm_Parameter
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 Exit Sub
+            Finally
+                drTemp.Close()
             End Try
         End If
         'Material
