@@ -606,9 +606,9 @@ Partial Public Class frm_Parameter
     End Sub
 
     Private Sub txt2WaySMSForTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSend2WayForTime.TextChanged, txtSend2WayNoResponseTime.TextChanged
-        ' The product is computed only when both boxes hold text; while either is empty the label
-        ' keeps its last value.
-        If txtSend2WayForTime.Text.Trim.Length <= 0 Or txtSend2WayNoResponseTime.Text.Trim.Length <= 0 Then Exit Sub
+        ' The product is computed only when both boxes hold numbers; while either is empty or not
+        ' a number the label keeps its last value.
+        If Not IsNumeric(txtSend2WayForTime.Text.Trim) Or Not IsNumeric(txtSend2WayNoResponseTime.Text.Trim) Then Exit Sub
 
         ' lbltime becomes the product of the two boxes. For example, 5 and 3 give 15. The KeyPress
         ' handler below limits typed characters to digits and backspace.
