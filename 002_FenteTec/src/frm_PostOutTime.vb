@@ -36,7 +36,7 @@ Public Class frm_PostOutTime
                     .Read()
 
                     With vReader
-                        txtVisitorName.Text = .Item("VisitorName")
+                        txtVisitorName.Text = NStr(.Item("VisitorName"))
                         txtOrganization.Text = NStr(.Item("Organization"))
                         txtExpDuration.Text = NStr(.Item("ExpectedDuration"))
                         txtInTime.Text = NStr(.Item("InTime"))
@@ -72,6 +72,7 @@ Public Class frm_PostOutTime
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, Me.Text)
         Finally
+            If vReader IsNot Nothing AndAlso Not vReader.IsClosed Then vReader.Close()
             vReader = Nothing
         End Try
     End Sub
