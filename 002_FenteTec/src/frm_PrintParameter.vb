@@ -40,14 +40,17 @@ Public Class frm_PrintParameter
         Next
         ' With no visitor history form open, nothing is printed and the dialog stays open.
         If objRequest Is Nothing Then Exit Sub
-        ' Only a non-empty txtHeader.Text decides the title line; chkPrintHeader is not read here.
-        If txtHeader.Text <> "" Then
+        ' The title line needs chkPrintHeader ticked and a non-empty txtHeader.Text.
+        If chkPrintHeader.Checked = True AndAlso txtHeader.Text <> "" Then
             strPrintString = "REPORT TITLE : " & txtHeader.Text & vbCrLf
         End If
         If chkPrintCondition.Checked = True Then
             If SMGLib.strFilterOn <> "" Then
                 strPrintString = strPrintString & "CONDITION      : " & SMGLib.strFilterOn & vbCrLf
             End If
+        End If
+        If chkRemark.Checked = True AndAlso txtRemark.Text <> "" Then
+            strPrintString = strPrintString & "REMARK         : " & txtRemark.Text & vbCrLf
         End If
         ' The date line ends without vbCrLf, so it is always the last header line, written as
         ' day-month-year with two-digit day and month.
@@ -57,6 +60,7 @@ Public Class frm_PrintParameter
         PrintHeaders = strPrintString
 
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
             PrintDocument1.DefaultPageSettings = PrintDialog1.PrinterSettings.DefaultPageSettings
             ' Margins are in hundredths of an inch; DrawHeaders places the header at this top-left
             ' corner, so here at 20,20.
@@ -119,11 +123,13 @@ Public Class frm_PrintParameter
         TopMargin = PrintDocument1.DefaultPageSettings.Margins.Top
         LeftMargin = PrintDocument1.DefaultPageSettings.Margins.Left
         ' The header is confined to a 100-unit-tall band as wide as the printable area.
-        g.DrawString(PrintHeaders, _
-                    New Font("Arial", 10, FontStyle.Regular), _
-                    Brushes.Black, _
-                    New RectangleF(LeftMargin, TopMargin, _
-                    PrintDocument1.DefaultPageSettings.PrintableArea.Width, 100))
+        Using hdrFont As New Font("Arial", 10, FontStyle.Regular)
+            g.DrawString(PrintHeaders, _
+                        hdrFont, _
+                        Brushes.Black, _
+                        New RectangleF(LeftMargin, TopMargin, _
+                        PrintDocument1.DefaultPageSettings.PrintableArea.Width, 100))
+        End Using
     End Sub
 
 
