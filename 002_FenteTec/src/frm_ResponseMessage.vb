@@ -11,6 +11,7 @@ Public Class frm_ResponseMessage
     Dim intTotalSeconds, intCount As Integer
     Dim clsFuncObj As New clsFunctions
     Dim intMessageDisplayTime, intMessageHideTime, intReminderCount As Integer
+    Dim intDisplayed As Integer = 1
     Private Sub frm_AuthorizationMessage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Seconds from tbl_Parameters become milliseconds to match the 1000 ms tick of both
@@ -36,7 +37,7 @@ Public Class frm_ResponseMessage
             lblMessage.Top = 0
             NotifyIconMessage.Text = "Click me to see the response"
             ' Places the form in the bottom-right corner of the primary screen's working area.
-            Me.Location = New Point(rc.Width - Me.Width, rc.Height - Me.Height)
+            Me.Location = New Point(rc.Right - Me.Width, rc.Bottom - Me.Height)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
         End Try
@@ -53,10 +54,11 @@ Public Class frm_ResponseMessage
         ' form never hides.
         If intTotalSeconds = intMessageDisplayTime Then
             intTotalSeconds = 0
-            ' Hands over to notifyTimer: the form hides and only the tray icon remains.
+            ' Hands over to notifyTimer until the form has been shown intReminderCount times: the
+            ' form hides and only the tray icon remains.
             Me.Hide()
             NotifyIconMessage.Visible = True
-            notifyTimer.Enabled = True
+            notifyTimer.Enabled = intDisplayed < intReminderCount
             FormTimer.Enabled = False
         End If
     End Sub
@@ -93,6 +95,8 @@ Public Class frm_ResponseMessage
             NotifyIconMessage = Nothing
             Me.Hide()
             frmGatePassEntry.ShowDialog()
+            frmGatePassEntry.Dispose()
+            Me.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
@@ -107,6 +111,7 @@ Public Class frm_ResponseMessage
             If intCount = intMessageHideTime Then
                 NotifyIconMessage.Visible = False
                 intCount = 0
+                intDisplayed += 1
                 notifyTimer.Enabled = False
                 FormTimer.Enabled = True
                 Me.Show()
