@@ -20,27 +20,30 @@ Public Class frm_SMSParameter
             ' the Else branch supplies defaults instead.
             If cnt > 0 Then
                 dRead = clsFuncObj.GetDataReader("Select * from tbl_Parameters")
-                dRead.Read()
-                With dRead
-                    ' The stored number is mapped back to a list position. A value matching none
-                    ' of the three AuthMethod members leaves cmbMethod with whatever selection it
-                    ' already had.
-                    If clsFuncObj.Nvl(!AuthSetting) = AuthMethod.TCPIP Then
-                        cmbMethod.SelectedIndex = 0
-                    ElseIf clsFuncObj.Nvl(!AuthSetting) = AuthMethod.SMS Then
-                        cmbMethod.SelectedIndex = 1
-                    ElseIf clsFuncObj.Nvl(!AuthSetting) = AuthMethod.BOTH Then
-                        cmbMethod.SelectedIndex = 2
-                    End If
+                Try
+                    dRead.Read()
+                    With dRead
+                        ' The stored number is mapped back to a list position. A value matching none
+                        ' of the three AuthMethod members leaves cmbMethod with whatever selection it
+                        ' already had.
+                        If clsFuncObj.Nvl(!AuthSetting) = AuthMethod.TCPIP Then
+                            cmbMethod.SelectedIndex = 0
+                        ElseIf clsFuncObj.Nvl(!AuthSetting) = AuthMethod.SMS Then
+                            cmbMethod.SelectedIndex = 1
+                        ElseIf clsFuncObj.Nvl(!AuthSetting) = AuthMethod.BOTH Then
+                            cmbMethod.SelectedIndex = 2
+                        End If
 
-                    ' The string is converted implicitly to Boolean. A value that cannot convert
-                    ' throws, skipping every later field and the port settings, and the Catch
-                    ' shows the message.
-                    chkLeftVisitorAnn.Checked = clsFuncObj.NStr(!LeftVisitor_Ann)
-                    chkDeleteSMS.Checked = clsFuncObj.NStr(!DeleteReadSMS)
-                    chkPreAppAnn.Checked = clsFuncObj.NStr(!PreAPPVisitorArr_Ann)
-                End With
-                dRead.Close()
+                        ' The string is converted implicitly to Boolean. A value that cannot convert
+                        ' throws, skipping every later field and the port settings, and the Catch
+                        ' shows the message.
+                        chkLeftVisitorAnn.Checked = clsFuncObj.NStr(!LeftVisitor_Ann)
+                        chkDeleteSMS.Checked = clsFuncObj.NStr(!DeleteReadSMS)
+                        chkPreAppAnn.Checked = clsFuncObj.NStr(!PreAPPVisitorArr_Ann)
+                    End With
+                Finally
+                    dRead.Close()
+                End Try
                 dRead = Nothing
             Else
                 cmbMethod.SelectedIndex = 0
@@ -180,6 +183,8 @@ Public Class frm_SMSParameter
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
+        Finally
+            Cnn.Close()
         End Try
     End Sub
 End Class
