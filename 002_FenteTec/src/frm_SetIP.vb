@@ -19,8 +19,10 @@ Public Class frm_SetIP
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        ' With nothing selected the text is empty, and that empty value is what gets saved and
-        ' written.
+        ' With nothing selected the text is empty, and nothing is saved or written.
+        If cmbIPList.Text = "" Then
+            Exit Sub
+        End If
         My.Settings.IP = cmbIPList.Text
         My.Settings.Save()
         Dim Procedures As New clsProcedures
