@@ -58,14 +58,16 @@ Public Class frm_UserParameters
 
             ' Only "HA" checks the box and "NA" unchecks it; any other value keeps the unchecked
             ' default from the designer. If the key is absent, OpenSubKey returns Nothing and
-            ' GetValue throws into the outer handler, skipping the rest of loading.
-            If rkAutoLogin.GetValue("ALGN") = "HA" Then
-                chkAutoLogin.Checked = True
-            ElseIf rkAutoLogin.GetValue("ALGN") = "NA" Then
-                chkAutoLogin.Checked = False
+            ' the box keeps that default.
+            If rkAutoLogin IsNot Nothing Then
+                If rkAutoLogin.GetValue("ALGN") = "HA" Then
+                    chkAutoLogin.Checked = True
+                ElseIf rkAutoLogin.GetValue("ALGN") = "NA" Then
+                    chkAutoLogin.Checked = False
+                End If
+                rkAutoLogin.Close()
+                rkAutoLogin = Nothing
             End If
-            rkAutoLogin.Close()
-            rkAutoLogin = Nothing
 
             'To check whether the auto starup options is enabled
 
