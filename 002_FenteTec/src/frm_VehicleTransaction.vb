@@ -181,8 +181,10 @@ Public Class Frm_VehicleTransaction
 
         Try
             ' @returnid carries the procedure's id, so a new record's fields attach to its new
-            ' TranID. This runs whatever @returnvalue holds.
-            fillVehicleTransactions(CInt(myCmd.Parameters("@returnid").Value))
+            ' TranID. This is skipped when @returnvalue is -9.
+            If myCmd.Parameters("@returnvalue").Value <> -9 Then
+                fillVehicleTransactions(CInt(myCmd.Parameters("@returnid").Value))
+            End If
         Catch myerror As Exception
             MsgBox(myerror.Message, MsgBoxStyle.Critical, Me.Text)
             Forms.Remove(Me)
