@@ -7,8 +7,8 @@ Imports System.Data.SqlClient
 ''' boxes are the state these methods share: UpdateTimeSpan parses the in-time, meeting-over and
 ''' expected-duration text, and btnSave_Click, DoVisitorExit and the SMS lookup all read
 ''' txtGatePassID again. A code that starts with P is a gate pass number and is mapped to its
-''' highest TranID; any other code is taken as the TranID itself. OK may send an SMS, then records
-''' the exit and resets the screen.
+''' highest TranID; any other code is taken as the TranID itself. OK validates the code again and first
+''' shows a code not yet shown; for the one shown it may send an SMS, then records the exit and resets the screen.
 ''' </summary>
 Public Class frm_VisitorExit
     Dim clsFuncObj As New clsFunctions
@@ -16,6 +16,7 @@ Public Class frm_VisitorExit
     ''' Used only by DoVisitorExit to run the exit update.
     ''' </summary>
     Dim clsProcObj As New clsProcedures
+    Dim strShownGatePassID As String = ""
 
     ''' <summary>
     ''' UpdateTimeSpan runs here so the clock label shows the current time before the first tick;
@@ -44,6 +45,7 @@ Public Class frm_VisitorExit
             If strGatepassID <> "" Then
                 If ValidateGapePass(strGatepassID) Then
                     ShowVisitorDetails(strGatepassID)
+                    strShownGatePassID = strGatepassID
                     UpdateTimeSpan()
                     btnSave.Focus()
                 Else
@@ -154,7 +156,7 @@ Public Class frm_VisitorExit
             If drOurs.HasRows Then
                 drOurs.Read()
                 With drOurs
-                    txtVisitorName.Text = CType(!VisitorName, String)
+                    txtVisitorName.Text = NStr(!VisitorName)
                     txtOrganization.Text = NStr(!Organization)
                     txtExpDuration.Text = NStr(!ExpectedDuration)
                     txtInTime.Text = NStr(!InTime)
@@ -174,6 +176,7 @@ Public Class frm_VisitorExit
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         Finally
+            If drOurs IsNot Nothing AndAlso Not drOurs.IsClosed Then drOurs.Close()
             drOurs = Nothing
         End Try
     End Sub
@@ -236,10 +239,10 @@ Public Class frm_VisitorExit
 
         If txtExpDuration.Text.Trim <> "" Then
             strDuration = txtExpDuration.Text
-            sDurationArr = Split(strDuration, ":")
-            ' The duration must have three colon-separated parts. The strings convert to numbers
-            ' in the arithmetic, so "01:30:00" gives 3600 + 1800 + 0 = 5400 seconds.
-            dblTotalSec = sDurationArr(0) * 60 * 60 + sDurationArr(1) * 60 + sDurationArr(2)
+            sDurationArr = Split(strDuration & "::", ":")
+            ' Blank or missing parts count as 0, so "01:30:00" gives 3600 + 1800 + 0 = 5400
+            ' seconds and ":30:00" gives 1800.
+            dblTotalSec = Val(sDurationArr(0)) * 60 * 60 + Val(sDurationArr(1)) * 60 + Val(sDurationArr(2))
             ' Overstay is now minus (in time + expected duration). With in time 09:00:00, duration
             ' 01:30:00 and now 10:45:00, this shows 00:15:00 but stays black, because red needs
             ' more than 15 minutes.
@@ -293,7 +296,14 @@ Public Class frm_VisitorExit
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim gw As GateWaySMSCOMM
-        If ValidateControls() Then
+        If ValidateControls() AndAlso ValidateGapePass(txtGatePassID.Text) Then
+            If txtGatePassID.Text <> strShownGatePassID Then
+                ShowVisitorDetails(txtGatePassID.Text)
+                strShownGatePassID = txtGatePassID.Text
+                UpdateTimeSpan()
+                btnSave.Focus()
+                Exit Sub
+            End If
             ' The SMS is tried only for codes without the P prefix, because the phone lookup uses
             ' the box text as the TranID.
             If Not txtGatePassID.Text.Trim.Substring(0, 1).ToUpper = "P" Then
