@@ -109,7 +109,7 @@ Public Class frm_VisitorHistory
             mnuPrint.Enabled = False : Exit Sub
         End If
         Dim ht As DataGridView.HitTestInfo
-        Dim i As Int16 = 0
+        Dim i As Integer = 0
         ht = Me.dtgVisitorHistory.HitTest(e.X, e.Y)
         i = ht.RowIndex
         ' A right-click on a row moves the current cell to column 1 of that row so Print acts on
