@@ -76,11 +76,10 @@ Public Class frm_VistorEntry
  
 
     Private Sub txtBCScan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBCScan.KeyDown
-        ' Every key in the scan box, not only Enter, resets GPID before anything else runs.
-        GPID = 0
-
         If e.KeyCode = Keys.Enter Then
             If txtBCScan.Text = "" Then Exit Sub
+            ' A non-empty scan resets GPID before anything else runs.
+            GPID = 0
             Try
                 ' Val reads leading digits and stops at the first non-digit. For example,
                 ' "P123-X45" becomes "123-X45" after trimming, giving 123.
@@ -88,10 +87,12 @@ Public Class frm_VistorEntry
                 Try
                     ' Skips the dash and the one character after it. For "P123-X45", IndexOf is 4,
                     ' so Substring(6) gives "45", which converts implicitly to 45. A conversion
-                    ' failure exits, and the outer Finally still clears the box.
+                    ' failure turns Save off, clears the details and exits; the outer Finally still clears the box.
                     IssuedPassNo = txtBCScan.Text.Trim.Substring(txtBCScan.Text.IndexOf("-") + 2)
                 Catch ex As Exception
                     IssuedPassNo = 0
+                    btnSave.Enabled = False
+                    ClearDetails()
                     Exit Sub
                 End Try
 
@@ -246,9 +247,9 @@ Public Class frm_VistorEntry
                 ' timespan to hold time difference
                 Dim ts As TimeSpan = System.TimeSpan.FromSeconds(iTime)
                 ' Format the TimeSpan value.
-                Duration = String.Format("{0:D2}:{1:D2}:{2:D2}", ts.Hours, ts.Minutes, ts.Seconds, _
+                Duration = String.Format("{0:D2}:{1:D2}:{2:D2}", CInt(Math.Floor(ts.TotalHours)), ts.Minutes, ts.Seconds, _
                     ts.Milliseconds)
-                ' Only the hours, minutes and seconds of the span are formatted.
+                ' The span's whole hours (24 for a full day), minutes and seconds are formatted.
                 Duration = Duration.Replace("-", "")
             Catch ex As Exception
                 ' Any parse failure, for example empty labels, falls back to eight hours.
