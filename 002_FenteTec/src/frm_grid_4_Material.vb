@@ -542,9 +542,9 @@ Public Class frm_grid_4_Material
                 ' Inward deletes need only the authoriser flag. There is no printed or linked
                 ' check.
                 Case "Inward"
-                    ' This query does not apply isnull, unlike the outward check, and its result
+                    ' Like the outward check, this query treats a null flag as 0, and its result
                     ' is used directly as a Boolean.
-                    If Not SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isAuthorizer from TBL_Users Where UserID = " & myUserId) Then
+                    If Not SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select isnull(isAuthorizer,0) from TBL_Users Where UserID = " & myUserId) Then
                         MsgBox("You are not Authorized to Delete this Record.", MsgBoxStyle.Information)
                         Exit Sub
                     End If
