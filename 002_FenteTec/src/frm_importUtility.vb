@@ -180,8 +180,8 @@ Public Class frm_importUtility
 
 #Region "Importing Users from CSV file in Application Database"
     Public Sub ImportUser()
+        Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing
         Try
-            Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser
             Dim CurrentRow As String()
             Dim i As Integer = 1
             Dim ErrorCount As Integer = 0
@@ -212,7 +212,7 @@ Public Class frm_importUtility
 
                 ' Looks up the trimmed LoginID in TBL_Users through a parameter rather than by
                 ' string concatenation.
-                Dim chk As Object = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select UserId from TBL_Users where UserName like @UserName", New SqlParameter("@UserName", CurrentRow(0).Trim))
+                Dim chk As Object = SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select UserId from TBL_Users where UserName = @UserName", New SqlParameter("@UserName", CurrentRow(0).Trim))
 
                 ' A row is flagged whenever the lookup returns a UserId. When it returns Nothing,
                 ' Convert.ToInt64 gives 0 and the second test is false.
@@ -235,6 +235,7 @@ Public Class frm_importUtility
 
                 If CurrentRow.Length >= 8 Then
                     If CurrentRow(7).Trim = "" Then
+                        IsError = True
                         WriteIntoRichTextBox("Site can not be reamains blank at Line : " & i)
                     End If
                 End If
@@ -362,8 +363,10 @@ Public Class frm_importUtility
             MsgBox(ex.Message)
         Finally
             ' Runs on every exit, including the Exit Sub paths inside the Try, so the next import
-            ' starts without a fallback site.
+            ' starts without a fallback site and the file is released.
             GI_Temp_SiteID = -1
+            If FieldReader IsNot Nothing Then FieldReader.Close()
+            If BackupReader IsNot Nothing Then BackupReader.Close()
         End Try
 
     End Sub
@@ -377,7 +380,7 @@ Public Class frm_importUtility
     ''' under the ID it returned.
     ''' </summary>
     Public Sub ImportContractors()
-        Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser
+        Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing
         Dim CurrentRow As String()
 
         Try
@@ -413,6 +416,10 @@ Public Class frm_importUtility
                     IsError = True
                     WriteIntoRichTextBox("Error : Date Format is invalid at Line : " & i)
                 End If
+                If Not IsShortValue(CurrentRow(14).Trim) Then
+                    IsError = True
+                    WriteIntoRichTextBox("Error : No Of Workers is invalid at Line : " & i)
+                End If
                 System.Windows.Forms.Application.DoEvents()
 
             End While
@@ -441,11 +448,11 @@ Public Class frm_importUtility
                 Dim ContractorID As Integer = 0
                 ' Saves in mode "A" with ID 0 and no photo. Contact No. is sent both as RContactNo
                 ' and as OContactNo. Blood Group becomes a category ID, adding a new one if
-                ' unknown. No Of Workers goes through CShort, so an empty or non-numeric cell
-                ' throws into the outer Catch and ends the import with earlier rows already saved.
+                ' unknown. No Of Workers goes through CShort, which the checking pass has already
+                ' confirmed succeeds for every row.
                 ContractorID = SaveContractor("A"c, 0, CurrentRow(0).Trim, CurrentRow(1).Trim, _
                                      CShort(CheckAndSaveCategory("Blood Group", CurrentRow(2).Trim, True)), CurrentRow(3).Trim, _
-                                     CurrentRow(4).Trim, CurrentRow(4).Trim, CurrentRow(5).Trim, CurrentRow(6).Trim, CurrentRow(7).Trim, _
+                                     CurrentRow(4).Trim, CurrentRow(4).Trim, CurrentRow(5).Trim, CurrentRow(7).Trim, CurrentRow(6).Trim, _
                                      CurrentRow(8).Trim, CurrentRow(9).Trim, CurrentRow(10).Trim, Nothing, CurrentRow(11).Trim, CDate(CurrentRow(12).Trim), CDate(CurrentRow(13).Trim), _
                                      CShort(CurrentRow(14).Trim))
                 ' SaveContractor returns -1 for any exception, and otherwise its @ReturnVal, which
@@ -468,6 +475,9 @@ Public Class frm_importUtility
             PBImport.Visible = False
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If FieldReader IsNot Nothing Then FieldReader.Close()
+            If BackupReader IsNot Nothing Then BackupReader.Close()
         End Try
     End Sub
 #End Region
@@ -479,10 +489,10 @@ Public Class frm_importUtility
     ''' and Trade values as categories, then saves the employee and both addresses.
     ''' </summary>
     Public Sub ImportAssociates()
+        Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing
         Try
 
 
-            Dim FieldReader As Microsoft.VisualBasic.FileIO.TextFieldParser, BackupReader As Microsoft.VisualBasic.FileIO.TextFieldParser
             Dim CurrentRow As String()
 
             Dim i As Integer = 1
@@ -589,6 +599,9 @@ Public Class frm_importUtility
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If FieldReader IsNot Nothing Then FieldReader.Close()
+            If BackupReader IsNot Nothing Then BackupReader.Close()
         End Try
 
         ' Placed after the Try, so the progress bar is hidden even when an exception ended the
@@ -609,6 +622,15 @@ Public Class frm_importUtility
         Application.DoEvents()
         System.Threading.Thread.Sleep(10)
     End Sub
+
+    Private Function IsShortValue(ByVal Value As String) As Boolean
+        Try
+            Dim Result As Short = CShort(Value)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
     ''' <summary>
     ''' ImportFormat holds the file's header cells and StaticImportFormat holds the expected list.
     ''' Counts must match, and each cell must equal its counterpart exactly, including case and
@@ -635,6 +657,7 @@ Public Class frm_importUtility
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return False
         End Try
         Return True
     End Function
@@ -655,8 +678,8 @@ Public Class frm_importUtility
         ' With IsMandatory True a missing name is always inserted, even a blank one.
         If Not IsMandatory And CategoryID Is Nothing And CategoryName.Trim = "" Then Return 0
         If CategoryID Is Nothing Or Convert.ToInt64(CategoryID) < 0 Then
-            ' The insert runs on the shared Cnn, opened here and closed only after a successful
-            ' execute, unlike the lookups, which pass just its connection string.
+            ' The insert runs on the shared Cnn, opened here and closed after the execute whether
+            ' it succeeds or fails, unlike the lookups, which pass just its connection string.
             OpenConnection()
 
             Dim Cmd As New SqlCommand("usp_InsertCategories", Cnn)
@@ -706,6 +729,7 @@ Public Class frm_importUtility
 
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+                Cnn.Close()
                 Exit Function
             End Try
         End If
@@ -1011,7 +1035,7 @@ Public Class frm_importUtility
 
             Dim SFileDialog As New SaveFileDialog
             SFileDialog.Filter = "CSV Files (*.CSV)|*.CSV|All Files (*.*)|*.*"
-            OpenCSVFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+            SFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
             If SFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 DownloadFile = CMBType.Text
                 Select Case DownloadFile
@@ -1079,7 +1103,7 @@ Public Class frm_importUtility
     Private Sub BtnSaveLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSaveLog.Click
         Dim SFileDialog As New SaveFileDialog
         SFileDialog.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
-        OpenCSVFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+        SFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If SFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             RTBImportUser.SaveFile(SFileDialog.FileName, RichTextBoxStreamType.PlainText)
         End If
