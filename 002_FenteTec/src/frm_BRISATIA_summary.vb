@@ -390,6 +390,8 @@ GoOut:
                 ' already read from the first line. With no file at all, both stay 0.
                 OffSet = 0.0F
                 OffSet2 = 0.0F
+            Finally
+                objFile.Close()
             End Try
         End If
 
@@ -476,7 +478,9 @@ GoOut:
                 strPath = Application.StartupPath & "\Images_NG\ImgRanchi.jpg"
 
                 If System.IO.File.Exists(strPath) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strPath), XLogo, YLogo, WLogo, HLogo)
+                    Using imgLogo As Drawing.Image = Image.FromFile(strPath)
+                        e.Graphics.DrawImage(imgLogo, XLogo, YLogo, WLogo, HLogo)
+                    End Using
                 End If
 
                 'Visitor Photo at CR
@@ -634,6 +638,8 @@ GoOut:
             Catch ex As Exception
                 OffSet = 0.0F
                 OffSet2 = 0.0F
+            Finally
+                objFile.Close()
             End Try
         End If
 
@@ -709,7 +715,9 @@ GoOut:
                 strPath = Application.StartupPath & "\Images_NG\ImgRanchi.jpg"
 
                 If System.IO.File.Exists(strPath) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strPath), XLogo, YLogo, WLogo, HLogo)
+                    Using imgLogo As Drawing.Image = Image.FromFile(strPath)
+                        e.Graphics.DrawImage(imgLogo, XLogo, YLogo, WLogo, HLogo)
+                    End Using
                 End If
 
                 'Visitor Photo at CR
@@ -841,6 +849,8 @@ GoOut:
             Catch ex As Exception
                 OffSet = 0.0F
                 OffSet2 = 0.0F
+            Finally
+                objFile.Close()
             End Try
         End If
 
@@ -916,7 +926,9 @@ GoOut:
                 strPath = Application.StartupPath & "\Images_NG\ImgRanchi.jpg"
 
                 If System.IO.File.Exists(strPath) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strPath), XLogo, YLogo, WLogo, HLogo)
+                    Using imgLogo As Drawing.Image = Image.FromFile(strPath)
+                        e.Graphics.DrawImage(imgLogo, XLogo, YLogo, WLogo, HLogo)
+                    End Using
                 End If
 
                 'Visitor Photo at CR
@@ -1047,6 +1059,8 @@ GoOut:
             Catch ex As Exception
                 OffSet = 0.0F
                 OffSet2 = 0.0F
+            Finally
+                objFile.Close()
             End Try
         End If
 
@@ -1122,7 +1136,9 @@ GoOut:
                 strPath = Application.StartupPath & "\Images_NG\ImgRanchi.jpg"
 
                 If System.IO.File.Exists(strPath) = True Then
-                    e.Graphics.DrawImage(Image.FromFile(strPath), XLogo, YLogo, WLogo, HLogo)
+                    Using imgLogo As Drawing.Image = Image.FromFile(strPath)
+                        e.Graphics.DrawImage(imgLogo, XLogo, YLogo, WLogo, HLogo)
+                    End Using
                 End If
 
                 'Visitor Photo at CR
