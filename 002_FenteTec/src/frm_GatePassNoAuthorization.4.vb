@@ -145,7 +145,8 @@ Partial Public Class frm_GatePassNoAuthorization
                     Dim createThumbNail As Image = clsCapturePhoto.GetThumbNail(PicVisitorPhoto.Image, 320, 240)
 
                     createThumbNail.Save(ms, ImageFormat.Jpeg)
-                    Dim byteArray() As Byte = ms.GetBuffer
+                    Dim byteArray() As Byte = ms.ToArray
+                    createThumbNail.Dispose()
                     .Add(New SqlParameter("@uspVisitorPhoto", SqlDbType.Image)).Value = byteArray
                 Else
 
@@ -230,7 +231,7 @@ Partial Public Class frm_GatePassNoAuthorization
             sqlCmd.ExecuteNonQuery()
 
             'Update The Imported Token if MAx Token is Enabled
-            If blnNewRec Then
+            If blnNewRec AndAlso sqlCmd.Parameters("@RETURNVALUE").Value = 0 Then
                 If blnAutoGenerateTokenNo Then
                     If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select ContinuousToken from TBL_Parameters") = True Then
                         SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, "update tbl_token_no set last_token_no = last_token_no + 1 where id = (Select top 1 ID from tbl_token_no order by token_datetime desc)")
