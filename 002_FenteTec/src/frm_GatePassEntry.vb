@@ -45,7 +45,7 @@ Public Class frm_GatePassEntry
     Public blnAppointment As Boolean
     ''' <summary>
     ''' Marks that this save took a number from TBL_Token_No. The stored counter is then advanced
-    ''' once the procedure has executed.
+    ''' once the procedure has saved.
     ''' </summary>
     Private ib_token_generated As Boolean = False
     ''' <summary>
@@ -480,7 +480,8 @@ Public Class frm_GatePassEntry
                         objImage = clsCapturePhoto.GetThumbNail(PicVisitorPhoto.Image, 320, 240)
                         objImage.Save(objMemStream, Imaging.ImageFormat.Jpeg)
 
-                        bytBuffer = objMemStream.GetBuffer()
+                        bytBuffer = objMemStream.ToArray()
+                        objImage.Dispose()
                         .Add(New SqlClient.SqlParameter("@VisitorPhoto", SqlDbType.Image)).Value = bytBuffer
                     Else
                         .Add(New SqlClient.SqlParameter("@VisitorPhoto", SqlDbType.Image)).Value = Nothing
@@ -520,10 +521,10 @@ Public Class frm_GatePassEntry
                 sqlComm.CommandTimeout = 0
                 sqlComm.ExecuteNonQuery()
 
-                ' The stored counter is advanced only after the procedure has executed, so the
+                ' The stored counter is advanced only after the procedure has saved, so the
                 ' number just used becomes last_token_no. Continuous mode updates the newest row,
                 ' and daily mode updates today's rows.
-                If blnAutoGenerateTokenNo And ib_token_generated Then
+                If blnAutoGenerateTokenNo And ib_token_generated AndAlso sqlComm.Parameters("@RETURNVALUE").Value = 0 Then
                     If SqlHelper.ExecuteScalar(Cnn.ConnectionString, CommandType.Text, "Select ContinuousToken from TBL_Parameters") = True Then
                         SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, "update tbl_token_no set last_token_no = last_token_no + 1 where id = (Select top 1 ID from tbl_token_no order by token_datetime desc)")
                     Else
