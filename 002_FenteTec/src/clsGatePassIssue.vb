@@ -233,6 +233,7 @@ Public Class clsGatePassIssue
                 Dim myData(CType(myMemoryStream.Length - 1, Int32)) As Byte
                 myMemoryStream.Position = 0
                 myMemoryStream.Read(myData, 0, myMemoryStream.Length)
+                x.Dispose()
                 myParams(11) = New SqlParameter("@Photo", SqlDbType.Image)
                 myParams(11).Value = myData
             Else
@@ -248,6 +249,7 @@ Public Class clsGatePassIssue
                     Dim myData1(CType(myMemoryStream1.Length - 1, Int32)) As Byte
                     myMemoryStream1.Position = 0
                     myMemoryStream1.Read(myData1, 0, myMemoryStream1.Length)
+                    y.Dispose()
                     myParams(25) = New SqlParameter("@uspVisitorCard", SqlDbType.Image)
                     myParams(25).Value = myData1
                 Else

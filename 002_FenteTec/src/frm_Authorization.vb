@@ -520,6 +520,7 @@ Public Class frm_Authorization
                 Dim FileContents(ms.Length - 1) As Byte
                 ms.Position = 0
                 ms.Read(FileContents, 0, ms.Length)
+                Img.Dispose()
                 ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorPhoto", SqlDbType.Image)).Value = FileContents
             Else
                 ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorPhoto", SqlDbType.Image)).Value = Nothing
@@ -535,6 +536,7 @@ Public Class frm_Authorization
                     Img1.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
                     Dim FileContents1() As Byte
                     FileContents1 = ms.ToArray()
+                    Img1.Dispose()
                     ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = FileContents1
                 Else
                     ParamColl.Add(New SqlClient.SqlParameter("@uspVisitorCard", SqlDbType.Image)).Value = Nothing
