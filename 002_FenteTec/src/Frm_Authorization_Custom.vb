@@ -46,7 +46,7 @@ Public Class frm_Authorization_Custom
     ''' <summary>
     ''' Applies the stored layout for FormID 2. Each settings row names two controls: ControlNAme1
     ''' receives the caption (the "Name" column set) and ControlName2 receives the data (the "Value"
-    ''' column set). Any exception ends the loop silently, leaving the remaining rows unapplied.
+    ''' column set). Any exception ends the loop with a message, leaving the remaining rows unapplied.
     ''' </summary>
     Public Sub FillForm_on_loading()
         Try
@@ -76,7 +76,7 @@ Public Class frm_Authorization_Custom
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Sub

@@ -66,7 +66,7 @@ Public Class frm_GatePassIssue_Custom
             Dim mSql$ = ""
             Dim mds As New DataSet
             ' Only settings rows with FormID 1 are read. Any exception while reading or applying
-            ' them is caught and ignored, so the form still opens.
+            ' them is caught and reported, so the form still opens.
             mSql = " Select * from tblDynamicControlSettings where FormID = 1 "
             mds = clsFunctions.FillDataset(mSql)
             Dim mCtrl1 As Control
@@ -98,6 +98,7 @@ Public Class frm_GatePassIssue_Custom
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 

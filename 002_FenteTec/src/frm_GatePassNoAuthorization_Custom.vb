@@ -32,7 +32,7 @@ Public Class frm_GatePassNoAuthorization_Custom
     ''' Applies the stored screen settings for FormID 3. Each row names two controls. The one in
     ''' ControlNAme1 gets its caption and visibility from the "Name" columns, and the one in
     ''' ControlName2 gets its value and visibility from the "Value" columns. Any exception here is
-    ''' swallowed, so the form still opens with its designer defaults.
+    ''' reported, and the form still opens with its designer defaults.
     ''' </summary>
     Public Sub FillForm_on_loading()
         Try
@@ -63,7 +63,7 @@ Public Class frm_GatePassNoAuthorization_Custom
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
     ''' <summary>
