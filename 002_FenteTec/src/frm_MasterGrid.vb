@@ -880,10 +880,10 @@ Public Class frm_MasterGrid
             mnuDelete.Enabled = False
             Exit Sub
         End If
-        Dim iRowNo As Short = 0
+        Dim iRowNo As Integer = 0
         ' HitTest gives -1 for points outside any row, such as the header or the empty space below
         ' the rows.
-        iRowNo = CShort(dtgMainGrid.HitTest(e.X, e.Y).RowIndex)
+        iRowNo = dtgMainGrid.HitTest(e.X, e.Y).RowIndex
         If e.Button = MouseButtons.Right Then
             If iRowNo >= 0 And iRowNo < dtgMainGrid.Rows.Count Then
                 ' A right-click on a row makes that row current, so the context menu actions and
