@@ -79,7 +79,7 @@ Public Class frm_MaterialInword_Entry
 
         FillComboListBoxes()
         If Mode = "A" Then
-            txtDate.Text = GetServerTime().ToString("dd-MMM-yyy hh:mm:ss")
+            txtDate.Text = GetServerTime().ToString("dd-MMM-yyy HH:mm:ss")
             txtDocNo.Visible = False
             lbldocno.Visible = False
         Else
@@ -100,7 +100,7 @@ Public Class frm_MaterialInword_Entry
         If ds IsNot Nothing Then
             ' Only row 0 is read. The date box is display only, because neither save path reads
             ' txtDate.
-            txtDate.Text = Convert.ToDateTime(ds.Tables(0).Rows(0).Item("EntryDateTime")).ToString("dd-MM-yyyy hh:mm:ss")
+            txtDate.Text = Convert.ToDateTime(ds.Tables(0).Rows(0).Item("EntryDateTime")).ToString("dd-MM-yyyy HH:mm:ss")
             txtDocNo.Text = ds.Tables(0).Rows(0).Item("InwardDocNo")
             ' Setting the vendor first raises cmbOrganization_SelectedIndexChanged, which fills
             ' the representative list so that the RespID assignment on the next line can match an
