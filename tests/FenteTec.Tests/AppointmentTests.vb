@@ -191,6 +191,24 @@ Public Class AppointmentTests
     End Sub
 
     <Test()>
+    Public Sub AKeyAfterTheScanStillSavesTheScannedPassForItsWholeDay()
+        TestDatabase.Create()
+        Dim intAcme As Integer = ArrangeCompany("Acme Tools", 0)
+        Dim intPass As Integer = ArrangePass(ArrangeVisitor("Ravi Kumar", intAcme), intAcme, New Date(Today.Year + 1, 1, 15), 1, 1)
+        ' Valid round the clock: from 09:00 to 09:00.
+        TestDatabase.Execute("Update TBL_GatePassIssue set ValidUpto = '" & New Date(Today.Year + 1, 1, 15).ToString("MM/dd/yyyy") & " 09:00' where GatepassID = " & intPass)
+        TestSession.Login("Admin", "admin")
+        UseDialog(Of frm_VistorEntry)(Sub() TestSession.MainForm.mnuVisitorEntry.PerformClick(),
+                                      Sub(frmEntry)
+                                          Scan(frmEntry, "P" & intPass & " - 1")
+                                          GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmEntry.txtBCScan, {New KeyEventArgs(Keys.ShiftKey)})
+                                          frmEntry.btnSave.PerformClick()
+                                      End Sub)
+        Assert.AreEqual(intPass, CInt(TestDatabase.Scalar("Select GatePassID from TBL_Transaction")), "saved with the scanned pass")
+        Assert.AreEqual("24:00:00", TestDatabase.Scalar("Select ExpectedDuration from TBL_Transaction"), "a whole day expected")
+    End Sub
+
+    <Test()>
     Public Sub AnUnknownUnprintedExpiredCancelledOrInsidePassIsRefusedAtTheGate()
         TestDatabase.Create()
         Dim intAcme As Integer = ArrangeCompany("Acme Tools", 0)

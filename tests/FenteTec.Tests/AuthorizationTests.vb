@@ -51,6 +51,20 @@ Public Class AuthorizationTests
     End Sub
 
     <Test()>
+    Public Sub AnUnreadResponseRemindsOnlyAsOftenAsSet()
+        TestDatabase.Create()
+        TestDatabase.Execute("Update TBL_Parameters set MessageDisplayTime = 1, MessageHideTime = 1, MessageReminderCount = 2")
+        LoginAndRaiseRequest(False, False)
+        Answer(Sub(frmReq) frmReq.cmdDoNotAllow.PerformClick())
+        Dim frmResponse As frm_ResponseMessage = WaitForForm(Of frm_ResponseMessage)()
+        Assert.IsTrue(Dialogs.WaitFor(Function() Not frmResponse.Visible), "hidden after the display time")
+        Assert.IsTrue(Dialogs.WaitFor(Function() frmResponse.Visible), "shown again as a reminder")
+        Assert.IsTrue(Dialogs.WaitFor(Function() Not frmResponse.Visible), "hidden again")
+        Assert.IsFalse(Dialogs.WaitFor(Function() frmResponse.Visible, 4), "shown twice in all")
+        ClickLink(frmResponse.lblMessage)
+    End Sub
+
+    <Test()>
     Public Sub ForwardSendsTheRequestToTheChosenColleague()
         Dim intTranId As Integer = LoginAndRaiseRequest(True)
         Answer(Sub(frmReq)

@@ -82,9 +82,35 @@ Public Class ChatTests
         Assert.AreEqual("Administrator", NodeTexts(frmOnline.TreeChat.Nodes(0).Nodes(1)))
 
         TestDatabase.Execute("Update tbl_Users set StatusId = 1 where UserName = 'Ravi'")
+        ExitAnsweringYes()
+        Assert.IsTrue(Dialogs.WaitFor(Function() NodeTexts(frmOnline.TreeChat.Nodes(0)) = "Administrator,Ravi Sharma"), "the gate user's status reached the online employee")
+    End Sub
+
+    <Test()>
+    Public Sub ExitAnsweredNoKeepsTheUserOnline()
+        Arrange()
+        TestSession.Login("Admin", "admin")
         Dialogs.Answer(DialogResult.No)
         TestSession.MainForm.cntxtExit.PerformClick()
-        Assert.IsTrue(Dialogs.WaitFor(Function() NodeTexts(frmOnline.TreeChat.Nodes(0)) = "Administrator,Ravi Sharma"), "the gate user's status reached the online employee")
+        Assert.AreEqual("1 127.0.0.1", TestDatabase.Scalar("Select convert(varchar, StatusId) + ' ' + IPAddress from tbl_Users where UserName = 'Admin'"), "still online at its address")
+    End Sub
+
+    <Test()>
+    Public Sub AChatOpensWithAUserWhoseAddressIsNotKnown()
+        Arrange()
+        Dim frmOnline As frm_OnlineUsers = LoginAndOpenOnlineUsers("Admin", "admin")
+        TestDatabase.Execute("Update tbl_Users set IPAddress = NULL where UserName = 'Security'")
+        OpenChat(frmOnline, frmOnline.TreeChat.Nodes(0).Nodes(0))
+        Assert.AreEqual("Security Guard", WaitForChat(Function(c) True).cmbMessageTo.Text)
+        Assert.IsFalse(Dialogs.Texts.Any(Function(t) t.Contains("DBNull")), String.Join(" | ", Dialogs.Texts))
+    End Sub
+
+    <Test()>
+    Public Sub ADoubleClickWithNobodyChosenOpensNoChat()
+        Arrange()
+        Dim frmOnline As frm_OnlineUsers = LoginAndOpenOnlineUsers("Admin", "admin")
+        OpenChat(frmOnline, Nothing)
+        Assert.IsFalse(Application.OpenForms.OfType(Of frm_ChatClient)().Any(), "no chat")
     End Sub
 
     <Test()>
@@ -141,16 +167,27 @@ Public Class ChatTests
 
     ''' <summary>
     ''' Admin has Online Users open when Gate Two comes online on another PC (without a message of its
-    ''' own); then Admin exits from the tray and answers No to E44.
+    ''' own); then Admin exits from the tray and answers Yes to E44.
     ''' </summary>
     Private Function ExitWhileGateTwoComesOnline(ByVal blnBroadcast As Boolean) As frm_OnlineUsers
         Arrange(blnBroadcast)
         Dim frmOnline As frm_OnlineUsers = LoginAndOpenOnlineUsers("Admin", "admin")
         TestDatabase.Execute("Update tbl_Users set StatusId = 1, IPAddress = '127.0.0.1' where UserName = 'Gate2'")
-        Dialogs.Answer(DialogResult.No)
-        TestSession.MainForm.cntxtExit.PerformClick()
+        ExitAnsweringYes()
         Return frmOnline
     End Function
+
+    ''' <summary>
+    ''' Exits from the tray, answering Yes to E44. The test keeps the main window from closing, as
+    ''' its closing ends the whole run.
+    ''' </summary>
+    Private Sub ExitAnsweringYes()
+        Dim hdlKeepOpen As FormClosingEventHandler = Sub(s, e) e.Cancel = True
+        AddHandler TestSession.MainForm.FormClosing, hdlKeepOpen
+        Dialogs.Answer(DialogResult.Yes)
+        TestSession.MainForm.cntxtExit.PerformClick()
+        RemoveHandler TestSession.MainForm.FormClosing, hdlKeepOpen
+    End Sub
 
     ''' <summary>Double-clicks a person in the tree.</summary>
     Private Sub OpenChat(ByVal frmOnline As frm_OnlineUsers, ByVal nodUser As TreeNode)

@@ -116,6 +116,56 @@ Public Class MasterTests
     End Sub
 
     <Test()>
+    Public Sub ARefusedPurposeRenameLeavesTheVisitsPurposeAlone()
+        TestDatabase.Create()
+        TestDatabase.Execute("Insert into TBL_ExternalCompany values (1, 'Acme', 0)")
+        TestDatabase.Execute("Insert into TBL_VisitorMaster (VisitorName, CompanyId) values ('Ravi', 1)")
+        TestDatabase.Execute("Insert into TBL_Transaction (VisitorId, VisitDate, VisitorCompanyId, VisitorStatusId, Purpose, SiteID) select VisitorId, getdate(), 1, 29, 'Interview', 22 from TBL_VisitorMaster")
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuCategories.PerformClick()
+        Dim frmType As frm_CategoriesType = Child(Of frm_CategoriesType)()
+        frmType.TabControlCategory.SelectedTab = frmType.TabPageVisitorPage
+        SelectRow(frmType.dtgCategory, 24)
+        OnDialog("frm_Categories", Sub(f)
+                                       Dim frmCat As frm_Categories = DirectCast(f, frm_Categories)
+                                       frmCat.txtCategoryName.Text = "Meeting"
+                                       frmCat.btnSave.PerformClick()
+                                       If frmCat.Visible Then frmCat.btnCancel.PerformClick()
+                                   End Sub)
+        frmType.mnuModify.PerformClick()
+        Assert.AreEqual("Visit Purpose Meeting already exists.", Dialogs.Texts.LastOrDefault(), "the procedure's -9 message")
+        Assert.AreEqual("Interview", TestDatabase.Scalar("Select Purpose from TBL_Transaction"), "the visit keeps its purpose")
+    End Sub
+
+    <Test()>
+    Public Sub UntickingACategoryFilterListsTheWholeTabAgain()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuCategories.PerformClick()
+        Dim frmType As frm_CategoriesType = Child(Of frm_CategoriesType)()
+        frmType.TabControlCategory.SelectedTab = frmType.TabPageDepartment
+        Dim intAll As Integer = frmType.dtgCategory.Rows.Count
+        OnDialog("frm_Filter", Sub(f)
+                                   Dim frmFilter As frm_Filter = DirectCast(f, frm_Filter)
+                                   Dim rowName As DataGridViewRow = frmFilter.dtgFilter.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Field").Value) = "Category Name")
+                                   rowName.Cells("Check").Value = True
+                                   rowName.Cells("Condition").Value = "="
+                                   rowName.Cells("Value").Value = "Accounts"
+                                   frmFilter.cmdOK.PerformClick()
+                               End Sub)
+        frmType.mnuFilter.PerformClick()
+        Dim intFiltered As Integer = frmType.dtgCategory.Rows.Count
+        OnDialog("frm_Filter", Sub(f)
+                                   For Each rowField As DataGridViewRow In DirectCast(f, frm_Filter).dtgFilter.Rows
+                                       rowField.Cells("Check").Value = False
+                                   Next
+                                   DirectCast(f, frm_Filter).cmdOK.PerformClick()
+                               End Sub)
+        frmType.mnuFilter.PerformClick()
+        Assert.AreEqual("1 " & intAll, intFiltered & " " & frmType.dtgCategory.Rows.Count, "filtered, then the whole tab again")
+    End Sub
+
+    <Test()>
     Public Sub VisitorCompaniesAreSavedWithTheirAddress()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
@@ -302,6 +352,27 @@ Public Class MasterTests
     End Sub
 
     <Test()>
+    Public Sub APastedTimeThatIsNotANumberLeavesTheTwoWayTotalAlone()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        Dim strTotal As String = ""
+        OnDialog("frm_Parameter", Sub(f)
+                                      Dim frmPar As frm_Parameter = DirectCast(f, frm_Parameter)
+                                      frmPar.txtSend2WayForTime.Text = "5"
+                                      frmPar.txtSend2WayNoResponseTime.Text = "3"
+                                      Try
+                                          frmPar.txtSend2WayForTime.Text = "5 min"
+                                          strTotal = frmPar.lbltime.Text
+                                      Catch ex As InvalidCastException
+                                          strTotal = ex.Message
+                                      End Try
+                                      frmPar.cmdCancel.PerformClick()
+                                  End Sub)
+        TestSession.MainForm.mnuParameters.PerformClick()
+        Assert.AreEqual("15", strTotal, "the last total stays")
+    End Sub
+
+    <Test()>
     Public Sub CompanyParametersAreSavedAndLoadedAgain()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
@@ -331,6 +402,7 @@ Public Class MasterTests
         Assert.AreEqual("45/7/2", TestDatabase.Scalar("Select MessageDisplayTime from TBL_Parameters") & "/" & TestDatabase.Scalar("Select VisitorPassFormat from TBL_Parameters") & "/" & TestDatabase.Scalar("Select ReqAuth from TBL_Parameters"))
         Assert.IsTrue(CALVAVEXLib.blnPurposeRequired, "the session follows the saved flag")
         Assert.AreEqual(7, CInt(TestDatabase.Scalar("Select count(*) from TBL_VisitorStatusColor")), "status colours saved")
+        Assert.AreEqual(File.ReadAllBytes(strLogo).Length, DirectCast(TestDatabase.Scalar("Select CompanyLogo from TBL_Parameters"), Byte()).Length, "logo stored byte for byte")
         Dim strShown As String = ""
         Dim blnLogo As Boolean = False
         OnDialog("frm_Parameter", Sub(f)

@@ -269,4 +269,15 @@ Public Class UserTests
         Assert.IsFalse(TestSession.MainForm.Visible, "not logged in")
         Assert.AreEqual(1, UserCount(), "no user added")
     End Sub
+
+    <Test()>
+    Public Sub ADirectoryUserTheUsersTableRefusesIsToldWhyAndNotLoggedIn()
+        TestDatabase.Create()
+        UseDirectory()
+        AddUser("rkumar", "old")
+        TestDatabase.Execute("Update tbl_Users set IsActive = 0 where UserName = 'rkumar'")
+        TestSession.Login("rkumar", "Ravi@123")
+        Assert.AreEqual("User name rkumar already exists.", Dialogs.Texts.LastOrDefault())
+        Assert.IsFalse(TestSession.MainForm.Visible, "not logged in")
+    End Sub
 End Class

@@ -10,6 +10,7 @@ Imports FenteTec
 Public Class UtilityTests
 
     Private Const strUserHeader As String = "LoginID,Password,Full name,Designation,Department,Phone,MobileNo,Site,Authorizer,AutoAuthorize"
+    Private Const strContractorHeader As String = "Company Name,Owner Name,Blood Group,Identity Mark,Contact No.,Mobile No.,PF No.,PAN No.,Service Tax No.,VAT/TIN No.,WC Policy No.,License No.,License Valid From,License Valid To,No Of Workers,Present Address Street1,Present Address Street2,Present Landmark,Present City,Present State,Present Pincode,Permanent Address Street1,Permanent Address Street2,Permanent Landmark,Permanent City,Permanent State,Permanent Pincode"
 
     ''' <summary>A folder of this run's own for the files a test makes.</summary>
     Private Shared Function TestFolder() As String
@@ -145,6 +146,7 @@ Public Class UtilityTests
                                       "Build Co,Anil,B+,,020-555,,PF1,PAN1,ST1,TIN1,WC1,L-7,01/15/2024,12/31/2024,12,Mill Road,,Gate 2,Pune,MH,411001,Main St,,,Nashik,MH,422001")
         Assert.IsTrue(strLog.Contains("1 Contractor Imported Succesfully."), strLog)
         Assert.AreEqual(12, CInt(TestDatabase.Scalar("Select NoofWorkers from TBL_Contractor C inner join TBL_Categories B on B.CategoryId = C.BloodGroup and B.CategoryName = 'B+' where CompanyName = 'Build Co' and ValidUpto = '2024-12-31'")))
+        Assert.AreEqual("PF1/PAN1", TestDatabase.Scalar("Select PFNo + '/' + PanNo from TBL_Contractor where CompanyName = 'Build Co'"), "PF No. and PAN No. in their own columns")
         Assert.AreEqual("Pune,Nashik", TestDatabase.Scalar("Select P.City + ',' + R.City from TBL_ContractorAddress P inner join TBL_ContractorAddress R on R.ContractorID = P.ContractorID and R.AddType = 2 where P.AddType = 1"), "present and permanent")
         strLog = Import("Associates", "Emp No.,Employee Name,Employee Category,Department,Birth Date,Blood Group,Identity Mark,Contact No.,Mobile No.,Emergency Contact No.,PF No.,Insurance Policy,Mediclaim Policy,Present Address Street1,Present Address Street2,Present Landmark,Present City,Present State,Present Pincode,Permanent Address Street1,Permanent Address Street2,Permanent Landmark,Permanent City,Permanent State,Permanent Pincode,Domicile,Trade",
                         "E-42,Sunil Rao,Skilled,Stores,03/04/1990,O+,Mole,020-777,98,99,PF2,INS,MED,Plot 5,,,Pune,MH,411002,Village,,,Satara,MH,415001,MH,Welder")
@@ -170,6 +172,9 @@ Public Class UtilityTests
         Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select count(*) from tbl_Users")), "no user added")
         strLog = Import("Users", "LoginID,Password,Full name", "good,x,Good Row")
         Assert.IsTrue(strLog.Contains("File is not in correct format."), strLog)
+        strLog = Import("Users", strUserHeader, "sunil,x,Sunil Rao,,Stores,,,,False,False")
+        Assert.IsTrue(strLog.Contains("Site can not be reamains blank at Line : 2") AndAlso strLog.Contains("Import Utility Aborted."), strLog)
+        Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select count(*) from tbl_Users")), "no user without a site")
         ' A contractor already on file is refused by its procedure while the other rows go in.
         TestDatabase.Execute("Insert into TBL_Contractor (CompanyName) values ('Build Co')")
         Dim strRow As String = ",,B+,,020-555,,,,,,,,01/15/2024,12/31/2024,3,Mill Road,,,Pune,MH,,,,,,,"
@@ -177,6 +182,10 @@ Public Class UtilityTests
                         "Build Co" & strRow, "Stone Ltd" & strRow)
         Assert.IsTrue(strLog.Contains("Operation Save Contractor Failed at line : 2") AndAlso strLog.Contains("1 Contractor Import Failed."), strLog)
         Assert.AreEqual(2, CInt(TestDatabase.Scalar("Select count(*) from TBL_Contractor")), "the new one saved")
+        ' A bad No Of Workers is refused before any row is saved.
+        strLog = Import("Contractors", strContractorHeader, "Tile Co" & strRow, "Wood Co" & strRow.Replace(",3,", ",three,"))
+        Assert.IsTrue(strLog.Contains("No Of Workers is invalid at Line : 3") AndAlso strLog.Contains("Import Utility Aborted."), strLog)
+        Assert.AreEqual(2, CInt(TestDatabase.Scalar("Select count(*) from TBL_Contractor")), "nothing of the refused file")
     End Sub
 
     ''' <summary>

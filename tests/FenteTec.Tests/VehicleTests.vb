@@ -85,8 +85,12 @@ Public Class VehicleTests
         ArrangeGate()
         Dim intVisit As Integer = AddVisit("Ravi Kumar")
         LoginAtTheGate()
+        Scan(intVisit.ToString("0000") & ".4", "Visitor Check Out")
+        Assert.AreEqual(New clsFunctions().GetErrorMsg("H202") & "|28", Dialogs.Texts.Last() & "|" & TestDatabase.Scalar("Select VisitorStatusId from TBL_Transaction where TranId = " & intVisit), "a decimal refused, nobody checked out")
         Scan("ABC12X", "Visitor Check Out", intVisit)
         Assert.IsTrue(Dialogs.Texts.Contains(New clsFunctions().GetErrorMsg("H202")), "letters refused")
+        Scan(intVisit + 1, "Visitor Check Out")
+        Assert.AreEqual("No visitor entry was found with this number.", Dialogs.Texts.Last(), "an unknown pass")
         Assert.AreEqual(29, CInt(TestDatabase.Scalar("Select VisitorStatusId from TBL_Transaction where TranId = " & intVisit)), "the next scan checks the visitor out")
     End Sub
 
@@ -159,6 +163,30 @@ Public Class VehicleTests
         frmGrid.mnuModify.PerformClick()
         Assert.AreEqual("Selected Vehicle is Checked out." & vbNewLine & "Record cannot be modified.", Dialogs.Texts.Last(), "told")
         Assert.IsFalse(blnChangeable, "Save and Print off")
+    End Sub
+
+    <Test()>
+    Public Sub ARefusedRenameKeepsTheTypesFields()
+        TestDatabase.Create()
+        TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
+        TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Outward Delivery')")
+        Dim intType As Integer = CInt(TestDatabase.Scalar("Select TranID from TBL_VehicleTransaction where TranName = 'Inward Delivery'"))
+        TestDatabase.Execute("Insert into TBL_VehicleTransactionFields (TranID, FieldID, Action) values (" & intType & ", 1, 'E')")
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuVehicleTransaction.Enabled = True
+        TestSession.MainForm.mnuVehicleTransaction.PerformClick()
+        Dim frmGrid As frm_MasterGrid = Application.OpenForms.OfType(Of frm_MasterGrid)().First(Function(f) f.Text = "Vehicle Transaction")
+        frmGrid.dtgMainGrid.CurrentCell = frmGrid.dtgMainGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = intType).Cells(1)
+        Dialogs.OnForm("Frm_VehicleTransaction", Sub(f)
+                                                     Dim frmType As Frm_VehicleTransaction = DirectCast(f, Frm_VehicleTransaction)
+                                                     frmType.txtVehicleTransaction.Text = "Outward Delivery"
+                                                     frmType.dtgTransactions(1, 1).Value = True
+                                                     frmType.btnSave.PerformClick()
+                                                     If frmType.Visible Then frmType.btnCancel.PerformClick()
+                                                 End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual("Vehicle transaction Outward Delivery already exists.", Dialogs.Texts.LastOrDefault(), "refused")
+        Assert.AreEqual("1E", Fields("TranID = " & intType), "its fields kept")
     End Sub
 
     <Test()>

@@ -92,6 +92,29 @@ Public Class VisitorTests
     End Sub
 
     <Test()>
+    Public Sub AVisitAddedWhileTheListIsEmptyAppearsAtTheNextReload()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuCurrentVisitors.PerformClick()
+        Dim grd As DataGridView = Child(Of frm_CurrentVisitors)().dtgVisitorGrid
+        AddVisit("Ravi Kumar", 28)
+        Assert.IsTrue(Dialogs.WaitFor(Function() Names(grd) = "Ravi Kumar", 30), "reloaded by Timer2")
+    End Sub
+
+    <Test()>
+    Public Sub AnEmptyExpectedDurationCountsAsNoTimeAndMarksTheOverstayer()
+        TestDatabase.Create()
+        Dim intLate As Integer = AddVisit("Long Stay", 28, 180)
+        TestDatabase.Execute("Update TBL_Transaction set ExpectedDuration = '' where TranId = " & intLate)
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuCurrentVisitors.PerformClick()
+        Dim grd As DataGridView = Child(Of frm_CurrentVisitors)().dtgVisitorGrid
+        Dim objShown As Object = grd.Rows(0).Cells("Visitor Status").FormattedValue
+        Assert.AreEqual(30, Status(intLate), "past no time at all")
+        Assert.IsFalse(Dialogs.Texts.Any(Function(t) t.StartsWith("Conversion")), String.Join(" | ", Dialogs.Texts))
+    End Sub
+
+    <Test()>
     Public Sub MeetingOverIsPostedOnceAndNotForAVisitorWhoLeft()
         TestDatabase.Create()
         Dim intIn As Integer = AddVisit("Ravi Kumar", 28)
@@ -194,6 +217,27 @@ Public Class VisitorTests
     End Sub
 
     <Test()>
+    Public Sub OkOnATypedPassShowsItsVisitorBeforeItExits()
+        TestDatabase.Create()
+        Dim intShown As Integer = AddVisit("Ravi Kumar", 28)
+        Dim intTyped As Integer = AddVisit("Asha Rao", 28)
+        LoginAtTheGate()
+        Dim strShown As String = ""
+        Dialogs.OnModal("frm_VisitorExit", Sub(f)
+                                       Dim frmExit As frm_VisitorExit = DirectCast(f, frm_VisitorExit)
+                                       frmExit.txtGatePassID.Text = CStr(intShown)
+                                       PressKey(frmExit.txtGatePassID, Keys.Enter)
+                                       frmExit.txtGatePassID.Text = CStr(intTyped)
+                                       frmExit.btnSave.PerformClick()
+                                       strShown = frmExit.txtVisitorName.Text
+                                       frmExit.Close()
+                                   End Sub)
+        TestSession.MainForm.mnuVisitorExit.PerformClick()
+        Assert.AreEqual("Asha Rao", strShown, "the typed pass shown")
+        Assert.AreEqual("28 28", Status(intShown) & " " & Status(intTyped), "neither exited unseen")
+    End Sub
+
+    <Test()>
     Public Sub AnUnknownOrAlreadyExitedPassIsRefused()
         TestDatabase.Create()
         Dim intLeft As Integer = AddVisit("Gone Away", 29)
@@ -242,6 +286,30 @@ Public Class VisitorTests
         frmHistory.mnuClearFilter.PerformClick()
         Assert.AreEqual("Asha Rao,Ravi Kumar", Names(frmHistory.dtgVisitorHistory), "cleared")
         Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from tbl_Filter")), "filter rows removed")
+    End Sub
+
+    <Test()>
+    Public Sub AFilterOffersANameThatIsPartOfAnother()
+        TestDatabase.Create()
+        AddVisit("Asha Rao", 29)
+        AddVisit("Rao", 29, 5, 3)
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuHistory.PerformClick()
+        Dim frmHistory As frm_VisitorHistory = Child(Of frm_VisitorHistory)()
+        Dim strOffered As String = ""
+        Dialogs.OnForm("frm_Filter", Sub(f)
+                                         Dim grdFilter As DataGridView = DirectCast(f, frm_Filter).dtgFilter
+                                         Dim rowName As DataGridViewRow = grdFilter.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Field").Value) = "Visitor Name")
+                                         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grdFilter, {New DataGridViewCellEventArgs(3, rowName.Index)})
+                                         strOffered = String.Join(",", CType(rowName.Cells("Value"), DataGridViewComboBoxCell).Items.Cast(Of String))
+                                         rowName.Cells("Check").Value = True
+                                         rowName.Cells("Condition").Value = "="
+                                         rowName.Cells("Value").Value = "Rao"
+                                         DirectCast(f, frm_Filter).cmdOK.PerformClick()
+                                     End Sub)
+        frmHistory.mnuFilter.PerformClick()
+        Assert.AreEqual("Asha Rao,Rao", strOffered, "both names offered")
+        Assert.AreEqual("Rao", Names(frmHistory.dtgVisitorHistory), "filtered")
     End Sub
 
     <Test()>
@@ -326,6 +394,8 @@ Public Class VisitorTests
                                           Dim frmPrint As frm_PrintParameter = DirectCast(f, frm_PrintParameter)
                                           frmPrint.chkPrintHeader.Checked = True
                                           frmPrint.txtHeader.Text = "Visitors of the week"
+                                          frmPrint.chkRemark.Checked = True
+                                          frmPrint.txtRemark.Text = "Main gate only"
                                           AnswerDialog()
                                           frmPrint.cmdPrint.PerformClick()
                                       End Sub)
@@ -342,6 +412,7 @@ Public Class VisitorTests
                                           Return False
                                       End Function, 60), "a PDF printed")
         Assert.IsTrue(strText.Contains("REPORT TITLE : Visitors of the week"), "header: " & strText)
+        Assert.IsTrue(strText.Contains("REMARK") AndAlso strText.Contains(": Main gate only"), "remark: " & strText)
         Assert.IsTrue(strText.Contains(" V01 ") AndAlso strText.Contains(" V70 "), "rows")
         Assert.IsTrue(strText.Contains("Page 2") AndAlso Not strText.Contains("Page 3"), "two pages")
     End Sub
