@@ -44,10 +44,7 @@ Public Class frm_VisitorExit
         If e.KeyCode = Keys.Enter Then
             If strGatepassID <> "" Then
                 If ValidateGapePass(strGatepassID) Then
-                    ShowVisitorDetails(strGatepassID)
-                    strShownGatePassID = strGatepassID
-                    UpdateTimeSpan()
-                    btnSave.Focus()
+                    ShowGatePass(strGatepassID)
                 Else
                     ' Also clears the box when a status check fails, because that path leaves the
                     ' scanned text in place.
@@ -56,6 +53,15 @@ Public Class frm_VisitorExit
                 End If
             End If
         End If
+    End Sub
+    ''' <summary>
+    ''' Shows the visitor of a checked pass code and remembers it as the one shown, for OK.
+    ''' </summary>
+    Private Sub ShowGatePass(ByVal strGatepassID As String)
+        ShowVisitorDetails(strGatepassID)
+        strShownGatePassID = strGatepassID
+        UpdateTimeSpan()
+        btnSave.Focus()
     End Sub
     ''' <summary>
     ''' Returns True only if the transaction exists, a P code also passes IsValidPass, and the
@@ -298,10 +304,7 @@ Public Class frm_VisitorExit
         Dim gw As GateWaySMSCOMM
         If ValidateControls() AndAlso ValidateGapePass(txtGatePassID.Text) Then
             If txtGatePassID.Text <> strShownGatePassID Then
-                ShowVisitorDetails(txtGatePassID.Text)
-                strShownGatePassID = txtGatePassID.Text
-                UpdateTimeSpan()
-                btnSave.Focus()
+                ShowGatePass(txtGatePassID.Text)
                 Exit Sub
             End If
             ' The SMS is tried only for codes without the P prefix, because the phone lookup uses
