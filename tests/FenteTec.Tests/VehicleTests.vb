@@ -166,30 +166,6 @@ Public Class VehicleTests
     End Sub
 
     <Test()>
-    Public Sub ARefusedRenameKeepsTheTypesFields()
-        TestDatabase.Create()
-        TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
-        TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Outward Delivery')")
-        Dim intType As Integer = CInt(TestDatabase.Scalar("Select TranID from TBL_VehicleTransaction where TranName = 'Inward Delivery'"))
-        TestDatabase.Execute("Insert into TBL_VehicleTransactionFields (TranID, FieldID, Action) values (" & intType & ", 1, 'E')")
-        TestSession.Login("Admin", "admin")
-        TestSession.MainForm.mnuVehicleTransaction.Enabled = True
-        TestSession.MainForm.mnuVehicleTransaction.PerformClick()
-        Dim frmGrid As frm_MasterGrid = Application.OpenForms.OfType(Of frm_MasterGrid)().First(Function(f) f.Text = "Vehicle Transaction")
-        frmGrid.dtgMainGrid.CurrentCell = frmGrid.dtgMainGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = intType).Cells(1)
-        Dialogs.OnForm("Frm_VehicleTransaction", Sub(f)
-                                                     Dim frmType As Frm_VehicleTransaction = DirectCast(f, Frm_VehicleTransaction)
-                                                     frmType.txtVehicleTransaction.Text = "Outward Delivery"
-                                                     frmType.dtgTransactions(1, 1).Value = True
-                                                     frmType.btnSave.PerformClick()
-                                                     If frmType.Visible Then frmType.btnCancel.PerformClick()
-                                                 End Sub)
-        frmGrid.mnuModify.PerformClick()
-        Assert.AreEqual("Vehicle transaction Outward Delivery already exists.", Dialogs.Texts.LastOrDefault(), "refused")
-        Assert.AreEqual("1E", Fields("TranID = " & intType), "its fields kept")
-    End Sub
-
-    <Test()>
     Public Sub AVehicleTransactionTypeNeedsAFreshNameAndOneWithFieldsIsNotDeleted()
         TestDatabase.Create()
         TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
@@ -200,13 +176,7 @@ Public Class VehicleTests
         TestSession.MainForm.mnuVehicleTransaction.PerformClick()
         Dim frmGrid As frm_MasterGrid = Application.OpenForms.OfType(Of frm_MasterGrid)().First(Function(f) f.Text = "Vehicle Transaction")
         For Each strName As String In {" ", "Inward Delivery"}
-            Dialogs.OnForm("Frm_VehicleTransaction", Sub(f)
-                                                         Dim frmType As Frm_VehicleTransaction = DirectCast(f, Frm_VehicleTransaction)
-                                                         frmType.txtVehicleTransaction.Text = strName
-                                                         frmType.dtgTransactions(1, 1).Value = True
-                                                         frmType.btnSave.PerformClick()
-                                                         If frmType.Visible Then frmType.btnCancel.PerformClick()
-                                                     End Sub)
+            SaveTypeAs(strName)
             frmGrid.mnuNew.PerformClick()
             Application.RaiseIdle(EventArgs.Empty)
         Next
@@ -215,6 +185,26 @@ Public Class VehicleTests
         frmGrid.mnuDelete.PerformClick()
         Assert.AreEqual(New clsFunctions().GetErrorMsg("E07"), Dialogs.Texts.Last(), "in use")
         Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select count(*) from TBL_VehicleTransaction")), "kept")
+        ' A rename to a name already taken is refused too, and leaves the type's fields alone.
+        TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Outward Delivery')")
+        SaveTypeAs("Outward Delivery")
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual("Vehicle transaction Outward Delivery already exists.", Dialogs.Texts.LastOrDefault(), "rename refused")
+        Assert.AreEqual("1E", Fields("TranID = " & intType), "its fields kept on a refused rename")
+    End Sub
+
+    ''' <summary>
+    ''' When the vehicle transaction window opens, names the type strName, ticks the first field and
+    ''' saves; a refused save is cancelled.
+    ''' </summary>
+    Private Sub SaveTypeAs(ByVal strName As String)
+        Dialogs.OnForm("Frm_VehicleTransaction", Sub(f)
+                                                     Dim frmType As Frm_VehicleTransaction = DirectCast(f, Frm_VehicleTransaction)
+                                                     frmType.txtVehicleTransaction.Text = strName
+                                                     frmType.dtgTransactions(1, 1).Value = True
+                                                     frmType.btnSave.PerformClick()
+                                                     If frmType.Visible Then frmType.btnCancel.PerformClick()
+                                                 End Sub)
     End Sub
 
     ''' <summary>
