@@ -125,7 +125,7 @@ Namespace Microsoft.ApplicationBlocks.Data
     End Class
 
     ''' <summary>
-    ''' Imported by frm_Main.6.vb; none of its members is used.
+    ''' Imported by frm_Main.ModulesGatesAndMoreMenus.vb; none of its members is used.
     ''' </summary>
     Public NotInheritable Class SqlHelperParameterCache
         Private Sub New()
