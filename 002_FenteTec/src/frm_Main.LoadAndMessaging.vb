@@ -166,7 +166,7 @@ L0:
                 End If
                 strFullString = strFullString & strMessage
                 If blnFullDataRecieved = True Then '254 = End ASCII
-                    Select Case strFullString.Substring(0, 10).ToString
+                    Select Case strFullString.Substring(0, 10)
 
                         Case "1111111111" 'AppointmentIntimate
                             Activate()

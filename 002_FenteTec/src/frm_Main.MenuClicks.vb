@@ -177,9 +177,8 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub mnuBarCodeReading_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBarCodeReading.Click
-        ' intGateID is converted with CInt first. When the result is zero, message E211 is shown
-        ' and no barcode form opens.
-        If CInt(intGateID) = 0 Then
+        ' When intGateID is zero, message E211 is shown and no barcode form opens.
+        If intGateID = 0 Then
             MsgBox(clsFuncObj.GetErrorMsg("E211"), MsgBoxStyle.Information, strGlbApplicationName)
         ElseIf Not clsFuncObj.FormIsAlreadyOpened("frm_Barcode", False, 0) Then
             frm_Barcode.ShowDialog()

@@ -159,7 +159,7 @@ Public Class frm_MasterGrid
         ' The file is built from the startup folder, the word Errors, the date as dd-MM-yyyy and
         ' the 12-hour time with its colons removed. For example, 03:15:42 PM becomes "031542 PM",
         ' so files made in different seconds get different names.
-        Filename = System.Windows.Forms.Application.StartupPath & "\Errors" & Format(Now, "dd-MM-yyyy").ToString & Replace(Format(Now, "hh:mm:ss tt"), ":", "").ToString & ".txt"
+        Filename = System.Windows.Forms.Application.StartupPath & "\Errors" & Format(Now, "dd-MM-yyyy") & Replace(Format(Now, "hh:mm:ss tt"), ":", "") & ".txt"
         Try
             If System.IO.File.Exists(Filename) = True Then
                 System.IO.File.Delete(Filename)
@@ -888,7 +888,7 @@ Public Class frm_MasterGrid
             If iRowNo >= 0 And iRowNo < dtgMainGrid.Rows.Count Then
                 ' A right-click on a row makes that row current, so the context menu actions and
                 ' their column-0 key apply to the clicked row.
-                dtgMainGrid.CurrentCell = dtgMainGrid.Item(1, CInt(iRowNo))
+                dtgMainGrid.CurrentCell = dtgMainGrid.Item(1, iRowNo)
                 mnuModify.Enabled = True
                 mnuDelete.Enabled = True
             Else
@@ -899,7 +899,7 @@ Public Class frm_MasterGrid
                 If Me.Text.ToUpper = "GATE PASS ENTRY" Then
                     ' A gate pass that has already been issued can be printed again only on its
                     ' visit date. On any other day Print is disabled.
-                    If dtgMainGrid.Item("IssueGatePass", CInt(iRowNo)).Value = True And dtgMainGrid.Item("Visit Date", CInt(iRowNo)).Value <> Today Then
+                    If dtgMainGrid.Item("IssueGatePass", iRowNo).Value = True And dtgMainGrid.Item("Visit Date", iRowNo).Value <> Today Then
                         mnuPrint.Enabled = False
                         Exit Sub
                     Else

@@ -55,7 +55,7 @@ Partial Public Class frm_Parameter
         ' Three outcomes: no file or empty file, and a blank first line, both give the unfiltered
         ' queries, while a non-empty line filters by name.
         If (Not gatepassType Is Nothing) Then
-            If (gatepassType.ToString() <> "") Then
+            If (gatepassType <> "") Then
                 ' With a filter, the normal-pass list keeps formats with ids 1 to 7 and adds any
                 ' non-vehicle, non-long, non-material format whose name contains the text. For
                 ' example, a first line of Std adds names matching '%Std%'. Single quotes are

@@ -55,7 +55,7 @@ Public Class frm_PrintParameter
         ' The date line ends without vbCrLf, so it is always the last header line, written as
         ' day-month-year with two-digit day and month.
         If chkDate.Checked = True Then
-            strPrintString = strPrintString & "PRINT DATE     : " & Format(Now, "dd-MM-yyyy").ToString
+            strPrintString = strPrintString & "PRINT DATE     : " & Format(Now, "dd-MM-yyyy")
         End If
         PrintHeaders = strPrintString
 
