@@ -227,19 +227,19 @@ Partial Public Class frm_Parameter
             ' Each row links a fixed ColorId to a fixed StatusId and to the colour text from its
             ' box, with single quotes doubled. The StatusId numbers are written into the
             ' statements and must match the status ids the rest of the system uses.
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (1," & 28 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (1," & VisitorStatus.Inside & ",'" & _
                     txtVisitorStatusInside.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (2," & 74 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (2," & VisitorStatus.MeetingOver & ",'" & _
                     txtVisitorStatusMeetingOver.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (3," & 29 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (3," & VisitorStatus.Left & ",'" & _
                     txtVisitorStatusLeft.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (4," & 30 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (4," & VisitorStatus.Overstaying & ",'" & _
                     txtVisitorStatusOverStaying.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (5," & 31 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (5," & VisitorStatus.Rejected & ",'" & _
                     txtVisitorStatusRejected.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (6," & 32 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (6," & VisitorStatus.Waiting & ",'" & _
                     txtVisitorStatusWaiting.Text.Trim.Replace("'", "''") & "')")
-            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (7," & 73 & ",'" & _
+            clsProcObj.ExecuteSQL("INSERT INTO TBL_VISITORSTATUSCOLOR (ColorId,StatusId,Color) VALUES (7," & VisitorStatus.PreApproved & ",'" & _
                     txtVisitorStatusPreApproved.Text.Trim.Replace("'", "''") & "')")
 
         Catch ex As Exception

@@ -121,13 +121,13 @@ Public Class frm_VisitorExit
             ' exited here is refused with E20. Statuses 31 and 32 show their own messages, and
             ' every other status passes.
             Select Case intVal
-                Case 29
+                Case VisitorStatus.Left
                     MsgBox(clsFuncObj.GetErrorMsg("E20"), MsgBoxStyle.Information, strGlbApplicationName)
                     Return False : Exit Function
-                Case 31
+                Case VisitorStatus.Rejected
                     MsgBox(clsFuncObj.GetErrorMsg("E21"), MsgBoxStyle.Information, strGlbApplicationName)
                     Return False : Exit Function
-                Case 32
+                Case VisitorStatus.Waiting
                     MsgBox(clsFuncObj.GetErrorMsg("E22"), MsgBoxStyle.Information, strGlbApplicationName)
                     Return False : Exit Function
                 Case Else
@@ -293,7 +293,7 @@ Public Class frm_VisitorExit
             ' OutTime gets only the clock time, while VisitorOutTime gets the full date and time,
             ' each from its own GetServerTime call. Status 29 is what makes ValidateGapePass
             ' refuse a later scan of this transaction.
-            clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime.ToString("hh:mm:ss tt") & "',isexecuted =1, VisitorStatusId = " & 29 & ",ExitGate=" & intGateID & ",VisitorOutTime='" & GetServerTime.ToString("MM/dd/yyyy HH:mm:ss tt") & "' where TranId = " & lngTranID)
+            clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime.ToString("hh:mm:ss tt") & "',isexecuted =1, VisitorStatusId = " & VisitorStatus.Left & ",ExitGate=" & intGateID & ",VisitorOutTime='" & GetServerTime.ToString("MM/dd/yyyy HH:mm:ss tt") & "' where TranId = " & lngTranID)
         Catch ex As Exception
             ' The error is shown here and not passed back, so btnSave_Click carries on to show
             ' Done.
