@@ -89,7 +89,7 @@ Public Class Frm_VehicleTransactionEntry
             If IsDBNull(ValStatus) = False Then
                 ' Status 2 is the value FillRecords shows as "CheckedOut"; such a row is still
                 ' displayed, but both Save and Print are turned off.
-                If Convert.ToInt32(ValStatus) = 2 Then
+                If Convert.ToInt32(ValStatus) = VehicleStatus.ChekedOut Then
                     MsgBox("Selected Vehicle is Checked out." & vbNewLine & "Record cannot be modified.", _
                     MsgBoxStyle.Information + MsgBoxStyle.OkOnly, _
                     strGlbApplicationName)
@@ -496,9 +496,9 @@ Public Class Frm_VehicleTransactionEntry
                                 ' Val turns the stored value into a number, so anything other than
                                 ' 1 or 2 blanks the label.
                                 Select Case Val(dsData.Tables(0).Rows(0).Item("Status"))
-                                    Case 1
+                                    Case VehicleStatus.InSide
                                         lblEdit.Text = "InSide"
-                                    Case 2
+                                    Case VehicleStatus.ChekedOut
                                         lblEdit.Text = "CheckedOut"
                                     Case Else
                                         lblEdit.Text = ""
