@@ -108,7 +108,7 @@ Public Class frm_PostOutTime
     Private Sub txtPostOutDate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPostOutDate.KeyDown
         ' Lets through only top-row and keypad digits, A and P for AM/PM, space, the arrow keys,
         ' Backspace and Delete; every other key is swallowed.
-        If Not ((e.KeyCode >= 48 And e.KeyCode <= 57) Or (e.KeyCode >= 96 And e.KeyCode <= 105) Or (e.KeyCode = Keys.A Or e.KeyCode = Keys.P) Or e.KeyCode = Keys.Space Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete) Then
+        If Not ((e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.D9) Or (e.KeyCode >= Keys.NumPad0 And e.KeyCode <= Keys.NumPad9) Or (e.KeyCode = Keys.A Or e.KeyCode = Keys.P) Or e.KeyCode = Keys.Space Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete) Then
             e.SuppressKeyPress = True
         End If
     End Sub
