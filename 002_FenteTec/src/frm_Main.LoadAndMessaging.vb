@@ -5,7 +5,7 @@ Imports System.Net
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
-    Private m As Boolean
+    Private blnReceiving As Boolean
 
     Private Sub frm_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         notifyFenteTec.Text = strGlbApplicationName
@@ -148,8 +148,8 @@ L0:
     End Sub
 
     Private Sub DataListener()
-        If m Then Return
-        m = True
+        If blnReceiving Then Return
+        blnReceiving = True
         'get the remote computer's incoming data stream
         Dim sock As System.Net.Sockets.Socket
         Dim connectionCount As Integer = 1
@@ -216,7 +216,7 @@ L0:
         Catch e2 As IOException
             MessageBox.Show("Server application closing")
         End Try
-        m = False
+        blnReceiving = False
     End Sub
 
 

@@ -478,7 +478,7 @@ Public Class frm_MaterialInword_Entry
     ''' No match shows Invalid Material Transaction. An empty grid leaves the label blank.
     ''' </summary>
     Private Sub SelectDataGridRow(ByVal TranID As Long)
-        Dim isMaterialInwardAlready As Boolean = False
+        Dim isNewlyTicked As Boolean = False
         Dim Done As Boolean = False
         If dtgMainGrid.DataSource IsNot Nothing Then
             If dtgMainGrid.Rows.Count > 0 Then
@@ -486,16 +486,16 @@ Public Class frm_MaterialInword_Entry
                     If dtgMainGrid.Item(0, i).Value = TranID Then
                         If dtgMainGrid.Item("Select", i).Value = False Then
                             dtgMainGrid.Item("Select", i).Value = True
-                            isMaterialInwardAlready = True
+                            isNewlyTicked = True
                             Done = True
                         Else
-                            isMaterialInwardAlready = False
+                            isNewlyTicked = False
                             Done = True
                         End If
                     End If
                 Next
                 If Done = True Then
-                    If isMaterialInwardAlready = True Then
+                    If isNewlyTicked = True Then
                         lblStatus.Text = "Done"
                     Else
                         lblStatus.Text = "Material Already IN"

@@ -491,7 +491,7 @@ Public Class frm_MaterialOutword_Authorization
 
         'Save to TBL_OutWardSubTran
         SubSaveFailed = False
-        Dim tranid1 As Int32 = 0
+        Dim intSavedLines As Int32 = 0
         Dim i As Integer
         For i = 0 To dtgMainGrid.Rows.Count - 1
             If dtgMainGrid("Item", i).Value Is Nothing Or dtgMainGrid("Ret", i).Value Is Nothing Then
@@ -553,7 +553,7 @@ Public Class frm_MaterialOutword_Authorization
 
                     If SQLCommObj1.Parameters("@RETURNVALUE").Value = 0 Then
 
-                        tranid1 = tranid1 + 1
+                        intSavedLines = intSavedLines + 1
                     End If
 
                 Catch ex As Exception

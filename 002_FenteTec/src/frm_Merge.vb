@@ -127,18 +127,18 @@ Public Class frm_Merge
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim Selected As String = "("
-        Dim ErrorCount As Integer = 0
+        Dim TickedCount As Integer = 0
         Dim TransactionDone As Boolean = False
         ' Captured before the merge because the reload at the end rebinds the combos.
         LastIndexForMerge = CMBMain.SelectedIndex
         LastIndexForVisitorsCompany = CMBVisitorCompany.SelectedIndex
         Try
-            ' ErrorCount here counts ticked rows, read from IsChanged rather than from the Select
+            ' TickedCount here counts ticked rows, read from IsChanged rather than from the Select
             ' column.
             For i As Integer = 0 To DGVMerge.Rows.Count - 1
-                If DGVMerge("IsChanged", i).Value = True Then ErrorCount += 1
+                If DGVMerge("IsChanged", i).Value = True Then TickedCount += 1
             Next
-            If ErrorCount <= 0 Then
+            If TickedCount <= 0 Then
                 ' Index 0 is company mode, and each mode uses its own message key.
                 MsgBox(IIf(CMBMerge.SelectedIndex = 0, clsFuncObj.GetErrorMsg("E221"), clsFuncObj.GetErrorMsg("E222")), MsgBoxStyle.Information)
                 Exit Sub
