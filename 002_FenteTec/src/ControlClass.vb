@@ -356,8 +356,8 @@ Public Class ControlClass
             ' box and ends the loop.
             For Each ctrl As ToolStripMenuItem In Menu.Items
                 If TypeOf ctrl Is ToolStripMenuItem Then
-                    CType(ctrl, ToolStripMenuItem).Visible = show
-                    CType(ctrl, ToolStripMenuItem).Enabled = show
+                    ctrl.Visible = show
+                    ctrl.Enabled = show
                     ' Visible and Enabled are both set, so hidden items also cannot be reached
                     ' through shortcut keys.
                     ShowHideMenuItems(ctrl, show)
@@ -419,7 +419,7 @@ Public Class ControlClass
             ' Columns start at 1, so grid column 0 is not exported and grid column n goes to Excel
             ' column n; for example, grid column 1 lands in column A.
             For Col As Integer = 1 To ArgDGV.ColumnCount - 1
-                myExcelApplication.Cells.Item(1, Col).Value2 = ArgDGV.Columns(Col).HeaderText.ToString
+                myExcelApplication.Cells.Item(1, Col).Value2 = ArgDGV.Columns(Col).HeaderText
                 myExcelApplication.Cells(1, Col).Font.Bold = True
                 ' RGB(0, 0, 255) makes the header text blue.
                 myExcelApplication.Cells(1, Col).Font.color = RGB(0, 0, 255)
@@ -460,7 +460,7 @@ Public Class ControlClass
                         myExcelWorksheet = myExcelWorkbook.Worksheets.Add(After:=myExcelWorksheet)
                     End If
                     For Col As Integer = 1 To ArgDGV.ColumnCount - 1
-                        myExcelWorksheet.Cells.Item(1, Col).Value2 = ArgDGV.Columns(Col).HeaderText.ToString
+                        myExcelWorksheet.Cells.Item(1, Col).Value2 = ArgDGV.Columns(Col).HeaderText
                         myExcelWorksheet.Cells(1, Col).Font.Bold = True
                         myExcelWorksheet.Cells(1, Col).Font.color = RGB(0, 0, 255)
                     Next

@@ -125,7 +125,7 @@ Public Class GateWaySMSCOMM
       RegexOptions.Singleline)
         Dim m As Match = ParseExpr.Match(strSearch)
         If m.Success Then
-            Return m.Groups("RetVal").Value.ToString()
+            Return m.Groups("RetVal").Value
         Else
             Return String.Empty
         End If

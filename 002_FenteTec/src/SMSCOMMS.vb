@@ -296,7 +296,7 @@ Public Class SMSCOMMS
                     ' For a notice such as +CMTI: "SM",3, the second space-separated token is
                     ' "SM",3. Its second comma field is 3, so ReadSMS(3) is issued.
                     If ReceivingString.Contains("+CMTI:") Then
-                        Dim NewSMS As String = ReceivingString.ToString
+                        Dim NewSMS As String = ReceivingString
                         Dim smsParts() As String = NewSMS.Split(" ")
                         If smsParts(1).Contains(",") Then
                             Dim newstr() As String = smsParts(1).Split(",")
@@ -313,7 +313,7 @@ Public Class SMSCOMMS
                 Loop
                 ' CheckReplay runs once per burst, on all the text gathered in it.
                 If ReceivingString.Contains("+CMGR:") Then
-                    CheckReplay(ReceivingString.ToString)
+                    CheckReplay(ReceivingString)
                 End If
                 ' The gathered text is raised and then discarded, so a marker split across two
                 ' bursts is never joined.
