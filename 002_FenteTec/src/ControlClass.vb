@@ -411,8 +411,7 @@ Public Class ControlClass
         ' Grids with fewer rows than the limit are written through the Application object's active
         ' sheet.
         If ArgDGV.RowCount < RowsPerSheet Then
-            Dim xlApp As New xl.Application
-            myExcelApplication = xlApp
+            myExcelApplication = New xl.Application
             myExcelApplication.SheetsInNewWorkbook = 1
             myExcelApplication.Workbooks.Add()
             myExcelApplication.Worksheets.Item(1).Select()

@@ -137,8 +137,7 @@ Public Class InstallDB
 
     Private Function GetScriptStatements(ByVal p As String) As String()
         Try
-            Dim Stmts() As String = Split(p, "GO" & vbNewLine, , vbTextCompare)
-            Return Stmts
+            Return Split(p, "GO" & vbNewLine, , vbTextCompare)
         Catch ex As Exception
             MsgBox("Error In DB Installation:" & ex.Message, , "DBInstaller")
         End Try
@@ -146,9 +145,7 @@ Public Class InstallDB
     End Function
 
     Private Function GetConnString(ByVal databaseName As String) As String
-        Dim ConnString As String
-        ConnString = "Server=" & DBServer & ";Initial Catalog=" & databaseName & "; User ID=" & DBUser & "; Password=" & DBPwd & ";"
-        Return ConnString
+        Return "Server=" & DBServer & ";Initial Catalog=" & databaseName & "; User ID=" & DBUser & "; Password=" & DBPwd & ";"
     End Function
 
     Private Function DatabaseExists(ByVal dbName As String) As Boolean
