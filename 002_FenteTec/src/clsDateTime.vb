@@ -343,18 +343,17 @@ Public Class clsDateTime
             Dim mm As Integer
             Dim dd As Integer
             Dim yy As Integer
-            ' After GetDateTime the month comes first, so dd holds the month and mm the day.
-            ' DateSerial(yy, dd, mm) therefore receives year, month and day in that order.
-            dd = mstr.Substring(0, 2)
-            mm = mstr.Substring(3, 2)
+            ' After GetDateTime the month comes first, then the day.
+            mm = mstr.Substring(0, 2)
+            dd = mstr.Substring(3, 2)
             yy = mstr.Substring(6, 4)
-            vFr = DateSerial(yy, dd, mm)
+            vFr = DateSerial(yy, mm, dd)
 
             mstr = GetDateTime(vTo)
-            dd = mstr.Substring(0, 2)
-            mm = mstr.Substring(3, 2)
+            mm = mstr.Substring(0, 2)
+            dd = mstr.Substring(3, 2)
             yy = mstr.Substring(6, 4)
-            vTo1 = DateSerial(yy, dd, mm)
+            vTo1 = DateSerial(yy, mm, dd)
             If Not DateDiff(DateInterval.Day, vFr, vTo1) < 0 Then
                 CheckDateDiff = True
             End If

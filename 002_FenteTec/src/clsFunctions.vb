@@ -382,16 +382,16 @@ Public Class clsFunctions
             Return ""
         End If
         
-        Dim dtyear As String
+        Dim strFieldValue As String
         Try
             If drGateCriteria.HasRows Then
 
                 While drGateCriteria.Read()
                     If drGateCriteria("Checked") = True Then
-                        dtyear = drGateCriteria("FieldValue").ToString
-                        If dtyear = "True" Then
+                        strFieldValue = drGateCriteria("FieldValue").ToString
+                        If strFieldValue = "True" Then
                             strValue = 1
-                        ElseIf dtyear = "False" Then
+                        ElseIf strFieldValue = "False" Then
                             strValue = 0
                         ElseIf drGateCriteria("FieldDataType") = "System.DateTime" Then
                             strValue = Trim(drGateCriteria("FieldValue").ToString())

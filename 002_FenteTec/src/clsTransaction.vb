@@ -81,12 +81,12 @@ Public Class clsTransaction
             ' reach it. The status enum is converted to its number first. The visit date is passed
             ' as a parameter and only its day is compared.
             Dim STR As String = "select count(*) from TBL_Transaction Where  VisitorStatusID=" & CInt(status) & " and GatepassID=" & GatepassID & " and DATEDIFF(day, VisitDate, @VisitDate)=0"
-            Dim someInteger As Short = SqlHelper.ExecuteScalar(CnnNew, CommandType.Text, STR, New SqlParameter("@VisitDate", VisitDate))
-            If (someInteger = 0) Then
-                someInteger = 0
+            Dim intCount As Short = SqlHelper.ExecuteScalar(CnnNew, CommandType.Text, STR, New SqlParameter("@VisitDate", VisitDate))
+            If (intCount = 0) Then
+                intCount = 0
             End If
             ' A count of 0 returns True and any positive count returns False.
-            Return someInteger = 0
+            Return intCount = 0
         Catch ex As Exception
             Throw ex
         Finally
