@@ -125,8 +125,8 @@ Public Class InstallDB
     ''' </summary>
     Private Sub RunDBUpdates(ByVal dbName As String)
         If File.Exists(DBPath & "\DB Scripts\SQL_UPDATES.sql") Then
-            Dim newViewStatements() As String = GetScriptStatements(IO.File.OpenText(DBPath & "\DB Scripts\SQL_UPDATES.sql").ReadToEnd)
-            ExecuteStatements(newViewStatements, dbName)
+            Dim updateStatements() As String = GetScriptStatements(IO.File.OpenText(DBPath & "\DB Scripts\SQL_UPDATES.sql").ReadToEnd)
+            ExecuteStatements(updateStatements, dbName)
         End If
     End Sub
 

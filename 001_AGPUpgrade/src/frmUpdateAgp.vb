@@ -473,11 +473,11 @@ Public Class frmUpdateAgp
         UpdateExe = False
 
         Try
-            Dim oldfile As String = RemoveSlash(System.Windows.Forms.Application.StartupPath) & "\" & ExeFile
+            Dim newfile As String = RemoveSlash(System.Windows.Forms.Application.StartupPath) & "\" & ExeFile
             Dim Upfile As String = AgpPath & "\" & ExeFile
 
             File.Copy(Upfile, AgpPath & "\" & "AGP" & Today.ToString("ddMMyy") & ".exe", True)
-            File.Copy(oldfile, Upfile, True)
+            File.Copy(newfile, Upfile, True)
             UpdateExe = True
 
         Catch ex As Exception
