@@ -326,7 +326,7 @@ Public Class clsGatePassIssue
         Return intResult
     End Function
 
-    ' 13 April 2011 : Cancel Existing Gate pass.. Point 42
+    ' 13 April 2011 : Cancel Existing Gate pass..
     Public Shared Function CancelPass(ByVal CardID As String) As Integer
         Dim intResult As Integer = 0
         Dim sqlCnn As New SqlConnection(Cnn.ConnectionString)
@@ -345,7 +345,7 @@ Public Class clsGatePassIssue
         Return intResult
     End Function
 
-    ' 13 April 2011 : Find Already Issued Pass and is Valid pass Or not : Enhancement No 45
+    ' 13 April 2011 : Find Already Issued Pass and is Valid pass Or not
     Public Shared Function IsValidPass(ByVal PassID As String, ByVal IssuedPassNo As Integer) As Boolean
         Dim result As Boolean = False
         Dim IsExists As Boolean = False
@@ -379,7 +379,7 @@ Public Class clsGatePassIssue
         Return result
     End Function
 
-    ' 18 jun 2011 : Find Already Issued Pass and is Valid pass Or not : Enhancement No 45
+    ' 18 jun 2011 : Find Already Issued Pass and is Valid pass Or not
     Public Shared Function IsAcivePass(ByVal PassID As Integer) As Boolean
         Dim result As Boolean = False
         Dim sqlCnn As New SqlConnection(Cnn.ConnectionString)
@@ -398,7 +398,7 @@ Public Class clsGatePassIssue
         Return result
     End Function
 
-    ' 20 jun 2011 : Find Already Issued Pass and is Valid pass Or not by VisitorID : Enhancement No 45
+    ' 20 jun 2011 : Find Already Issued Pass and is Valid pass Or not by VisitorID
     Public Shared Function FindAcivePass(ByVal VisitorID As Integer) As Integer
         Dim result As Integer = 0
         Dim sqlCnn As New SqlConnection(Cnn.ConnectionString)
@@ -418,7 +418,7 @@ Public Class clsGatePassIssue
         Return result
     End Function
 
-    ' 29 May 2012 PTS 45
+    ' 29 May 2012
     Public Shared Function IsPassActiveToday(ByVal PassID As String) As Boolean
         Dim result As Boolean = False
         Dim IsExists As Boolean = False
@@ -441,7 +441,7 @@ Public Class clsGatePassIssue
         Return result
     End Function
 
-    ' 29 May 2012 PTS 45
+    ' 29 May 2012
     Public Shared Sub If_PassNot_ActiveToday_Change_It_Status(ByVal PassID As String)
         Dim sqlCnn As New SqlConnection(Cnn.ConnectionString)
         Try
