@@ -88,7 +88,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 210, objectGap)
                 ' CDate on IssDate makes a null issue date raise an error, which lands in the
                 ' Catch block and is logged.
-                PrintField(FormatId, 3, 1, Format(CDate(ds(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(Param_Font, FontStyle.Bold), e, marginTop + 160, objectGap, marginTop + 215, objectGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(ds(0)("IssDate")), "dd/MM/yyyy"), New Font(Param_Font, FontStyle.Bold), e, marginTop + 160, objectGap, marginTop + 215, objectGap, 0, 0, True, False, 0, 0)
 
                 ' The separator spans x = 5 to 345 at y = 80. The next step moves the row y to 65
                 ' + 15 + 3 = 83.

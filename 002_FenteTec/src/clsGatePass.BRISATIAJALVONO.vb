@@ -138,7 +138,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 210 + 50, intY)
                 ' CDate is applied to IssDate before formatting. A null issue date therefore
                 ' throws here and ends up in the exception log with nothing further drawn.
-                PrintField(FormatId, 3, 1, Format(CDate(dvGeneral.Item(0).Item("IssDate")), "dd/MM/yyyy").ToString, _
+                PrintField(FormatId, 3, 1, Format(CDate(dvGeneral.Item(0).Item("IssDate")), "dd/MM/yyyy"), _
                              New Font(fntArial8, FontStyle.Bold), e, intLeft + 160 + 50, intY, intLeft + 215 + 50, intY, 0, 0, True, False, 0, 0)
 
                 ' The pass-number row is at y = 65, so this rule is drawn at y = 80 and the next

@@ -137,7 +137,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 210, YStart)
                 ' CDate throws when IssDate is DBNull; the catch below then reports and logs
                 ' the failure and the rest of the page is not drawn.
-                PrintField(FormatId, 3, FieldType.fSTRING, Format(CDate(dv(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 160, YStart, PageLeftMargin + 215, YStart, 0, 0, True, False)
+                PrintField(FormatId, 3, FieldType.fSTRING, Format(CDate(dv(0)("IssDate")), "dd/MM/yyyy"), New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 160, YStart, PageLeftMargin + 215, YStart, 0, 0, True, False)
                 ' The rule sits one row below the header line, at y 50 + 15 = 65.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), PageLeftMargin, YStart + 1 * YPlus, PageLeftMargin + PrintWidth, YStart + 1 * YPlus)
 

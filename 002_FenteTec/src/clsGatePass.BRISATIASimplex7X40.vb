@@ -116,7 +116,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, 1, 1, DtView(0)("TranId").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight - 15, vPointX + 90, vInitailHeight - 15, 0, 0, True, False)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 210, vInitailHeight - 15)
-                PrintField(GPID, 3, 1, Format(CDate(DtView(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 160, vInitailHeight - 15, vPointX + 215, vInitailHeight - 15, 0, 0, True, False)
+                PrintField(GPID, 3, 1, Format(CDate(DtView(0)("VisitDate")), "dd/MM/yyyy"), New Font(fnt, FontStyle.Bold), e, vPointX + 160, vInitailHeight - 15, vPointX + 215, vInitailHeight - 15, 0, 0, True, False)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight)
                 ' Long visit types are cut to 40 characters to fit on one line. Purpose and ID
                 ' proof below use the same limit.
@@ -191,7 +191,7 @@ Partial Public Class clsGatePass
                 ' The validity range is printed from the colon position (x = 95) in bold. CDate
                 ' throws if ValidFrom or ValidUpto is null, which sends control to the Catch
                 ' block.
-                e.Graphics.DrawString(" From - " + Format(CDate(DtView(0)("ValidFrom")), "dd/MM/yyyy").ToString + " Upto  " + Format(CDate(DtView(0)("ValidUpto")), "dd/MM/yyyy").ToString, New Font(fnt, FontStyle.Bold), Brushes.Black, vPointX + 85, vInitailHeight + (3 * vGap))
+                e.Graphics.DrawString(" From - " + Format(CDate(DtView(0)("ValidFrom")), "dd/MM/yyyy") + " Upto  " + Format(CDate(DtView(0)("ValidUpto")), "dd/MM/yyyy"), New Font(fnt, FontStyle.Bold), Brushes.Black, vPointX + 85, vInitailHeight + (3 * vGap))
                 ' After validity at 261 the cursor moves to 264. The next line is at 279 and the
                 ' signature row at 297.
                 vInitailHeight = vInitailHeight + (3 * vGap) + 3

@@ -91,7 +91,7 @@ Partial Public Class clsGatePass
                 PrintField(FormatId, 1, 1, "P" & objDataView(0)("GatepassID").ToString & " - " & objDataView(0)("IssuedPassNo").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 210, CurrentY)
                 ' CDate will throw on a null IssDate, which sends control to the catch block.
-                PrintField(FormatId, 3, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy").ToString, fontBoldStyle, e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy"), fontBoldStyle, e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Rule under the pass-number row at y 65+15 = 80.
                 e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 1 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 1 * SmallHeight)

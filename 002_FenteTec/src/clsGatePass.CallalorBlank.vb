@@ -170,7 +170,7 @@ Partial Public Class clsGatePass
                 ' Pads the id to six digits and wraps it in asterisks, so id 42 becomes
                 ' "*000042*". If the header found no row, istrBarText is Nothing, its Len is 0,
                 ' and the result is "*000000*". An id of six or more digits gets no zeros.
-                istrBarText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(istrBarText))).ToString & istrBarText & "*"
+                istrBarText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(istrBarText))) & istrBarText & "*"
                 PrintField(GPID, 22, 3, istrBarText, prtFNT9, e, 210, iPrintField + 30 * lHeight + 43, 210, iPrintField + 29 * lHeight + 43, 0, 0, False, True, 0, 0) 'Visitor Card Number'
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)

@@ -131,7 +131,7 @@ Partial Public Class clsGatePass
                 ' Pads the id with leading zeros to six digits between asterisks: "123" gives
                 ' Mid("000000", 1, 3) = "000" and then "*000123*". An id of seven or more digits
                 ' gets no padding and is used as it is.
-                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))).ToString & strTranId & "*"
+                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))) & strTranId & "*"
                 ' The barcode uses 3 in the slot where every text field passes 1, and both of its
                 ' coordinate pairs are (90, 460).
                 PrintField(GPID, 22, 3, strTranId, font, e, 90, 460, 90, 460, , , False, True)

@@ -114,7 +114,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, 13, 1, myDataView(0)("Department"), sfont, e, StartXTkn + 1, dblMainY + 3 * AuthSignHeight, StartXTkn + 90, dblMainY + 3 * AuthSignHeight)
 
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy").ToString, sfont, e, StartXTkn + 1, dblMainY + 4 * AuthSignHeight, StartXTkn + 90, dblMainY + 4 * AuthSignHeight)
+                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + 1, dblMainY + 4 * AuthSignHeight, StartXTkn + 90, dblMainY + 4 * AuthSignHeight)
 
                 ' Date and time are joined into one string before CDate parses it, so the parse
                 ' depends on both columns' formats; "hh:mm tt" gives a 12-hour time such as "02:05
@@ -284,7 +284,7 @@ Partial Public Class clsGatePass
 
 
                 ' Date at y = 119+30 = 149 and time at 164, both right of the divider.
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy").ToString, sfont, e, StartXTkn + width - 110 + 5, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 2 * AuthSignHeight)
+                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 2 * AuthSignHeight)
 
                 PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm tt"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 3 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 3 * AuthSignHeight)
 
@@ -304,7 +304,7 @@ Partial Public Class clsGatePass
                 ' Pads to six digits and wraps in asterisks, the Code 39 start and stop character;
                 ' TranId 457 gives "*000457*". If blnBarcodeVersion is False, bartext stays
                 ' Nothing and the result is "*000000*". Seven or more digits get no padding.
-                bartext = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(bartext))).ToString + bartext + "*"
+                bartext = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(bartext))) + bartext + "*"
 
                 ' The barcode text goes in the right column at y=184, level with the company name.
                 PrintField(GPID, 22, 3, bartext, New Font("Arial", 7, FontStyle.Regular), e, StartXTkn + width - 105, dblMainY, StartXTkn + width - 105, dblMainY, 0, 0, False, True)

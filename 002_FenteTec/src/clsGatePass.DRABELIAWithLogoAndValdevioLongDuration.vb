@@ -116,7 +116,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 210, row0)
                 ' CDate throws on a null IssDate, which sends control to the Catch block, so the
                 ' rest of the pass is not drawn and the error is logged.
-                PrintField(FormatId, 3, 1, Format(CDate(dvTempData(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 160, row0, marginLeft + 215, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(dvTempData(0)("IssDate")), "dd/MM/yyyy"), New Font(FieldFont, FontStyle.Bold), e, marginLeft + 160, row0, marginLeft + 215, row0, 0, 0, True, False, 0, 0)
 
                 ' The separator is at y 65, one Rectheight under the pass-number row; the visitor
                 ' block then starts three units lower, at 68.

@@ -189,7 +189,7 @@ Partial Public Class clsGatePass
 
                 ' In the dd/MM/yyyy pattern, .NET replaces / with the current culture's date
                 ' separator. A DBNull VisitDate makes CDate throw, which goes to the Catch.
-                e.Graphics.DrawString(Format(CDate(dsData.Item(0)("VisitDate")), "dd/MM/yyyy").ToString, oGateFont, Brushes.Black, PrintSpan3, FromY)
+                e.Graphics.DrawString(Format(CDate(dsData.Item(0)("VisitDate")), "dd/MM/yyyy"), oGateFont, Brushes.Black, PrintSpan3, FromY)
 
 
                 FromY = FromY + VerSpace * 1
@@ -280,7 +280,7 @@ Partial Public Class clsGatePass
                 getString = dsData.Item(0)("tranid").ToString
                 ' Pads the TranId with leading zeros to six characters and wraps it in asterisks.
                 ' For TranId 123, Mid("000000", 1, 3) gives "000", so the result is "*000123*".
-                myBarcode1 = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(getString))).ToString & getString & "*"
+                myBarcode1 = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(getString))) & getString & "*"
                 ' The barcode text goes to PrintField at x 105, y 330, which is 20 above the
                 ' signature row.
                 PrintField(GPID, 22, 3, myBarcode1, Fontsmall, e, Left2, FromY - 20, Left2, FromY - 20, 0, 0, False, True, 0, 0)

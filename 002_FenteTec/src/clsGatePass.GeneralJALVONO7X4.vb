@@ -123,7 +123,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 1, 1, rsGPPrint.Item(0).Item("TranId").ToString, New Font(fntName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
                 ' The date carries its own colon and is placed at x 220/275, further right on the
                 ' same row as the pass number.
-                PrintField(GPID, 3, 1, ": " & Format(CDate(rsGPPrint.Item(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 160 + 50, StartYC, LeftX + 215 + 50, StartYC, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, ": " & Format(CDate(rsGPPrint.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 160 + 50, StartYC, LeftX + 215 + 50, StartYC, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined into one string and parsed with CDate. "HH"
                 ' is the 24-hour clock, so 14:30 prints as 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(rsGPPrint.Item(0).Item("VisitDate") & " " & rsGPPrint.Item(0).Item("VisitTime")), "HH:mm"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 275 + 60, StartYC, LeftX + 275 + 60, StartYC, 0, 0, False, True, 0, 0)

@@ -107,7 +107,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 210, Ylevel)
                 ' Issue date on the same row, second column: colon at x = 220, value at x = 225.
                 ' CDate throws on a DBNull IssDate, sending control to the Catch block.
-                PrintField(FormatId, 3, 1, Format(CDate(oRecordSet(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(font4, FontStyle.Bold), e, left + 160, Ylevel, left + 215, Ylevel, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(oRecordSet(0)("IssDate")), "dd/MM/yyyy"), New Font(font4, FontStyle.Bold), e, left + 160, Ylevel, left + 215, Ylevel, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), left - 5, Ylevel + (1 * PLheight), left + width_1 + 15, Ylevel + (1 * PLheight))
 
                 ' Visitor block starts at 65 + 15 + 3 = 83, just below the rule drawn at y = 80.

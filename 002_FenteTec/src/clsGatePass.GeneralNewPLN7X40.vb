@@ -128,7 +128,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
                 PrintField(GPID, 1, 1, ds.Item(0)("TranId").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 210, PrintY)
-                PrintField(GPID, 3, 1, Format((CDate(ds.Item(0)("VisitDate"))), "dd/MM/yyyy").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 160, PrintY, LeftMargin + 215, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format((CDate(ds.Item(0)("VisitDate"))), "dd/MM/yyyy"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 160, PrintY, LeftMargin + 215, PrintY, 0, 0, True, False, 0, 0)
 
                 ' The date and time are joined into one string before CDate, so both parts must
                 ' together form a parseable date. "HH" is a 24-hour clock, so a 14:30 visit prints

@@ -152,7 +152,7 @@ Partial Public Class clsGatePass
                 ' CDate throws if VisitDate is DBNull, which lands in the Catch. The time call
                 ' after this joins the VisitDate and VisitTime text before parsing. Its "HH"
                 ' pattern is a 24-hour clock, so 14:05 prints as 14:05.
-                PrintField(GPID, 3, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy").ToString, BoldPrintFont, e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy"), BoldPrintFont, e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
                 '3. Time----------------------------------------------------------------------------------------------
                 PrintField(GPID, 20, 1, Format(CDate(rdo(0)("VisitDate") & " " & rdo(0)("VisitTime")), "HH:mm"), BoldPrintFont, _
                 e, Left + 275, Visitor_Top, Left + 275, Visitor_Top, 0, 0, False, True, 0, 0)
@@ -309,7 +309,7 @@ Partial Public Class clsGatePass
                 ' Left-pads the visit number with zeros to six digits and wraps it in asterisks.
                 ' For example, "123" gets Mid("000000",1,3) = "000", giving "*000123*". A
                 ' six-digit or longer id gets no padding.
-                strTicketId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTicketId))).ToString() & strTicketId & "*"
+                strTicketId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTicketId))) & strTicketId & "*"
                 PrintField(GPID, 22, 3, strTicketId, NonReturnableFont, e, Left + 2, Text_Top + 10, Left + (Width / 2 - 70), Text_Top + 10, 0, 0, False, True, 0, 0)
 
                 ' Every database value has been read by this point. CompanyName holds the only

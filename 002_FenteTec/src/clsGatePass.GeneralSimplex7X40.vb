@@ -138,7 +138,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 210, z - 15)
 
                 '/////////Print Pass Date
-                PrintField(GPID, 3, 1, Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 160, _
+                PrintField(GPID, 3, 1, Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(Labelfont, FontStyle.Bold), e, x + 160, _
                 z - 15, x + 215, z - 15, 0, 0, True, False, 0, 0)
 
                 ' VisitDate and VisitTime are joined into one string, parsed with CDate and shown
@@ -160,7 +160,7 @@ Partial Public Class clsGatePass
                 '/////////Print Pass Validity
                 e.Graphics.DrawString("Pass Validity: ", Labelfont, Brushes.Black, New RectangleF(x + 142, z, 73, q))
 
-                e.Graphics.DrawString(Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy").ToString, _
+                e.Graphics.DrawString(Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy"), _
                 New Font(Labelfont, FontStyle.Bold), Brushes.Black, x + 215, z)
 
                 'print pass validity to
@@ -304,7 +304,7 @@ Partial Public Class clsGatePass
                 ' The id is zero-padded to six digits and wrapped in asterisks, so TranId 123
                 ' gives "*000123*". For an id of six or more digits the pad length is 0, so no
                 ' zeros are added.
-                strval = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(str))).ToString & str & "*"
+                strval = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(str))) & str & "*"
                 ' (320 / 2) - 70 = 90, so the second x passed to PrintField is 100.
                 WidthTotal = (n / 2) - 70
                 'Draw bar code along with text.

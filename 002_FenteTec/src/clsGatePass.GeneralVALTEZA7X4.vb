@@ -35,10 +35,10 @@ Partial Public Class clsGatePass
         Dim DV As New DataView
         ' The outer border starts at x = intHeight - 15 = 5 and y = intWidth - 5 = 5. It is (320 +
         ' 20) * 2 = 680 wide and 334 + 10 = 344 tall.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), CInt(intHeight - 15), CInt(intWidth - 5), (intLabelWidth + 20) * 2, intLineHeight + 10)
+        e.Graphics.DrawRectangle(New Pen(Brushes.Black), intHeight - 15, intWidth - 5, (intLabelWidth + 20) * 2, intLineHeight + 10)
         ' Vertical divider at x = 320 + 25 = 345, running from y 5 to y 349. Everything drawn with
         ' x below 345 forms the visit record, and the instructions column lies to its right.
-        e.Graphics.DrawLine(New Pen(Brushes.Black), intLabelWidth + 25, CInt(intHeight - 15), intLabelWidth + 25, intLineHeight + 15)
+        e.Graphics.DrawLine(New Pen(Brushes.Black), intLabelWidth + 25, intHeight - 15, intLabelWidth + 25, intLineHeight + 15)
 
         ' Horizontally centres a string on the x passed to DrawString. It is used for the host
         ' caption under the signature line.
@@ -99,13 +99,13 @@ Partial Public Class clsGatePass
                     bytImgContent = CType(DV(0)("CompanyLogo"), Byte())
                     mem = New System.IO.MemoryStream(bytImgContent)
                     Using imgLogo As Image = Bitmap.FromStream(mem)
-                        e.Graphics.DrawImage(imgLogo, intWidth + 2, CInt(intHeight - 10), 65, 50)
+                        e.Graphics.DrawImage(imgLogo, intWidth + 2, intHeight - 10, 65, 50)
                     End Using
                     mem.Close()
                 End If
 
-                e.Graphics.DrawString(DV(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(intWidth + 84, CInt(intHeight - 5), intLabelWidth - 88, 15))
-                e.Graphics.DrawString("Visitor Pass", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(intWidth + 130, CInt(intHeight + 10), intLabelWidth - 88, 15))
+                e.Graphics.DrawString(DV(0)("CompanyName").ToString, New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(intWidth + 84, intHeight - 5, intLabelWidth - 88, 15))
+                e.Graphics.DrawString("Visitor Pass", New Font("Verdana", 9, FontStyle.Bold), Brushes.Black, New RectangleF(intWidth + 130, intHeight + 10, intLabelWidth - 88, 15))
 
                 ' The first data row sits at y = 20 + 45 = 65, below the logo and the "Visitor
                 ' Pass" title at y 30.
@@ -117,7 +117,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 210, intTopPosition) 'For Date 
                 ' The date is printed as day/month/year, for example 05/03/2024 for 5 March.
-                PrintField(GPID, 3, 1, Format(CDate(DV(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 160, intTopPosition, intWidth + 215, intTopPosition, 0, 0, True)
+                PrintField(GPID, 3, 1, Format(CDate(DV(0)("VisitDate")), "dd/MM/yyyy"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 160, intTopPosition, intWidth + 215, intTopPosition, 0, 0, True)
 
                 ' Date and time are joined and parsed together, then formatted with "HH:mm". That
                 ' is a 24-hour clock, so 14:30 prints as 14:30.
@@ -247,7 +247,7 @@ Partial Public Class clsGatePass
                 ' These fonts are sized in pixels rather than points, so their size does not
                 ' depend on the printer's point scaling.
                 Dim LSF As New Font("Verdana", 10, FontStyle.Bold Or FontStyle.Underline, GraphicsUnit.Pixel)
-                e.Graphics.DrawString("General Instructions", LSF, Brushes.Black, intWidth - 5, CInt(intHeight - 3))
+                e.Graphics.DrawString("General Instructions", LSF, Brushes.Black, intWidth - 5, intHeight - 3)
 
                 LSF.Dispose()
                 LSF = New Font("Verdana", 9.5, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -262,49 +262,49 @@ Partial Public Class clsGatePass
                 ' Every text box is 325 wide starting at x 365, and its height is a whole number
                 ' of rows. The next bullet's row index skips exactly the rows this box uses: two
                 ' rows here, so the next bullet is at row 3.
-                e.Graphics.DrawString("All Visitors are required to display their Visitors Card while inside the company premises at all times", LSF, Brushes.Black, New RectangleF(intWidth + 10, CInt(intHeight + (1 * intSpace)), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("All Visitors are required to display their Visitors Card while inside the company premises at all times", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (1 * intSpace), 325, intSpace * 2))
 
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (3 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
-                e.Graphics.DrawString("Please follow all Safety & Security norms inside the premises", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (3 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("Please follow all Safety & Security norms inside the premises", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (3 * intSpace), 325, intSpace * 2))
 
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (4 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
                 ' The truncated company name keeps this sentence within its two-row box at rows 4
                 ' and 5.
-                e.Graphics.DrawString("The  following  articles  are  not  permitted  to  be  taken  inside " & vGuestCompanyName & "   company  premises :-", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (4 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("The  following  articles  are  not  permitted  to  be  taken  inside " & vGuestCompanyName & "   company  premises :-", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (4 * intSpace), 325, intSpace * 2))
                 ' These two lines carry no bullet because they continue the previous item. The
                 ' second line's two-row box covers rows 7 and 8, so the next bullet is at row 9.
-                e.Graphics.DrawString("1. Matchbox/radio/explosive/weapons/fire arms. ", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (6 * intSpace), 325, CInt(intSpace * 2)))
-                e.Graphics.DrawString("If  you  have  any  of  the  above , then , please  deposit  it  with  security  and  take  it  back  on  your  return. ", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (7 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("1. Matchbox/radio/explosive/weapons/fire arms. ", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (6 * intSpace), 325, intSpace * 2))
+                e.Graphics.DrawString("If  you  have  any  of  the  above , then , please  deposit  it  with  security  and  take  it  back  on  your  return. ", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (7 * intSpace), 325, intSpace * 2))
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (9 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
                 ' This box is only one row tall, so the next bullet follows at row 10.
-                e.Graphics.DrawString("Please Follow Parking Instructions from Security.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (9 * intSpace), 325, CInt(intSpace * 1)))
+                e.Graphics.DrawString("Please Follow Parking Instructions from Security.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (9 * intSpace), 325, intSpace * 1))
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (10 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
-                e.Graphics.DrawString("All the visitors shall meet the receptionist who will guide you to your host.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (10 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("All the visitors shall meet the receptionist who will guide you to your host.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (10 * intSpace), 325, intSpace * 2))
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (12 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
-                e.Graphics.DrawString("The offices are access controlled hence you are requested not to Pull/Push heavily on these doors.", LSF, Brushes.Black, New RectangleF(intWidth + 13, intHeight + (12 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("The offices are access controlled hence you are requested not to Pull/Push heavily on these doors.", LSF, Brushes.Black, New RectangleF(intWidth + 13, intHeight + (12 * intSpace), 325, intSpace * 2))
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (14 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
-                e.Graphics.DrawString("Incase you notice any fire or any other incidents please bring to the notice of your Host/Receptionist or any Company Employee.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (14 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("Incase you notice any fire or any other incidents please bring to the notice of your Host/Receptionist or any Company Employee.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (14 * intSpace), 325, intSpace * 2))
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (16 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
-                e.Graphics.DrawString("Incase of any emergency you shall be escorted out to the emergency area by your Host to the Assembly Point.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (16 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("Incase of any emergency you shall be escorted out to the emergency area by your Host to the Assembly Point.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (16 * intSpace), 325, intSpace * 2))
 
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (18 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
                 ' This longer text gets a three-row box covering rows 18 to 20, so the last bullet
                 ' moves to row 21.
-                e.Graphics.DrawString("Other articles like product samples etc may be allowed to be taken inside after completing the requisite entries in the material in/out register on  returnable gate pass.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (18 * intSpace), 325, CInt(intSpace * 3)))
+                e.Graphics.DrawString("Other articles like product samples etc may be allowed to be taken inside after completing the requisite entries in the material in/out register on  returnable gate pass.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (18 * intSpace), 325, intSpace * 3))
 
                 er = New System.Drawing.Rectangle(intWidth, intHeight + (21 * intSpace) + 5, 2, 2)
                 e.Graphics.DrawEllipse(penDarkGray, er)
                 ' The last box starts at y 15 + 21 * 14 = 309 and ends at 337, above the border's
                 ' bottom edge at 349.
-                e.Graphics.DrawString("This pass is non transferable and valid for a Day only.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (21 * intSpace), 325, CInt(intSpace * 2)))
+                e.Graphics.DrawString("This pass is non transferable and valid for a Day only.", LSF, Brushes.Black, New RectangleF(intWidth + 10, intHeight + (21 * intSpace), 325, intSpace * 2))
                 LSF.Dispose()
                 penDarkGray.Dispose()
             Else

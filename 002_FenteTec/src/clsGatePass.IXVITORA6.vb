@@ -218,7 +218,7 @@ Partial Public Class clsGatePass
                 ' Left pads the transaction number to six digits and wraps it in asterisks, e.g.
                 ' TranId 123 gives Len 3, Mid("000000", 1, 3) = "000", so the token is "*000123*".
                 ' Six or more digits give no padding.
-                strToken = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(strToken))).ToString + strToken + "*"
+                strToken = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(strToken))) + strToken + "*"
 
 
                 ' The token is printed in a 7 point bold font at x 125, y 468, below the last

@@ -96,7 +96,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 1, 1, myDataView(0)("TranId").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 210, intLastY)
                 ' CDate throws if VisitDate is DBNull, and control then goes to the Catch.
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 160, intLastY, intStartX + 215, intLastY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), New Font(MyFont, FontStyle.Bold), e, intStartX + 160, intLastY, intStartX + 215, intLastY, 0, 0, True, False, 0, 0)
                 ' The date and VisitTime are joined into one string and parsed again. "HH" gives a
                 ' 24-hour clock, so 14:30 prints as 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "HH:mm"), New Font(MyFont, FontStyle.Bold), e, intStartX + 275, intLastY, intStartX + 275, intLastY, 0, 0, False, True, 0, 0)
@@ -213,7 +213,7 @@ Partial Public Class clsGatePass
                 PassNo = myDataView(0)("TranId").ToString()
                 ' TranId is left-padded to six digits and wrapped in asterisks, so "123" becomes
                 ' "*000123*" and an id of six or more digits gets no padding.
-                PassNo = "*" + Mid("000000", 1, Math.Max(0, 6 - (Len(PassNo)))).ToString() + PassNo + "*"
+                PassNo = "*" + Mid("000000", 1, Math.Max(0, 6 - (Len(PassNo)))) + PassNo + "*"
                 ' Dividing by 2 gives a Double, so CInt turns x = 0 + (170 - 70) = 100 back into
                 ' an integer.
                 PrintField(GPID, 22, 3, PassNo, New Font("Arial", 7, FontStyle.Regular), e, intStartX + 2, intLastY, CInt(intStartX + ((intPageWidth / 2) - 70)), intLastY, 0, 0, False, True, 0, 0)

@@ -70,7 +70,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 210, intNextLine)
                 ' CDate on a NULL VisitDate throws an InvalidCastException, which sends the whole
                 ' page to the Catch block.
-                PrintField(GPID, 3, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, FontBold, e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy"), FontBold, e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
                 ' Date and time are joined before parsing, and "HH" is a 24-hour hour, so a
                 ' 14:30 visit prints as 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(dvGatePass(0)("VisitDate") & " " & dvGatePass(0)("VisitTime")), "HH:mm"), FontBold, e, intLeftMargin + 275, intNextLine, intLeftMargin + 275, intNextLine, 0, 0, False, True, 0, 0)
@@ -176,7 +176,7 @@ Partial Public Class clsGatePass
                 strPrintText = dvGatePass(0)("TranId").ToString
                 ' The id is zero-padded to six digits and wrapped in asterisks, so 123 becomes
                 ' "*000123*". An id of seven or more digits gets no padding.
-                strPrintText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPrintText))).ToString & strPrintText & "*"
+                strPrintText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPrintText))) & strPrintText & "*"
                 ' The barcode's second x position is 340 / 2 - 70 = 100.
                 PrintField(GPID, 22, 3, strPrintText, FontAddressSmall, e, intLeftMargin + 2, intNextLine, CInt(intLeftMargin + (intPageWidth / 2 - 70)), intNextLine, 0, 0, False, True, 0, 0)
                 dvGatePass.Dispose()

@@ -135,7 +135,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 210, intTopMargin)
                 ' The visit date prints as day/month/year, for example 07/03/2024.
-                PrintField(GPID, 3, 1, Format(CDate(drPage(0).Item("VisitDate")), "dd/MM/yyyy").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 160, intTopMargin, intXMargin + 215, intTopMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(drPage(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 160, intTopMargin, intXMargin + 215, intTopMargin, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined into one string so CDate can parse them
                 ' together, and only hours and minutes are printed.
                 PrintField(GPID, 20, 1, Format(CDate(drPage(0).Item("VisitDate") & " " & drPage(0).Item("VisitTime")), "HH:mm"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 275, intTopMargin, intXMargin + 275, intTopMargin, 0, 0, False, True, 0, 0)
@@ -260,7 +260,7 @@ Partial Public Class clsGatePass
                 Dim strBarCode As String = drPage(0).Item("TranId").ToString()
                 ' The id is zero-padded to six digits and wrapped in asterisks, so TranId 42
                 ' becomes "*000042*"; an id of six or more digits gets no zeros.
-                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))).ToString() & strBarCode & "*"
+                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))) & strBarCode & "*"
                 ' The barcode starts at x 100 (340 / 2 - 70).
                 PrintField(GPID, 22, 3, strBarCode, New Font("Arial", 7, FontStyle.Regular), e, intXMargin + 2, intTopMargin, CInt(intXMargin + ((intPageWidth / 2) - 70)), intTopMargin, 0, 0, False, True, 0, 0)
 

@@ -112,7 +112,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 210, intvGetValue)
                 ' CDate throws on a null IssDate, which sends control to the outer Catch and stops
                 ' the rest of the card.
-                PrintField(FormatId, 3, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy").ToString, dbFontBold, e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy"), dbFontBold, e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
 
                 ' The rule runs from X 5 to X 345, matching the border's left and right edges, one
                 ' row below the header (Y 79).

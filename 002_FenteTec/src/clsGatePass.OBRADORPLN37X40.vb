@@ -77,7 +77,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 1, 1, dvTemp.Item(0).Item("TranId").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
 
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 210, y)
-                PrintField(GPID, 3, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate")), "dd/MM/yyyy").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 160, y, MLeft + 215, y)
+                PrintField(GPID, 3, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(NewFont, FontStyle.Bold), e, MLeft + 160, y, MLeft + 215, y)
                 ' VisitDate and VisitTime are joined into one string before CDate parses it. "HH"
                 ' is the 24-hour hour, so 14:30 prints as 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate") & " " & dvTemp.Item(0).Item("VisitTime")), "HH:mm"), New Font(NewFont, FontStyle.Bold), e, MLeft + 275, y, MLeft + 275, y, , , False, True)

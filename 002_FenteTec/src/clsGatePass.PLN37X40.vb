@@ -76,7 +76,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 210, TopYMargin)
                 ' VisitDate is parsed with CDate and shown as day/month/year.
-                PrintField(GPID, 3, 1, Format(CDate(dvGatePass.Item(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 160, TopYMargin, LeftMargin + 215, TopYMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(dvGatePass.Item(0)("VisitDate")), "dd/MM/yyyy"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 160, TopYMargin, LeftMargin + 215, TopYMargin, 0, 0, True, False, 0, 0)
 
                 ' Date and time are joined with a space and parsed together. The HH:mm pattern is
                 ' a 24-hour clock, so a 14:30 visit prints 14:30.
@@ -175,7 +175,7 @@ Partial Public Class clsGatePass
                 strPassNo = dvGatePass.Item(0)("TranId").ToString()
                 ' TranId is left-padded with zeros to six digits and wrapped in asterisks. For 42,
                 ' Len is 2, Mid takes 4 zeros, and the result is "*000042*".
-                strPassNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPassNo))).ToString & strPassNo & "*"
+                strPassNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPassNo))) & strPassNo & "*"
 
                 PrintField(GPID, 22, 3, strPassNo, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, TopYMargin, LeftMargin + ((PrintableWidth / 2) - 70), TopYMargin, 0, 0, False, True, 0, 0)
 

@@ -94,7 +94,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 210, posY)
                 ' CDate raises on a DBNull visit date, and the exception handler then logs it and
                 ' shows a message.
-                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy").ToString(), boldFont, e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), boldFont, e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
                 ' Date and time are joined into one string before parsing; "HH" is the 24-hour
                 ' clock, so 14:30 prints as 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), boldFont, e, intLeft + 275, posY, intLeft + 275, posY, 0, 0, False, True, Nothing, Nothing)

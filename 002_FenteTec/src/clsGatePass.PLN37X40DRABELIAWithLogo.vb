@@ -101,7 +101,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 1, 1, ds(0)("TranId").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 210, LineTop)
-                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 160, LineTop, leftMargin + 215, LineTop)
+                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 160, LineTop, leftMargin + 215, LineTop)
                 ' Date and time are joined into one string before CDate. The "HH" pattern gives a
                 ' 24-hour clock, so a visit at 14:30 prints 14:30.
                 PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 275, LineTop, leftMargin + 275, LineTop, 0, 0, False, True)
@@ -211,7 +211,7 @@ Partial Public Class clsGatePass
                 ' The TranId is left-padded with zeros to six digits and wrapped in asterisks, so
                 ' 427 becomes "*000427*". A TranId of six digits or more gets no padding and is
                 ' kept whole.
-                strSql = "*" & (Mid("000000", 1, Math.Max(0, 6 - Len(strSql)))).ToString & strSql & "*"
+                strSql = "*" & (Mid("000000", 1, Math.Max(0, 6 - Len(strSql)))) & strSql & "*"
                 ' The barcode starts 70 units left of the card's centre, at y 329 below the last
                 ' divider.
                 PrintField(GPID, 22, 3, strSql, New Font("Arial", 7, FontStyle.Regular), e, leftMargin + 2, LineTop, leftMargin + (totalWidth / 2 - 70), LineTop, 0, 0, False, True)

@@ -105,7 +105,7 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 1, 1, dsPrintGatePassHdr(0).Item("TranId").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 210, YPos)
-                Call PrintField(GPID, 3, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy").ToString, fontBold, e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, 3, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy"), fontBold, e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
 
                 ' The date and the VisitTime text are joined and parsed together, then formatted
                 ' as "HH:mm". That is a 24-hour clock, so 14:30 prints as
@@ -224,7 +224,7 @@ Partial Public Class clsGatePass
                 ' The id is left-padded with zeros to six digits and framed with asterisks: TranId
                 ' 4521 takes Mid("000000", 1, 2) = "00" and becomes "*004521*". Ids of six or more
                 ' digits get no padding, because Math.Max clamps the count at 0.
-                strPrintidline = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(strPrintidline))).ToString & strPrintidline & "*"
+                strPrintidline = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(strPrintidline))) & strPrintidline & "*"
 
                 ' The second x is 0 + (340 / 2 - 70) = 100.
                 Call PrintField(GPID, 22, 3, strPrintidline, fontSmall, e, BorderXLft + 2, YPos, BorderXLft + (PrintWidth / 2 - 70), YPos, 0, 0, False, True, 0, 0)

@@ -111,7 +111,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 210, intYST)
                 ' Visit date printed day first, e.g. 7 March 2024 becomes "07/03/2024".
-                PrintField(GPID, 3, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy").ToString, drawFont8B, e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
+                PrintField(GPID, 3, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy"), drawFont8B, e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
 
                 ' Date and time strings are joined and parsed as one value; "HH" is a 24-hour hour,
                 ' so 14:30 prints as "14:30".

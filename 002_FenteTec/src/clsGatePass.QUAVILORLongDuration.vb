@@ -79,7 +79,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 210, Y)
                 ' CDate throws on a null IssDate, which sends control to the Catch block and
                 ' leaves the card partly drawn.
-                PrintField(FormatId, 3, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy HH:mm").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
+                PrintField(FormatId, 3, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy HH:mm"), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), startY - 5, Y + (1 * Offset), startY + pageWidth + 15, Y + (1 * Offset))
 

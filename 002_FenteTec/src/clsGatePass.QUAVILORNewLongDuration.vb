@@ -101,7 +101,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 210, iStartY)
                 ' The issue date is formatted here as day/month/year before it is passed. CDate
                 ' fails on a null IssDate, which lands in the Catch.
-                PrintField(FormatId, 3, 1, Format(CDate(dtrPrint(0)("IssDate")), "dd/MM/yyyy").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 160, iStartY, iLeftMargin + 215, iStartY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(dtrPrint(0)("IssDate")), "dd/MM/yyyy"), New Font(strFont, FontStyle.Bold), e, iLeftMargin + 160, iStartY, iLeftMargin + 215, iStartY, 0, 0, True, False, 0, 0)
 
                 ' A rule under the first row at y = 80. The next row starts 3 units lower, at 83.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), iLeftMargin - 5, iStartY + 1 * iLineSpacing, iLeftMargin + iFormWidth + 15, iStartY + 1 * iLineSpacing)

@@ -111,7 +111,7 @@ Partial Public Class clsGatePass
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext, xStart + 90, yNext, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 210, yNext)
-                PrintField(GPID, 3, 1, Format(CDate(objDS(0).Item("VisitDate")), "dd/MM/yyyy").ToString, _
+                PrintField(GPID, 3, 1, Format(CDate(objDS(0).Item("VisitDate")), "dd/MM/yyyy"), _
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 160, yNext, xStart + 215, yNext, 0, 0, True, False, 0, 0)
 
                 ' The date and time columns are joined into one string before parsing. The "HH"
@@ -261,7 +261,7 @@ Partial Public Class clsGatePass
                 Dim strtranID As String = objDS(0).Item("TranId").ToString
                 ' The TranId is left-padded with zeros to six digits and wrapped in asterisks, so
                 ' 42 becomes "*000042*". An id of six or more digits gets no padding.
-                strtranID = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strtranID))).ToString & strtranID & "*"
+                strtranID = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strtranID))) & strtranID & "*"
                 PrintField(GPID, 22, 3, strtranID, _
                        New Font("Arial", 7, FontStyle.Regular), e, xStart + 2, yNext + 10, CInt(xStart + (PrntWidth / 2 - 70)), yNext + 10, 0, 0, False, True, 0, 0)
 

@@ -71,7 +71,7 @@ where TR.TranId=" & intRowid
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
                 PrintField(GPID, 1, 1, MyDV(0)("TranId").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 210, TopStart)
-                PrintField(GPID, 3, 1, Format(CDate(MyDV(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 160, TopStart, rect_xstart + 215, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(MyDV(0)("VisitDate")), "dd/MM/yyyy"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 160, TopStart, rect_xstart + 215, TopStart, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined with a space and parsed by CDate. The
                 ' "HH:mm" format gives a 24-hour clock.
                 PrintField(GPID, 20, 1, Format(CDate(MyDV(0)("VisitDate") & " " & MyDV(0)("VisitTime")), "HH:mm"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 275, TopStart, rect_xstart + 275, TopStart, 0, 0, False, True, 0, 0)
@@ -172,7 +172,7 @@ where TR.TranId=" & intRowid
                 ' Pads the number with leading zeros to six digits and wraps it in asterisks. For
                 ' example, TranId "123" has length 3, so Mid takes "000" and the result is
                 ' "*000123*".
-                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))).ToString & strTranId & "*"
+                strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))) & strTranId & "*"
                 ' The x position uses half the inner width: 10 + (160 - 70) = 100.
                 PrintField(GPID, 22, 3, strTranId, New Font("Arial", 7, FontStyle.Regular), e, rect_xstart + 2, TopStart + 10, rect_xstart + ((rect_xsize / 2) - 70), TopStart + 10, 0, 0, False, True, 0, 0)
                 MyDV.Dispose()

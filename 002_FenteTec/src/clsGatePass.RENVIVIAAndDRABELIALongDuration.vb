@@ -97,7 +97,7 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 210, CurrentY)
                 ' CDate throws on a null IssDate, which sends control to the Catch block and stops
                 ' the rest of the pass from drawing.
-                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Full-width rule from x = 0 to 340 at y = 50 + 15 = 65 closes the header block.
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
@@ -286,7 +286,7 @@ Where TR.GatepassID = " & intRowid
                 PrintField(FormatId, 1, 1, "P" & drsTemp(0).Item("GatepassID").ToString() & " - " & drsTemp(0).Item("IssuedPassNo").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 210, CurrentY)
-                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
 

@@ -104,7 +104,7 @@ Partial Public Class clsGatePass
                 ' This pads the id to six digits and wraps it in asterisks. For TranId 42, Len is
                 ' 2, Mid("000000", 1, 4) gives "0000" and the result is "*000042*". A six-digit id
                 ' gets no padding, and neither does a longer id, which is kept whole.
-                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))).ToString & TranNo & "*"
+                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))) & TranNo & "*"
 
                 ' The padded number is placed at (355, 194), below the right-hand block and the
                 ' photo, and it is passed the 7-point Arial font.
@@ -228,7 +228,7 @@ Partial Public Class clsGatePass
 
                 ' It is the same six-digit padding as before: "7" becomes "*000007*", and an id of
                 ' more than six characters is kept whole.
-                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))).ToString & TranNo & "*"
+                TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))) & TranNo & "*"
 
                 PrintField(GPID, 22, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
 

@@ -139,7 +139,7 @@ Partial Public Class clsGatePass
                 ' start and stop character used by Code 39. Example: TranId 4521 has length 4, so
                 ' Mid("000000", 1, 2) gives "00" and the result is "*004521*". Ids of seven or
                 ' more digits get no padding.
-                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))).ToString & strBarCode & "*"
+                strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))) & strBarCode & "*"
 
                 ' The barcode text is passed with field number 22 and mode 3, in Arial 7 bold at y
                 ' 348.

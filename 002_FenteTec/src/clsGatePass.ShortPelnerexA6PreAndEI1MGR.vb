@@ -135,7 +135,7 @@ Partial Public Class clsGatePass
                 ' Left-pads TranId with zeros to six characters. For TranId 123, Len is 3, Mid
                 ' takes 3 zeros and the result is *000123*. An id of six or
                 ' more digits gets no zeros.
-                sTemp = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(sTemp))).ToString & sTemp & "*"
+                sTemp = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(sTemp))) & sTemp & "*"
 
                 ' Field 22 is drawn with its own 7-point bold Arial instead of PFont.
                 PrintField(GPID, 22, 3, sTemp, New Font("Arial", 7, FontStyle.Bold), e, BLeftMargin, LineY + 250, BLeftMargin + 10, LineX + 250, 0, 0, False, True, 0, 0)

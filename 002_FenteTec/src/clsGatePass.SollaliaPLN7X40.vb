@@ -114,7 +114,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 1, 1, data(0)("TranId").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 210, Height)
-                PrintField(GPID, 3, 1, Format(CDate(data(0)("VisitDate")), "dd/MM/yyyy").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 160, Height, Width + 215, Height, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(data(0)("VisitDate")), "dd/MM/yyyy"), New Font(Fontheader, FontStyle.Bold), e, Width + 160, Height, Width + 215, Height, 0, 0, True, False, 0, 0)
                 ' Date and time are joined into one string and parsed, then formatted with HH, a
                 ' 24-hour hour; for example, a visit at 14:05 prints as 14:05.
                 PrintField(GPID, 20, 1, Format(CDate(data(0)("VisitDate") & " " & data(0)("VisitTime")), "HH:mm"), New Font(Fontheader, FontStyle.Bold), e, Width + 275, Height, Width + 275, Height, 0, 0, False, True, 0, 0)
@@ -228,7 +228,7 @@ Partial Public Class clsGatePass
                 strDet = data(0)("TranId").ToString()
                 ' TranId is zero-padded to six digits and wrapped in asterisks. For example, 123
                 ' gets Mid("000000",1,3) = "000", giving "*000123*"; a six-digit id gets no zeros.
-                strDet = "*" & Mid("000000", 1, Math.Max(0, 6 - (Len(strDet)))).ToString() & strDet & "*"
+                strDet = "*" & Mid("000000", 1, Math.Max(0, 6 - (Len(strDet)))) & strDet & "*"
                 ' The barcode string is passed at x = 10+(160-70) = 100, y 329.
                 PrintField(GPID, 22, 3, strDet, New Font("Arial", 7, FontStyle.Regular), e, Width + 2, Height + 10, Width + ((partwidth / 2) - 70), Height + 10, 0, 0, False, True, 0, 0)
 

@@ -107,7 +107,7 @@ Partial Public Class clsGatePass
                     ' Nothing, and the barcode step later pads it as an empty string.
                     strpCode = dvGPHeader(0)("TranId").ToString
                 End If
-                PrintField(GPID, CommonConstants.enumGPField.VisitDate, 1, Format(CDate(dvGPHeader(0)("VisitDate")), "dd/MM/yyyy").ToString, New Font("Verdana", 9, FontStyle.Bold), e, 585, pHeight + 4 * pheader + 5, 595, pHeight + 4 * pheader + 5, , , True, True, StringFormatFlags.DirectionRightToLeft)
+                PrintField(GPID, CommonConstants.enumGPField.VisitDate, 1, Format(CDate(dvGPHeader(0)("VisitDate")), "dd/MM/yyyy"), New Font("Verdana", 9, FontStyle.Bold), e, 585, pHeight + 4 * pheader + 5, 595, pHeight + 4 * pheader + 5, , , True, True, StringFormatFlags.DirectionRightToLeft)
                 ' Joins the visit date and in-time into one string before converting. The HH
                 ' format is a 24-hour clock, so an in-time of 14:30 prints as 14:30.
                 PrintField(GPID, CommonConstants.enumGPField.VisitTime, 1, Format(CDate(dvGPHeader(0)("VisitDate") & " " & dvGPHeader(0)("InTime")), "HH:mm"), New Font("Verdana", 9, FontStyle.Bold), e, 555, pHeight + 4 * pheader + 5, 690, pHeight + 4 * pheader + 5)
@@ -224,7 +224,7 @@ Partial Public Class clsGatePass
             ' Left-pads the TranId with zeros to six digits and wraps it in asterisks; for TranId
             ' 42, Len is 2, Mid gives "0000" and the code becomes "*000042*". An id of six or
             ' more characters gets no zeros. If strpCode is Nothing, the result is "*000000*".
-            strpCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strpCode))).ToString & strpCode & "*"
+            strpCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strpCode))) & strpCode & "*"
             ' Field kind 3 is drawn at 540,448, right of the vertical line at 490 in the bottom
             ' band.
             PrintField(GPID, CommonConstants.enumGPField.BarcodeID, 3, strpCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448)

@@ -259,10 +259,10 @@ Partial Public Class clsGatePass
 
                 ' The name and address are centred in a band w - 108 = 292 wide starting at x +
                 ' 54. This clears the 50-wide logo and the caption placed at x + w - 56.
-                e.Graphics.DrawString(dv(0)("CompanyName").ToString, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, CType(New RectangleF(x + 54, y + 5, w - 108, 15), RectangleF), centerstringstyle)
-                e.Graphics.DrawString(dv(0)("CompanyAddress").ToString, font, Brushes.Black, CType(New RectangleF(x + 54, y + IntRowHeight + 5, w - 108, 15), RectangleF), centerstringstyle)
+                e.Graphics.DrawString(dv(0)("CompanyName").ToString, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, New RectangleF(x + 54, y + 5, w - 108, 15), centerstringstyle)
+                e.Graphics.DrawString(dv(0)("CompanyAddress").ToString, font, Brushes.Black, New RectangleF(x + 54, y + IntRowHeight + 5, w - 108, 15), centerstringstyle)
 
-                e.Graphics.DrawString("Visitor Pass", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, CType(New RectangleF(x + w - 56, y + 5, 50, 50), RectangleF), centerstringstyle)
+                e.Graphics.DrawString("Visitor Pass", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, New RectangleF(x + w - 56, y + 5, 50, 50), centerstringstyle)
 
                 ' The header takes 54 units, and the body cursor starts 2 below it: 106 with these
                 ' values.
@@ -288,7 +288,7 @@ Partial Public Class clsGatePass
                 VisitorPhoto = dv(0)("MaterialWithVisitor").ToString()
                 PrintField(GPID, 14, 1, VisitorPhoto, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
                 PrintField(GPID, 13, 1, dv(0)("Department"), font, e, x + 2, n1_m + 3 * IntRowHeight, x + 100, n1_m + 3 * IntRowHeight, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 3, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy").ToString, font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy"), font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined as text and parsed, then printed on a 12-hour
                 ' clock with AM/PM, such as 02:30 PM. The time shares the date's row, 170 units
                 ' in.

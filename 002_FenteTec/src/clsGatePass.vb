@@ -335,7 +335,7 @@ Partial Public Class clsGatePass
                 End If
                 ' CDate throws on a DBNull VisitDate. That ends this section through the Catch,
                 ' which logs the error and leaves the sub before employees or barcode are drawn.
-                PrintField(GPID, 3, 1, Format(CDate(mdvTemp(0)("VisitDate")), "dd/MM/yyyy").ToString, fntDetails, e, 77, cooY + 5 * dis, 248, cooY + 5 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, 3, 1, Format(CDate(mdvTemp(0)("VisitDate")), "dd/MM/yyyy"), fntDetails, e, 77, cooY + 5 * dis, 248, cooY + 5 * dis, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 20, 1, mdvTemp(0)("InTime").ToString, fntDetails, e, 555, cooY + 5 * dis, 625, cooY + 5 * dis, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 4, 1, mdvTemp(0)("VisitorName").ToString, fntDetails, e, 77, cooY + 6 * dis, 248, cooY + 6 * dis, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 5, 1, mdvTemp(0)("Organization").ToString, fntDetails, e, 77, cooY + 7 * dis, 248, cooY + 7 * dis, 0, 0, True, True, 0, 0)
@@ -461,7 +461,7 @@ Partial Public Class clsGatePass
             ' Left-pads the transaction id with zeros to six characters and wraps it in asterisks.
             ' For TranId 42, Mid("000000", 1, 4) gives "0000" and the result is "*000042*". An id
             ' of six or more characters gets no zeros.
-            bcCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(bcCode))).ToString & bcCode & "*"
+            bcCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(bcCode))) & bcCode & "*"
             ' Drawn at (540,448), inside the bottom strip right of the vertical at x = 490.
             PrintField(GPID, 22, 3, bcCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448, 0, 0, False, True, 0, 0)
 
