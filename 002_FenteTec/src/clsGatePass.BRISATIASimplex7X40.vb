@@ -47,7 +47,7 @@ Partial Public Class clsGatePass
         Dim vPhotoWidth As Short = 95
         Dim vPhotoHeight As Short = 100
         Dim DtView As New DataView
-        Dim strPhoto As String
+        Dim strBarcode As String
         Dim strImageValues As String
         Dim imageData As Byte()
         With e.Graphics
@@ -205,14 +205,14 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("We appreciate your valuable comments and suggestions.", New System.Drawing.Font("Verdana", 7, FontStyle.Bold), Brushes.Black, vPointX + vWidth / 2, vInitailHeight + vGap + 5, fmtCenter)
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), vPointX - 5, vInitailHeight + (2 * vGap) + 5, vPointX + vWidth + 15, vInitailHeight + (2 * vGap) + 5)
                 vInitailHeight = vInitailHeight + (2 * vGap)
-                strPhoto = DtView(0)("TranId").ToString
+                strBarcode = DtView(0)("TranId").ToString
                 ' The pass number is left-padded with zeros to six digits and wrapped in
                 ' asterisks, for example 42 becomes "*000042*". An ID of seven or more digits
                 ' is kept whole without padding.
-                strPhoto = "*" & strPhoto.PadLeft(6, "0"c) & "*"
+                strBarcode = "*" & strBarcode.PadLeft(6, "0"c) & "*"
                 ' Passed to PrintField at y = 329, below the closing line at 324, with a smaller
                 ' Arial 7 font.
-                PrintField(GPID, 22, 3, strPhoto, New Font("Arial", 7, FontStyle.Regular), e, vPointX + 2, vInitailHeight + 10, vPointX + ((vWidth / 2) - 70), vInitailHeight + 10, 0, 0, False, True)
+                PrintField(GPID, 22, 3, strBarcode, New Font("Arial", 7, FontStyle.Regular), e, vPointX + 2, vInitailHeight + 10, vPointX + ((vWidth / 2) - 70), vInitailHeight + 10, 0, 0, False, True)
                 ' No further data is read after this point. The instruction side below is fixed
                 ' text only.
                 DtView.Dispose()

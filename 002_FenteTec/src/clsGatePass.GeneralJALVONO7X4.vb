@@ -23,7 +23,7 @@ Partial Public Class clsGatePass
     ''' divider are drawn and an error row is logged.
     ''' </summary>
     Public Sub Print_General_JALVONO_7X4(ByVal intRowid As Integer, ByVal GPID As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef PrintDoc As Printing.PrintDocument)
-        Dim strPurposeOfVisit As String = ""
+        Dim strMaterial As String = ""
         Dim fntGPName As New Font("Arial", 8, FontStyle.Regular)
         Dim fntName As New Font("Arial", 10, FontStyle.Regular)
         Dim fntSmall As New Font("Arial", 7, FontStyle.Regular)
@@ -193,10 +193,8 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString("Material ", fntGPName, Brushes.Black, LeftX + 2, StartYC + 2 * Space)
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 2 * Space)
-                ' strPurposeOfVisit holds the material text here; the actual purpose is read
-                ' straight from the row further down.
-                strPurposeOfVisit = rsGPPrint.Item(0).Item("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strPurposeOfVisit, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
+                strMaterial = rsGPPrint.Item(0).Item("MaterialWithVisitor").ToString
+                PrintField(GPID, 14, 1, strMaterial, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
 
 
                 e.Graphics.DrawString("ID Proof", fntGPName, Brushes.Black, LeftX + 2, StartYC + 3 * Space)

@@ -19,7 +19,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
     ''' </summary>
     Public Sub Print_General_New_GP_PLN_7X40(ByVal intRowid As Integer, ByVal GPID As Integer, ByVal e As PrintPageEventArgs, ByRef PrintDoc As PrintDocument)
 
-        Dim strRemarks As String = ""
+        Dim strMaterial As String = ""
 
         Dim fnt8 As New Font("Arial", 8, FontStyle.Regular)
         Dim fnt7 As New Font("Arial", 7, FontStyle.Regular)
@@ -185,8 +185,8 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 e.Graphics.DrawString("Material ", fnt8, Brushes.Black, LeftMargin + 2, PrintY + (2 * MoveSpace))
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (2 * MoveSpace))
 
-                strRemarks = ds.Item(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strRemarks, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
+                strMaterial = ds.Item(0)("MaterialWithVisitor").ToString
+                PrintField(GPID, 14, 1, strMaterial, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
 
                 Dim strID As String
 

@@ -50,8 +50,7 @@ Partial Public Class clsGatePass
         ' Sign." ends at x 335.
         Dim iSF As New StringFormat
         iSF.Alignment = StringAlignment.Far
-        ' Despite its name, this holds the MaterialWithVisitor text.
-        Dim vGuestOrg As String = ""
+        Dim vGuestMaterial As String = ""
         ' Holds a copy of the company name taken before DV is disposed, because the right-hand
         ' instructions still need it afterwards.
         Dim vGuestCompanyName As String = ""
@@ -184,8 +183,8 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString("Material ", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (2 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (2 * intSpace))
-                vGuestOrg = DV(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, vGuestOrg, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
+                vGuestMaterial = DV(0)("MaterialWithVisitor").ToString
+                PrintField(GPID, 14, 1, vGuestMaterial, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
 
                 e.Graphics.DrawString("ID Proof", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (3 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (3 * intSpace))

@@ -45,11 +45,11 @@ Partial Public Class clsGatePass
 
         ' This empty view is replaced by the query result before it is used.
         Dim ds As New DataView
-        Dim StringFormat_LeftTop As New StringFormat()
-        StringFormat_LeftTop.LineAlignment = StringAlignment.Near
-        ' Despite its name, this format centres text horizontally on the x it is given, so the
+        Dim StringFormat_CenterTop As New StringFormat()
+        StringFormat_CenterTop.LineAlignment = StringAlignment.Near
+        ' This format centres text horizontally on the x it is given, so the
         ' host name and designation are centred on intWidth / 2 = 170.
-        StringFormat_LeftTop.Alignment = StringAlignment.Center
+        StringFormat_CenterTop.Alignment = StringAlignment.Center
         Dim StringFormat_Right As New StringFormat()
         ' Right-aligned text ends at its x; the security signature ends at 340 - 5 = 335.
         StringFormat_Right.Alignment = StringAlignment.Far
@@ -183,11 +183,11 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 16, 1, "(Visitor Sign.)", font, e, intLeft + 2, posY + intLineSpace, intLeft + 2, posY + intLineSpace - 7, 0, 0, False, False, Nothing, Nothing)
                 ' The host's name is printed in brackets, centred under the middle signature
                 ' space.
-                e.Graphics.DrawString("(" & ds(0)("EmpToMeet") & ")", font, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace - 7, StringFormat_LeftTop)
+                e.Graphics.DrawString("(" & ds(0)("EmpToMeet") & ")", font, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace - 7, StringFormat_CenterTop)
                 e.Graphics.DrawString("(Security Sign.)", font, Brushes.Black, intLeft + intWidth - 5, posY + intLineSpace - 7, StringFormat_Right)
                 ' A null designation prints only the department; otherwise it prints, for example,
                 ' "Manager , Sales" in 7 pt.
-                e.Graphics.DrawString(IIf(IsDBNull(ds(0)("Designation")), "", ds(0)("Designation") & " , ") & ds(0)("Department"), Smallfont, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace + 3, StringFormat_LeftTop)
+                e.Graphics.DrawString(IIf(IsDBNull(ds(0)("Designation")), "", ds(0)("Designation") & " , ") & ds(0)("Department"), Smallfont, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace + 3, StringFormat_CenterTop)
                 e.Graphics.DrawLine(Pens.Black, intLeft, posY + 2 * intLineSpace, intLeft + intWidth, posY + 2 * intLineSpace)
 
 

@@ -16,8 +16,8 @@ Partial Public Class clsGatePass
         Dim strQry As String
         Dim MyDV As New DataView
         Dim sf As StringFormat
-        Dim VehicleDetails, remarks As String
-        VehicleDetails = ""
+        Dim MaterialDetails, remarks As String
+        MaterialDetails = ""
         Dim myFont As Font = New Font("Arial", 8, FontStyle.Regular)
         Dim myFontsm As Font = New Font("Arial", 7, FontStyle.Regular)
         Dim rect_ystart, rect_xstart, rect_ysize, rect_xsize As Integer
@@ -119,8 +119,8 @@ where TR.TranId=" & intRowid
 
                 e.Graphics.DrawString("Material ", myFont, Brushes.Black, rect_xstart + 2, TopStart + (2 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (2 * RowDistance))
-                VehicleDetails = MyDV(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, VehicleDetails, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
+                MaterialDetails = MyDV(0)("MaterialWithVisitor").ToString
+                PrintField(GPID, 14, 1, MaterialDetails, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("ID Proof", myFont, Brushes.Black, rect_xstart + 2, TopStart + (3 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (3 * RowDistance))

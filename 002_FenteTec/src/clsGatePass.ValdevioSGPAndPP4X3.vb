@@ -201,7 +201,7 @@ Partial Public Class clsGatePass
     ''' down for the next.
     ''' </summary>
     Private Sub PrintGPPP4X3(ByVal intRowid As Integer, ByVal GPID As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef PrintDoc As System.Drawing.Printing.PrintDocument)
-        Dim VisitorPhoto As String = ""
+        Dim strMaterial As String = ""
         Dim font As New Font("Arial", 8, FontStyle.Regular)
         ' Every later position is an offset from x and y, so changing these two values moves the
         ' whole pass.
@@ -283,10 +283,8 @@ Partial Public Class clsGatePass
                 ' Department is passed without ToString.
                 PrintField(GPID, 12, 1, dv(0)("EmpToMeet").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
                 PrintField(GPID, 10, 1, dv(0)("Purpose").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
-                ' VisitorPhoto holds the MaterialWithVisitor text here. The image comes from the
-                ' VisitorPhoto column further down.
-                VisitorPhoto = dv(0)("MaterialWithVisitor").ToString()
-                PrintField(GPID, 14, 1, VisitorPhoto, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
+                strMaterial = dv(0)("MaterialWithVisitor").ToString()
+                PrintField(GPID, 14, 1, strMaterial, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
                 PrintField(GPID, 13, 1, dv(0)("Department"), font, e, x + 2, n1_m + 3 * IntRowHeight, x + 100, n1_m + 3 * IntRowHeight, 0, 0, True, False, 0, 0)
                 PrintField(GPID, 3, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy"), font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined as text and parsed, then printed on a 12-hour

@@ -234,12 +234,12 @@ Partial Public Class clsGatePass
         ' n*dis; with cooY = 30 and dis = 15, row 4 sits at y = 90, just below the header line at
         ' y = 85.
         Dim cooY, dis As Integer
-        Dim strPurpose As String
+        Dim strMaterial As String
 
 
-        ' strPurpose ends up holding MaterialWithVisitor, printed near the bottom of the pass. It
+        ' strMaterial ends up holding MaterialWithVisitor, printed near the bottom of the pass. It
         ' starts empty so that an empty result still prints a blank value.
-        strPurpose = ""
+        strMaterial = ""
         fntDetails = New Font("Verdana", 9, FontStyle.Regular)
         cooY = 30
         dis = 15
@@ -362,7 +362,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 9, 1, mdvTemp(0)("VisitType").ToString, fntDetails, e, 77, cooY + 11 * dis, 248, cooY + 11 * dis, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 10, 1, mdvTemp(0)("Purpose").ToString, fntDetails, e, 77, cooY + 12 * dis, 248, cooY + 12 * dis, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 11, 1, mdvTemp(0)("PersonsAccompanying").ToString, fntDetails, e, 77, cooY + 13 * dis, 248, cooY + 13 * dis, 0, 0, True, True, 0, 0)
-                strPurpose = mdvTemp(0)("MaterialWithVisitor").ToString
+                strMaterial = mdvTemp(0)("MaterialWithVisitor").ToString
 
                 mdvTemp.Dispose()
                 ' Exit Try skips the Else and Catch and continues with the employee section after
@@ -434,7 +434,7 @@ Partial Public Class clsGatePass
         ' cooY goes back from 25 to 30, so the material label is at 30 + 255 = 285 and its value
         ' one row lower at 300, between the lines at 285 and 320.
         cooY = cooY + 5
-        PrintField(GPID, 14, 1, strPurpose, fntDetails, e, 77, cooY + 17 * dis, 77, cooY + 18 * dis, 0, 0, True, True, 0, 0)
+        PrintField(GPID, 14, 1, strMaterial, fntDetails, e, 77, cooY + 17 * dis, 77, cooY + 18 * dis, 0, 0, True, True, 0, 0)
 
         ' cooY becomes 35. The signature label then sits at 320, on the line at y = 320, and the
         ' names at 35 + 10 + 300 = 345, above the line at 365.
