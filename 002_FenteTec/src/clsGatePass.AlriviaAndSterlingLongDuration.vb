@@ -82,13 +82,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap)
                 ' The pass text is "P", the GatepassID, " - " and the IssuedPassNo; for example,
                 ' id 42 with issued number 3 gives "P42 - 3".
-                PrintField(FormatId, 1, 1, "P" & ds(0)("GatepassID").ToString() & " - " & ds(0)("IssuedPassNo").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & ds(0)("GatepassID").ToString() & " - " & ds(0)("IssuedPassNo").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
 
                 ''*************Daste
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 210, objectGap)
                 ' CDate on IssDate makes a null issue date raise an error, which lands in the
                 ' Catch block and is logged.
-                PrintField(FormatId, 3, 1, Format(CDate(ds(0)("IssDate")), "dd/MM/yyyy"), New Font(Param_Font, FontStyle.Bold), e, marginTop + 160, objectGap, marginTop + 215, objectGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(ds(0)("IssDate")), "dd/MM/yyyy"), New Font(Param_Font, FontStyle.Bold), e, marginTop + 160, objectGap, marginTop + 215, objectGap, 0, 0, True, False, 0, 0)
 
                 ' The separator spans x = 5 to 345 at y = 80. The next step moves the row y to 65
                 ' + 15 + 3 = 83.
@@ -99,7 +99,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap)
                 ' The visitor name is given a 125 x 12 box, which keeps it clear of the photo
                 ' column on the right.
-                PrintField(FormatId, 4, 4, ds(0)("VisitorName").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, ds(0)("VisitorName").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 125, 12, True, False, 0, 0)
 
                 ''***************photo
                 If Not IsDBNull(ds(0)("VisitorPhoto")) Then
@@ -116,7 +116,7 @@ Partial Public Class clsGatePass
                 ''*************ORGANIZATION
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 1 * LineGap)
                 ' The organization row sits one LineGap lower, at y = 98, in a 135-wide box.
-                PrintField(FormatId, 5, 4, ds(0)("Organization").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 135, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, ds(0)("Organization").ToString(), New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 135, 12, True, False, 0, 0)
 
                 ''*************Address
                 Dim ComingFromStr As String = ""
@@ -127,13 +127,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 2 * LineGap)
                 ' The address box is 55 high so a long address can wrap over several lines. That
                 ' is why the next step adds an extra 40 to the row position.
-                PrintField(FormatId, 6, 4, ds(0)("Address").ToString & ComingFromStr & ds(0)("City").ToString(), Param_Font, e, marginTop + 2, objectGap + 2 * LineGap, marginTop + 90, objectGap + 2 * LineGap, 125, 55, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, ds(0)("Address").ToString & ComingFromStr & ds(0)("City").ToString(), Param_Font, e, marginTop + 2, objectGap + 2 * LineGap, marginTop + 90, objectGap + 2 * LineGap, 125, 55, True, False, 0, 0)
 
                 ' The row y becomes 83 + 45 + 40 = 168, below the wrapped address area.
                 objectGap = objectGap + 3 * LineGap + 40
 
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap)
-                PrintField(FormatId, 7, 1, ds(0)("VisitorPhone").ToString(), Param_Font, e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Telephone, 1, ds(0)("VisitorPhone").ToString(), Param_Font, e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
 
                 ' Here the caption is drawn directly, and PrintField gets False in the flag
                 ' position where the earlier rows pass True. The same pattern is used for Pass
@@ -141,7 +141,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("ID Proof", Param_Font, Brushes.Black, marginTop + 2, objectGap + 1 * LineGap)
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 1 * LineGap)
                 ' The Remarks column is what appears against the ID Proof caption.
-                PrintField(FormatId, 36, 1, ds(0)("Remarks").ToString, Param_Font, e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, ds(0)("Remarks").ToString, Param_Font, e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 0, 0, False, False, 0, 0)
                 ' The separator is drawn at y = 168 + 30 = 198, and the host block starts at y =
                 ' 201.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), marginTop - 5, objectGap + 2 * LineGap - 0, marginTop + BoxWidth + 15, objectGap + 2 * LineGap - 0)
@@ -150,15 +150,15 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap)
                 ' EmpToMeet is passed through ToString, so a pass with no matching host
                 ' prints an empty name.
-                PrintField(FormatId, 12, 1, ds(0)("EmpToMeet").ToString, New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, ds(0)("EmpToMeet").ToString, New Font(Param_Font, FontStyle.Bold), e, marginTop + 2, objectGap, marginTop + 90, objectGap, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 1 * LineGap)
                 ' Department is never DBNull here, because the query turns a missing department
                 ' into an empty string.
-                PrintField(FormatId, 13, 1, ds(0)("Department"), Param_Font, e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, ds(0)("Department"), Param_Font, e, marginTop + 2, objectGap + 1 * LineGap, marginTop + 90, objectGap + 1 * LineGap, 0, 0, True, False, 0, 0)
             
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 2 * LineGap)
-                PrintField(FormatId, 10, 1, ds(0)("Purpose").ToString, Param_Font, e, marginTop + 2, objectGap + 2 * LineGap, marginTop + 90, objectGap + 2 * LineGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, ds(0)("Purpose").ToString, Param_Font, e, marginTop + 2, objectGap + 2 * LineGap, marginTop + 90, objectGap + 2 * LineGap, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", Param_Font, Brushes.Black, marginTop + 2, objectGap + 3 * LineGap)
                 e.Graphics.DrawString(":", Param_Font, Brushes.Black, marginTop + 85, objectGap + 3 * LineGap)

@@ -132,13 +132,13 @@ Partial Public Class clsGatePass
                 ' As on the rows below, the first coordinate pair (intLeft + 2) matches the label
                 ' column and the second (intLeft + 90) sits just past the colon drawn at intLeft +
                 ' 85. The pass number is built as "P", the GatepassID, " - " and IssuedPassNo.
-                PrintField(FormatId, 1, 1, "P" & dvGeneral.Item(0).Item("GatepassID").ToString & " - " & dvGeneral.Item(0).Item("IssuedPassNo").ToString, _
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & dvGeneral.Item(0).Item("GatepassID").ToString & " - " & dvGeneral.Item(0).Item("IssuedPassNo").ToString, _
                              New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 210 + 50, intY)
                 ' CDate is applied to IssDate before formatting. A null issue date therefore
                 ' throws here and ends up in the exception log with nothing further drawn.
-                PrintField(FormatId, 3, 1, Format(CDate(dvGeneral.Item(0).Item("IssDate")), "dd/MM/yyyy"), _
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(dvGeneral.Item(0).Item("IssDate")), "dd/MM/yyyy"), _
                              New Font(fntArial8, FontStyle.Bold), e, intLeft + 160 + 50, intY, intLeft + 215 + 50, intY, 0, 0, True, False, 0, 0)
 
                 ' The pass-number row is at y = 65, so this rule is drawn at y = 80 and the next
@@ -148,7 +148,7 @@ Partial Public Class clsGatePass
 
                 'To Printing VisitorName
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY)
-                PrintField(FormatId, 4, 4, dvGeneral.Item(0).Item("VisitorName").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 170, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, dvGeneral.Item(0).Item("VisitorName").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 170, 12, True, False, 0, 0)
 
                 'To Print Visitor Photo
                 If Not IsDBNull(dvGeneral.Item(0).Item("VisitorPhoto")) Then
@@ -166,7 +166,7 @@ Partial Public Class clsGatePass
 
                 'To Print Organization
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY + 1 * intLineGap)
-                PrintField(FormatId, 5, 4, dvGeneral.Item(0).Item("Organization").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 180, 25, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, dvGeneral.Item(0).Item("Organization").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 180, 25, True, False, 0, 0)
                 ' After this step intY = 98. The address row below is drawn two gaps further down,
                 ' at 128.
                 intY = intY + 1 * intLineGap
@@ -179,7 +179,7 @@ Partial Public Class clsGatePass
                 ' leading space.
                 strSeparator = CStr(IIf(dvGeneral.Item(0).Item("Address").ToString <> "" And dvGeneral.Item(0).Item("City").ToString <> "", ", ", " "))
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY + 2 * intLineGap)
-                PrintField(FormatId, 6, 4, dvGeneral.Item(0).Item("Address").ToString & strSeparator & dvGeneral.Item(0).Item("City").ToString, fntArial8, e, intLeft + 2, intY + 2 * intLineGap, intLeft + 90, intY + 2 * intLineGap, 180, 50, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, dvGeneral.Item(0).Item("Address").ToString & strSeparator & dvGeneral.Item(0).Item("City").ToString, fntArial8, e, intLeft + 2, intY + 2 * intLineGap, intLeft + 90, intY + 2 * intLineGap, 180, 50, True, False, 0, 0)
                 ' The address box is 50 high, so the cursor jumps 3 × 15 + 40 = 85 from 98 to 183
                 ' for the phone row.
                 intY = intY + 3 * intLineGap + 40
@@ -190,9 +190,9 @@ Partial Public Class clsGatePass
                 ' visitor's. The same test at the bottom of the pass adds the driving licence and
                 ' date of birth row.
                 If CALVAVEXLib.CustomerCompName.ToLower = "pelbetra" Then
-                    PrintField(FormatId, 7, 1, dvGeneral.Item(0).Item("ExtCompanyPhone").ToString, fntArial8, e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, dvGeneral.Item(0).Item("ExtCompanyPhone").ToString, fntArial8, e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
                 Else
-                    PrintField(FormatId, 7, 1, dvGeneral.Item(0).Item("VisitorPhone").ToString, fntArial8, e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, dvGeneral.Item(0).Item("VisitorPhone").ToString, fntArial8, e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
                 End If
 
                 'To print ID Proof
@@ -212,15 +212,15 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY)
                 ' EmpToMeet is passed through ToString, so a missing host prints an empty name;
                 ' Department is passed as the raw column object.
-                PrintField(FormatId, 12, 1, dvGeneral.Item(0).Item("EmpToMeet").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, dvGeneral.Item(0).Item("EmpToMeet").ToString, New Font(fntArial8, FontStyle.Bold), e, intLeft + 2, intY, intLeft + 90, intY, 0, 0, True, False, 0, 0)
 
                 'Printing Department
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY + 1 * intLineGap)
-                PrintField(FormatId, 13, 1, dvGeneral.Item(0).Item("Department"), fntArial8, e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, dvGeneral.Item(0).Item("Department"), fntArial8, e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 0, 0, True, False, 0, 0)
 
                 'Printing Purpose
                 e.Graphics.DrawString(":", fntArial8, Brushes.Black, intLeft + 85, intY + 2 * intLineGap)
-                PrintField(FormatId, 10, 1, dvGeneral.Item(0).Item("Purpose").ToString, fntArial8, e, intLeft + 2, intY + 2 * intLineGap, intLeft + 90, intY + 2 * intLineGap, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, dvGeneral.Item(0).Item("Purpose").ToString, fntArial8, e, intLeft + 2, intY + 2 * intLineGap, intLeft + 90, intY + 2 * intLineGap, 0, 0, True, False, 0, 0)
 
                 'Printing Pass Validity
                 e.Graphics.DrawString("Pass Validity", fntArial8, Brushes.Black, intLeft + 2, intY + 3 * intLineGap)

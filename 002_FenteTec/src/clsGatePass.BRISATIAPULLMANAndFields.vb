@@ -6,10 +6,9 @@ Imports System.Drawing.Printing
 Partial Public Class clsGatePass
 
     ''' <summary>
-    ''' The values match the FieldID keys of TBL_GatePassFields and TBL_GatePassFieldsList. The
-    ''' print routine passes them as bare numbers, for example 1 for the pass number, 19 for the
-    ''' photo and 22 for the barcode, so renumbering an entry breaks the lookup of its label and
-    ''' visibility.
+    ''' The values match the FieldID keys of TBL_GatePassFields and TBL_GatePassFieldsList, as
+    ''' the print routines pass them to PrintField, so renumbering an entry breaks the lookup of
+    ''' its label and visibility.
     ''' </summary>
     Private Enum Fields
         GatePassNo = 1
@@ -132,12 +131,12 @@ Partial Public Class clsGatePass
                 ' The pass number is "P", the row id, " - " and the issued number; for id 42
                 ' and issued number 7 this prints "P42 - 7". Its label comes from field 1's
                 ' settings.
-                PrintField(FormatId, 1, FieldType.fSTRING, "P" & dv(0)("GatepassID").ToString & " - " & dv(0)("IssuedPassNo").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
+                PrintField(FormatId, Fields.GatePassNo, FieldType.fSTRING, "P" & dv(0)("GatepassID").ToString & " - " & dv(0)("IssuedPassNo").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
                 'Gate pass Date
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 210, YStart)
                 ' CDate throws when IssDate is DBNull; the catch below then reports and logs
                 ' the failure and the rest of the page is not drawn.
-                PrintField(FormatId, 3, FieldType.fSTRING, Format(CDate(dv(0)("IssDate")), "dd/MM/yyyy"), New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 160, YStart, PageLeftMargin + 215, YStart, 0, 0, True, False)
+                PrintField(FormatId, Fields.IssueDate, FieldType.fSTRING, Format(CDate(dv(0)("IssDate")), "dd/MM/yyyy"), New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 160, YStart, PageLeftMargin + 215, YStart, 0, 0, True, False)
                 ' The rule sits one row below the header line, at y 50 + 15 = 65.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), PageLeftMargin, YStart + 1 * YPlus, PageLeftMargin + PrintWidth, YStart + 1 * YPlus)
 
@@ -146,7 +145,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart)
                 ' cSTRING boxes are 125 wide starting at x 100, so wrapped text ends at 225,
                 ' left of the photo at x 239.
-                PrintField(FormatId, 4, FieldType.cSTRING, dv(0)("VisitorName").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 125, 12, True, False)
+                PrintField(FormatId, Fields.PersonName, FieldType.cSTRING, dv(0)("VisitorName").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 125, 12, True, False)
                 If Not IsDBNull(dv(0)("VisitorPhoto")) Then
                     Dim arrImage() As Byte = dv(0)("VisitorPhoto")
                     Dim mstream As New System.IO.MemoryStream(arrImage)
@@ -161,7 +160,7 @@ Partial Public Class clsGatePass
                 End If
                 'Organization Name
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 1 * YPlus)
-                PrintField(FormatId, 5, FieldType.cSTRING, dv(0)("Organization").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 125, 12, True, False)
+                PrintField(FormatId, Fields.Organization, FieldType.cSTRING, dv(0)("Organization").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 125, 12, True, False)
                 'Address
                 Dim strCity As String = ""
                 ' The comma separator is used only when both parts are present. "Street 1" and
@@ -171,28 +170,28 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 2 * YPlus)
                 ' The 55-unit-tall box lets the address wrap over several lines, from y 98
                 ' down to 153, where the next block starts.
-                PrintField(FormatId, 6, FieldType.cSTRING, dv(0)("Address").ToString + strCity + dv(0)("City").ToString, oFont, e, PageLeftMargin + 2, YStart + 2 * YPlus, PageLeftMargin + 100, YStart + 2 * YPlus, 125, 55, True, False)
+                PrintField(FormatId, Fields.Address, FieldType.cSTRING, dv(0)("Address").ToString + strCity + dv(0)("City").ToString, oFont, e, PageLeftMargin + 2, YStart + 2 * YPlus, PageLeftMargin + 100, YStart + 2 * YPlus, 125, 55, True, False)
                 'Conatct No
                 YStart = YStart + 3 * YPlus + 40
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart)
                 ' FType 1 is the same as fSTRING.
-                PrintField(FormatId, 7, 1, dv(0)("ExtCompanyPhone").ToString, oFont, e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
+                PrintField(FormatId, Fields.Telephone, 1, dv(0)("ExtCompanyPhone").ToString, oFont, e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
                 'Visitor Type
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 1 * YPlus)
-                PrintField(FormatId, 9, FieldType.fSTRING, dv(0)("VisitType").ToString, oFont, e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 0, 0, True, False)
+                PrintField(FormatId, Fields.VisitType, FieldType.fSTRING, dv(0)("VisitType").ToString, oFont, e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 0, 0, True, False)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), PageLeftMargin, YStart + 2 * YPlus, PageLeftMargin + PrintWidth, YStart + 2 * YPlus)
 
                 'Employee Name
                 YStart = YStart + 2 * YPlus + 3
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart)
-                PrintField(FormatId, 12, FieldType.fSTRING, dv(0)("EmpToMeet").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
+                PrintField(FormatId, Fields.ToMeet, FieldType.fSTRING, dv(0)("EmpToMeet").ToString, New Font(oFont, FontStyle.Bold), e, PageLeftMargin + 2, YStart, PageLeftMargin + 100, YStart, 0, 0, True, False)
                 'Department
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 1 * YPlus)
                 ' Department cannot be DBNull here because the query wraps it in Isnull.
-                PrintField(FormatId, 13, FieldType.fSTRING, dv(0)("Department"), oFont, e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 0, 0, True, False)
+                PrintField(FormatId, Fields.Department, FieldType.fSTRING, dv(0)("Department"), oFont, e, PageLeftMargin + 2, YStart + 1 * YPlus, PageLeftMargin + 100, YStart + 1 * YPlus, 0, 0, True, False)
                 'Purpose
                 e.Graphics.DrawString(":", oFont, Brushes.Black, PageLeftMargin + 95, YStart + 2 * YPlus)
-                PrintField(FormatId, 10, FieldType.fSTRING, dv(0)("Purpose").ToString, oFont, e, PageLeftMargin + 2, YStart + 2 * YPlus, PageLeftMargin + 100, YStart + 2 * YPlus, 0, 0, True, False)
+                PrintField(FormatId, Fields.Purpose, FieldType.fSTRING, dv(0)("Purpose").ToString, oFont, e, PageLeftMargin + 2, YStart + 2 * YPlus, PageLeftMargin + 100, YStart + 2 * YPlus, 0, 0, True, False)
 
                 'Pass Validity Upto
                 e.Graphics.DrawString("Pass Validity", oFont, Brushes.Black, PageLeftMargin + 2, YStart + 3 * YPlus)

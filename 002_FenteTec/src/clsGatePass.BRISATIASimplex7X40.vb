@@ -114,23 +114,23 @@ Partial Public Class clsGatePass
                 ' PrintField, which are x = 12 and x = 100.
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight - 15)
 
-                PrintField(GPID, 1, 1, DtView(0)("TranId").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight - 15, vPointX + 90, vInitailHeight - 15, 0, 0, True, False)
+                PrintField(GPID, Fields.GatePassNo, 1, DtView(0)("TranId").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight - 15, vPointX + 90, vInitailHeight - 15, 0, 0, True, False)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 210, vInitailHeight - 15)
-                PrintField(GPID, 3, 1, Format(CDate(DtView(0)("VisitDate")), "dd/MM/yyyy"), New Font(fnt, FontStyle.Bold), e, vPointX + 160, vInitailHeight - 15, vPointX + 215, vInitailHeight - 15, 0, 0, True, False)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(DtView(0)("VisitDate")), "dd/MM/yyyy"), New Font(fnt, FontStyle.Bold), e, vPointX + 160, vInitailHeight - 15, vPointX + 215, vInitailHeight - 15, 0, 0, True, False)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight)
                 ' Long visit types are cut to 40 characters to fit on one line. Purpose and ID
                 ' proof below use the same limit.
                 If DtView(0)("VisitType").ToString.Length > 40 Then
-                    PrintField(GPID, 9, 1, DtView(0)("VisitType").ToString.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
+                    PrintField(GPID, Fields.VisitType, 1, DtView(0)("VisitType").ToString.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
                 Else
-                    PrintField(GPID, 9, 1, DtView(0)("VisitType").ToString, fnt, e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
+                    PrintField(GPID, Fields.VisitType, 1, DtView(0)("VisitType").ToString, fnt, e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
                 End If
                 ' The separator spans x = 5 to 345, meeting the divider. Each later section steps
                 ' down by the gap plus 3, here 65 + 15 + 3 = 83.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), vPointX - 5, vInitailHeight + (1 * vGap), vPointX + vWidth + 15, vInitailHeight + (1 * vGap))
                 vInitailHeight = vInitailHeight + (1 * vGap) + 3
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight)
-                PrintField(GPID, 4, 4, DtView(0)("VisitorName").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 125, 12, True)
+                PrintField(GPID, Fields.PersonName, 4, DtView(0)("VisitorName").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 125, 12, True)
                 If IsDBNull(DtView(0)("VisitorPhoto")) = False Then
                     imageData = DtView(0)("VisitorPhoto")
                     Dim ms As New MemoryStream(imageData)
@@ -145,18 +145,18 @@ Partial Public Class clsGatePass
 
                 End If
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (1 * vGap))
-                PrintField(GPID, 5, 4, DtView(0)("Organization").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 125, 12, True)
+                PrintField(GPID, Fields.Organization, 4, DtView(0)("Organization").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 125, 12, True)
                 Dim strcomma As String = ""
                 ' A comma joins address and city only when both are non-empty. Otherwise a single
                 ' space is used, for example an empty address and city "Pune" print as " Pune".
                 strcomma = IIf(DtView(0)("Address").ToString <> "" And DtView(0)("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (2 * vGap))
-                PrintField(GPID, 6, 4, DtView(0)("Address").ToString + strcomma + DtView(0)("City").ToString, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 125, 40, True)
+                PrintField(GPID, Fields.Address, 4, DtView(0)("Address").ToString + strcomma + DtView(0)("City").ToString, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 125, 40, True)
                 ' The address gets a 40-high box, so the cursor moves to 83 + 30 + 40 = 153. Phone
                 ' then prints at 168 and ID proof at 183.
                 vInitailHeight = vInitailHeight + (2 * vGap) + 40
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (1 * vGap))
-                PrintField(GPID, 7, 1, DtView(0)("ExtCompanyPhone").ToString, fnt, e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 0, 0, True)
+                PrintField(GPID, Fields.Telephone, 1, DtView(0)("ExtCompanyPhone").ToString, fnt, e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 0, 0, True)
                 e.Graphics.DrawString("ID Proof", fnt, Brushes.Black, vPointX + 2, vInitailHeight + (2 * vGap))
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (2 * vGap))
                 ' The ID proof is taken from Remarks with the "ID Proof :" text removed. The rest
@@ -175,15 +175,15 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight)
                 ' EmpToMeet is passed through ToString and Department as the raw column value.
                 ' Department is already turned to an empty string by Isnull in the query.
-                PrintField(GPID, 12, 4, DtView(0)("EmpToMeet").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
+                PrintField(GPID, Fields.ToMeet, 4, DtView(0)("EmpToMeet").ToString, New Font(fnt, FontStyle.Bold), e, vPointX + 2, vInitailHeight, vPointX + 90, vInitailHeight, 0, 0, True)
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (1 * vGap))
-                PrintField(GPID, 13, 1, DtView(0)("Department"), fnt, e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 0, 0, True)
+                PrintField(GPID, Fields.Department, 1, DtView(0)("Department"), fnt, e, vPointX + 2, vInitailHeight + (1 * vGap), vPointX + 90, vInitailHeight + (1 * vGap), 0, 0, True)
                 e.Graphics.DrawString("Purpose of visit", fnt, Brushes.Black, vPointX + 2, vInitailHeight + (2 * vGap))
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (2 * vGap))
                 If DtView(0)("Purpose").ToString.Length > 40 Then
-                    PrintField(GPID, 10, 1, DtView(0)("Purpose").ToString.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
+                    PrintField(GPID, Fields.Purpose, 1, DtView(0)("Purpose").ToString.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
                 Else
-                    PrintField(GPID, 10, 1, DtView(0)("Purpose").ToString, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
+                    PrintField(GPID, Fields.Purpose, 1, DtView(0)("Purpose").ToString, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
                 End If
                 e.Graphics.DrawString(":", fnt, Brushes.Black, vPointX + 85, vInitailHeight + (3 * vGap))
                 e.Graphics.DrawString("Pass Validity ", fnt, Brushes.Black, vPointX + 2, vInitailHeight + (3 * vGap))

@@ -88,10 +88,10 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
                 ' Pass number is composed as "P" + GatepassID + " - " + IssuedPassNo, e.g. ID 57
                 ' and issued number 12 give "P57 - 12".
-                PrintField(FormatId, 1, 1, "P" & objDataView(0)("GatepassID").ToString & " - " & objDataView(0)("IssuedPassNo").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & objDataView(0)("GatepassID").ToString & " - " & objDataView(0)("IssuedPassNo").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 210, CurrentY)
                 ' CDate will throw on a null IssDate, which sends control to the catch block.
-                PrintField(FormatId, 3, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy"), fontBoldStyle, e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(objDataView(0)("IssDate")), "dd/MM/yyyy"), fontBoldStyle, e, LeftMargin + 160, CurrentY, LeftMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Rule under the pass-number row at y 65+15 = 80.
                 e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 1 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 1 * SmallHeight)
@@ -100,7 +100,7 @@ Partial Public Class clsGatePass
                 CurrentY = CurrentY + 1 * SmallHeight + 3
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
-                PrintField(FormatId, 4, 4, objDataView(0)("VisitorName").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, objDataView(0)("VisitorName").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(objDataView(0)("VisitorPhoto")) Then
                     Dim img() As Byte
@@ -115,7 +115,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 1 * SmallHeight)
-                PrintField(FormatId, 5, 4, objDataView(0)("Organization").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, objDataView(0)("Organization").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 125, 12, True, False, 0, 0)
                 Dim AddComma As String = ""
                 ' A comma is only added when both parts are non-empty: "12 Main Rd" with "Pune"
                 ' gives "12 Main Rd, Pune", while an empty city gives "12 Main Rd " with a
@@ -124,7 +124,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 2 * SmallHeight)
                 ' This value gets a 125x50 box, taller than other fields, so a long address can
                 ' wrap over several lines.
-                PrintField(FormatId, 6, 4, objDataView(0)("Address").ToString & AddComma & objDataView(0)("City").ToString, fontBold, e, LeftMargin + 2, CurrentY + 2 * SmallHeight, LeftMargin + 90, CurrentY + 2 * SmallHeight, 125, 50, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, objDataView(0)("Address").ToString & AddComma & objDataView(0)("City").ToString, fontBold, e, LeftMargin + 2, CurrentY + 2 * SmallHeight, LeftMargin + 90, CurrentY + 2 * SmallHeight, 125, 50, True, False, 0, 0)
 
                 ' Skips the three text rows plus 40 for the address box and photo: 83+45+40 = 168.
                 CurrentY = CurrentY + 3 * SmallHeight + 40
@@ -133,9 +133,9 @@ Partial Public Class clsGatePass
                 ' For one specific customer name the phone row shows the external company's phone
                 ' instead of the visitor's.
                 If CustomerCompName.ToLower = "pelbetra" Then
-                    PrintField(FormatId, 7, 1, objDataView(0)("ExtCompanyPhone").ToString, fontBold, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, objDataView(0)("ExtCompanyPhone").ToString, fontBold, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
                 Else
-                    PrintField(FormatId, 7, 1, objDataView(0)("VisitorPhone").ToString, fontBold, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, objDataView(0)("VisitorPhone").ToString, fontBold, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString("ID Proof", fontBold, System.Drawing.Brushes.Black, LeftMargin + 2, CurrentY + 1 * SmallHeight)
@@ -154,13 +154,13 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY)
                 ' EmpToMeet is passed through ToString, like the neighbouring fields.
-                PrintField(FormatId, 12, 1, objDataView(0)("EmpToMeet").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, objDataView(0)("EmpToMeet").ToString, fontBoldStyle, e, LeftMargin + 2, CurrentY, LeftMargin + 90, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 1 * SmallHeight)
-                PrintField(FormatId, 13, 1, objDataView(0)("Department"), fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, objDataView(0)("Department"), fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontBold, System.Drawing.Brushes.Black, LeftMargin + 85, CurrentY + 2 * SmallHeight)
-                PrintField(FormatId, 10, 1, objDataView(0)("Purpose").ToString, fontBold, e, LeftMargin + 2, CurrentY + 2 * SmallHeight, LeftMargin + 90, CurrentY + 2 * SmallHeight, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, objDataView(0)("Purpose").ToString, fontBold, e, LeftMargin + 2, CurrentY + 2 * SmallHeight, LeftMargin + 90, CurrentY + 2 * SmallHeight, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", fontBold, System.Drawing.Brushes.Black, LeftMargin + 2, CurrentY + 3 * SmallHeight)
 

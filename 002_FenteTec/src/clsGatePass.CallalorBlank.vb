@@ -69,28 +69,28 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawRectangle(prtPen, XTelvonex + 3, LineHeight - 3, lPageWidth - 23, lPageHeight - 6) ' (x,y,width,height)
                 ' Rule at y 70 separating the titles from the field rows.
                 e.Graphics.DrawLine(prtPen, 3, iPrintField - 5, lPageWidth - 21, iPrintField - 5)
-                PrintField(GPID, 1, 1, ": " & dtvGPDetail1(0)("TranId").ToString, prtFNT9, e, 10, iPrintField + 4, 170, iPrintField + 4, 0, 0, True, False, 0, 0) 'Row id
+                PrintField(GPID, Fields.GatePassNo, 1, ": " & dtvGPDetail1(0)("TranId").ToString, prtFNT9, e, 10, iPrintField + 4, 170, iPrintField + 4, 0, 0, True, False, 0, 0) 'Row id
                 ' The request date is the server time at the moment of printing, not a stored
                 ' column.
                 PrintField(GPID, 3, 1, ": " & ControlClass.GetServerTime.ToString("dd-MMM-yyyy hh:mm tt"), prtFNT9, e, 10, iPrintField + lHeight + 8, 170, iPrintField + lHeight + 8, 0, 0, True, False, 0, 0) 'Request Date
-                PrintField(GPID, 4, 1, ": " & dtvGPDetail1(0)("VisitorName").ToString, prtFNT9, e, 10, iPrintField + 2 * lHeight + 12, 170, iPrintField + 2 * lHeight + 12, 0, 0, True, False, 0, 0) 'Visitor name
-                PrintField(GPID, 5, 1, ": " & dtvGPDetail1(0)("Organization").ToString, prtFNT9, e, 10, iPrintField + 3 * lHeight + 16, 170, iPrintField + 3 * lHeight + 16, 0, 0, True, False, 0, 0) 'Organization
+                PrintField(GPID, Fields.PersonName, 1, ": " & dtvGPDetail1(0)("VisitorName").ToString, prtFNT9, e, 10, iPrintField + 2 * lHeight + 12, 170, iPrintField + 2 * lHeight + 12, 0, 0, True, False, 0, 0) 'Visitor name
+                PrintField(GPID, Fields.Organization, 1, ": " & dtvGPDetail1(0)("Organization").ToString, prtFNT9, e, 10, iPrintField + 3 * lHeight + 16, 170, iPrintField + 3 * lHeight + 16, 0, 0, True, False, 0, 0) 'Organization
                 ' The address value is drawn at x 178, with its colon drawn here at 170. It gets a
                 ' 360 by 35 box, so it takes rows 4 and 5, and the city follows on row 6.
                 e.Graphics.DrawString(": ", prtFNT9, Brushes.Black, 170, iPrintField + 4 * lHeight + 20) 'Organization Address
-                PrintField(GPID, 6, 4, dtvGPDetail1(0)("Address").ToString, prtFNT9, e, 10, iPrintField + 4 * lHeight + 20, 178, iPrintField + 4 * lHeight + 20, 360, 35, True, False, 0, 0) 'Organization Address
+                PrintField(GPID, Fields.Address, 4, dtvGPDetail1(0)("Address").ToString, prtFNT9, e, 10, iPrintField + 4 * lHeight + 20, 178, iPrintField + 4 * lHeight + 20, 360, 35, True, False, 0, 0) 'Organization Address
                 ' The city label is drawn here directly. Its PrintField call passes False where
                 ' the other rows pass True, and it reuses field number 6 from the address.
                 e.Graphics.DrawString("City ", prtFNT9, Brushes.Black, 10, iPrintField + 6 * lHeight + 28) 'Organization city
                 PrintField(GPID, 6, 1, ": " & dtvGPDetail1(0)("ExtCompanyCity").ToString, prtFNT9, e, 10, iPrintField + 6 * lHeight + 28, 170, iPrintField + 6 * lHeight + 28, 0, 0, False, False, 0, 0) 'Organization city
-                PrintField(GPID, 7, 1, ": " & dtvGPDetail1(0)("ExtCompanyPhone").ToString, prtFNT9, e, 10, iPrintField + 7 * lHeight + 32, 170, iPrintField + 7 * lHeight + 32, 0, 0, True, False, 0, 0) 'Organization phone
+                PrintField(GPID, Fields.Telephone, 1, ": " & dtvGPDetail1(0)("ExtCompanyPhone").ToString, prtFNT9, e, 10, iPrintField + 7 * lHeight + 32, 170, iPrintField + 7 * lHeight + 32, 0, 0, True, False, 0, 0) 'Organization phone
                 ' Field numbers (10, 11, 8, 14, 23) do not follow page order; the printed order
                 ' comes only from the row multipliers 8 to 12.
-                PrintField(GPID, 10, 1, ": " & dtvGPDetail1(0)("Purpose").ToString, prtFNT9, e, 10, iPrintField + 8 * lHeight + 36, 170, iPrintField + 8 * lHeight + 36, 0, 0, True, False, 0, 0) 'Purpose
-                PrintField(GPID, 11, 1, ": " & dtvGPDetail1(0)("PersonsAccompanying").ToString, prtFNT9, e, 10, iPrintField + 9 * lHeight + 40, 170, iPrintField + 9 * lHeight + 40, 0, 0, True, False, 0, 0) 'PersonsAccompanying
-                PrintField(GPID, 8, 1, ": " & dtvGPDetail1(0)("VehicleDetails").ToString, prtFNT9, e, 10, iPrintField + 10 * lHeight + 44, 170, iPrintField + 10 * lHeight + 44, 0, 0, True, False, 0, 0) 'VehicleDetails
-                PrintField(GPID, 14, 1, ": " & dtvGPDetail1(0)("Materialwithvisitor").ToString, prtFNT9, e, 10, iPrintField + 11 * lHeight + 48, 170, iPrintField + 11 * lHeight + 48, 0, 0, True, False, 0, 0) 'Materialwithvisitor
-                PrintField(GPID, 23, 1, ": " & dtvGPDetail1(0)("ExpectedDuration").ToString, prtFNT9, e, 10, iPrintField + 12 * lHeight + 52, 170, iPrintField + 12 * lHeight + 52, 0, 0, True, False, 0, 0) 'ExpectedDuration
+                PrintField(GPID, Fields.Purpose, 1, ": " & dtvGPDetail1(0)("Purpose").ToString, prtFNT9, e, 10, iPrintField + 8 * lHeight + 36, 170, iPrintField + 8 * lHeight + 36, 0, 0, True, False, 0, 0) 'Purpose
+                PrintField(GPID, Fields.Accompany, 1, ": " & dtvGPDetail1(0)("PersonsAccompanying").ToString, prtFNT9, e, 10, iPrintField + 9 * lHeight + 40, 170, iPrintField + 9 * lHeight + 40, 0, 0, True, False, 0, 0) 'PersonsAccompanying
+                PrintField(GPID, Fields.Vehicle, 1, ": " & dtvGPDetail1(0)("VehicleDetails").ToString, prtFNT9, e, 10, iPrintField + 10 * lHeight + 44, 170, iPrintField + 10 * lHeight + 44, 0, 0, True, False, 0, 0) 'VehicleDetails
+                PrintField(GPID, Fields.Material, 1, ": " & dtvGPDetail1(0)("Materialwithvisitor").ToString, prtFNT9, e, 10, iPrintField + 11 * lHeight + 48, 170, iPrintField + 11 * lHeight + 48, 0, 0, True, False, 0, 0) 'Materialwithvisitor
+                PrintField(GPID, Fields.ExpDuration, 1, ": " & dtvGPDetail1(0)("ExpectedDuration").ToString, prtFNT9, e, 10, iPrintField + 12 * lHeight + 52, 170, iPrintField + 12 * lHeight + 52, 0, 0, True, False, 0, 0) 'ExpectedDuration
             Else
                 ' The logged host address is the first entry of this machine's DNS address list.
                 clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Gate Pass Header','Data Reader Has no Rows','PrintGatePass Procedure','Check code for printing the Header in gate pass','" + System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString + "')")
@@ -139,7 +139,7 @@ Partial Public Class clsGatePass
                 Else
                     breaker = False
                 End If
-                PrintField(GPID, 12, 1, dtvGPDetail1(iYm)("EmpFullName"), prtFNT8, e, 77, iPrintField + 14 * lHeight + 28, iX, iPrintField + 14 * lHeight + 60, 0, 0, False, True, 0, 0) 'Name
+                PrintField(GPID, Fields.ToMeet, 1, dtvGPDetail1(iYm)("EmpFullName"), prtFNT8, e, 77, iPrintField + 14 * lHeight + 28, iX, iPrintField + 14 * lHeight + 60, 0, 0, False, True, 0, 0) 'Name
                 PrintField(GPID, 13, 1, dtvGPDetail1(iYm)("CategoryName"), prtFNT8, e, 77, iPrintField + 15 * lHeight + 29, iX, iPrintField + 15 * lHeight + 62, 0, 0, False, True, 0, 0) 'Dept.
                 iX += 155
                 intcount += 1

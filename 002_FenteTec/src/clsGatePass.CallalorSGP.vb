@@ -33,31 +33,31 @@ Partial Public Class clsGatePass
 
                 ' Each field call passes two x/y pairs on the same row y; the first x is 50 for
                 ' every header field and the second x varies per field.
-                PrintField(GPID, 1, 1, dv(0)("TranId").ToString, font, e, 50, intYStart, 77, intYStart, , , True, True)
+                PrintField(GPID, Fields.GatePassNo, 1, dv(0)("TranId").ToString, font, e, 50, intYStart, 77, intYStart, , , True, True)
 
                 'Date
                 PrintField(GPID, 3, 1, GetServerTime.ToString("dd/MM/yyyy"), font, e, 50, intYStart + intYAdd, 135, intYStart + intYAdd, , , True, True)
 
                 'Visitor Name
-                PrintField(GPID, 4, 1, dv(0)("VisitorName").ToString, font, e, 50, intYStart + intYAdd * 2, 125, intYStart + intYAdd * 2, , , True, True)
+                PrintField(GPID, Fields.PersonName, 1, dv(0)("VisitorName").ToString, font, e, 50, intYStart + intYAdd * 2, 125, intYStart + intYAdd * 2, , , True, True)
                 'Organization
-                PrintField(GPID, 5, 1, dv(0)("Organization").ToString, font, e, 50, intYStart + intYAdd * 3, 110, intYStart + intYAdd * 3, , , True, True)
+                PrintField(GPID, Fields.Organization, 1, dv(0)("Organization").ToString, font, e, 50, intYStart + intYAdd * 3, 110, intYStart + intYAdd * 3, , , True, True)
                 'address
-                PrintField(GPID, 6, 1, dv(0)("Address").ToString, font, e, 50, intYStart + intYAdd * 4, 88, intYStart + intYAdd * 4, , , True, True)
+                PrintField(GPID, Fields.Address, 1, dv(0)("Address").ToString, font, e, 50, intYStart + intYAdd * 4, 88, intYStart + intYAdd * 4, , , True, True)
                 'city
                 PrintField(GPID, 6, 1, dv(0)("ExtCompanyCity").ToString, font, e, 50, intYStart + intYAdd * 5, 63, intYStart + intYAdd * 5, , , True, True)
                 'phone
-                PrintField(GPID, 7, 1, dv(0)("ExtCompanyPhone").ToString, font, e, 50, intYStart + intYAdd * 6, 115, intYStart + intYAdd * 6, , , True, True)
+                PrintField(GPID, Fields.Telephone, 1, dv(0)("ExtCompanyPhone").ToString, font, e, 50, intYStart + intYAdd * 6, 115, intYStart + intYAdd * 6, , , True, True)
                 'purpose
-                PrintField(GPID, 10, 1, dv(0)("Purpose").ToString, font, e, 50, intYStart + intYAdd * 7, 125, intYStart + intYAdd * 7, , , True, True)
+                PrintField(GPID, Fields.Purpose, 1, dv(0)("Purpose").ToString, font, e, 50, intYStart + intYAdd * 7, 125, intYStart + intYAdd * 7, , , True, True)
                 'person accomp
-                PrintField(GPID, 11, 1, dv(0)("PersonsAccompanying").ToString, font, e, 50, intYStart + intYAdd * 8, 170, intYStart + intYAdd * 8, , , True, True)
+                PrintField(GPID, Fields.Accompany, 1, dv(0)("PersonsAccompanying").ToString, font, e, 50, intYStart + intYAdd * 8, 170, intYStart + intYAdd * 8, , , True, True)
                 'vehicle details
-                PrintField(GPID, 8, 1, dv(0)("VehicleDetails").ToString, font, e, 50, intYStart + intYAdd * 9, 115, intYStart + intYAdd * 9, , , True, True)
+                PrintField(GPID, Fields.Vehicle, 1, dv(0)("VehicleDetails").ToString, font, e, 50, intYStart + intYAdd * 9, 115, intYStart + intYAdd * 9, , , True, True)
                 'Material carrying
-                PrintField(GPID, 14, 1, dv(0)("Materialwithvisitor").ToString, font, e, 50, intYStart + intYAdd * 10, 165, intYStart + intYAdd * 10, , , True, True)
+                PrintField(GPID, Fields.Material, 1, dv(0)("Materialwithvisitor").ToString, font, e, 50, intYStart + intYAdd * 10, 165, intYStart + intYAdd * 10, , , True, True)
                 'Expected Duration
-                PrintField(GPID, 23, 1, dv(0)("ExpectedDuration").ToString, font, e, 50, intYStart + intYAdd * 11, 140, intYStart + intYAdd * 11, , , True, True)
+                PrintField(GPID, Fields.ExpDuration, 1, dv(0)("ExpectedDuration").ToString, font, e, 50, intYStart + intYAdd * 11, 140, intYStart + intYAdd * 11, , , True, True)
 
             Else
                 ' A missing transaction is only logged, without a message box, and execution
@@ -98,7 +98,7 @@ Partial Public Class clsGatePass
                     blnPrint = False
                 End If
                 'print name
-                PrintField(GPID, 12, 1, dv(i)("EmpFullName"), font, e, 77, intYStart + intYAdd * 15, XStart, 285, , , blnPrint, True)
+                PrintField(GPID, Fields.ToMeet, 1, dv(i)("EmpFullName"), font, e, 77, intYStart + intYAdd * 15, XStart, 285, , , blnPrint, True)
                 'print department
                 PrintField(GPID, 13, 1, dv(i)("CategoryName"), font, e, 77, intYStart + intYAdd * 16, XStart, 307, , , blnPrint, True)
 

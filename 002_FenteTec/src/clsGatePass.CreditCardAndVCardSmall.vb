@@ -93,33 +93,33 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(myDataView(0)("CompanyAddress").tostring, sfont, Brushes.Black, New RectangleF(StartXTkn + 54, StartYTkn + AuthSignHeight + 4, width - 108, 20), SF)
                 e.Graphics.DrawString("Visitor Pass", New Font("Arial", 7, FontStyle.Bold), Brushes.Black, StartXTkn + width - 70, StartYTkn + 2)
-                PrintField(GPID, 1, 1, myDataView(0)("TranID").tostring, sfont, e, StartXTkn + width - 70, StartYTkn + 1 * AuthSignHeight + 2, StartXTkn + width - 30, StartYTkn + 1 * AuthSignHeight + 2)
-                PrintField(GPID, 2, 1, myDataView(0)("TokenNo").tostring, sfont, e, StartXTkn + width - 70, StartYTkn + 2 * AuthSignHeight + 1, StartXTkn + width - 30, StartYTkn + 2 * AuthSignHeight + 1)
+                PrintField(GPID, Fields.GatePassNo, 1, myDataView(0)("TranID").tostring, sfont, e, StartXTkn + width - 70, StartYTkn + 1 * AuthSignHeight + 2, StartXTkn + width - 30, StartYTkn + 1 * AuthSignHeight + 2)
+                PrintField(GPID, Fields.TokenNo, 1, myDataView(0)("TokenNo").tostring, sfont, e, StartXTkn + width - 70, StartYTkn + 2 * AuthSignHeight + 1, StartXTkn + width - 30, StartYTkn + 2 * AuthSignHeight + 1)
 
                 ' This rule at y=40 closes the header; the body starts 2 pixels lower, at y=42.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), StartXTkn, StartYTkn + 40, StartXTkn + width, StartYTkn + 40)
                 dblMainY = StartYTkn + 40 + 2
                 PrintField(GPID, 4, 1, myDataView(0)("VisitorName").tostring & " / " & myDataView(0)("VisitorPhone").tostring, sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
-                PrintField(GPID, 5, 1, myDataView(0)("Organization").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
+                PrintField(GPID, Fields.Organization, 1, myDataView(0)("Organization").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
 
                 ' With dblMainY=42 and a row height of 12, this rule sits at y=66 and stops at
                 ' x=220, leaving room on the right for the photo.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), StartXTkn, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110, dblMainY + 2 * AuthSignHeight)
                 ' Next block starts at 66+2=68; its five rows fall at y=68, 80, 92, 104 and 116.
                 dblMainY = dblMainY + 2 * AuthSignHeight + 2
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
-                PrintField(GPID, 10, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
+                PrintField(GPID, Fields.ToMeet, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
+                PrintField(GPID, Fields.Purpose, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
                 MatWithVisitor = myDataView(0)("MaterialWithVisitor").tostring
                 PrintField(GPID, 14, 1, MatWithVisitor, sfont, e, StartXTkn + 1, dblMainY + 2 * AuthSignHeight, StartXTkn + 90, dblMainY + 2 * AuthSignHeight)
 
-                PrintField(GPID, 13, 1, myDataView(0)("Department"), sfont, e, StartXTkn + 1, dblMainY + 3 * AuthSignHeight, StartXTkn + 90, dblMainY + 3 * AuthSignHeight)
+                PrintField(GPID, Fields.Department, 1, myDataView(0)("Department"), sfont, e, StartXTkn + 1, dblMainY + 3 * AuthSignHeight, StartXTkn + 90, dblMainY + 3 * AuthSignHeight)
 
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + 1, dblMainY + 4 * AuthSignHeight, StartXTkn + 90, dblMainY + 4 * AuthSignHeight)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + 1, dblMainY + 4 * AuthSignHeight, StartXTkn + 90, dblMainY + 4 * AuthSignHeight)
 
                 ' Date and time are joined into one string before CDate parses it, so the parse
                 ' depends on both columns' formats; "hh:mm tt" gives a 12-hour time such as "02:05
                 ' PM".
-                PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm tt"), sfont, e, StartXTkn + 150, dblMainY + 4 * AuthSignHeight, StartXTkn + 180, dblMainY + 4 * AuthSignHeight)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm tt"), sfont, e, StartXTkn + 150, dblMainY + 4 * AuthSignHeight, StartXTkn + 180, dblMainY + 4 * AuthSignHeight)
                 If (Not IsDBNull(myDataView(0)("VisitorPhoto"))) Then
                     Dim byData() As Byte
                     Dim myStream As System.IO.MemoryStream
@@ -258,16 +258,16 @@ Partial Public Class clsGatePass
                 ' (organisation), both in 10-point bold.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), StartXTkn, StartYTkn + 25, StartXTkn + width - 110, StartYTkn + 25)
                 dblMainY = StartYTkn + 25 + 2
-                PrintField(GPID, 4, 1, myDataView(0)("VisitorName").tostring, New Font("Arial", 10, FontStyle.Bold), e, StartXTkn + 2, dblMainY, StartXTkn + 2, dblMainY, 0, 0, False)
-                PrintField(GPID, 5, 1, myDataView(0)("Organization").tostring, New Font("Arial", 10, FontStyle.Bold), e, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, 0, 0, False)
+                PrintField(GPID, Fields.PersonName, 1, myDataView(0)("VisitorName").tostring, New Font("Arial", 10, FontStyle.Bold), e, StartXTkn + 2, dblMainY, StartXTkn + 2, dblMainY, 0, 0, False)
+                PrintField(GPID, Fields.Organization, 1, myDataView(0)("Organization").tostring, New Font("Arial", 10, FontStyle.Bold), e, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, 0, 0, False)
 
                 ' Skips four rows, not two: 57+60+2 = 119 is where the host row starts.
                 dblMainY = dblMainY + 4 * AuthSignHeight + 2
 
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 2, dblMainY, StartXTkn + 100, dblMainY)
+                PrintField(GPID, Fields.ToMeet, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 2, dblMainY, StartXTkn + 100, dblMainY)
                 ' Purpose gets a box 110 wide (350-110-30-100) and two rows high (30) so longer
                 ' text can wrap before the date rows.
-                PrintField(GPID, 10, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, StartXTkn + 100, dblMainY + 1 * AuthSignHeight, width - 110 - StartXTkn - 100, 2 * AuthSignHeight)
+                PrintField(GPID, Fields.Purpose, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 2, dblMainY + 1 * AuthSignHeight, StartXTkn + 100, dblMainY + 1 * AuthSignHeight, width - 110 - StartXTkn - 100, 2 * AuthSignHeight)
 
                 If (Not IsDBNull(myDataView(0)("VisitorPhoto"))) Then
                     Dim byData() As Byte
@@ -284,9 +284,9 @@ Partial Public Class clsGatePass
 
 
                 ' Date at y = 119+30 = 149 and time at 164, both right of the divider.
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 2 * AuthSignHeight)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 2 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 2 * AuthSignHeight)
 
-                PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm tt"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 3 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 3 * AuthSignHeight)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "hh:mm tt"), sfont, e, StartXTkn + width - 110 + 5, dblMainY + 3 * AuthSignHeight, StartXTkn + width - 110 + 40, dblMainY + 3 * AuthSignHeight)
 
                 ' Full-width rule at y = 119+60 = 179; the company block starts at 184.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), StartXTkn, dblMainY + 4 * AuthSignHeight, StartXTkn + width, dblMainY + 4 * AuthSignHeight)

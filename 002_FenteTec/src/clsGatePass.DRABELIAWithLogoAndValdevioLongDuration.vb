@@ -111,12 +111,12 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0)
                 ' Shows the ID unpadded: GatepassID 42 with IssuedPassNo 3 gives "P42 - 3", while
                 ' the barcode below pads the same ID to five digits.
-                PrintField(FormatId, 1, 1, "P" & dvTempData(0)("GatepassID").ToString & " - " & dvTempData(0)("IssuedPassNo").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & dvTempData(0)("GatepassID").ToString & " - " & dvTempData(0)("IssuedPassNo").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 210, row0)
                 ' CDate throws on a null IssDate, which sends control to the Catch block, so the
                 ' rest of the pass is not drawn and the error is logged.
-                PrintField(FormatId, 3, 1, Format(CDate(dvTempData(0)("IssDate")), "dd/MM/yyyy"), New Font(FieldFont, FontStyle.Bold), e, marginLeft + 160, row0, marginLeft + 215, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(dvTempData(0)("IssDate")), "dd/MM/yyyy"), New Font(FieldFont, FontStyle.Bold), e, marginLeft + 160, row0, marginLeft + 215, row0, 0, 0, True, False, 0, 0)
 
                 ' The separator is at y 65, one Rectheight under the pass-number row; the visitor
                 ' block then starts three units lower, at 68.
@@ -125,7 +125,7 @@ Partial Public Class clsGatePass
                 'Print "VisitorName" & Photo
                 row0 = row0 + (1 * Rectheight) + 3
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0)
-                PrintField(FormatId, 4, 4, dvTempData(0)("VisitorName").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, dvTempData(0)("VisitorName").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 125, 12, True, False, 0, 0)
 
                 ' Without a photo nothing fills the right-hand area, and the rows keep their
                 ' positions.
@@ -146,7 +146,7 @@ Partial Public Class clsGatePass
 
                 'Print Organization
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (1 * Rectheight))
-                PrintField(FormatId, 5, 4, dvTempData(0)("Organization").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, dvTempData(0)("Organization").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 125, 12, True, False, 0, 0)
 
                 'Print Address
                 Dim strComma As String = ""
@@ -157,16 +157,16 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (2 * Rectheight))
                 ' The address gets a 125 by 55 area starting at y 98, so wrapped lines can run
                 ' down to y 153, which is where the phone row begins.
-                PrintField(FormatId, 6, 4, dvTempData(0)("Address").ToString & strComma & dvTempData(0)("City").ToString, FieldFont, e, marginLeft + 2, row0 + (2 * Rectheight), marginLeft + 100, row0 + (2 * Rectheight), 125, 55, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, dvTempData(0)("Address").ToString & strComma & dvTempData(0)("City").ToString, FieldFont, e, marginLeft + 2, row0 + (2 * Rectheight), marginLeft + 100, row0 + (2 * Rectheight), 125, 55, True, False, 0, 0)
 
                 'Print Phone
                 row0 = row0 + (3 * Rectheight) + 40
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0)
-                PrintField(FormatId, 7, 1, dvTempData(0)("ExtCompanyPhone").ToString, FieldFont, e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Telephone, 1, dvTempData(0)("ExtCompanyPhone").ToString, FieldFont, e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
 
                 'Print VisitType
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (1 * Rectheight))
-                PrintField(FormatId, 9, 1, dvTempData(0)("VisitType").ToString, FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.VisitType, 1, dvTempData(0)("VisitType").ToString, FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 0, 0, True, False, 0, 0)
 
                 'Display the Upper Line
                 e.Graphics.DrawLine(New Pen(Brushes.Black), marginLeft + 1, row0 + (2 * Rectheight), marginLeft + DW, row0 + (2 * Rectheight))
@@ -176,13 +176,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0)
                 ' EmpToMeet is passed through ToString and Department as the raw column value.
                 ' Department cannot be null here because the query wraps it in Isnull.
-                PrintField(FormatId, 12, 1, dvTempData(0)("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, dvTempData(0)("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Bold), e, marginLeft + 2, row0, marginLeft + 100, row0, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (1 * Rectheight))
-                PrintField(FormatId, 13, 1, dvTempData(0)("Department"), FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, dvTempData(0)("Department"), FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 100, row0 + (1 * Rectheight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (2 * Rectheight))
-                PrintField(FormatId, 10, 1, dvTempData(0)("Purpose").ToString, FieldFont, e, marginLeft + 2, row0 + (2 * Rectheight), marginLeft + 100, row0 + (2 * Rectheight), 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, dvTempData(0)("Purpose").ToString, FieldFont, e, marginLeft + 2, row0 + (2 * Rectheight), marginLeft + 100, row0 + (2 * Rectheight), 0, 0, True, False, 0, 0)
 
                 ' The lower separator is at row0 + 60 = 246 and closes off the validity row.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), marginLeft + 1, row0 + (4 * Rectheight), marginLeft + DW, row0 + (4 * Rectheight))
@@ -201,7 +201,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FieldFont, Brushes.Black, marginLeft + 95, row0 + (1 * Rectheight) - 10)
                 ' row0 is 248 here, so the remarks row is drawn at 253, ten units above a full row
                 ' step, to fit the short gap before the separator at 272.
-                PrintField(FormatId, 36, 1, dvTempData(0)("Remarks").ToString, FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight) - 10, marginLeft + 100, row0 + (1 * Rectheight) - 10, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, dvTempData(0)("Remarks").ToString, FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight) - 10, marginLeft + 100, row0 + (1 * Rectheight) - 10, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), marginLeft + 1, row0 + (2 * Rectheight) - 6, marginLeft + DW, row0 + (2 * Rectheight) - 6)
 
@@ -324,11 +324,11 @@ Partial Public Class clsGatePass
 
                 'Print Visitor Name
                 PrintField(GPID, 4, 1, "Name ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 0, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 4, 1, ": " & dtTempData.Rows(0).Item("VisitorName").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 0, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " & dtTempData.Rows(0).Item("VisitorName").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 0, 0, 0, True, False, 0, 0)
 
                 'Print Organization
                 PrintField(GPID, 5, 1, "Organization ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 11.6, marginLeft + 10, row0 + 24, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 5, 1, ": " & dtTempData.Rows(0).Item("Organization").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 11.6, marginLeft + 130, row0 + 24, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, ": " & dtTempData.Rows(0).Item("Organization").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 11.6, marginLeft + 130, row0 + 24, 0, 0, True, False, 0, 0)
 
                 'Print Address
                 PrintField(GPID, 6, 1, "Address ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 48, 0, 0, True, False, 0, 0)
@@ -338,15 +338,15 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(": ", New Font(FieldFont, FontStyle.Regular), Brushes.Black, marginLeft + 130, row0 + 48)
                 ' The address area runs from y 146 to 196, so the next row is placed two slots
                 ' down, at row0 + 96 = 194, instead of at 170.
-                PrintField(GPID, 6, 4, dtTempData.Rows(0).Item("Address").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 10, row0 + 40, marginLeft + 138, row0 + 48, 200, 50, False, True, 0, 0)
+                PrintField(GPID, Fields.Address, 4, dtTempData.Rows(0).Item("Address").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 10, row0 + 40, marginLeft + 138, row0 + 48, 200, 50, False, True, 0, 0)
 
                 'Print Person to meet
                 PrintField(GPID, 12, 1, "Person visited ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 96, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 12, 1, ": " & dtTempData.Rows(0).Item("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 96, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, ": " & dtTempData.Rows(0).Item("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 96, 0, 0, True, False, 0, 0)
 
                 'Print Reason
                 PrintField(GPID, 10, 1, "Reason ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 120, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 10, 1, ": " & dtTempData.Rows(0).Item("Purpose").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 120, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ": " & dtTempData.Rows(0).Item("Purpose").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 120, 0, 0, True, False, 0, 0)
 
                 'Print Valid From
                 PrintField(GPID, 3, 1, "Valid From", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 144, 0, 0, True, False, 0, 0)

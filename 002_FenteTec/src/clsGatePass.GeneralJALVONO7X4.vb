@@ -120,13 +120,13 @@ Partial Public Class clsGatePass
                 ' colon at LeftX + 85 = 95, and values start at LeftX + 90 = 100.
                 StartYC = StartY + 45
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC)
-                PrintField(GPID, 1, 1, rsGPPrint.Item(0).Item("TranId").ToString, New Font(fntName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, rsGPPrint.Item(0).Item("TranId").ToString, New Font(fntName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
                 ' The date carries its own colon and is placed at x 220/275, further right on the
                 ' same row as the pass number.
-                PrintField(GPID, 3, 1, ": " & Format(CDate(rsGPPrint.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 160 + 50, StartYC, LeftX + 215 + 50, StartYC, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & Format(CDate(rsGPPrint.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 160 + 50, StartYC, LeftX + 215 + 50, StartYC, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined into one string and parsed with CDate. "HH"
                 ' is the 24-hour clock, so 14:30 prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(rsGPPrint.Item(0).Item("VisitDate") & " " & rsGPPrint.Item(0).Item("VisitTime")), "HH:mm"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 275 + 60, StartYC, LeftX + 275 + 60, StartYC, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(rsGPPrint.Item(0).Item("VisitDate") & " " & rsGPPrint.Item(0).Item("VisitTime")), "HH:mm"), New Font(fntGPName, FontStyle.Bold), e, LeftX + 275 + 60, StartYC, LeftX + 275 + 60, StartYC, 0, 0, False, True, 0, 0)
                 ' This separator spans the left half from x 5 to 385 at y 65 + 15 = 80. The next
                 ' row starts 3 pixels lower, at 83.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), LeftX - 5, StartYC + 1 * Space, LeftX + PageWidth + 15, StartYC + 1 * Space)
@@ -149,11 +149,11 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC)
                 ' The visitor name is drawn bold and passed a 170 x 12 box, narrower than the row
                 ' so it stays clear of the photo on the right.
-                PrintField(GPID, 4, 4, rsGPPrint.Item(0).Item("VisitorName").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 170, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, rsGPPrint.Item(0).Item("VisitorName").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 170, 12, True, False, 0, 0)
                 ' The count of accompanying persons is added beside the name at x 265 only when it
                 ' is above zero; 2 prints as "+2".
                 If rsGPPrint.Item(0).Item("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & rsGPPrint.Item(0).Item("PersonsAccompanying").ToString, fntGPName, e, LeftX + 2, StartYC, LeftX + 255, StartYC, 0, 0, False, False, 0, 0)
+                    PrintField(GPID, Fields.Accompany, 1, "+" & rsGPPrint.Item(0).Item("PersonsAccompanying").ToString, fntGPName, e, LeftX + 2, StartYC, LeftX + 255, StartYC, 0, 0, False, False, 0, 0)
                 End If
 
                 If IsDBNull(rsGPPrint.Item(0).Item("VisitorPhoto")) = False Then
@@ -171,7 +171,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 1 * Space)
                 ' Organisation goes one row below the name (y 116) with a 180 x 25 box. StartYC is
                 ' then moved to that row, so the address offsets that follow count from 116.
-                PrintField(GPID, 5, 4, rsGPPrint.Item(0).Item("Organization").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 180, 25, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, rsGPPrint.Item(0).Item("Organization").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 180, 25, True, False, 0, 0)
                 StartYC = StartYC + 1 * Space
                 Dim startadd As String = ""
                 ' A comma joins address and city only when both are non-empty; otherwise a single
@@ -179,17 +179,17 @@ Partial Public Class clsGatePass
                 ' a blank city prints "Plot 4 ".
                 startadd = IIf(rsGPPrint.Item(0).Item("Address").ToString <> "" And rsGPPrint.Item(0).Item("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 2 * Space)
-                PrintField(GPID, 6, 4, rsGPPrint.Item(0).Item("Address").ToString & startadd & rsGPPrint.Item(0).Item("City").ToString, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 180, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, rsGPPrint.Item(0).Item("Address").ToString & startadd & rsGPPrint.Item(0).Item("City").ToString, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 180, 40, True, False, 0, 0)
                 ' The address is drawn at 116 + 30 = 146 in a 40-pixel-tall box, so the phone row
                 ' lands at 146 + 40 = 186.
                 StartYC = StartYC + 2 * Space + 40
 
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC)
-                PrintField(GPID, 7, 1, rsGPPrint.Item(0).Item("VisitorPhone").ToString, fntGPName, e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, rsGPPrint.Item(0).Item("VisitorPhone").ToString, fntGPName, e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Vehicle No", fntGPName, Brushes.Black, LeftX + 2, StartYC + 1 * Space)
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 1 * Space)
-                PrintField(GPID, 8, 1, ((rsGPPrint.Item(0).Item("VehicleDetails").ToString)), fntGPName, e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, ((rsGPPrint.Item(0).Item("VehicleDetails").ToString)), fntGPName, e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("Material ", fntGPName, Brushes.Black, LeftX + 2, StartYC + 2 * Space)
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 2 * Space)
@@ -211,20 +211,20 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC)
                 ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
-                PrintField(GPID, 12, 4, rsGPPrint.Item(0).Item("EmpToMeet").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 4, rsGPPrint.Item(0).Item("EmpToMeet").ToString, New Font(fntGPName, FontStyle.Bold), e, LeftX + 2, StartYC, LeftX + 90, StartYC, 0, 0, True, False, 0, 0)
                 ' Because the query ISNULLs MeetingLocation to '', this comparison is false when
                 ' no location is set. Otherwise " at <location>" is drawn at x 230 in a 140 x 15
                 ' box on the host row.
                 If rsGPPrint.Item(0).Item("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & rsGPPrint.Item(0).Item("MeetingLocation"), New Font(fntGPName, FontStyle.Regular), e, LeftX + 2, StartYC, LeftX + 90 + 130, StartYC, 140, 15, False, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & rsGPPrint.Item(0).Item("MeetingLocation"), New Font(fntGPName, FontStyle.Regular), e, LeftX + 2, StartYC, LeftX + 90 + 130, StartYC, 140, 15, False, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 1 * Space)
-                PrintField(GPID, 13, 1, rsGPPrint.Item(0).Item("Department"), fntGPName, e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, rsGPPrint.Item(0).Item("Department"), fntGPName, e, LeftX + 2, StartYC + 1 * Space, LeftX + 90, StartYC + 1 * Space, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Purpose of visit", fntGPName, Brushes.Black, LeftX + 2, StartYC + 2 * Space)
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 2 * Space)
-                PrintField(GPID, 10, 1, rsGPPrint.Item(0).Item("Purpose").ToString, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, rsGPPrint.Item(0).Item("Purpose").ToString, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
 
                 ' The third separator falls at 249 + 45 = 294. The two steps below then skip to
                 ' 322, leaving blank space above the signature captions for signing.

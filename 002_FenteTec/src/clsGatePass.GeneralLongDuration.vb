@@ -102,12 +102,12 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel)
                 ' The header pass number is unpadded, "P" + GatepassID + " - " + IssuedPassNo. For
                 ' example, 42 and 3 give "P42 - 3".
-                PrintField(FormatId, 1, 1, "P" & oRecordSet(0)("GatepassID").ToString & " - " & oRecordSet(0)("IssuedPassNo").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & oRecordSet(0)("GatepassID").ToString & " - " & oRecordSet(0)("IssuedPassNo").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 210, Ylevel)
                 ' Issue date on the same row, second column: colon at x = 220, value at x = 225.
                 ' CDate throws on a DBNull IssDate, sending control to the Catch block.
-                PrintField(FormatId, 3, 1, Format(CDate(oRecordSet(0)("IssDate")), "dd/MM/yyyy"), New Font(font4, FontStyle.Bold), e, left + 160, Ylevel, left + 215, Ylevel, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(oRecordSet(0)("IssDate")), "dd/MM/yyyy"), New Font(font4, FontStyle.Bold), e, left + 160, Ylevel, left + 215, Ylevel, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), left - 5, Ylevel + (1 * PLheight), left + width_1 + 15, Ylevel + (1 * PLheight))
 
                 ' Visitor block starts at 65 + 15 + 3 = 83, just below the rule drawn at y = 80.
@@ -116,7 +116,7 @@ Partial Public Class clsGatePass
                 ' Name, organisation and address values get 125-wide boxes starting at x = 100,
                 ' ending at 225. That is just left of the photo, whose x is 10 + 320 - 100 - 1 =
                 ' 229.
-                PrintField(FormatId, 4, 4, oRecordSet(0)("VisitorName").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, oRecordSet(0)("VisitorName").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 125, 12, True, False, 0, 0)
                 ' The photo is optional. It is drawn 100x100 from y = 85, so it reaches y = 185
                 ' and sits beside the name, organisation, address and phone rows.
                 If Not IsDBNull(oRecordSet(0)("VisitorPhoto")) Then
@@ -129,7 +129,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (1 * PLheight))
-                PrintField(FormatId, 5, 4, oRecordSet(0)("Organization").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, oRecordSet(0)("Organization").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 125, 12, True, False, 0, 0)
 
                 Dim strAdd As String = ""
                 ' The comma separator is used only when both Address and City are non-empty.
@@ -140,7 +140,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (2 * PLheight))
                 ' The address box is 50 high, letting a long address wrap over several lines. That
                 ' is why the next block jumps an extra 40.
-                PrintField(FormatId, 6, 4, oRecordSet(0)("Address").ToString + strAdd + oRecordSet(0)("City").ToString, font4, e, left + 2, Ylevel + (2 * PLheight), left + 90, Ylevel + (2 * PLheight), 125, 50, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, oRecordSet(0)("Address").ToString + strAdd + oRecordSet(0)("City").ToString, font4, e, left + 2, Ylevel + (2 * PLheight), left + 90, Ylevel + (2 * PLheight), 125, 50, True, False, 0, 0)
 
                 ' Ylevel = 83 + 45 + 40 = 168, below the wrapped address.
                 Ylevel = Ylevel + (3 * PLheight) + 40
@@ -149,9 +149,9 @@ Partial Public Class clsGatePass
                 ' customer prints the company's phone here; all others print the visitor's own
                 ' phone.
                 If CALVAVEXLib.CustomerCompName.ToLower = "pelbetra" Then
-                    PrintField(FormatId, 7, 1, oRecordSet(0)("ExtCompanyPhone").ToString, font4, e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, oRecordSet(0)("ExtCompanyPhone").ToString, font4, e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
                 Else
-                    PrintField(FormatId, 7, 1, oRecordSet(0)("VisitorPhone").ToString, font4, e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, oRecordSet(0)("VisitorPhone").ToString, font4, e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString("ID Proof", font4, Brushes.Black, left + 2, Ylevel + (1 * PLheight))
@@ -171,13 +171,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel)
                 ' Host name at 201, department at 216 and purpose at 231, all in the same
                 ' label/value columns.
-                PrintField(FormatId, 12, 1, oRecordSet(0)("EmpToMeet").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, oRecordSet(0)("EmpToMeet").ToString, New Font(font4, FontStyle.Bold), e, left + 2, Ylevel, left + 90, Ylevel, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (1 * PLheight))
-                PrintField(FormatId, 13, 1, oRecordSet(0)("Department"), font4, e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, oRecordSet(0)("Department"), font4, e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (2 * PLheight))
-                PrintField(FormatId, 10, 1, oRecordSet(0)("Purpose").ToString, font4, e, left + 2, Ylevel + (2 * PLheight), left + 90, Ylevel + (2 * PLheight), 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, oRecordSet(0)("Purpose").ToString, font4, e, left + 2, Ylevel + (2 * PLheight), left + 90, Ylevel + (2 * PLheight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", font4, Brushes.Black, left + 2, Ylevel + (3 * PLheight))
                 e.Graphics.DrawString(":", font4, Brushes.Black, left + 85, Ylevel + (3 * PLheight))

@@ -126,25 +126,25 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 ' is drawn at x = 95, and the value goes at x = 100.
                 PrintY = TopMargin + 45
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
-                PrintField(GPID, 1, 1, ds.Item(0)("TranId").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, ds.Item(0)("TranId").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 210, PrintY)
-                PrintField(GPID, 3, 1, Format((CDate(ds.Item(0)("VisitDate"))), "dd/MM/yyyy"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 160, PrintY, LeftMargin + 215, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format((CDate(ds.Item(0)("VisitDate"))), "dd/MM/yyyy"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 160, PrintY, LeftMargin + 215, PrintY, 0, 0, True, False, 0, 0)
 
                 ' The date and time are joined into one string before CDate, so both parts must
                 ' together form a parseable date. "HH" is a 24-hour clock, so a 14:30 visit prints
                 ' as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds.Item(0)("VisitDate") & " " & ds.Item(0)("VisitTime")), "HH:mm"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 275, PrintY, LeftMargin + 275, PrintY, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(ds.Item(0)("VisitDate") & " " & ds.Item(0)("VisitTime")), "HH:mm"), New Font(fnt8, FontStyle.Bold), e, LeftMargin + 275, PrintY, LeftMargin + 275, PrintY, 0, 0, False, True, 0, 0)
 
                 ' Separator at y = 65 + 15 = 80, spanning x = 5 to 345, which is the divider.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin - 5, PrintY + (1 * MoveSpace), LeftMargin + rWidth + 15, PrintY + (1 * MoveSpace))
                 PrintY = PrintY + (1 * MoveSpace) + 3
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
-                PrintField(GPID, 4, 4, ds.Item(0)("VisitorName").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, ds.Item(0)("VisitorName").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 125, 12, True, False, 0, 0)
                 ' The column is compared late-bound without a null check, so a NULL count raises
                 ' an exception that the Catch logs. A count of 2 prints "+2" at x = 225 on the
                 ' visitor-name row.
                 If ds.Item(0)("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & ds.Item(0)("PersonsAccompanying").ToString, fnt8, e, LeftMargin + 2, PrintY, LeftMargin + 215, PrintY, 0, 0, False, False, 0, 0)
+                    PrintField(GPID, Fields.Accompany, 1, "+" & ds.Item(0)("PersonsAccompanying").ToString, fnt8, e, LeftMargin + 2, PrintY, LeftMargin + 215, PrintY, 0, 0, False, False, 0, 0)
                 End If
 
                 If Not IsDBNull(ds.Item(0)("VisitorPhoto")) Then
@@ -161,7 +161,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 End If
 
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (1 * MoveSpace))
-                PrintField(GPID, 5, 4, ds.Item(0)("Organization").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, ds.Item(0)("Organization").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 125, 12, True, False, 0, 0)
 
                 Dim strComma As String = ""
 
@@ -171,17 +171,17 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (2 * MoveSpace))
                 ' The address gets a 125×40 box starting two pitches down at y = 113. This is why
                 ' the next block starts 40 lower instead of one pitch lower.
-                PrintField(GPID, 6, 4, ds.Item(0)("Address").ToString & strComma & ds.Item(0)("City").ToString, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, ds.Item(0)("Address").ToString & strComma & ds.Item(0)("City").ToString, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 125, 40, True, False, 0, 0)
 
 
                 ' 83 + 30 + 40 = 153, which is the bottom of the address box. Phone, vehicle,
                 ' material and ID proof then take y = 153, 168, 183 and 198.
                 PrintY = PrintY + (2 * MoveSpace) + 40
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
-                PrintField(GPID, 7, 1, ds.Item(0)("VisitorPhone").ToString, fnt8, e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, ds.Item(0)("VisitorPhone").ToString, fnt8, e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString("Vehicle No", fnt8, Brushes.Black, LeftMargin + 2, PrintY + (1 * MoveSpace))
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (1 * MoveSpace))
-                PrintField(GPID, 8, 1, ds.Item(0)("VehicleDetails").ToString, fnt8, e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, ds.Item(0)("VehicleDetails").ToString, fnt8, e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("Material ", fnt8, Brushes.Black, LeftMargin + 2, PrintY + (2 * MoveSpace))
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (2 * MoveSpace))
 
@@ -204,21 +204,21 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 PrintY = PrintY + (4 * MoveSpace) + 3
 
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY)
-                PrintField(GPID, 12, 4, ds.Item(0)("EmpToMeet").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 4, ds.Item(0)("EmpToMeet").ToString, New Font(fnt8, FontStyle.Bold), e, LeftMargin + 2, PrintY, LeftMargin + 90, PrintY, 0, 0, True, False, 0, 0)
 
                 'meeting location
                 If ds.Item(0)("MeetingLocation") <> "" Then
                     ' Printed only when a location exists; ISNULL in the query turns a missing one
                     ' into "". The text is placed to the right of the host name at x = 230 in a
                     ' 105×15 box.
-                    PrintField(GPID, 35, 4, " at " & ds.Item(0)("MeetingLocation"), New Font(fnt8, FontStyle.Regular), e, LeftMargin + 2, PrintY, LeftMargin + 220, PrintY, 105, 15, False, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & ds.Item(0)("MeetingLocation"), New Font(fnt8, FontStyle.Regular), e, LeftMargin + 2, PrintY, LeftMargin + 220, PrintY, 105, 15, False, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (1 * MoveSpace))
-                PrintField(GPID, 13, 1, ds.Item(0)("Department"), fnt8, e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, ds.Item(0)("Department"), fnt8, e, LeftMargin + 2, PrintY + (1 * MoveSpace), LeftMargin + 90, PrintY + (1 * MoveSpace), 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString("Purpose of visit", fnt8, Brushes.Black, LeftMargin + 2, PrintY + (2 * MoveSpace))
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (2 * MoveSpace))
-                PrintField(GPID, 10, 1, ds.Item(0)("Purpose").ToString, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ds.Item(0)("Purpose").ToString, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
 
 
                 ' Separator at 216 + 45 = 261. The next two steps move PrintY to 264 and then 289,

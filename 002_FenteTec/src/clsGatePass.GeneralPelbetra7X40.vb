@@ -145,16 +145,16 @@ Partial Public Class clsGatePass
                 ' The colon is drawn at Left+85 and the value at Left+90 just after it, while the
                 ' first coordinate pair passed to PrintField is the label's left-margin position.
                 ' The same layout repeats for each row below.
-                PrintField(GPID, 1, 1, rdo(0)("TranId").ToString, BoldPrintFont, e, Left + 2, Visitor_Top, Left + 90, Visitor_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, rdo(0)("TranId").ToString, BoldPrintFont, e, Left + 2, Visitor_Top, Left + 90, Visitor_Top, 0, 0, True, False, 0, 0)
 
                 '2. Date----------------------------------------------------------------------------------------------
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 210, Visitor_Top)
                 ' CDate throws if VisitDate is DBNull, which lands in the Catch. The time call
                 ' after this joins the VisitDate and VisitTime text before parsing. Its "HH"
                 ' pattern is a 24-hour clock, so 14:05 prints as 14:05.
-                PrintField(GPID, 3, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy"), BoldPrintFont, e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(rdo(0)("VisitDate")), "dd/MM/yyyy"), BoldPrintFont, e, Left + 160, Visitor_Top, Left + 215, Visitor_Top, 0, 0, True, False, 0, 0)
                 '3. Time----------------------------------------------------------------------------------------------
-                PrintField(GPID, 20, 1, Format(CDate(rdo(0)("VisitDate") & " " & rdo(0)("VisitTime")), "HH:mm"), BoldPrintFont, _
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(rdo(0)("VisitDate") & " " & rdo(0)("VisitTime")), "HH:mm"), BoldPrintFont, _
                 e, Left + 275, Visitor_Top, Left + 275, Visitor_Top, 0, 0, False, True, 0, 0)
 
 
@@ -170,12 +170,12 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top)
                 ' Name and organization get a 125×12 box, which leaves horizontal room for the
                 ' photo on the right.
-                PrintField(GPID, 4, 4, rdo(0)("VisitorName").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, rdo(0)("VisitorName").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 125, 12, True, False, 0, 0)
 
                 ' A count above zero prints as a suffix such as "+2" at Left+215, on the same row
                 ' as the visitor name.
                 If (rdo(0)("PersonsAccompanying") > 0) Then
-                    PrintField(GPID, 11, 1, "+" & rdo(0)("PersonsAccompanying").ToString, LinePrintFont, e, Left + 2, Text_Top, Left + 215, Text_Top, 0, 0, False, False, 0, 0)
+                    PrintField(GPID, Fields.Accompany, 1, "+" & rdo(0)("PersonsAccompanying").ToString, LinePrintFont, e, Left + 2, Text_Top, Left + 215, Text_Top, 0, 0, False, False, 0, 0)
                 End If
 
                 ' The photo is optional. The stream is closed only after PrintField returns,
@@ -193,7 +193,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (1 * VerticalGap))
                 ' The organization row is one gap below the name, on the same rows as the photo to
                 ' its right.
-                PrintField(GPID, 5, 4, rdo(0)("Organization").ToString, BoldPrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, rdo(0)("Organization").ToString, BoldPrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 125, 12, True, False, 0, 0)
                 'Address
                 Dim strSeperatorForAddCityComp As String
                 strSeperatorForAddCityComp = ""
@@ -205,20 +205,20 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (2 * VerticalGap))
                 ' The address box is 40 high, so a long address can wrap onto several lines before
                 ' the phone row.
-                PrintField(GPID, 6, 4, rdo(0)("Address").ToString & strSeperatorForAddCityComp & rdo(0)("City").ToString, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, rdo(0)("Address").ToString & strSeperatorForAddCityComp & rdo(0)("City").ToString, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 125, 40, True, False, 0, 0)
                 ' The cursor skips two rows plus the 40-high address box: 83 + 30 + 40 = 153.
                 Text_Top = Text_Top + (2 * VerticalGap) + 40
 
                 'Phone
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top)
-                PrintField(GPID, 7, 1, rdo(0)("VisitorPhone").ToString, LinePrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, rdo(0)("VisitorPhone").ToString, LinePrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
 
                 'Vehicle
                 e.Graphics.DrawString("Vehicle No", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (1 * VerticalGap))
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (1 * VerticalGap))
                 ' Vehicle, material and ID rows draw their own labels here, and the visitor-detail
                 ' section ends at the rule four rows down.
-                PrintField(GPID, 8, 1, rdo(0)("VehicleDetails").ToString, LinePrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, rdo(0)("VehicleDetails").ToString, LinePrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 0, 0, False, False, 0, 0)
 
                 'Material
                 e.Graphics.DrawString("Material ", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (2 * VerticalGap))
@@ -247,23 +247,23 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top)
                 ' EmpToMeet is passed through ToString, so a DBNull value from the left join
                 ' prints as an empty name.
-                PrintField(GPID, 12, 4, rdo(0)("EmpToMeet").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 4, rdo(0)("EmpToMeet").ToString, BoldPrintFont, e, Left + 2, Text_Top, Left + 90, Text_Top, 0, 0, True, False, 0, 0)
 
                 ' MeetingLocation is never DBNull because of the query's Isnull, so the comparison
                 ' with "" decides whether " at <location>" prints beside the host.
                 If rdo(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & rdo(0)("MeetingLocation"), LinePrintFont, e, Left + 2, Text_Top, Left + 220, Text_Top, 105, 15, False, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & rdo(0)("MeetingLocation"), LinePrintFont, e, Left + 2, Text_Top, Left + 220, Text_Top, 105, 15, False, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (1 * VerticalGap))
                 ' Department comes through Isnull, so an unknown department prints as an empty
                 ' value rather than failing.
-                PrintField(GPID, 13, 1, rdo(0)("Department"), LinePrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, rdo(0)("Department"), LinePrintFont, e, Left + 2, Text_Top + (1 * VerticalGap), Left + 90, Text_Top + (1 * VerticalGap), 0, 0, True, False, 0, 0)
                 '10. PurposeTo
                 e.Graphics.DrawString("Purpose of visit", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (2 * VerticalGap))
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (2 * VerticalGap))
 
-                PrintField(GPID, 10, 1, rdo(0)("Purpose").ToString, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, rdo(0)("Purpose").ToString, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawLine(BlackPen, Left - 5, Text_Top + (3 * VerticalGap), Left + Width + 15, Text_Top + (3 * VerticalGap))
 

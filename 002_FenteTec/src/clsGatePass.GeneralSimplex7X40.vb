@@ -131,29 +131,29 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z - 15)
 
                 '/////////Print PassID
-                PrintField(GPID, 1, 1, DtView(0).Item("TranId").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
+                PrintField(GPID, Fields.GatePassNo, 1, DtView(0).Item("TranId").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
                 z - 15, x + 90, z - 15, 0, 0, True, False, 0, 0)
 
                 ' The colon for the date field, whose label starts at x + 160.
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 210, z - 15)
 
                 '/////////Print Pass Date
-                PrintField(GPID, 3, 1, Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(Labelfont, FontStyle.Bold), e, x + 160, _
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(DtView(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(Labelfont, FontStyle.Bold), e, x + 160, _
                 z - 15, x + 215, z - 15, 0, 0, True, False, 0, 0)
 
                 ' VisitDate and VisitTime are joined into one string, parsed with CDate and shown
                 ' in 12-hour form with AM or PM, for example "02:30 PM".
-                PrintField(GPID, 20, 1, Format(CDate(DtView(0).Item("VisitDate") & " " & DtView(0).Item("VisitTime")), "hh:mm tt"), New Font(Labelfont, FontStyle.Bold), e, x + 275, _
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(DtView(0).Item("VisitDate") & " " & DtView(0).Item("VisitTime")), "hh:mm tt"), New Font(Labelfont, FontStyle.Bold), e, x + 275, _
                 z - 15, x + 275, z - 15, 0, 0, False, True, 0, 0)
 
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z)
                 ' The visit type is cut to 9 characters so it stays left of the "Pass Validity"
                 ' label at x + 142.
                 If DtView(0).Item("VisitType").ToString.Length > 9 Then
-                    PrintField(GPID, 9, 1, DtView(0).Item("VisitType").ToString.Substring(0, 9), Labelfont, e, x + 2, _
+                    PrintField(GPID, Fields.VisitType, 1, DtView(0).Item("VisitType").ToString.Substring(0, 9), Labelfont, e, x + 2, _
                                     z, x + 90, z, 0, 0, True, False, 0, 0)
                 Else
-                    PrintField(GPID, 9, 1, DtView(0).Item("VisitType").ToString, Labelfont, e, x + 2, _
+                    PrintField(GPID, Fields.VisitType, 1, DtView(0).Item("VisitType").ToString, Labelfont, e, x + 2, _
                                     z, x + 90, z, 0, 0, True, False, 0, 0)
                 End If
 
@@ -178,12 +178,12 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z)
                 ' The name field is given a 125 by 12 box from x + 90 = 100. It ends at 225, just
                 ' left of the photo at 234.
-                PrintField(GPID, 4, 4, DtView(0).Item("VisitorName").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
+                PrintField(GPID, Fields.PersonName, 4, DtView(0).Item("VisitorName").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
                 z, x + 90, z, 125, 12, True, False, 0, 0)
                 'print number of persons
 
                 If DtView(0).Item("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & DtView(0).Item("PersonsAccompanying").ToString, Labelfont, e, x + 2, _
+                    PrintField(GPID, Fields.Accompany, 1, "+" & DtView(0).Item("PersonsAccompanying").ToString, Labelfont, e, x + 2, _
                     z, x + 215, z, 0, 0, False, False, 0, 0)
 
                 End If
@@ -204,7 +204,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 1 * q)
-                PrintField(GPID, 5, 4, DtView(0).Item("Organization").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
+                PrintField(GPID, Fields.Organization, 4, DtView(0).Item("Organization").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
                 z + 1 * q, x + 90, z + 1 * q, 125, 12, True, False, 0, 0)
                 Dim ss As String = ""
                 ' The comma goes in only when both parts are present. "A" and "B" print as "A, B",
@@ -213,7 +213,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 2 * q)
                 ' The address gets a 40-high box, about three lines at this font, on the row z +
                 ' 2q.
-                PrintField(GPID, 6, 4, DtView(0).Item("Address").ToString & _
+                PrintField(GPID, Fields.Address, 4, DtView(0).Item("Address").ToString & _
                  ss & _
                  DtView(0).Item("City").ToString, Labelfont, e, x + 2, _
                  z + 2 * q, x + 90, z + 2 * q, 125, 40, True, False, 0, 0)
@@ -221,13 +221,13 @@ Partial Public Class clsGatePass
                 ''////////Print Visitor Phone
                 z = z + 2 * q + 40
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z)
-                PrintField(GPID, 7, 1, DtView(0).Item("VisitorPhone").ToString, Labelfont, e, x + 2, _
+                PrintField(GPID, Fields.Telephone, 1, DtView(0).Item("VisitorPhone").ToString, Labelfont, e, x + 2, _
                 z, x + 90, z, 0, 0, True, False, 0, 0)
 
                 ''////////Print Visitor Vehicle Details
                 e.Graphics.DrawString("Vehicle No", Labelfont, Brushes.Black, x + 2, z + 1 * q)
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 1 * q)
-                PrintField(GPID, 8, 1, DtView(0).Item("VehicleDetails").ToString, Labelfont, e, x + 2, _
+                PrintField(GPID, Fields.Vehicle, 1, DtView(0).Item("VehicleDetails").ToString, Labelfont, e, x + 2, _
                     z + 1 * q, x + 90, z + 1 * q, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("Material ", Labelfont, Brushes.Black, x + 2, z + 2 * q)
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 2 * q)
@@ -250,22 +250,22 @@ Partial Public Class clsGatePass
                 '/////////Draw Employee to meet and details
                 z = z + (4 * q) + 3
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z)
-                PrintField(GPID, 12, 4, DtView(0).Item("EmpToMeet").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
+                PrintField(GPID, Fields.ToMeet, 4, DtView(0).Item("EmpToMeet").ToString, New Font(Labelfont, FontStyle.Bold), e, x + 2, _
                     z, x + 90, z, 0, 0, True, False, 0, 0)
 
 
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 1 * q)
-                PrintField(GPID, 13, 1, DtView(0).Item("Department"), Labelfont, e, x + 2, _
+                PrintField(GPID, Fields.Department, 1, DtView(0).Item("Department"), Labelfont, e, x + 2, _
                     z + 1 * q, x + 90, z + 1 * q, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString("Purpose of visit", Labelfont, Brushes.Black, x + 2, z + 2 * q)
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 2 * q)
                 ' The purpose is cut to 17 characters so it ends before the " At : " text drawn at
                 ' x + 205 on the same row.
                 If DtView(0).Item("Purpose").ToString.Length > 17 Then
-                    PrintField(GPID, 10, 1, DtView(0).Item("Purpose").ToString.Substring(0, 17), Labelfont, e, x + 2, _
+                    PrintField(GPID, Fields.Purpose, 1, DtView(0).Item("Purpose").ToString.Substring(0, 17), Labelfont, e, x + 2, _
                                            z + 2 * q, x + 90, z + 2 * q, 0, 0, False, False, 0, 0)
                 Else
-                    PrintField(GPID, 10, 1, DtView(0).Item("Purpose"), Labelfont, e, x + 2, _
+                    PrintField(GPID, Fields.Purpose, 1, DtView(0).Item("Purpose"), Labelfont, e, x + 2, _
                                            z + 2 * q, x + 90, z + 2 * q, 0, 0, False, False, 0, 0)
                 End If
                 ' A plain string comparison works here because the query turns a missing location

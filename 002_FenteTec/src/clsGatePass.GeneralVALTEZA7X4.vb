@@ -112,15 +112,15 @@ Partial Public Class clsGatePass
                 ' For rows handled by PrintField, only the colon is drawn here, at x 95.
                 ' PrintField receives x 12 and x 100 as its two positions.
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition) 'For Serial No
-                PrintField(GPID, 1, 1, DV(0)("TranId").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
+                PrintField(GPID, Fields.GatePassNo, 1, DV(0)("TranId").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
 
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 210, intTopPosition) 'For Date 
                 ' The date is printed as day/month/year, for example 05/03/2024 for 5 March.
-                PrintField(GPID, 3, 1, Format(CDate(DV(0)("VisitDate")), "dd/MM/yyyy"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 160, intTopPosition, intWidth + 215, intTopPosition, 0, 0, True)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(DV(0)("VisitDate")), "dd/MM/yyyy"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 160, intTopPosition, intWidth + 215, intTopPosition, 0, 0, True)
 
                 ' Date and time are joined and parsed together, then formatted with "HH:mm". That
                 ' is a 24-hour clock, so 14:30 prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(DV(0)("VisitDate") & " " & DV(0)("VisitTime")), "HH:mm"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 275, intTopPosition, intWidth + 275, intTopPosition, 0, 0, False, True)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(DV(0)("VisitDate") & " " & DV(0)("VisitTime")), "HH:mm"), New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 275, intTopPosition, intWidth + 275, intTopPosition, 0, 0, False, True)
 
                 ' The separator spans x 5 to 345 (10 + 320 + 15), matching the border and the
                 ' divider, at y 80.
@@ -135,12 +135,12 @@ Partial Public Class clsGatePass
 
                 intTopPosition = intTopPosition + (1 * intSpace)
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition)
-                PrintField(GPID, 4, 4, DV(0)("VisitorName").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 125, 12, True)
+                PrintField(GPID, Fields.PersonName, 4, DV(0)("VisitorName").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 125, 12, True)
 
                 ' The accompanying count is shown after the visitor name on the same row at x 225,
                 ' for example 2 becomes "+2". Nothing is drawn for zero.
                 If DV(0)("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & DV(0)("PersonsAccompanying").ToString, fntLabelFont, e, intWidth + 2, intTopPosition, intWidth + 215, intTopPosition, 0, 0)
+                    PrintField(GPID, Fields.Accompany, 1, "+" & DV(0)("PersonsAccompanying").ToString, fntLabelFont, e, intWidth + 2, intTopPosition, intWidth + 215, intTopPosition, 0, 0)
                 End If
 
 
@@ -160,7 +160,7 @@ Partial Public Class clsGatePass
 
 
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (1 * intSpace))
-                PrintField(GPID, 5, 4, DV(0)("Organization").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace), 125, 12, True)
+                PrintField(GPID, Fields.Organization, 4, DV(0)("Organization").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace), 125, 12, True)
 
                 Dim vcomma As String = ""
                 ' The separator is a comma only when both parts are non-empty. Address "A" with
@@ -169,17 +169,17 @@ Partial Public Class clsGatePass
                 vcomma = IIf(DV(0)("Address").ToString <> "" And DV(0)("City").ToString <> "", ", ", " ")
 
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (2 * intSpace))
-                PrintField(GPID, 6, 4, DV(0)("Address").ToString & vcomma & DV(0)("City").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace), 125, 40, True)
+                PrintField(GPID, Fields.Address, 4, DV(0)("Address").ToString & vcomma & DV(0)("City").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace), 125, 40, True)
 
                 ' The address box is 40 tall, so the phone row moves to 98 + 30 + 40 = 168 instead
                 ' of one row pitch down.
                 intTopPosition = intTopPosition + (2 * intSpace) + 40
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition)
-                PrintField(GPID, 7, 1, DV(0)("VisitorPhone").ToString, fntLabelFont, e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
+                PrintField(GPID, Fields.Telephone, 1, DV(0)("VisitorPhone").ToString, fntLabelFont, e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
 
                 e.Graphics.DrawString("Vehicle No", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (1 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (1 * intSpace))
-                PrintField(GPID, 8, 1, DV(0)("VehicleDetails").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace))
+                PrintField(GPID, Fields.Vehicle, 1, DV(0)("VehicleDetails").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace))
 
                 e.Graphics.DrawString("Material ", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (2 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (2 * intSpace))
@@ -201,21 +201,21 @@ Partial Public Class clsGatePass
 
                 intTopPosition = intTopPosition + (4 * intSpace) + 3
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition)
-                PrintField(GPID, 12, 4, DV(0)("EmpToMeet").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
+                PrintField(GPID, Fields.ToMeet, 4, DV(0)("EmpToMeet").ToString, New Font(fntLabelFont, FontStyle.Bold), e, intWidth + 2, intTopPosition, intWidth + 90, intTopPosition, 0, 0, True)
 
                 ' MeetingLocation is never DBNull because of the Isnull in the query. An empty
                 ' string suppresses the " at ..." suffix, which would otherwise sit at x 230 on
                 ' the host row.
                 If DV(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & DV(0)("MeetingLocation"), New Font(fntLabelFont, FontStyle.Regular), e, intWidth + 2, intTopPosition, intWidth + 220, intTopPosition, 105, 15)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & DV(0)("MeetingLocation"), New Font(fntLabelFont, FontStyle.Regular), e, intWidth + 2, intTopPosition, intWidth + 220, intTopPosition, 105, 15)
                 End If
 
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (1 * intSpace)) 'For Department Name
-                PrintField(GPID, 13, 1, DV(0)("Department"), fntLabelFont, e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace), 0, 0, True)
+                PrintField(GPID, Fields.Department, 1, DV(0)("Department"), fntLabelFont, e, intWidth + 2, intTopPosition + (1 * intSpace), intWidth + 90, intTopPosition + (1 * intSpace), 0, 0, True)
 
                 e.Graphics.DrawString("Purpose of visit", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (2 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (2 * intSpace))
-                PrintField(GPID, 10, 1, DV(0)("Purpose").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
+                PrintField(GPID, Fields.Purpose, 1, DV(0)("Purpose").ToString, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intWidth - 5, intTopPosition + (3 * intSpace), intWidth + intLabelWidth + 15, intTopPosition + (3 * intSpace))
 

@@ -118,32 +118,32 @@ Partial Public Class clsGatePass
 
                 ' Each value passes GPID with a field number and is prefixed with ": "; most
                 ' values are placed at x LM + 100 = 105, so they line up in one column.
-                PrintField(GPID, 1, 1, ": " & oDS.Rows(0).Item("TranId").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin - 15, LM + 100, HMargin - 15, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, ": " & oDS.Rows(0).Item("TranId").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin - 15, LM + 100, HMargin - 15, 0, 0, True, True, 0, 0)
                 ' Line at y = TM + 91 = 96 sits between the transaction number row and the date
                 ' row at 98.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LM, TM + 91, LM + PW - 30, TM + 91)
                 'Visit Date  & Time
-                PrintField(GPID, 3, 1, ": " & oDS.Rows(0).Item("VisitDate").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 0, LM + 100, HMargin + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & oDS.Rows(0).Item("VisitDate").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 0, LM + 100, HMargin + 0, 0, 0, True, True, 0, 0)
                 ' The in-time shares the date row, placed further right at x 235 and 295.
-                PrintField(GPID, 20, 1, ": " & oDS.Rows(0).Item("InTime").ToString(), New Font(myFont, FontStyle.Regular), e, LM + 230, HMargin + 0, LM + 290, HMargin + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, ": " & oDS.Rows(0).Item("InTime").ToString(), New Font(myFont, FontStyle.Regular), e, LM + 230, HMargin + 0, LM + 290, HMargin + 0, 0, 0, True, True, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LM, HMargin + 15, LM + PW - 30, HMargin + 15)
 
                 'Name   
                 PrintField(GPID, 4, 1, "Name ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 40, LM, HMargin + 17, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 4, 1, ": " & oDS.Rows(0).Item("VisitorName").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 34, LM + 100, HMargin + 17, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " & oDS.Rows(0).Item("VisitorName").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 34, LM + 100, HMargin + 17, 0, 0, False, True, 0, 0)
 
                 'Company
-                PrintField(GPID, 5, 1, ": " & oDS.Rows(0).Item("Organization").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 32, LM + 100, HMargin + 32, 190, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, ": " & oDS.Rows(0).Item("Organization").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 32, LM + 100, HMargin + 32, 190, 15, True, True, 0, 0)
 
                 'Address
                 PrintField(GPID, 6, 4, ": ", New Font(myFont, FontStyle.Regular), e, LM, HMargin + 51, LM + 100, HMargin + 48, 200, 34, True, True, 0, 0)
                 ' Drawn without a ": " prefix at x LM + 107 = 112, so it follows the colon from
                 ' the call above and wraps within a 180 by 30 box.
-                PrintField(GPID, 6, 4, oDS.Rows(0).Item("Address").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 48, LM + 107, HMargin + 48, 180, 30, False, True, 0, 0)
+                PrintField(GPID, Fields.Address, 4, oDS.Rows(0).Item("Address").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 48, LM + 107, HMargin + 48, 180, 30, False, True, 0, 0)
 
                 'City
-                PrintField(GPID, 37, 1, ": " & oDS.Rows(0).Item("City").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 78, LM + 100, HMargin + 78, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.City, 1, ": " & oDS.Rows(0).Item("City").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 78, LM + 100, HMargin + 78, 0, 0, True, True, 0, 0)
 
                 ' The photo is drawn only when the column is not null; a null photo leaves the
                 ' right side of the body blank.
@@ -160,33 +160,33 @@ Partial Public Class clsGatePass
                 End If
 
                 'Contact No
-                PrintField(GPID, 38, 1, ": " & oDS.Rows(0).Item("ContactNo").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 94, LM + 100, HMargin + 94, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.ContactNo, 1, ": " & oDS.Rows(0).Item("ContactNo").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 94, LM + 100, HMargin + 94, 0, 0, True, True, 0, 0)
 
                 'Person To Meet
-                PrintField(GPID, 12, 1, ": " & oDS.Rows(0).Item("EmpToMeet").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 110, LM + 100, HMargin + 110, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 13, 4, ": " & oDS.Rows(0).Item("Department").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 126, LM + 100, HMargin + 126, 120, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, ": " & oDS.Rows(0).Item("EmpToMeet").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 110, LM + 100, HMargin + 110, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Department, 4, ": " & oDS.Rows(0).Item("Department").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 126, LM + 100, HMargin + 126, 120, 15, True, True, 0, 0)
 
                 'Meeting Location
-                PrintField(GPID, 35, 1, ": " & oDS.Rows(0).Item("MeetingLocation").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 142, LM + 100, HMargin + 142, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.MeetingLocation, 1, ": " & oDS.Rows(0).Item("MeetingLocation").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 142, LM + 100, HMargin + 142, 0, 0, True, True, 0, 0)
 
                 ' Separator at y 256 closes the visitor and host block.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LM, HMargin + 158, LM + PW - 30, HMargin + 158)
 
                 'Expected Duration 
                 PrintField(GPID, 23, 1, "Expected Duration ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 168, LM, HMargin + 162, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 23, 1, ": " & oDS.Rows(0).Item("ExpectedDuration").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 120, LM + 100, HMargin + 162, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.ExpDuration, 1, ": " & oDS.Rows(0).Item("ExpectedDuration").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 120, LM + 100, HMargin + 162, 0, 0, False, True, 0, 0)
 
                 'Visiting Type
-                PrintField(GPID, 9, 1, ": " & oDS.Rows(0).Item("VisitType").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 179, LM + 100, HMargin + 179, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, ": " & oDS.Rows(0).Item("VisitType").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 179, LM + 100, HMargin + 179, 0, 0, True, True, 0, 0)
 
                 'Purpose Of Visit 
-                PrintField(GPID, 10, 1, ": " & oDS.Rows(0).Item("Purpose").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 196, LM + 100, HMargin + 196, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ": " & oDS.Rows(0).Item("Purpose").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 196, LM + 100, HMargin + 196, 0, 0, True, True, 0, 0)
 
                 'Material With Visitor
                 PrintField(GPID, 14, 1, "Equipment ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 202, LM, HMargin + 213, 0, 0, False, False, 0, 0)
                 ' Equipment text is given a 340 by 15 box, so it is cut to one line across nearly
                 ' the full width.
-                PrintField(GPID, 14, 4, ": " & oDS.Rows(0).Item("MaterialWithVisitor").ToString(), New Font(myFont, FontStyle.Regular), e, LM + 10, HMargin + 230, LM + 100, HMargin + 213, 340, 15, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, ": " & oDS.Rows(0).Item("MaterialWithVisitor").ToString(), New Font(myFont, FontStyle.Regular), e, LM + 10, HMargin + 230, LM + 100, HMargin + 213, 340, 15, False, True, 0, 0)
 
                 PrintField(GPID, 36, 1, "Remark", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 230, LM, HMargin + 230, 0, 0, False, False, 0, 0)
                 PrintField(GPID, 36, 1, ": " & oDS.Rows(0).Item("remarks").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 230, LM + 100, HMargin + 230, 0, 0, False, False, 0, 0)
@@ -205,7 +205,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Signature", New Font(myFont, FontStyle.Regular), Brushes.Black, LM, HMargin + 340)
                 ' The host's name is printed above the middle Signature caption at x 135, y 423,
                 ' so that column reads as the host's signature.
-                PrintField(GPID, 12, 1, oDS.Rows(0).Item("EmpToMeet").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 102, LM + 130, HMargin + 325, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, oDS.Rows(0).Item("EmpToMeet").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 102, LM + 130, HMargin + 325, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("Signature", New Font(myFont, FontStyle.Regular), Brushes.Black, LM + 130, HMargin + 340)
                 e.Graphics.DrawString("Security's", New Font(myFont, FontStyle.Regular), Brushes.Black, LM + 310, HMargin + 325)
                 e.Graphics.DrawString("Signature", New Font(myFont, FontStyle.Regular), Brushes.Black, LM + 310, HMargin + 340)

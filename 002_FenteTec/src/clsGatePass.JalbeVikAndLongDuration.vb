@@ -88,18 +88,18 @@ Partial Public Class clsGatePass
             If myDataView.Table.Rows.Count > 0 Then
                 ' The token number is drawn in the top band at y = 5 + 15 + 10 = 30, before the
                 ' first row of fields.
-                PrintField(GPID, 2, 1, myDataView(0)("TokenNo").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 225, intStartY + (1 * intLineHeight) + 10, intStartX + 285, intStartY + ((1) * intLineHeight) + 10, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, myDataView(0)("TokenNo").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 225, intStartY + (1 * intLineHeight) + 10, intStartX + 285, intStartY + ((1) * intLineHeight) + 10, 0, 0, True, False, 0, 0)
                 ' The first field row starts at y = 5 + 45 = 50, and its colons sit at x = 95 and
                 ' 210.
                 intLastY = intStartY + 45
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY)
-                PrintField(GPID, 1, 1, myDataView(0)("TranId").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, myDataView(0)("TranId").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 210, intLastY)
                 ' CDate throws if VisitDate is DBNull, and control then goes to the Catch.
-                PrintField(GPID, 3, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), New Font(MyFont, FontStyle.Bold), e, intStartX + 160, intLastY, intStartX + 215, intLastY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(myDataView(0)("VisitDate")), "dd/MM/yyyy"), New Font(MyFont, FontStyle.Bold), e, intStartX + 160, intLastY, intStartX + 215, intLastY, 0, 0, True, False, 0, 0)
                 ' The date and VisitTime are joined into one string and parsed again. "HH" gives a
                 ' 24-hour clock, so 14:30 prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "HH:mm"), New Font(MyFont, FontStyle.Bold), e, intStartX + 275, intLastY, intStartX + 275, intLastY, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(myDataView(0)("VisitDate") & " " & myDataView(0)("VisitTime")), "HH:mm"), New Font(MyFont, FontStyle.Bold), e, intStartX + 275, intLastY, intStartX + 275, intLastY, 0, 0, False, True, 0, 0)
                 ' This separator falls at 50 + 15 = 65.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intStartX, intLastY + (1 * intLineHeight), intStartX + intPageWidth, intLastY + (1 * intLineHeight))
 
@@ -107,7 +107,7 @@ Partial Public Class clsGatePass
                 ' The visitor band starts at 65 + 3 = 68.
                 intLastY = intLastY + (1 * intLineHeight) + 3
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY)
-                PrintField(GPID, 4, 4, myDataView(0)("VisitorName").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY, intStartX + 100, intLastY, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, myDataView(0)("VisitorName").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY, intStartX + 100, intLastY, 125, 12, True, False, 0, 0)
                 ' The photo is drawn only when the column holds bytes. It is decoded from memory
                 ' and placed at x = 340 - 100 - 1 = 239, leaving a 100 by 100 area on the right
                 ' side of the band.
@@ -126,7 +126,7 @@ Partial Public Class clsGatePass
 
                 End If
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (1 * intLineHeight))
-                PrintField(GPID, 5, 4, myDataView(0)("Organization").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, myDataView(0)("Organization").ToString(), New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 125, 12, True, False, 0, 0)
 
                 Dim strAddCity As String = ""
                 ' A comma goes between address and city only when both are non-empty, and
@@ -135,19 +135,19 @@ Partial Public Class clsGatePass
                 strAddCity = IIf(myDataView(0)("Address").ToString() <> "" And myDataView(0)("City").ToString() <> "", ", ", " ")
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (2 * intLineHeight))
-                PrintField(GPID, 6, 4, myDataView(0)("Address").ToString() & strAddCity & myDataView(0)("City").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, myDataView(0)("Address").ToString() & strAddCity & myDataView(0)("City").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 125, 40, True, False, 0, 0)
 
                 ' The address gets a 40-unit-high block, so the next band begins at 68 + 30 + 40 =
                 ' 138.
                 intLastY = intLastY + (2 * intLineHeight) + 40
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY)
-                PrintField(GPID, 7, 1, myDataView(0)("ExtCompanyPhone").ToString(), MyFont, e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, myDataView(0)("ExtCompanyPhone").ToString(), MyFont, e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (1 * intLineHeight))
-                PrintField(GPID, 8, 1, myDataView(0)("VehicleDetails").ToString(), MyFont, e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, myDataView(0)("VehicleDetails").ToString(), MyFont, e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (2 * intLineHeight))
-                PrintField(GPID, 9, 1, myDataView(0)("VisitType").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, myDataView(0)("VisitType").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 0, 0, True, False, 0, 0)
 
                 ' This separator falls at 138 + 45 = 183, under the phone, vehicle and visit type
                 ' rows.
@@ -156,22 +156,22 @@ Partial Public Class clsGatePass
                 ' The host band starts at 186.
                 intLastY = intLastY + (3 * intLineHeight) + 3
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY)
-                PrintField(GPID, 11, 1, myDataView(0)("PersonsAccompanying").ToString(), MyFont, e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Accompany, 1, myDataView(0)("PersonsAccompanying").ToString(), MyFont, e, intStartX + 2, intLastY, intStartX + 100, intLastY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (1 * intLineHeight))
-                PrintField(GPID, 12, 1, myDataView(0)("EmpToMeet").ToString, New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, myDataView(0)("EmpToMeet").ToString, New Font(MyFont, FontStyle.Bold), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 100, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
                 ' This comparison works because the query uses Isnull to map a missing meeting
                 ' location to "". The " at ..." text is placed at x = 220 on the same row as the
                 ' host's name.
                 If myDataView(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & myDataView(0)("MeetingLocation"), New Font(MyFont, FontStyle.Regular), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 220, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & myDataView(0)("MeetingLocation"), New Font(MyFont, FontStyle.Regular), e, intStartX + 2, intLastY + (1 * intLineHeight), intStartX + 220, intLastY + (1 * intLineHeight), 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (2 * intLineHeight))
-                PrintField(GPID, 13, 1, myDataView(0)("Department"), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, myDataView(0)("Department"), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight), intStartX + 100, intLastY + (2 * intLineHeight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 95, intLastY + (3 * intLineHeight))
-                PrintField(GPID, 10, 1, myDataView(0)("Purpose").ToString(), MyFont, e, intStartX + 2, intLastY + (3 * intLineHeight), intStartX + 100, intLastY + (3 * intLineHeight), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, myDataView(0)("Purpose").ToString(), MyFont, e, intStartX + 2, intLastY + (3 * intLineHeight), intStartX + 100, intLastY + (3 * intLineHeight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intStartX, intLastY + (4 * intLineHeight), intStartX + intPageWidth, intLastY + (4 * intLineHeight))
 
@@ -183,7 +183,7 @@ Partial Public Class clsGatePass
 
                 ' Remarks sit at 249 + 30 - 5 = 274, with the colon at x = 119 instead of 95.
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 119, intLastY + (2 * intLineHeight) - 5)
-                PrintField(GPID, 36, 1, myDataView(0)("Remarks").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight) - 5, intStartX + 125, intLastY + (2 * intLineHeight) - 5, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, myDataView(0)("Remarks").ToString(), MyFont, e, intStartX + 2, intLastY + (2 * intLineHeight) - 5, intStartX + 125, intLastY + (2 * intLineHeight) - 5, 0, 0, True, False, 0, 0)
 
                 ' This separator falls at 249 + 15 + 25 = 289.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intStartX, intLastY + intLineHeight + 25, intStartX + intPageWidth, intLastY + intLineHeight + 25)

@@ -59,21 +59,21 @@ Partial Public Class clsGatePass
             If dvGatePass.Table.Rows.Count > 0 Then
                 ' The token goes in the top band at y = 5 + 15 + 10 = 30, above the first section,
                 ' which starts at y = 50.
-                PrintField(GPID, 2, 1, dvGatePass(0)("TokenNo").ToString, FontBold, e, intLeftMargin + 225, intTopMargin + 1 * intLineHeight + 10, intLeftMargin + 285, intTopMargin + 1 * intLineHeight + 10, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, dvGatePass(0)("TokenNo").ToString, FontBold, e, intLeftMargin + 225, intTopMargin + 1 * intLineHeight + 10, intLeftMargin + 285, intTopMargin + 1 * intLineHeight + 10, 0, 0, True, False, 0, 0)
                 intNextLine = intTopMargin + 45
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
                 ' In each row the second coordinate pair is x + 100, just right of the colon drawn
                 ' at x + 95.
-                PrintField(GPID, 1, 1, dvGatePass(0)("TranId").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, dvGatePass(0)("TranId").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 210, intNextLine)
                 ' CDate on a NULL VisitDate throws an InvalidCastException, which sends the whole
                 ' page to the Catch block.
-                PrintField(GPID, 3, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy"), FontBold, e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dvGatePass(0)("VisitDate")), "dd/MM/yyyy"), FontBold, e, intLeftMargin + 160, intNextLine, intLeftMargin + 215, intNextLine, 0, 0, True, False, 0, 0)
                 ' Date and time are joined before parsing, and "HH" is a 24-hour hour, so a
                 ' 14:30 visit prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvGatePass(0)("VisitDate") & " " & dvGatePass(0)("VisitTime")), "HH:mm"), FontBold, e, intLeftMargin + 275, intNextLine, intLeftMargin + 275, intNextLine, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dvGatePass(0)("VisitDate") & " " & dvGatePass(0)("VisitTime")), "HH:mm"), FontBold, e, intLeftMargin + 275, intNextLine, intLeftMargin + 275, intNextLine, 0, 0, False, True, 0, 0)
 
                 ' The rule sits at 50 + 15 = 65, and the next section starts three units lower, at
                 ' 68.
@@ -81,7 +81,7 @@ Partial Public Class clsGatePass
                 intNextLine = intNextLine + 1 * intLineHeight + 3
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
-                PrintField(GPID, 4, 4, dvGatePass(0)("VisitorName").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, dvGatePass(0)("VisitorName").ToString, FontBold, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 125, 12, True, False, 0, 0)
                 'Check whether photo exists
                 If Not IsDBNull(dvGatePass(0)("VisitorPhoto")) Then
                     Dim img As Byte() = CType(dvGatePass(0)("VisitorPhoto"), Byte())
@@ -97,48 +97,48 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 1 * intLineHeight)
-                PrintField(GPID, 5, 4, dvGatePass(0)("Organization").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, dvGatePass(0)("Organization").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 125, 12, True, False, 0, 0)
                 Dim strComma As String = ""
                 ' "A" and "B" join as "A, B". If either part is empty they are joined by a single
                 ' space, so no stray comma is printed.
                 strComma = IIf(dvGatePass(0)("Address").ToString <> "" And dvGatePass(0)("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 2 * intLineHeight)
-                PrintField(GPID, 6, 4, dvGatePass(0)("Address").ToString & strComma & dvGatePass(0)("City").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, dvGatePass(0)("Address").ToString & strComma & dvGatePass(0)("City").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 125, 40, True, False, 0, 0)
 
                 ' This step skips the 40-unit-high address box, giving 68 + 30 + 40 = 138.
                 intNextLine = intNextLine + 2 * intLineHeight + 40
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
-                PrintField(GPID, 7, 1, dvGatePass(0)("ExtCompanyPhone").ToString, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, dvGatePass(0)("ExtCompanyPhone").ToString, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 1 * intLineHeight)
-                PrintField(GPID, 8, 1, dvGatePass(0)("VehicleDetails").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, dvGatePass(0)("VehicleDetails").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 2 * intLineHeight)
-                PrintField(GPID, 9, 1, dvGatePass(0)("VisitType").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, dvGatePass(0)("VisitType").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 0, 0, True, False, 0, 0)
 
                 ' The rule is drawn at 138 + 45 = 183, and the host section starts at 186.
                 e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 3 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 3 * intLineHeight)
                 intNextLine = intNextLine + 3 * intLineHeight + 3
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine)
-                PrintField(GPID, 11, 1, dvGatePass(0)("PersonsAccompanying").ToString, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Accompany, 1, dvGatePass(0)("PersonsAccompanying").ToString, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 100, intNextLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 1 * intLineHeight)
-                PrintField(GPID, 12, 1, dvGatePass(0)("EmpToMeet").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, dvGatePass(0)("EmpToMeet").ToString, FontBold, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 100, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
                 ' The comparison with "" is possible because the query wraps MeetingLocation in
                 ' Isnull, so this column is never DBNull.
                 If dvGatePass(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & dvGatePass(0)("MeetingLocation"), FontAddress, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 220, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & dvGatePass(0)("MeetingLocation"), FontAddress, e, intLeftMargin + 2, intNextLine + 1 * intLineHeight, intLeftMargin + 220, intNextLine + 1 * intLineHeight, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 2 * intLineHeight)
                 ' Department is also Isnull-wrapped in the query, so the raw value is passed
                 ' without ToString.
-                PrintField(GPID, 13, 1, dvGatePass(0)("Department"), FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, dvGatePass(0)("Department"), FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight, intLeftMargin + 100, intNextLine + 2 * intLineHeight, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 95, intNextLine + 3 * intLineHeight)
-                PrintField(GPID, 10, 1, dvGatePass(0)("Purpose").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 3 * intLineHeight, intLeftMargin + 100, intNextLine + 3 * intLineHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, dvGatePass(0)("Purpose").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 3 * intLineHeight, intLeftMargin + 100, intNextLine + 3 * intLineHeight, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + 4 * intLineHeight, intLeftMargin + intPageWidth, intNextLine + 4 * intLineHeight)
                 ' The host section is four lines tall, so the rule falls at 186 + 60 = 246 and the
@@ -153,7 +153,7 @@ Partial Public Class clsGatePass
                 ' The colon sits at x + 119 here, not x + 95, and the remarks value starts at x +
                 ' 125.
                 e.Graphics.DrawString(":", FontAddress, Brushes.Black, intLeftMargin + 119, intNextLine + 2 * intLineHeight - 5)
-                PrintField(GPID, 36, 1, dvGatePass(0)("Remarks").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight - 5, intLeftMargin + 125, intNextLine + 2 * intLineHeight - 5, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, dvGatePass(0)("Remarks").ToString, FontAddress, e, intLeftMargin + 2, intNextLine + 2 * intLineHeight - 5, intLeftMargin + 125, intNextLine + 2 * intLineHeight - 5, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, intLeftMargin, intNextLine + intLineHeight + 25, intLeftMargin + intPageWidth, intNextLine + intLineHeight + 25)
                 ' The rule is at 249 + 40 = 289, and the signature band starts at 249 + 45 = 294.

@@ -123,7 +123,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(drPage(0).Item("CompanyAddress").ToString(), fntStd, Brushes.Black, New RectangleF(intXMargin + 60, intYMargin + strSideMargin - 2, intPageWidth - 112, 34), fmtCentResms)
 
                 ' The token is placed on the right of the header at y 28 (5 + 15 + 8).
-                PrintField(GPID, 2, 1, drPage(0).Item("TokenNo").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 225, intYMargin + (1 * strSideMargin) + 8, intXMargin + 285, intYMargin + (1 * strSideMargin) + 8, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, drPage(0).Item("TokenNo").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 225, intYMargin + (1 * strSideMargin) + 8, intXMargin + 285, intYMargin + (1 * strSideMargin) + 8, 0, 0, True, False, 0, 0)
 
                 ' The first body row starts at y 50, below the header block.
                 intTopMargin = intYMargin + 45
@@ -131,14 +131,14 @@ Partial Public Class clsGatePass
                 ' Each row draws its colon at x 95; the first coordinate pair given to PrintField
                 ' is at x 2, left of it, and the second at x 100, right of it.
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin)
-                PrintField(GPID, 1, 1, drPage(0).Item("TranId").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, drPage(0).Item("TranId").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 210, intTopMargin)
                 ' The visit date prints as day/month/year, for example 07/03/2024.
-                PrintField(GPID, 3, 1, Format(CDate(drPage(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 160, intTopMargin, intXMargin + 215, intTopMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(drPage(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 160, intTopMargin, intXMargin + 215, intTopMargin, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined into one string so CDate can parse them
                 ' together, and only hours and minutes are printed.
-                PrintField(GPID, 20, 1, Format(CDate(drPage(0).Item("VisitDate") & " " & drPage(0).Item("VisitTime")), "HH:mm"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 275, intTopMargin, intXMargin + 275, intTopMargin, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(drPage(0).Item("VisitDate") & " " & drPage(0).Item("VisitTime")), "HH:mm"), New Font(grdFont, FontStyle.Bold), e, intXMargin + 275, intTopMargin, intXMargin + 275, intTopMargin, 0, 0, False, True, 0, 0)
 
                 ' With intTopMargin at 50 the rule is at y 65, and the next section starts at y
                 ' 68.
@@ -147,7 +147,7 @@ Partial Public Class clsGatePass
                 intTopMargin = intTopMargin + (1 * strSideMargin) + 3
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin)
-                PrintField(GPID, 4, 4, drPage(0).Item("VisitorName").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, drPage(0).Item("VisitorName").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(drPage(0).Item("VisitorPhoto")) Then
                     signaturedata = drPage(0).Item("VisitorPhoto")
@@ -165,7 +165,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (1 * strSideMargin))
-                PrintField(GPID, 5, 4, drPage(0).Item("Organization").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, drPage(0).Item("Organization").ToString(), New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 125, 12, True, False, 0, 0)
 
                 Dim strValue As String = ""
 
@@ -176,7 +176,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (2 * strSideMargin))
                 ' This field gets a 40-high box so a long address can wrap over several lines.
-                PrintField(GPID, 6, 4, drPage(0).Item("Address").ToString() & strValue & drPage(0).Item("City").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, drPage(0).Item("Address").ToString() & strValue & drPage(0).Item("City").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 125, 40, True, False, 0, 0)
 
 
                 ' The extra 40 units clear the address box: from 68 the next row starts at 138 (68
@@ -184,13 +184,13 @@ Partial Public Class clsGatePass
                 intTopMargin = intTopMargin + (2 * strSideMargin) + (5 * 8)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin)
-                PrintField(GPID, 7, 1, drPage(0).Item("ExtCompanyPhone").ToString(), grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, drPage(0).Item("ExtCompanyPhone").ToString(), grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (1 * strSideMargin))
-                PrintField(GPID, 8, 1, drPage(0).Item("VehicleDetails").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, drPage(0).Item("VehicleDetails").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (2 * strSideMargin))
-                PrintField(GPID, 9, 1, drPage(0).Item("VisitType").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, drPage(0).Item("VisitType").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 ' The rule falls at y 183 and the next section begins at 186.
                 e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (3 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (3 * strSideMargin))
@@ -198,24 +198,24 @@ Partial Public Class clsGatePass
                 intTopMargin = intTopMargin + (3 * strSideMargin) + 3
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin)
-                PrintField(GPID, 11, 1, drPage(0).Item("PersonsAccompanying").ToString(), grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Accompany, 1, drPage(0).Item("PersonsAccompanying").ToString(), grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 100, intTopMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (1 * strSideMargin))
-                PrintField(GPID, 12, 1, drPage(0).Item("EmpToMeet").ToString, New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, drPage(0).Item("EmpToMeet").ToString, New Font(grdFont, FontStyle.Bold), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 100, intTopMargin + (1 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 ' The query wraps MeetingLocation in Isnull(...,''), so comparing it to an empty
                 ' string never meets DBNull; when set, " at" and the location are placed to the
                 ' right, from x 220 on the same row.
                 If drPage(0).Item("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & drPage(0).Item("MeetingLocation"), New Font(grdFont, FontStyle.Regular), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 220, intTopMargin + (1 * strSideMargin), 125, 10, False, True, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & drPage(0).Item("MeetingLocation"), New Font(grdFont, FontStyle.Regular), e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 220, intTopMargin + (1 * strSideMargin), 125, 10, False, True, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (2 * strSideMargin))
                 ' Department is also made non-null by the query, so no ToString is needed here.
-                PrintField(GPID, 13, 1, drPage(0).Item("Department"), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, drPage(0).Item("Department"), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin), intXMargin + 100, intTopMargin + (2 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 95, intTopMargin + (3 * strSideMargin))
-                PrintField(GPID, 10, 1, drPage(0).Item("Purpose").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (3 * strSideMargin), intXMargin + 100, intTopMargin + (3 * strSideMargin), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, drPage(0).Item("Purpose").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (3 * strSideMargin), intXMargin + 100, intTopMargin + (3 * strSideMargin), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, intXMargin + 1, intTopMargin + (4 * strSideMargin), intXMargin + intPageWidth, intTopMargin + (4 * strSideMargin))
 
@@ -231,7 +231,7 @@ Partial Public Class clsGatePass
                 ' Remarks sit 25 units below the material text (y 274), with the colon at x 119
                 ' and the value at x 125.
                 e.Graphics.DrawString(":", grdFont, Brushes.Black, intXMargin + 119, intTopMargin + (2 * strSideMargin) - 5)
-                PrintField(GPID, 36, 1, drPage(0).Item("Remarks").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin) - 5, intXMargin + 125, intTopMargin + (2 * strSideMargin) - 5, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, drPage(0).Item("Remarks").ToString(), grdFont, e, intXMargin + 2, intTopMargin + (2 * strSideMargin) - 5, intXMargin + 125, intTopMargin + (2 * strSideMargin) - 5, 0, 0, True, False, 0, 0)
 
                 ' The rule falls at y 289, which bounds the material box, and the caption section
                 ' begins at 294.

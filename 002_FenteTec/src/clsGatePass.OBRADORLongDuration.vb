@@ -107,12 +107,12 @@ Partial Public Class clsGatePass
                 ' Header row at Y 65 (iStartY + 45); the colon at X 105 sits between the two X
                 ' positions given to PrintField (12 and 110); with GatepassID 42 and IssuedPassNo
                 ' 7 the text is "P42 - 7".
-                PrintField(FormatId, 1, 1, "P" & dtvGatepassIssue(0)("GatepassID").ToString & " - " & dtvGatepassIssue(0)("IssuedPassNo").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & dtvGatepassIssue(0)("GatepassID").ToString & " - " & dtvGatepassIssue(0)("IssuedPassNo").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 210, intvGetValue)
                 ' CDate throws on a null IssDate, which sends control to the outer Catch and stops
                 ' the rest of the card.
-                PrintField(FormatId, 3, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy"), dbFontBold, e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(dtvGatepassIssue(0)("IssDate")), "dd/MM/yyyy"), dbFontBold, e, iBreadth + 160, intvGetValue, iBreadth + 215, intvGetValue, 0, 0, True, False, 0, 0)
 
                 ' The rule runs from X 5 to X 345, matching the border's left and right edges, one
                 ' row below the header (Y 79).
@@ -122,7 +122,7 @@ Partial Public Class clsGatePass
                 intvGetValue += ((1 * iLeft) + 3)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue)
-                PrintField(FormatId, 4, 4, dtvGatepassIssue(0)("VisitorName").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, dtvGatepassIssue(0)("VisitorName").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(dtvGatepassIssue(0)("VisitorPhoto")) Then
                     Dim bytes As Byte() = DirectCast(dtvGatepassIssue(0)("VisitorPhoto"), Byte())
@@ -138,7 +138,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
-                PrintField(FormatId, 5, 4, dtvGatepassIssue(0)("Organization").ToString, dbFontBold, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, dtvGatepassIssue(0)("Organization").ToString, dbFontBold, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 125, 12, True, False, 0, 0)
 
                 Dim CommaSepration As String = ""
                 ' The comma goes in only when both parts are present, so "Plot 5" and "Town" give
@@ -148,32 +148,32 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 2 * iLeft)
                 ' The address box is 55 high, letting a long address wrap over several lines
                 ' beside the photo.
-                PrintField(FormatId, 6, 4, dtvGatepassIssue(0)("Address").ToString & CommaSepration & dtvGatepassIssue(0)("City").ToString, dbfont, e, iBreadth + 2, intvGetValue + 2 * iLeft, iBreadth + 100, intvGetValue + 2 * iLeft, 125, 55, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, dtvGatepassIssue(0)("Address").ToString & CommaSepration & dtvGatepassIssue(0)("City").ToString, dbfont, e, iBreadth + 2, intvGetValue + 2 * iLeft, iBreadth + 100, intvGetValue + 2 * iLeft, 125, 55, True, False, 0, 0)
 
                 ' Skips 82 (3 rows plus 40) to clear the wrapped address block and the bottom of
                 ' the photo.
                 intvGetValue += (3 * iLeft + 40)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue)
-                PrintField(FormatId, 7, 1, dtvGatepassIssue(0)("ExtCompanyPhone").ToString, dbfont, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Telephone, 1, dtvGatepassIssue(0)("ExtCompanyPhone").ToString, dbfont, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
-                PrintField(FormatId, 9, 1, dtvGatepassIssue(0)("VisitType").ToString, dbfont, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.VisitType, 1, dtvGatepassIssue(0)("VisitType").ToString, dbfont, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, iBreadth - 5, intvGetValue + 2 * iLeft, (iBreadth) + iHeight + 15, (intvGetValue + 2 * iLeft))
 
 
                 intvGetValue = intvGetValue + (2 * iLeft) + 3
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue)
-                PrintField(FormatId, 12, 1, dtvGatepassIssue(0)("EmpToMeet").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, dtvGatepassIssue(0)("EmpToMeet").ToString, dbFontBold, e, iBreadth + 2, intvGetValue, iBreadth + 100, intvGetValue, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 1 * iLeft)
                 ' Department cannot be DBNull because the query wraps it in Isnull(..., '').
-                PrintField(FormatId, 13, 1, dtvGatepassIssue(0)("Department"), dbfont, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, dtvGatepassIssue(0)("Department"), dbfont, e, iBreadth + 2, intvGetValue + 1 * iLeft, iBreadth + 100, intvGetValue + 1 * iLeft, 0, 0, True, False, 0, 0)
 
                 
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 2 * iLeft)
-                PrintField(FormatId, 10, 1, dtvGatepassIssue(0)("Purpose").ToString, dbfont, e, iBreadth + 2, intvGetValue + 2 * iLeft, iBreadth + 100, intvGetValue + 2 * iLeft, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, dtvGatepassIssue(0)("Purpose").ToString, dbfont, e, iBreadth + 2, intvGetValue + 2 * iLeft, iBreadth + 100, intvGetValue + 2 * iLeft, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", dbfont, Brushes.Black, iBreadth + 2, intvGetValue + 3 * iLeft)
                 e.Graphics.DrawString(":", dbfont, Brushes.Black, iBreadth + 95, intvGetValue + 3 * iLeft)

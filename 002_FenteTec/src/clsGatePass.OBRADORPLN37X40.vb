@@ -68,26 +68,26 @@ Partial Public Class clsGatePass
             ' With no matching transaction nothing is drawn, and the else branch only logs the
             ' miss.
             If dvTemp.Table.Rows.Count > 0 Then
-                PrintField(GPID, 2, 1, dvTemp.Item(0).Item("TokenNo").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 225, MTop + 1 * rowheight + 10, MLeft + 285, MTop + 1 * rowheight + 10)
+                PrintField(GPID, Fields.TokenNo, 1, dvTemp.Item(0).Item("TokenNo").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 225, MTop + 1 * rowheight + 10, MLeft + 285, MTop + 1 * rowheight + 10)
 
                 ' The first band starts at y = 20 + 45 = 65. The colon at MLeft + 95 sits just
                 ' left of the value column at MLeft + 100.
                 y = MTop + 45
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y)
-                PrintField(GPID, 1, 1, dvTemp.Item(0).Item("TranId").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
+                PrintField(GPID, Fields.GatePassNo, 1, dvTemp.Item(0).Item("TranId").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
 
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 210, y)
-                PrintField(GPID, 3, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(NewFont, FontStyle.Bold), e, MLeft + 160, y, MLeft + 215, y)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate")), "dd/MM/yyyy"), New Font(NewFont, FontStyle.Bold), e, MLeft + 160, y, MLeft + 215, y)
                 ' VisitDate and VisitTime are joined into one string before CDate parses it. "HH"
                 ' is the 24-hour hour, so 14:30 prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate") & " " & dvTemp.Item(0).Item("VisitTime")), "HH:mm"), New Font(NewFont, FontStyle.Bold), e, MLeft + 275, y, MLeft + 275, y, , , False, True)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dvTemp.Item(0).Item("VisitDate") & " " & dvTemp.Item(0).Item("VisitTime")), "HH:mm"), New Font(NewFont, FontStyle.Bold), e, MLeft + 275, y, MLeft + 275, y, , , False, True)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), MLeft - 5, y + 1 * rowheight, MLeft + PgUW + 15, y + 1 * rowheight)
                 ' Each band moves y past its divider plus 3 pixels of padding. Here y becomes 65 +
                 ' 15 + 3 = 83.
                 y = y + 1 * rowheight + 3
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y)
-                PrintField(GPID, 4, 4, dvTemp.Item(0).Item("VisitorName").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y, 125, 12)
+                PrintField(GPID, Fields.PersonName, 4, dvTemp.Item(0).Item("VisitorName").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y, 125, 12)
                 ' The photo column may be NULL. When it is, nothing is drawn in the photo area at
                 ' the right.
                 If Not IsDBNull(dvTemp.Item(0).Item("VisitorPhoto")) Then
@@ -102,22 +102,22 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 1 * rowheight)
-                PrintField(GPID, 5, 4, dvTemp.Item(0).Item("Organization").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight, 125, 12)
+                PrintField(GPID, Fields.Organization, 4, dvTemp.Item(0).Item("Organization").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight, 125, 12)
 
                 Dim p As String = ""
                 ' A comma goes between address and city only when both are non-empty. "Plot 4" and
                 ' "Springfield" give "Plot 4, Springfield", while an empty city gives "Plot 4 ".
                 p = IIf(dvTemp.Item(0).Item("Address").ToString <> "" And dvTemp.Item(0).Item("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 2 * rowheight)
-                PrintField(GPID, 6, 4, dvTemp.Item(0).Item("Address").ToString & p & dvTemp.Item(0).Item("City").ToString, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight, 125, 40)
+                PrintField(GPID, Fields.Address, 4, dvTemp.Item(0).Item("Address").ToString & p & dvTemp.Item(0).Item("City").ToString, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight, 125, 40)
 
                 ' The address is given a box 40 high for wrapped lines, so y jumps two rows plus
                 ' 40, from 83 to 153.
                 y = y + 2 * rowheight + 40
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y)
-                PrintField(GPID, 7, 1, dvTemp.Item(0).Item("ExtCompanyPhone").ToString, NewFont, e, MLeft + 2, y, MLeft + 100, y)
+                PrintField(GPID, Fields.Telephone, 1, dvTemp.Item(0).Item("ExtCompanyPhone").ToString, NewFont, e, MLeft + 2, y, MLeft + 100, y)
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 1 * rowheight)
-                PrintField(GPID, 8, 1, dvTemp.Item(0).Item("VehicleDetails").ToString, NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight)
+                PrintField(GPID, Fields.Vehicle, 1, dvTemp.Item(0).Item("VehicleDetails").ToString, NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight)
                 e.Graphics.DrawString("Material ", NewFont, Brushes.Black, MLeft + 2, y + 2 * rowheight)
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 2 * rowheight)
                 Dim materiallist As String
@@ -130,17 +130,17 @@ Partial Public Class clsGatePass
                 ' The host band starts at y = 153 + 45 + 3 = 201.
                 y = y + 3 * rowheight + 3
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y)
-                PrintField(GPID, 12, 1, dvTemp.Item(0).Item("EmpToMeet").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
+                PrintField(GPID, Fields.ToMeet, 1, dvTemp.Item(0).Item("EmpToMeet").ToString, New Font(NewFont, FontStyle.Bold), e, MLeft + 2, y, MLeft + 100, y)
                 ' The query wraps MeetingLocation in Isnull, so the value here is a string,
                 ' possibly empty, and never DBNull. The " at ..." suffix is placed at MLeft + 220,
                 ' after the host name.
                 If dvTemp.Item(0).Item("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & dvTemp.Item(0).Item("MeetingLocation"), New Font(NewFont, FontStyle.Regular), e, MLeft + 2, y, MLeft + 220, y)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & dvTemp.Item(0).Item("MeetingLocation"), New Font(NewFont, FontStyle.Regular), e, MLeft + 2, y, MLeft + 220, y)
                 End If
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 1 * rowheight)
-                PrintField(GPID, 13, 1, dvTemp.Item(0).Item("Department"), NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight)
+                PrintField(GPID, Fields.Department, 1, dvTemp.Item(0).Item("Department"), NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 100, y + 1 * rowheight)
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 2 * rowheight)
-                PrintField(GPID, 10, 1, dvTemp.Item(0).Item("Purpose").ToString, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight)
+                PrintField(GPID, Fields.Purpose, 1, dvTemp.Item(0).Item("Purpose").ToString, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight)
                 ' The Out Time label and its colon are drawn with nothing after them, leaving
                 ' space to fill in by hand.
                 e.Graphics.DrawString("Out Time ", NewFont, Brushes.Black, MLeft + 200, y + 3 * rowheight)
@@ -148,7 +148,7 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 3 * rowheight)
 
-                PrintField(GPID, 23, 1, dvTemp.Item(0).Item("ExpectedDuration").ToString, NewFont, e, MLeft + 2, y + 3 * rowheight, MLeft + 100, y + 3 * rowheight)
+                PrintField(GPID, Fields.ExpDuration, 1, dvTemp.Item(0).Item("ExpectedDuration").ToString, NewFont, e, MLeft + 2, y + 3 * rowheight, MLeft + 100, y + 3 * rowheight)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), MLeft - 5, y + 4 * rowheight, MLeft + PgUW + 15, y + 4 * rowheight)
 
                 ' The helmet and camera band starts at y = 201 + 60 + 3 = 264.

@@ -66,21 +66,21 @@ Partial Public Class clsGatePass
             dvGatePass = clsFuncObj.GetDataset(strSQL).Tables(0).DefaultView
             If dvGatePass.Table.Rows.Count > 0 Then
                 ' The token number is drawn bold at y = 5+15+10 = 30, above the first ruled block.
-                PrintField(GPID, 2, 1, dvGatePass.Item(0)("TokenNo").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 225, TopMargin + (1 * PrintYDistance) + 10, LeftMargin + 225 + 60, TopMargin + (1 * PrintYDistance) + 10, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, dvGatePass.Item(0)("TokenNo").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 225, TopMargin + (1 * PrintYDistance) + 10, LeftMargin + 225 + 60, TopMargin + (1 * PrintYDistance) + 10, 0, 0, True, False, 0, 0)
                 ' First block starts at y=50. Each row draws a colon at x=95 and gives PrintField
                 ' two positions on the same line, x=2 and x=100.
                 TopYMargin = TopMargin + 45
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin)
-                PrintField(GPID, 1, 1, dvGatePass.Item(0)("TranId").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, dvGatePass.Item(0)("TranId").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 210, TopYMargin)
                 ' VisitDate is parsed with CDate and shown as day/month/year.
-                PrintField(GPID, 3, 1, Format(CDate(dvGatePass.Item(0)("VisitDate")), "dd/MM/yyyy"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 160, TopYMargin, LeftMargin + 215, TopYMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dvGatePass.Item(0)("VisitDate")), "dd/MM/yyyy"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 160, TopYMargin, LeftMargin + 215, TopYMargin, 0, 0, True, False, 0, 0)
 
                 ' Date and time are joined with a space and parsed together. The HH:mm pattern is
                 ' a 24-hour clock, so a 14:30 visit prints 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(dvGatePass.Item(0)("VisitDate") & " " & dvGatePass.Item(0)("VisitTime")), "HH:mm"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 275, TopYMargin, LeftMargin + 275, TopYMargin, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dvGatePass.Item(0)("VisitDate") & " " & dvGatePass.Item(0)("VisitTime")), "HH:mm"), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 275, TopYMargin, LeftMargin + 275, TopYMargin, 0, 0, False, True, 0, 0)
 
                 ' Rule under the first block at 50+15=65; the next block starts 3 below it at 68.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, TopYMargin + (1 * PrintYDistance), LeftMargin + PrintableWidth, TopYMargin + (1 * PrintYDistance))
@@ -90,7 +90,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin)
                 ' Unlike the single-line fields, which pass 0 and 0, this call passes a 125×12
                 ' box.
-                PrintField(GPID, 4, 4, dvGatePass.Item(0)("VisitorName").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, dvGatePass.Item(0)("VisitorName").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(dvGatePass.Item(0)("VisitorPhoto")) Then
                     Dim ImageBytes() As Byte
@@ -107,7 +107,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (1 * PrintYDistance))
-                PrintField(GPID, 5, 4, dvGatePass.Item(0)("Organization").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, dvGatePass.Item(0)("Organization").ToString(), New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 125, 12, True, False, 0, 0)
 
                 Dim strcomma As String = ""
                 ' A comma joins address and city only when both are non-empty. "12 Main St" and
@@ -115,40 +115,40 @@ Partial Public Class clsGatePass
                 ' Main St ".
                 strcomma = IIf(dvGatePass.Item(0)("Address").ToString() <> "" And dvGatePass.Item(0)("City").ToString() <> "", ", ", " ")
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (2 * PrintYDistance))
-                PrintField(GPID, 6, 4, dvGatePass.Item(0)("Address").ToString() & strcomma & dvGatePass.Item(0)("City").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, dvGatePass.Item(0)("Address").ToString() & strcomma & dvGatePass.Item(0)("City").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 125, 40, True, False, 0, 0)
 
                 ' The address row gets 40 of height, so the next block starts at 68+30+40 = 138.
                 TopYMargin = TopYMargin + (2 * PrintYDistance) + 40
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin)
-                PrintField(GPID, 7, 1, dvGatePass.Item(0)("ExtCompanyPhone").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, dvGatePass.Item(0)("ExtCompanyPhone").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (1 * PrintYDistance))
-                PrintField(GPID, 8, 1, dvGatePass.Item(0)("VehicleDetails").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, dvGatePass.Item(0)("VehicleDetails").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (2 * PrintYDistance))
-                PrintField(GPID, 9, 1, dvGatePass.Item(0)("VisitType").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, dvGatePass.Item(0)("VisitType").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 ' Rule at 138+45 = 183; the following block starts at 186.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, TopYMargin + (3 * PrintYDistance), LeftMargin + PrintableWidth, TopYMargin + (3 * PrintYDistance))
                 TopYMargin = TopYMargin + (3 * PrintYDistance) + 3
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin)
-                PrintField(GPID, 11, 1, dvGatePass.Item(0)("PersonsAccompanying").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Accompany, 1, dvGatePass.Item(0)("PersonsAccompanying").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 100, TopYMargin, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (1 * PrintYDistance))
-                PrintField(GPID, 12, 1, dvGatePass.Item(0)("EmpToMeet").ToString, New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, dvGatePass.Item(0)("EmpToMeet").ToString, New Font(PrintFont, FontStyle.Bold), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 100, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 ' Isnull in the query means this is never null, so an empty string means no
                 ' location. Otherwise " at …" is appended on the host row at x=220.
                 If dvGatePass.Item(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & dvGatePass.Item(0)("MeetingLocation"), New Font(PrintFont, FontStyle.Regular), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 220, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & dvGatePass.Item(0)("MeetingLocation"), New Font(PrintFont, FontStyle.Regular), e, LeftMargin + 2, TopYMargin + (1 * PrintYDistance), LeftMargin + 220, TopYMargin + (1 * PrintYDistance), 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (2 * PrintYDistance))
-                PrintField(GPID, 13, 1, dvGatePass.Item(0)("Department"), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, dvGatePass.Item(0)("Department"), PrintFont, e, LeftMargin + 2, TopYMargin + (2 * PrintYDistance), LeftMargin + 100, TopYMargin + (2 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", PrintFont, Brushes.Black, LeftMargin + 95, TopYMargin + (3 * PrintYDistance))
-                PrintField(GPID, 10, 1, dvGatePass.Item(0)("Purpose").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (3 * PrintYDistance), LeftMargin + 100, TopYMargin + (3 * PrintYDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, dvGatePass.Item(0)("Purpose").ToString(), PrintFont, e, LeftMargin + 2, TopYMargin + (3 * PrintYDistance), LeftMargin + 100, TopYMargin + (3 * PrintYDistance), 0, 0, True, False, 0, 0)
 
                 ' Rule at 186+60 = 246; the material block starts at 249.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, TopYMargin + (4 * PrintYDistance), LeftMargin + PrintableWidth, TopYMargin + (4 * PrintYDistance))

@@ -83,21 +83,21 @@ Partial Public Class clsGatePass
 
                 ' The token sits near the top right: y = 5 + 15 + 10 = 30, with x values 225 and
                 ' 285 passed as the two coordinate pairs.
-                PrintField(GPID, 2, 1, ds(0)("TokenNo").ToString, boldFont, e, intLeft + 225, intTop + 1 * intLineSpace + 10, intLeft + 285, intTop + 1 * intLineSpace + 10, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.TokenNo, 1, ds(0)("TokenNo").ToString, boldFont, e, intLeft + 225, intTop + 1 * intLineSpace + 10, intLeft + 285, intTop + 1 * intLineSpace + 10, 0, 0, True, False, Nothing, Nothing)
                 'Token Number
                 posY = intTop + 45
                 ' Each label row draws its colon at x = 95 and hands the value x = 100, so all
                 ' values line up just after the colons.
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 1, 1, ds(0)("TranId").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.GatePassNo, 1, ds(0)("TranId").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
                 'Slip Number
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 210, posY)
                 ' CDate raises on a DBNull visit date, and the exception handler then logs it and
                 ' shows a message.
-                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), boldFont, e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), boldFont, e, intLeft + 160, posY, intLeft + 215, posY, 0, 0, True, False, Nothing, Nothing)
                 ' Date and time are joined into one string before parsing; "HH" is the 24-hour
                 ' clock, so 14:30 prints as 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), boldFont, e, intLeft + 275, posY, intLeft + 275, posY, 0, 0, False, True, Nothing, Nothing)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), boldFont, e, intLeft + 275, posY, intLeft + 275, posY, 0, 0, False, True, Nothing, Nothing)
                 ' With posY = 5 + 45 = 50, this rule is drawn at y = 65, and the next block starts
                 ' at 68.
                 e.Graphics.DrawLine(Pens.Black, intLeft, posY + 1 * intLineSpace, intLeft + intWidth, posY + 1 * intLineSpace)
@@ -105,7 +105,7 @@ Partial Public Class clsGatePass
 
                 posY = posY + 1 * intLineSpace + 3
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 4, 4, ds(0)("VisitorName").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 125, 12, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.PersonName, 4, ds(0)("VisitorName").ToString, boldFont, e, intLeft + 2, posY, intLeft + 100, posY, 125, 12, True, False, Nothing, Nothing)
                 ' The photo is printed only when a value is stored; otherwise the area to the
                 ' right of the details stays blank.
                 If Not IsDBNull(ds.Item(0)("VisitorPhoto")) Then
@@ -120,7 +120,7 @@ Partial Public Class clsGatePass
                     strm.Close()
                 End If
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 1 * intLineSpace)
-                PrintField(GPID, 5, 4, ds(0)("Organization").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 125, 12, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Organization, 4, ds(0)("Organization").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 125, 12, True, False, Nothing, Nothing)
                 'Organization
 
                 Dim strChar As String = ""
@@ -130,38 +130,38 @@ Partial Public Class clsGatePass
                 strChar = IIf(ds(0)("Address").ToString <> "" And ds(0)("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 2 * intLineSpace)
                 'Address/city
-                PrintField(GPID, 6, 4, ds(0)("Address").ToString & strChar & ds(0)("City").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 125, 40, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Address, 4, ds(0)("Address").ToString & strChar & ds(0)("City").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 125, 40, True, False, Nothing, Nothing)
                 ' posY moves past two label rows plus the 40-unit-high address box passed above;
                 ' from 68 this gives 138.
                 posY = posY + 2 * intLineSpace + 40
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 7, 1, ds(0)("ExtCompanyPhone").ToString, font, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Telephone, 1, ds(0)("ExtCompanyPhone").ToString, font, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
                 'Contact No
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 1 * intLineSpace)
-                PrintField(GPID, 8, 1, ds(0)("VehicleDetails").ToString, font, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Vehicle, 1, ds(0)("VehicleDetails").ToString, font, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Vehicle Details
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 2 * intLineSpace)
-                PrintField(GPID, 9, 1, ds(0)("VisitType").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.VisitType, 1, ds(0)("VisitType").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Visit Type
                 e.Graphics.DrawLine(Pens.Black, intLeft, posY + 3 * intLineSpace, intLeft + intWidth, posY + 3 * intLineSpace)
 
                 ' The rule drawn above sits at 138 + 45 = 183, so this block starts at 186.
                 posY = posY + 3 * intLineSpace + 3
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY)
-                PrintField(GPID, 11, 1, ds(0)("PersonsAccompanying").ToString, font, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Accompany, 1, ds(0)("PersonsAccompanying").ToString, font, e, intLeft + 2, posY, intLeft + 100, posY, 0, 0, True, False, Nothing, Nothing)
                 'Accompanied By
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 1 * intLineSpace)
-                PrintField(GPID, 12, 1, ds(0)("EmpToMeet").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.ToMeet, 1, ds(0)("EmpToMeet").ToString, boldFont, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 100, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Person to Meet Name
                 If ds(0)("MeetingLocation") <> "" Then
                     ' The location is appended on the host row at x = 220, after the host name.
-                    PrintField(GPID, 35, 1, " at " & ds(0)("MeetingLocation"), font, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 220, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & ds(0)("MeetingLocation"), font, e, intLeft + 2, posY + 1 * intLineSpace, intLeft + 220, posY + 1 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 End If
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 2 * intLineSpace)
-                PrintField(GPID, 13, 1, ds(0)("Department"), font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Department, 1, ds(0)("Department"), font, e, intLeft + 2, posY + 2 * intLineSpace, intLeft + 100, posY + 2 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Department
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 95, posY + 3 * intLineSpace)
-                PrintField(GPID, 10, 1, ds(0)("Purpose").ToString, font, e, intLeft + 2, posY + 3 * intLineSpace, intLeft + 100, posY + 3 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Purpose, 1, ds(0)("Purpose").ToString, font, e, intLeft + 2, posY + 3 * intLineSpace, intLeft + 100, posY + 3 * intLineSpace, 0, 0, True, False, Nothing, Nothing)
                 'Purpose of Visit
                 e.Graphics.DrawLine(Pens.Black, intLeft, posY + 4 * intLineSpace, intLeft + intWidth, posY + 4 * intLineSpace)
                 ' The rule drawn above sits at 186 + 60 = 246, so the material block starts at
@@ -173,7 +173,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 14, 4, strMatVisitor, font, e, intLeft + 2, posY, intLeft + 2, posY, intWidth - 4, 50, False, True, Nothing, Nothing)
                 'Material Details
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 119, posY + 2 * intLineSpace - 5)
-                PrintField(GPID, 36, 1, ds(0)("Remarks").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace - 5, intLeft + 125, posY + 2 * intLineSpace - 5, 0, 0, True, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Remarks, 1, ds(0)("Remarks").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace - 5, intLeft + 125, posY + 2 * intLineSpace - 5, 0, 0, True, False, Nothing, Nothing)
                 'Remarks
                 e.Graphics.DrawLine(Pens.Black, intLeft, posY + intLineSpace + 25, intLeft + intWidth, posY + intLineSpace + 25)
 

@@ -90,7 +90,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(ds(0)("CompanyAddress").ToString, FontFld, Brushes.Black, New RectangleF(leftMargin + 60, topMargin + ht - 2, totalWidth - 112, 34), sf)
                 ' The token number sits at the right of the header; the second coordinate pair, x
                 ' 285, y 28, is where PrintField puts the value.
-                PrintField(GPID, 2, 1, ds(0)("TokenNo").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 225, topMargin + (1 * ht) + 8, leftMargin + 285, topMargin + (1 * ht) + 8)
+                PrintField(GPID, Fields.TokenNo, 1, ds(0)("TokenNo").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 225, topMargin + (1 * ht) + 8, leftMargin + 285, topMargin + (1 * ht) + 8)
 
                 ' The first data row starts at y 50, below the 50-unit logo.
                 LineTop = topMargin + 45
@@ -98,20 +98,20 @@ Partial Public Class clsGatePass
                 ' here x 95 against x 100.
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop)
 
-                PrintField(GPID, 1, 1, ds(0)("TranId").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
+                PrintField(GPID, Fields.GatePassNo, 1, ds(0)("TranId").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 210, LineTop)
-                PrintField(GPID, 3, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 160, LineTop, leftMargin + 215, LineTop)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(ds(0)("VisitDate")), "dd/MM/yyyy"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 160, LineTop, leftMargin + 215, LineTop)
                 ' Date and time are joined into one string before CDate. The "HH" pattern gives a
                 ' 24-hour clock, so a visit at 14:30 prints 14:30.
-                PrintField(GPID, 20, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 275, LineTop, leftMargin + 275, LineTop, 0, 0, False, True)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(ds(0)("VisitDate") & " " & ds(0)("VisitTime")), "HH:mm"), New Font(FontLbl, FontStyle.Bold), e, leftMargin + 275, LineTop, leftMargin + 275, LineTop, 0, 0, False, True)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), leftMargin + 1, LineTop + (1 * ht), leftMargin + totalWidth, LineTop + (1 * ht))
                 ' Moves to y 68 for the visitor block: 50 + 15 + 3.
                 LineTop = LineTop + (1 * ht) + 3
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop)
-                PrintField(GPID, 4, 4, ds(0)("VisitorName").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop, leftMargin + 100, LineTop, 125, 12)
+                PrintField(GPID, Fields.PersonName, 4, ds(0)("VisitorName").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop, leftMargin + 100, LineTop, 125, 12)
 
                 If Not (IsDBNull(ds(0)("VisitorPhoto"))) Then
                     Dim imgSig() As Byte
@@ -128,7 +128,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (1 * ht))
-                PrintField(GPID, 5, 4, ds(0)("Organization").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht), 125, 12)
+                PrintField(GPID, Fields.Organization, 4, ds(0)("Organization").ToString, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht), 125, 12)
                 Dim varS As String = ""
                 ' The comma separator is used only when both Address and City are present;
                 ' otherwise a space joins them. Address "A" with City "B" gives "A, B", and an
@@ -137,23 +137,23 @@ Partial Public Class clsGatePass
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (2 * ht))
                 ' The address gets a 125 by 40 box, so it can wrap over about three rows.
-                PrintField(GPID, 6, 4, ds(0)("Address").ToString & varS & ds(0)("City").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht), 125, 40)
+                PrintField(GPID, Fields.Address, 4, ds(0)("Address").ToString & varS & ds(0)("City").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht), 125, 40)
 
                 ' Skips the two rows above plus the 40-unit address box: 68 + 30 + 40 = 138.
                 LineTop = LineTop + (2 * ht) + 40
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop)
-                PrintField(GPID, 7, 1, ds(0)("ExtCompanyPhone").ToString, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
+                PrintField(GPID, Fields.Telephone, 1, ds(0)("ExtCompanyPhone").ToString, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (1 * ht))
-                PrintField(GPID, 8, 1, ds(0)("VehicleDetails").ToString, FontLbl, e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht))
+                PrintField(GPID, Fields.Vehicle, 1, ds(0)("VehicleDetails").ToString, FontLbl, e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht))
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (2 * ht))
-                PrintField(GPID, 9, 1, ds(0)("VisitType").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht))
+                PrintField(GPID, Fields.VisitType, 1, ds(0)("VisitType").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht))
                 e.Graphics.DrawLine(New Pen(Brushes.Black), leftMargin + 1, LineTop + (3 * ht), leftMargin + totalWidth, LineTop + (3 * ht))
                 ' Divider at 138 + 45 = 183; the host block starts at 186.
                 LineTop = LineTop + (3 * ht) + 3
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop)
-                PrintField(GPID, 11, 1, ds(0)("PersonsAccompanying").ToString, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
+                PrintField(GPID, Fields.Accompany, 1, ds(0)("PersonsAccompanying").ToString, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 100, LineTop)
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (1 * ht))
                 Dim strNew As String = ""
@@ -170,14 +170,14 @@ Partial Public Class clsGatePass
                 If ds(0)("MeetingLocation") <> "" Then
                     ' The meeting location follows the host name on the same row, starting at x
                     ' 220.
-                    PrintField(GPID, 35, 4, " at " & ds(0)("MeetingLocation"), New Font(FontLbl, FontStyle.Regular), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 220, LineTop + (1 * ht), 125, 10, False, True)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & ds(0)("MeetingLocation"), New Font(FontLbl, FontStyle.Regular), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 220, LineTop + (1 * ht), 125, 10, False, True)
                 End If
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (2 * ht))
-                PrintField(GPID, 13, 1, ds(0)("Department"), FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht))
+                PrintField(GPID, Fields.Department, 1, ds(0)("Department"), FontLbl, e, leftMargin + 2, LineTop + (2 * ht), leftMargin + 100, LineTop + (2 * ht))
 
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 95, LineTop + (3 * ht))
-                PrintField(GPID, 10, 1, ds(0)("Purpose").ToString, FontLbl, e, leftMargin + 2, LineTop + (3 * ht), leftMargin + 100, LineTop + (3 * ht))
+                PrintField(GPID, Fields.Purpose, 1, ds(0)("Purpose").ToString, FontLbl, e, leftMargin + 2, LineTop + (3 * ht), leftMargin + 100, LineTop + (3 * ht))
                 e.Graphics.DrawLine(New Pen(Brushes.Black), leftMargin + 1, LineTop + (4 * ht), leftMargin + totalWidth, LineTop + (4 * ht))
                 ' Divider at 186 + 60 = 246; the material block starts at 249.
                 LineTop = LineTop + (4 * ht) + 3
@@ -189,7 +189,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 119, LineTop + (2 * ht) - 5)
                 ' Remarks sit 25 units into the material box (y 274), with their colon at x 119,
                 ' further right than the other colons.
-                PrintField(GPID, 36, 1, ds(0)("Remarks").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht) - 5, leftMargin + 125, LineTop + (2 * ht) - 5)
+                PrintField(GPID, Fields.Remarks, 1, ds(0)("Remarks").ToString, FontLbl, e, leftMargin + 2, LineTop + (2 * ht) - 5, leftMargin + 125, LineTop + (2 * ht) - 5)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), leftMargin + 1, LineTop + (1 * ht) + 25, leftMargin + totalWidth, LineTop + (1 * ht) + 25)
                 ' Divider at 249 + 40 = 289; the signature captions are laid out from LineTop 294.
                 LineTop = LineTop + (1 * ht) + 30

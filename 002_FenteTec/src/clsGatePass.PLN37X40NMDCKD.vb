@@ -93,7 +93,7 @@ Partial Public Class clsGatePass
 
             If dsPrintGatePassHdr.Table.Rows.Count > 0 Then
 
-                Call PrintField(GPID, 2, 1, dsPrintGatePassHdr(0).Item("TokenNo").ToString, fontBold, e, BorderXLft + 225, BorderYTop + 1 * iSpace + 10, BorderXLft + 285, BorderYTop + 1 * iSpace + 10, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.TokenNo, 1, dsPrintGatePassHdr(0).Item("TokenNo").ToString, fontBold, e, BorderXLft + 225, BorderYTop + 1 * iSpace + 10, BorderXLft + 285, BorderYTop + 1 * iSpace + 10, 0, 0, True, False, 0, 0)
 
                 ' The first detail row sits at 22 + 45 = 67, below the token printed near the top
                 ' right.
@@ -102,22 +102,22 @@ Partial Public Class clsGatePass
                 ' The colon is drawn separately at x 95, between the two x positions given to
                 ' PrintField (2 and 100), so all labels line up on one column.
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 1, 1, dsPrintGatePassHdr(0).Item("TranId").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.GatePassNo, 1, dsPrintGatePassHdr(0).Item("TranId").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 210, YPos)
-                Call PrintField(GPID, 3, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy"), fontBold, e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate")), "dd/MM/yyyy"), fontBold, e, BorderXLft + 160, YPos, BorderXLft + 215, YPos, 0, 0, True, False, 0, 0)
 
                 ' The date and the VisitTime text are joined and parsed together, then formatted
                 ' as "HH:mm". That is a 24-hour clock, so 14:30 prints as
                 ' 14:30.
-                Call PrintField(GPID, 20, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate") & " " & dsPrintGatePassHdr(0).Item("VisitTime")), "HH:mm"), fontBold, e, BorderXLft + 275, YPos, BorderXLft + 275, YPos, 0, 0, False, True, 0, 0)
+                Call PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dsPrintGatePassHdr(0).Item("VisitDate") & " " & dsPrintGatePassHdr(0).Item("VisitTime")), "HH:mm"), fontBold, e, BorderXLft + 275, YPos, BorderXLft + 275, YPos, 0, 0, False, True, 0, 0)
 
                 ' The rule sits at 67 + 15 = 82. The next block starts 3 pixels lower, at 85.
                 e.Graphics.DrawLine(penRule, BorderXLft, YPos + 1 * iSpace, BorderXLft + PrintWidth, YPos + 1 * iSpace)
 
                 YPos = YPos + 1 * iSpace + 3
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 4, 4, dsPrintGatePassHdr(0).Item("VisitorName").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 125, 12, True, False, 0, 0)
+                Call PrintField(GPID, Fields.PersonName, 4, dsPrintGatePassHdr(0).Item("VisitorName").ToString, fontBold, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 125, 12, True, False, 0, 0)
 
                 ' The photo is drawn only when the column holds data. The bytes are decoded into
                 ' an Image through a MemoryStream, and the stream is closed only after PrintField
@@ -132,7 +132,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 1 * iSpace)
-                Call PrintField(GPID, 5, 4, dsPrintGatePassHdr(0).Item("Organization").ToString, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 125, 12, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Organization, 4, dsPrintGatePassHdr(0).Item("Organization").ToString, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 125, 12, True, False, 0, 0)
 
                 Dim A As String = ""
                 ' The comma separator is used only when both parts are non-empty. For example
@@ -140,26 +140,26 @@ Partial Public Class clsGatePass
                 A = IIf(dsPrintGatePassHdr(0).Item("Address").ToString <> "" And dsPrintGatePassHdr(0).Item("City").ToString <> "", ", ", " ")
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 2 * iSpace)
-                Call PrintField(GPID, 6, 4, (dsPrintGatePassHdr(0).Item("Address").ToString & A & dsPrintGatePassHdr(0).Item("City").ToString), fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 125, 40, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Address, 4, (dsPrintGatePassHdr(0).Item("Address").ToString & A & dsPrintGatePassHdr(0).Item("City").ToString), fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 125, 40, True, False, 0, 0)
 
                 ' The address block is allowed 40 pixels of height, so the phone row starts at 85
                 ' + 30 + 40 = 155.
                 YPos = YPos + 2 * iSpace + 40
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 7, 1, dsPrintGatePassHdr(0).Item("ExtCompanyPhone").ToString, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Telephone, 1, dsPrintGatePassHdr(0).Item("ExtCompanyPhone").ToString, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 1 * iSpace)
-                Call PrintField(GPID, 8, 1, dsPrintGatePassHdr(0).Item("VehicleDetails").ToString, fontHeading, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Vehicle, 1, dsPrintGatePassHdr(0).Item("VehicleDetails").ToString, fontHeading, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 2 * iSpace)
-                Call PrintField(GPID, 9, 1, dsPrintGatePassHdr(0).Item("VisitType").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.VisitType, 1, dsPrintGatePassHdr(0).Item("VisitType").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 155 + 45 = 200, and the next block starts at 203.
                 e.Graphics.DrawLine(penRule, BorderXLft, YPos + 3 * iSpace, BorderXLft + PrintWidth, YPos + 3 * iSpace)
 
                 YPos = YPos + 3 * iSpace + 3
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos)
-                Call PrintField(GPID, 11, 1, dsPrintGatePassHdr(0).Item("PersonsAccompanying").ToString, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Accompany, 1, dsPrintGatePassHdr(0).Item("PersonsAccompanying").ToString, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 100, YPos, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 1 * iSpace)
                 Dim sEmpName As String = ""
@@ -176,14 +176,14 @@ Partial Public Class clsGatePass
                 ' The Isnull in the query makes this value a string, never DBNull. When it is
                 ' non-empty, " at location" is printed on the host's row starting at x 220.
                 If dsPrintGatePassHdr(0).Item("MeetingLocation") <> "" Then
-                    Call PrintField(GPID, 35, 1, " at " & dsPrintGatePassHdr(0).Item("MeetingLocation"), fontHeading, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 220, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
+                    Call PrintField(GPID, Fields.MeetingLocation, 1, " at " & dsPrintGatePassHdr(0).Item("MeetingLocation"), fontHeading, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 220, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 2 * iSpace)
-                Call PrintField(GPID, 13, 1, dsPrintGatePassHdr(0).Item("Department"), fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Department, 1, dsPrintGatePassHdr(0).Item("Department"), fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace, BorderXLft + 100, YPos + 2 * iSpace, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 95, YPos + 3 * iSpace)
-                Call PrintField(GPID, 10, 1, dsPrintGatePassHdr(0).Item("Purpose").ToString, fontHeading, e, BorderXLft + 2, YPos + 3 * iSpace, BorderXLft + 100, YPos + 3 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Purpose, 1, dsPrintGatePassHdr(0).Item("Purpose").ToString, fontHeading, e, BorderXLft + 2, YPos + 3 * iSpace, BorderXLft + 100, YPos + 3 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 203 + 60 = 263, and the material block starts at 266.
                 e.Graphics.DrawLine(penRule, BorderXLft, YPos + 4 * iSpace, BorderXLft + PrintWidth, YPos + 4 * iSpace)
@@ -197,7 +197,7 @@ Partial Public Class clsGatePass
                 ' The remarks row sits at 266 + 30 - 5 = 291. Its colon and value are placed
                 ' further right (119 and 125) than the other rows.
                 e.Graphics.DrawString(":", fontHeading, Brushes.Black, BorderXLft + 119, YPos + 2 * iSpace - 5)
-                Call PrintField(GPID, 36, 1, dsPrintGatePassHdr(0).Item("Remarks").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace - 5, BorderXLft + 125, YPos + 2 * iSpace - 5, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Remarks, 1, dsPrintGatePassHdr(0).Item("Remarks").ToString, fontHeading, e, BorderXLft + 2, YPos + 2 * iSpace - 5, BorderXLft + 125, YPos + 2 * iSpace - 5, 0, 0, True, False, 0, 0)
 
                 ' The rule sits at 266 + 40 = 306, and the signature block starts at 311.
                 e.Graphics.DrawLine(penRule, BorderXLft, YPos + iSpace + 25, BorderXLft + PrintWidth, YPos + iSpace + 25)

@@ -102,26 +102,26 @@ Partial Public Class clsGatePass
 
 
                 'Print TokenNo
-                PrintField(GPID, 2, 1, datviewGatePass(0)("TokenNo").ToString, drawFont8B, e, intMarginLeftP + 225, intMarginTopP + (1 * VerticalFactor) + 18, intMarginLeftP + 285, intMarginTopP + (1 * VerticalFactor) + 18)
+                PrintField(GPID, Fields.TokenNo, 1, datviewGatePass(0)("TokenNo").ToString, drawFont8B, e, intMarginLeftP + 225, intMarginTopP + (1 * VerticalFactor) + 18, intMarginLeftP + 285, intMarginTopP + (1 * VerticalFactor) + 18)
                 intYST = intMarginTopP + 45
                 ' Each colon is drawn at x = 95, between the two x positions given to the
                 ' following PrintField (2 and 100).
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 1, 1, datviewGatePass(0)("TranId").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
+                PrintField(GPID, Fields.GatePassNo, 1, datviewGatePass(0)("TranId").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 210, intYST)
                 ' Visit date printed day first, e.g. 7 March 2024 becomes "07/03/2024".
-                PrintField(GPID, 3, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy"), drawFont8B, e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(datviewGatePass(0)("VisitDate")), "dd/MM/yyyy"), drawFont8B, e, intMarginLeftP + 160, intYST, intMarginLeftP + 215, intYST)
 
                 ' Date and time strings are joined and parsed as one value; "HH" is a 24-hour hour,
                 ' so 14:30 prints as "14:30".
-                PrintField(GPID, 20, 1, Format(CDate(datviewGatePass(0)("VisitDate") & " " & datviewGatePass(0)("VisitTime")), "HH:mm"), drawFont8B, e, intMarginLeftP + 275, intYST, intMarginLeftP + 275, intYST, 0, 0, False, True)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(datviewGatePass(0)("VisitDate") & " " & datviewGatePass(0)("VisitTime")), "HH:mm"), drawFont8B, e, intMarginLeftP + 275, intYST, intMarginLeftP + 275, intYST, 0, 0, False, True)
 
                 ' Separator at y = 65; the cursor then moves to 68 for the visitor block.
                 e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + (1 * VerticalFactor), intMarginLeftP + intWidthP, intYST + (1 * VerticalFactor))
                 intYST = intYST + (1 * VerticalFactor) + 3
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 4, 4, datviewGatePass(0)("VisitorName").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST, 125, 12)
+                PrintField(GPID, Fields.PersonName, 4, datviewGatePass(0)("VisitorName").ToString, drawFont8B, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST, 125, 12)
 
                 If Not IsDBNull(datviewGatePass(0)("VisitorPhoto")) Then
                     Dim data As Byte() = CType(datviewGatePass(0)("VisitorPhoto"), Byte())
@@ -134,7 +134,7 @@ Partial Public Class clsGatePass
                     mstream.Close()
                 End If
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (1 * VerticalFactor))
-                PrintField(GPID, 5, 4, datviewGatePass(0)("Organization").ToString, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor), 125, 12)
+                PrintField(GPID, Fields.Organization, 4, datviewGatePass(0)("Organization").ToString, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor), 125, 12)
 
                 Dim temp As String = ""
                 ' The ", " separator is used only when both address and city are present; with
@@ -144,18 +144,18 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (2 * VerticalFactor))
                 ' Address gets a 125 by 40 box so it can wrap, which is why the next block starts
                 ' 40 lower.
-                PrintField(GPID, 6, 4, datviewGatePass(0)("Address").ToString & temp & datviewGatePass(0)("City").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor), 125, 40)
+                PrintField(GPID, Fields.Address, 4, datviewGatePass(0)("Address").ToString & temp & datviewGatePass(0)("City").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor), 125, 40)
 
                 ' Cursor moves from 68 to 68 + 30 + 40 = 138 for the phone row.
                 intYST = intYST + (2 * VerticalFactor) + 40
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 7, 1, datviewGatePass(0)("ExtCompanyPhone").ToString, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
+                PrintField(GPID, Fields.Telephone, 1, datviewGatePass(0)("ExtCompanyPhone").ToString, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (1 * VerticalFactor))
-                PrintField(GPID, 8, 1, datviewGatePass(0)("VehicleDetails").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
+                PrintField(GPID, Fields.Vehicle, 1, datviewGatePass(0)("VehicleDetails").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (2 * VerticalFactor))
-                PrintField(GPID, 9, 1, datviewGatePass(0)("VisitType").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor))
+                PrintField(GPID, Fields.VisitType, 1, datviewGatePass(0)("VisitType").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor))
 
                 ' Separator at 138 + 45 = 183, closing the phone, vehicle and visit-type rows; the
                 ' cursor then moves to 186.
@@ -163,7 +163,7 @@ Partial Public Class clsGatePass
 
                 intYST = intYST + (3 * VerticalFactor) + 3
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST)
-                PrintField(GPID, 11, 1, datviewGatePass(0)("PersonsAccompanying").ToString, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
+                PrintField(GPID, Fields.Accompany, 1, datviewGatePass(0)("PersonsAccompanying").ToString, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 100, intYST)
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (1 * VerticalFactor))
                 Dim Remp As String = ""
@@ -177,15 +177,15 @@ Partial Public Class clsGatePass
                 ' The query turns a missing location into "", so " at ..." is added only when a
                 ' location is set, to the right at x = 220.
                 If datviewGatePass(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & datviewGatePass(0)("MeetingLocation"), drawFont8, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 220, intYST + (1 * VerticalFactor), 125, 10, False, True)
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & datviewGatePass(0)("MeetingLocation"), drawFont8, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 220, intYST + (1 * VerticalFactor), 125, 10, False, True)
                 End If
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (2 * VerticalFactor))
                 ' Department is also made "" by the query, so it can be passed without ToString.
-                PrintField(GPID, 13, 1, datviewGatePass(0)("Department"), drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor))
+                PrintField(GPID, Fields.Department, 1, datviewGatePass(0)("Department"), drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor), intMarginLeftP + 100, intYST + (2 * VerticalFactor))
 
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 95, intYST + (3 * VerticalFactor))
-                PrintField(GPID, 10, 1, datviewGatePass(0)("Purpose").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (3 * VerticalFactor), intMarginLeftP + 100, intYST + (3 * VerticalFactor))
+                PrintField(GPID, Fields.Purpose, 1, datviewGatePass(0)("Purpose").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (3 * VerticalFactor), intMarginLeftP + 100, intYST + (3 * VerticalFactor))
 
                 ' Separator at 186 + 60 = 246; the cursor then moves to 249 for the material
                 ' block.
@@ -199,7 +199,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 14, 4, stringtemp, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 2, intYST, intWidthP - 4, 50, False, True)
                 ' Remarks sits 25 below the material line, with its colon at 119 and value at 125.
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 119, intYST + (2 * VerticalFactor) - 5)
-                PrintField(GPID, 36, 1, datviewGatePass(0)("Remarks").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor) - 5, intMarginLeftP + 125, intYST + (2 * VerticalFactor) - 5)
+                PrintField(GPID, Fields.Remarks, 1, datviewGatePass(0)("Remarks").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor) - 5, intMarginLeftP + 125, intYST + (2 * VerticalFactor) - 5)
                 ' Separator at 249 + 40 = 289, just under the remarks line.
                 e.Graphics.DrawLine(penBlack, intMarginLeftP + 1, intYST + VerticalFactor + 25, intMarginLeftP + intWidthP, intYST + VerticalFactor + 25)
 

@@ -75,11 +75,11 @@ Partial Public Class clsGatePass
                 Y = startX + 45
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y)
-                PrintField(FormatId, 1, 1, "P" & objReader(0).Item("GatepassID").ToString() & " - " & objReader(0).Item("IssuedPassNo").ToString, New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & objReader(0).Item("GatepassID").ToString() & " - " & objReader(0).Item("IssuedPassNo").ToString, New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 210, Y)
                 ' CDate throws on a null IssDate, which sends control to the Catch block and
                 ' leaves the card partly drawn.
-                PrintField(FormatId, 3, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy HH:mm"), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(objReader(0).Item("IssDate")), "dd/MM/yyyy HH:mm"), New Font(printFont, FontStyle.Bold), e, startY + 160, Y, startY + 215, Y)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), startY - 5, Y + (1 * Offset), startY + pageWidth + 15, Y + (1 * Offset))
 
@@ -87,7 +87,7 @@ Partial Public Class clsGatePass
                 Y = Y + (1 * Offset) + 3
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y)
-                PrintField(FormatId, 4, 4, objReader(0).Item("VisitorName").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y, 125, 12)
+                PrintField(FormatId, Fields.PersonName, 4, objReader(0).Item("VisitorName").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y, 125, 12)
 
                 If Not IsDBNull(objReader(0).Item("VisitorPhoto")) Then
                     Dim VisitorImage As Byte() = objReader(0).Item("VisitorPhoto")
@@ -102,7 +102,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (1 * Offset))
-                PrintField(FormatId, 5, 4, objReader(0).Item("Organization").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset), 125, 12)
+                PrintField(FormatId, Fields.Organization, 4, objReader(0).Item("Organization").ToString(), New Font(printFont, FontStyle.Bold), e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset), 125, 12)
 
                 Dim strComma As String = ""
                 ' The comma is used only when both parts are non-empty: Address "A" and City "B"
@@ -112,16 +112,16 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (2 * Offset))
                 ' The address value is given a 125 x 55 area so it can wrap over several lines,
                 ' which is why the next step adds 40 extra pixels.
-                PrintField(FormatId, 6, 4, objReader(0).Item("Address").ToString() & strComma & objReader(0).Item("City").ToString(), printFont, e, startY + 2, Y + (2 * Offset), startY + 90, Y + (2 * Offset), 125, 55)
+                PrintField(FormatId, Fields.Address, 4, objReader(0).Item("Address").ToString() & strComma & objReader(0).Item("City").ToString(), printFont, e, startY + 2, Y + (2 * Offset), startY + 90, Y + (2 * Offset), 125, 55)
 
                 ' 83 + 45 + 40 = 168 skips past the three rows, the address block and the bottom
                 ' of the photo at 185 minus its overlap.
                 Y = Y + (3 * Offset) + 40
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y)
-                PrintField(FormatId, 7, 1, objReader(0).Item("ExtCompanyPhone").ToString(), printFont, e, startY + 2, Y, startY + 90, Y)
+                PrintField(FormatId, Fields.Telephone, 1, objReader(0).Item("ExtCompanyPhone").ToString(), printFont, e, startY + 2, Y, startY + 90, Y)
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (1 * Offset))
-                PrintField(FormatId, 9, 1, objReader(0).Item("VisitType").ToString(), printFont, e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset))
+                PrintField(FormatId, Fields.VisitType, 1, objReader(0).Item("VisitType").ToString(), printFont, e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset))
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), startY - 5, Y + (2 * Offset), startY + pageWidth + 15, Y + (2 * Offset))
 
@@ -129,11 +129,11 @@ Partial Public Class clsGatePass
                 Y = Y + (2 * Offset) + 3
 
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y)
-                PrintField(FormatId, 12, 1, objReader(0).Item("EmpToMeet").ToString, New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
+                PrintField(FormatId, Fields.ToMeet, 1, objReader(0).Item("EmpToMeet").ToString, New Font(printFont, FontStyle.Bold), e, startY + 2, Y, startY + 90, Y)
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (1 * Offset))
-                PrintField(FormatId, 13, 1, objReader(0).Item("Department"), printFont, e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset))
+                PrintField(FormatId, Fields.Department, 1, objReader(0).Item("Department"), printFont, e, startY + 2, Y + (1 * Offset), startY + 90, Y + (1 * Offset))
                 e.Graphics.DrawString(":", printFont, System.Drawing.Brushes.Black, startY + 85, Y + (2 * Offset))
-                PrintField(FormatId, 10, 1, objReader(0).Item("Purpose").ToString(), printFont, e, startY + 2, Y + (2 * Offset), startY + 90, Y + (2 * Offset))
+                PrintField(FormatId, Fields.Purpose, 1, objReader(0).Item("Purpose").ToString(), printFont, e, startY + 2, Y + (2 * Offset), startY + 90, Y + (2 * Offset))
                 ' The validity row prints its own label here, while its PrintField call below gets
                 ' 0, 0 and False.
                 e.Graphics.DrawString("Pass Validity", printFont, System.Drawing.Brushes.Black, startY + 2, Y + (3 * Offset))

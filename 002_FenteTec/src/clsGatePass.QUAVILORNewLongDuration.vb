@@ -95,13 +95,13 @@ Partial Public Class clsGatePass
                 ' itself, and the second (x = 100) with the value column just right of the colon
                 ' at x = 95. This row prints the ID unpadded, for example ID 42 and pass number 3
                 ' give "P42 - 3".
-                PrintField(FormatId, 1, 1, "P" & dtrPrint(0)("GatepassID").ToString & " - " & dtrPrint(0)("IssuedPassNo").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & dtrPrint(0)("GatepassID").ToString & " - " & dtrPrint(0)("IssuedPassNo").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
                 'PrintField(intFormatId,ItemId,FieldType,objFileValue,ItemFont,ItemGraphics,PrintX,PrintY,AlignmentX,AlignmentY,Spacing,Width,Height,PrintframeName,ImageStretch,bold,StringFormatFlags,StringAlignment)
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 210, iStartY)
                 ' The issue date is formatted here as day/month/year before it is passed. CDate
                 ' fails on a null IssDate, which lands in the Catch.
-                PrintField(FormatId, 3, 1, Format(CDate(dtrPrint(0)("IssDate")), "dd/MM/yyyy"), New Font(strFont, FontStyle.Bold), e, iLeftMargin + 160, iStartY, iLeftMargin + 215, iStartY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(dtrPrint(0)("IssDate")), "dd/MM/yyyy"), New Font(strFont, FontStyle.Bold), e, iLeftMargin + 160, iStartY, iLeftMargin + 215, iStartY, 0, 0, True, False, 0, 0)
 
                 ' A rule under the first row at y = 80. The next row starts 3 units lower, at 83.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), iLeftMargin - 5, iStartY + 1 * iLineSpacing, iLeftMargin + iFormWidth + 15, iStartY + 1 * iLineSpacing)
@@ -110,7 +110,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY)
                 ' The value width of 125, from x = 100 to 225, keeps wrapped text left of the
                 ' photo, which starts at x = 229.
-                PrintField(FormatId, 4, 4, dtrPrint(0)("VisitorName").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, dtrPrint(0)("VisitorName").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 125, 12, True, False, 0, 0)
 
                 If IsDBNull(dtrPrint(0)("VisitorPhoto")) = False Then
                     Dim myDataImage() As Byte = dtrPrint(0)("VisitorPhoto")
@@ -127,7 +127,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 1 * iLineSpacing)
-                PrintField(FormatId, 5, 4, dtrPrint(0)("Organization").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, dtrPrint(0)("Organization").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 125, 12, True, False, 0, 0)
 
                 Dim strAddease As String = ""
                 ' The comma goes in only when both parts are non-empty. An address "A" with city
@@ -137,7 +137,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 2 * iLineSpacing)
                 ' The address gets a 50-high box so it can wrap over several lines. That is why
                 ' the next step skips 40 extra units beyond the three rows.
-                PrintField(FormatId, 6, 4, dtrPrint(0)("Address").ToString & strAddease & dtrPrint(0)("City").ToString, strFont, e, iLeftMargin + 2, iStartY + 2 * iLineSpacing, iLeftMargin + 90, iStartY + 2 * iLineSpacing, 125, 50, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, dtrPrint(0)("Address").ToString & strAddease & dtrPrint(0)("City").ToString, strFont, e, iLeftMargin + 2, iStartY + 2 * iLineSpacing, iLeftMargin + 90, iStartY + 2 * iLineSpacing, 125, 50, True, False, 0, 0)
 
                 ' 83 + 3 * 15 + 40 = 168, the Y of the contact row below the address block.
                 iStartY = iStartY + 3 * iLineSpacing + 40
@@ -148,9 +148,9 @@ Partial Public Class clsGatePass
                 ' contact row shows the external company's phone. Any other customer gets the
                 ' visitor's own phone.
                 If SMGLib.CustomerCompName.ToLower = "pelbetra" Then
-                    PrintField(FormatId, 7, 1, dtrPrint(0)("ExtCompanyPhone").ToString, strFont, e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, dtrPrint(0)("ExtCompanyPhone").ToString, strFont, e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
                 Else
-                    PrintField(FormatId, 7, 1, dtrPrint(0)("VisitorPhone").ToString, strFont, e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
+                    PrintField(FormatId, Fields.Telephone, 1, dtrPrint(0)("VisitorPhone").ToString, strFont, e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString("ID Proof", strFont, Brushes.Black, iLeftMargin + 2, iStartY + 1 * iLineSpacing)
@@ -168,13 +168,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY)
                 ' The host name is passed through ToString, so a missing host prints an empty
                 ' name; the department is passed as the raw column object.
-                PrintField(FormatId, 12, 1, dtrPrint(0)("EmpToMeet").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, dtrPrint(0)("EmpToMeet").ToString, New Font(strFont, FontStyle.Bold), e, iLeftMargin + 2, iStartY, iLeftMargin + 90, iStartY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 1 * iLineSpacing)
-                PrintField(FormatId, 13, 1, dtrPrint(0)("Department"), strFont, e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, dtrPrint(0)("Department"), strFont, e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 2 * iLineSpacing)
-                PrintField(FormatId, 10, 1, dtrPrint(0)("Purpose").ToString, strFont, e, iLeftMargin + 2, iStartY + 2 * iLineSpacing, iLeftMargin + 90, iStartY + 2 * iLineSpacing, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, dtrPrint(0)("Purpose").ToString, strFont, e, iLeftMargin + 2, iStartY + 2 * iLineSpacing, iLeftMargin + 90, iStartY + 2 * iLineSpacing, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", strFont, Brushes.Black, iLeftMargin + 2, iStartY + 3 * iLineSpacing)
                 e.Graphics.DrawString(":", strFont, Brushes.Black, iLeftMargin + 85, iStartY + 3 * iLineSpacing)

@@ -107,16 +107,16 @@ Partial Public Class clsGatePass
                 ' Colons are drawn at x = xStart + 85 = 95 on every row so that values, which
                 ' start at xStart + 90, line up in one column. Row 1 sits at yNext = 20 + 45 = 65.
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext)
-                PrintField(GPID, 1, 1, objDS(0).Item("TranId").ToString, _
+                PrintField(GPID, Fields.GatePassNo, 1, objDS(0).Item("TranId").ToString, _
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext, xStart + 90, yNext, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 210, yNext)
-                PrintField(GPID, 3, 1, Format(CDate(objDS(0).Item("VisitDate")), "dd/MM/yyyy"), _
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(objDS(0).Item("VisitDate")), "dd/MM/yyyy"), _
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 160, yNext, xStart + 215, yNext, 0, 0, True, False, 0, 0)
 
                 ' The date and time columns are joined into one string before parsing. The "HH"
                 ' pattern is a 24-hour clock, so a visit time of 14:30 prints as "14:30".
-                PrintField(GPID, 20, 1, Format(CDate(objDS(0).Item("VisitDate") & " " & objDS(0).Item("VisitTime")), "HH:mm"), _
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(objDS(0).Item("VisitDate") & " " & objDS(0).Item("VisitTime")), "HH:mm"), _
                                    New Font(fontCommon, FontStyle.Bold), e, xStart + 275, yNext, xStart + 275, yNext, 0, 0, False, True, 0, 0)
 
 
@@ -129,13 +129,13 @@ Partial Public Class clsGatePass
                 'Visitor Name and Photo
                 yNext = yNext + (1 * fldHeight) + 3
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext)
-                PrintField(GPID, 4, 4, objDS(0).Item("VisitorName").ToString, _
+                PrintField(GPID, Fields.PersonName, 4, objDS(0).Item("VisitorName").ToString, _
                                     New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext, xStart + 90, yNext, 125, 12, True, False, 0, 0)
 
                 ' The accompanying-person count is shown as "+n" at x = 225 on the visitor-name
                 ' row, and only when the count is above zero.
                 If objDS(0).Item("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & objDS(0).Item("PersonsAccompanying").ToString, _
+                    PrintField(GPID, Fields.Accompany, 1, "+" & objDS(0).Item("PersonsAccompanying").ToString, _
                                      fontCommon, e, xStart + 2, yNext, xStart + 215, yNext, 0, 0, False, False, 0, 0)
                 End If
 
@@ -158,7 +158,7 @@ Partial Public Class clsGatePass
 
                 'Organization
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (1 * fldHeight))
-                PrintField(GPID, 5, 4, objDS(0).Item("Organization").ToString, _
+                PrintField(GPID, Fields.Organization, 4, objDS(0).Item("Organization").ToString, _
                                           New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext + (1 * fldHeight), xStart + 90, yNext + (1 * fldHeight), 125, 12, True, False, 0, 0)
 
 
@@ -172,7 +172,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (2 * fldHeight))
                 ' The address is given a box 40 tall, so a long address can wrap over about three
                 ' rows.
-                PrintField(GPID, 6, 4, objDS(0).Item("Address").ToString & strAddrSeparator & objDS(0).Item("City").ToString, _
+                PrintField(GPID, Fields.Address, 4, objDS(0).Item("Address").ToString & strAddrSeparator & objDS(0).Item("City").ToString, _
                                           fontCommon, e, xStart + 2, yNext + (2 * fldHeight), xStart + 90, yNext + (2 * fldHeight), 125, 40, True, False, 0, 0)
 
                 ' This skips the organisation and address rows plus the 40-high address box: 83 +
@@ -180,12 +180,12 @@ Partial Public Class clsGatePass
                 ' 153, 168, 183 and 198.
                 yNext = yNext + (2 * fldHeight) + 40
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext)
-                PrintField(GPID, 7, 1, objDS(0).Item("VisitorPhone").ToString, _
+                PrintField(GPID, Fields.Telephone, 1, objDS(0).Item("VisitorPhone").ToString, _
                                           fontCommon, e, xStart + 2, yNext, xStart + 90, yNext, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Vehicle No", fontCommon, System.Drawing.Brushes.Black, xStart + 2, yNext + (1 * fldHeight))
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (1 * fldHeight))
-                PrintField(GPID, 8, 1, objDS(0).Item("VehicleDetails").ToString, _
+                PrintField(GPID, Fields.Vehicle, 1, objDS(0).Item("VehicleDetails").ToString, _
                                           fontCommon, e, xStart + 2, yNext + (1 * fldHeight), xStart + 90, yNext + (1 * fldHeight), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("Material ", fontCommon, System.Drawing.Brushes.Black, xStart + 2, yNext + (2 * fldHeight))
@@ -210,23 +210,23 @@ Partial Public Class clsGatePass
                 ' 216, with department at 231 and purpose at 246.
                 yNext = yNext + (4 * fldHeight) + 3
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext)
-                PrintField(GPID, 12, 4, objDS(0).Item("EmpToMeet").ToString, _
+                PrintField(GPID, Fields.ToMeet, 4, objDS(0).Item("EmpToMeet").ToString, _
                                           New Font(fontCommon, FontStyle.Bold), e, xStart + 2, yNext, xStart + 90, yNext, 0, 0, True, False, 0, 0)
                 ' MeetingLocation is never DBNull because of Isnull in the query, so an empty
                 ' string is the only "no location" case. When set, it is appended as " at ..." at
                 ' x = 230 in a 105x15 box.
                 If objDS(0).Item("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 4, " at " & objDS(0).Item("MeetingLocation"), _
+                    PrintField(GPID, Fields.MeetingLocation, 4, " at " & objDS(0).Item("MeetingLocation"), _
                                           New Font(fontCommon, FontStyle.Regular), e, xStart + 2, yNext, xStart + 220, yNext, 105, 15, False, False, 0, 0)
                 End If
 
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (1 * fldHeight))
-                PrintField(GPID, 13, 1, objDS(0).Item("Department"), _
+                PrintField(GPID, Fields.Department, 1, objDS(0).Item("Department"), _
                                           fontCommon, e, xStart + 2, yNext + (1 * fldHeight), xStart + 90, yNext + (1 * fldHeight), 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Purpose of visit", fontCommon, System.Drawing.Brushes.Black, xStart + 2, yNext + (2 * fldHeight))
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (2 * fldHeight))
-                PrintField(GPID, 10, 1, objDS(0).Item("Purpose").ToString, _
+                PrintField(GPID, Fields.Purpose, 1, objDS(0).Item("Purpose").ToString, _
                                          fontCommon, e, xStart + 2, yNext + (2 * fldHeight), xStart + 90, yNext + (2 * fldHeight), 0, 0, False, False, 0, 0)
 
                 'Sign

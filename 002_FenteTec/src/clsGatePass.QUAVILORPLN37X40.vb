@@ -69,18 +69,18 @@ where TR.TranId=" & intRowid
                 'Print Each Field with  Label & value
                 'Row 1 Label
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
-                PrintField(GPID, 1, 1, MyDV(0)("TranId").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, MyDV(0)("TranId").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 210, TopStart)
-                PrintField(GPID, 3, 1, Format(CDate(MyDV(0)("VisitDate")), "dd/MM/yyyy"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 160, TopStart, rect_xstart + 215, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(MyDV(0)("VisitDate")), "dd/MM/yyyy"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 160, TopStart, rect_xstart + 215, TopStart, 0, 0, True, False, 0, 0)
                 ' The date and time columns are joined with a space and parsed by CDate. The
                 ' "HH:mm" format gives a 24-hour clock.
-                PrintField(GPID, 20, 1, Format(CDate(MyDV(0)("VisitDate") & " " & MyDV(0)("VisitTime")), "HH:mm"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 275, TopStart, rect_xstart + 275, TopStart, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(MyDV(0)("VisitDate") & " " & MyDV(0)("VisitTime")), "HH:mm"), New Font(myFont, FontStyle.Bold), e, rect_xstart + 275, TopStart, rect_xstart + 275, TopStart, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), rect_xstart - 5, TopStart + (1 * RowDistance), rect_xstart + (rect_xsize) + 15, TopStart + (1 * RowDistance))
                 ' Moves past the header row and its separator: 65 + 15 + 3 = 83.
                 TopStart += (1 * RowDistance) + 3
                 'Name
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
-                PrintField(GPID, 4, 4, MyDV(0)("VisitorName").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, MyDV(0)("VisitorName").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 125, 12, True, False, 0, 0)
                 'Photograph
                 If Not IsDBNull(MyDV(0)("VisitorPhoto")) Then
                     Dim bytes As Byte()
@@ -97,7 +97,7 @@ where TR.TranId=" & intRowid
                 End If
                 'Company Name
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (1 * RowDistance))
-                PrintField(GPID, 5, 4, MyDV(0)("Organization").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, MyDV(0)("Organization").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 125, 12, True, False, 0, 0)
                 'Address
                 Dim comma As String = ""
                 ' A comma joins the two parts only when both Address and City are non-empty.
@@ -105,16 +105,16 @@ where TR.TranId=" & intRowid
                 ' an empty City prints as "A ".
                 comma = IIf(MyDV(0)("Address").ToString <> "" And MyDV(0)("City").ToString <> "", ", ", " ")
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (2 * RowDistance))
-                PrintField(GPID, 6, 4, MyDV(0)("Address").ToString & comma & MyDV(0)("City").ToString, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, MyDV(0)("Address").ToString & comma & MyDV(0)("City").ToString, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 125, 40, True, False, 0, 0)
                 ' Skips the name, company and the 40-point address box: 83 + 30 + 40 = 153.
                 TopStart += (2 * RowDistance) + 40
                 'Company Telephone
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
-                PrintField(GPID, 7, 1, MyDV(0)("ExtCompanyPhone").ToString, myFont, e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, MyDV(0)("ExtCompanyPhone").ToString, myFont, e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
                 'Vehicle Number
                 e.Graphics.DrawString("Vehicle No", myFont, Brushes.Black, rect_xstart + 2, TopStart + (1 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (1 * RowDistance))
-                PrintField(GPID, 8, 1, MyDV(0)("VehicleDetails").ToString, myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, MyDV(0)("VehicleDetails").ToString, myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 0, 0, False, False, 0, 0)
 
 
                 e.Graphics.DrawString("Material ", myFont, Brushes.Black, rect_xstart + 2, TopStart + (2 * RowDistance))
@@ -135,22 +135,22 @@ where TR.TranId=" & intRowid
                 TopStart += (4 * RowDistance) + 3
                 'To Meet 
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart)
-                PrintField(GPID, 12, 1, MyDV(0)("EmpToMeet").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, MyDV(0)("EmpToMeet").ToString, New Font(myFont, FontStyle.Bold), e, rect_xstart + 2, TopStart, rect_xstart + 90, TopStart, 0, 0, True, False, 0, 0)
                 ' The query wraps MeetingLocation and Department in Isnull(...,''), so these
                 ' columns hold strings rather than DBNull. The location is appended at x + 220
                 ' only when one is set.
                 If MyDV(0)("MeetingLocation") <> "" Then
-                    PrintField(GPID, 35, 1, " at " & MyDV(0)("MeetingLocation"), New Font(myFont, FontStyle.Regular), e, rect_xstart + 2, TopStart, rect_xstart + 220, TopStart, 0, 0, True, False, 0, 0)
+                    PrintField(GPID, Fields.MeetingLocation, 1, " at " & MyDV(0)("MeetingLocation"), New Font(myFont, FontStyle.Regular), e, rect_xstart + 2, TopStart, rect_xstart + 220, TopStart, 0, 0, True, False, 0, 0)
                 End If
                 'Department
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (1 * RowDistance))
-                PrintField(GPID, 13, 1, MyDV(0)("Department"), myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, MyDV(0)("Department"), myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 90, TopStart + (1 * RowDistance), 0, 0, True, False, 0, 0)
 
 
                 'Purpose of Visit
                 e.Graphics.DrawString("Purpose of visit", myFont, Brushes.Black, rect_xstart + 2, TopStart + (2 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (2 * RowDistance))
-                PrintField(GPID, 10, 1, MyDV(0)("Purpose").ToString, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, MyDV(0)("Purpose").ToString, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), rect_xstart - 5, TopStart + (3 * RowDistance), rect_xstart + (rect_xsize) + 15, TopStart + (3 * RowDistance))
                 ' Moves past the host block, then adds 25 more to leave space for signatures: 216

@@ -90,14 +90,14 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
                 ' Header pass number, unpadded, for example GatepassID 42 with IssuedPassNo 7
                 ' gives "P42 - 7"; the barcode text further down pads the ID to five digits.
-                PrintField(FormatId, 1, 1, "P" & drsTemp(0).Item("GatepassID").ToString() & " - " & drsTemp(0).Item("IssuedPassNo").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & drsTemp(0).Item("GatepassID").ToString() & " - " & drsTemp(0).Item("IssuedPassNo").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Second column of the header row: colon at x = 210, positions 160 and 215, same y
                 ' as the pass number.
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 210, CurrentY)
                 ' CDate throws on a null IssDate, which sends control to the Catch block and stops
                 ' the rest of the pass from drawing.
-                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 ' Full-width rule from x = 0 to 340 at y = 50 + 15 = 65 closes the header block.
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
@@ -108,7 +108,7 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
                 ' Name and organization are passed a 125 by 12 area, one line high, unlike the
                 ' address below.
-                PrintField(FormatId, 4, 4, drsTemp(0).Item("VisitorName").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, drsTemp(0).Item("VisitorName").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 125, 12, True, False, 0, 0)
 
                 ' The photo is optional; when the column is null the text rows still print and the
                 ' right side stays empty.
@@ -127,7 +127,7 @@ Where TR.GatepassID = " & intRowid
                 End If
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
-                PrintField(FormatId, 5, 4, drsTemp(0).Item("Organization").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, drsTemp(0).Item("Organization").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 125, 12, True, False, 0, 0)
 
                 Dim strComma As String = ""
                 ' The separator is ", " only when both Address and City are non-empty, otherwise a
@@ -138,17 +138,17 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 2 * CurrentLine)
                 ' The address gets a 125 by 55 area starting at y = 68 + 30 = 98, taller than the
                 ' one-line fields above.
-                PrintField(FormatId, 6, 4, drsTemp(0).Item("Address").ToString & strComma & drsTemp(0).Item("City").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 125, 55, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, drsTemp(0).Item("Address").ToString & strComma & drsTemp(0).Item("City").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 125, 55, True, False, 0, 0)
 
                 ' Advances past the name, organization and address rows plus 40 for the address
                 ' area: 68 + 45 + 40 = 153.
                 CurrentY = CurrentY + 3 * CurrentLine + 40
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 7, 1, drsTemp(0).Item("ExtCompanyPhone").ToString, TextFont, e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Telephone, 1, drsTemp(0).Item("ExtCompanyPhone").ToString, TextFont, e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
-                PrintField(FormatId, 9, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.VisitType, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 ' Rule at 153 + 30 = 183 under phone and visit type.
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
@@ -159,14 +159,14 @@ Where TR.GatepassID = " & intRowid
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
                 ' EmpToMeet is passed through ToString, like most other fields, so a missing host
                 ' prints an empty name.
-                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
                 ' Department is never null here, because of the ISNULL in the query.
-                PrintField(FormatId, 13, 1, drsTemp(0).Item("Department"), TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, drsTemp(0).Item("Department"), TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 2 * CurrentLine)
-                PrintField(FormatId, 10, 1, drsTemp(0).Item("Purpose").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, drsTemp(0).Item("Purpose").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 ' The validity row at y = 186 + 45 = 231 has its caption drawn directly. Its
                 ' PrintField call passes False where the rows above pass True.
@@ -283,17 +283,17 @@ Where TR.GatepassID = " & intRowid
 
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 1, 1, "P" & drsTemp(0).Item("GatepassID").ToString() & " - " & drsTemp(0).Item("IssuedPassNo").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.GatePassNo, 1, "P" & drsTemp(0).Item("GatepassID").ToString() & " - " & drsTemp(0).Item("IssuedPassNo").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 210, CurrentY)
-                PrintField(FormatId, 3, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.IssueDate, 1, Format(CDate(drsTemp(0).Item("IssDate")), "dd/MM/yyyy"), New Font(TextFont, FontStyle.Bold), e, TopMargin + 160, CurrentY, TopMargin + 215, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 1 * CurrentLine, TopMargin + PageWidth, CurrentY + 1 * CurrentLine)
 
                 CurrentY = CurrentY + 1 * CurrentLine + 3
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 4, 4, drsTemp(0).Item("VisitorName").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.PersonName, 4, drsTemp(0).Item("VisitorName").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 125, 12, True, False, 0, 0)
 
                 If Not IsDBNull(drsTemp(0).Item("VisitorPhoto")) Then
                     Dim arrImage() As Byte = CType(drsTemp(0).Item("VisitorPhoto"), Byte())
@@ -305,34 +305,34 @@ Where TR.GatepassID = " & intRowid
                 End If
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
-                PrintField(FormatId, 5, 4, drsTemp(0).Item("Organization").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 125, 12, True, False, 0, 0)
+                PrintField(FormatId, Fields.Organization, 4, drsTemp(0).Item("Organization").ToString(), New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 125, 12, True, False, 0, 0)
 
                 Dim strComma As String = ""
                 strComma = IIf(drsTemp(0).Item("Address").ToString <> "" And drsTemp(0).Item("City").ToString <> "", ", ", " ")
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 2 * CurrentLine)
-                PrintField(FormatId, 6, 4, drsTemp(0).Item("Address").ToString & strComma & drsTemp(0).Item("City").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 125, 55, True, False, 0, 0)
+                PrintField(FormatId, Fields.Address, 4, drsTemp(0).Item("Address").ToString & strComma & drsTemp(0).Item("City").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 125, 55, True, False, 0, 0)
 
                 CurrentY = CurrentY + 3 * CurrentLine + 40
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 7, 1, drsTemp(0).Item("ExtCompanyPhone").ToString, TextFont, e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Telephone, 1, drsTemp(0).Item("ExtCompanyPhone").ToString, TextFont, e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
-                PrintField(FormatId, 9, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.VisitType, 1, drsTemp(0).Item("VisitType").ToString, TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawLine(Pens.Black, TopMargin, CurrentY + 2 * CurrentLine, TopMargin + PageWidth, CurrentY + 2 * CurrentLine)
 
                 CurrentY = CurrentY + 2 * CurrentLine + 3
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY)
-                PrintField(FormatId, 12, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.ToMeet, 1, drsTemp(0).Item("EmpToMeet").ToString, New Font(TextFont, FontStyle.Bold), e, TopMargin + 2, CurrentY, TopMargin + 100, CurrentY, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 1 * CurrentLine)
-                PrintField(FormatId, 13, 1, drsTemp(0).Item("Department"), TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Department, 1, drsTemp(0).Item("Department"), TextFont, e, TopMargin + 2, CurrentY + 1 * CurrentLine, TopMargin + 100, CurrentY + 1 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 2 * CurrentLine)
-                PrintField(FormatId, 10, 1, drsTemp(0).Item("Purpose").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 0, 0, True, False, 0, 0)
+                PrintField(FormatId, Fields.Purpose, 1, drsTemp(0).Item("Purpose").ToString, TextFont, e, TopMargin + 2, CurrentY + 2 * CurrentLine, TopMargin + 100, CurrentY + 2 * CurrentLine, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Pass Validity", TextFont, Brushes.Black, TopMargin + 2, CurrentY + 3 * CurrentLine)
                 e.Graphics.DrawString(":", TextFont, Brushes.Black, TopMargin + 95, CurrentY + 3 * CurrentLine)

@@ -75,28 +75,28 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 4, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
                 ' Values in the left block get a second x of 10 + 125 = 135. ToString turns a
                 ' DBNull column into an empty value, so a missing name prints as ": " alone.
-                PrintField(GPID, 4, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
                 ' Unlike most values, organization and address come with a box size (190 by 15
                 ' here, 200 by 50 for address) and the fourth argument 4 instead of 1.
-                PrintField(GPID, 5, 4, ": " & dtPrintDetailsM.Rows(0).Item("Organization").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 20, ColCurrent + 125, rowstart + 20, 190, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, ": " & dtPrintDetailsM.Rows(0).Item("Organization").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 20, ColCurrent + 125, rowstart + 20, 190, 15, True, True, 0, 0)
                 ' The address below is passed without the ": " prefix the other values carry, so
                 ' its colon is drawn directly at (155, 138).
                 e.Graphics.DrawString(": ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, ColCurrent + 145, rowstart + 40)
-                PrintField(GPID, 6, 4, dtPrintDetailsM.Rows(0).Item("Address").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 40, ColCurrent + 132, rowstart + 40, 200, 50, True, True, 0, 0)
-                PrintField(GPID, 8, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 12, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 10, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Address, 4, dtPrintDetailsM.Rows(0).Item("Address").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 40, ColCurrent + 132, rowstart + 40, 200, 50, True, True, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 14, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 14, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
                 ' Remarks is joined without ToString, so a DBNull value goes through the &
                 ' operator's own conversion and not through ToString.
-                PrintField(GPID, 36, 1, ": " & dtPrintDetailsM.Rows(0).Item("Remarks"), New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 170, ColCurrent + 125, rowstart + 170, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, ": " & dtPrintDetailsM.Rows(0).Item("Remarks"), New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 170, ColCurrent + 125, rowstart + 170, 0, 0, True, True, 0, 0)
 
                 ' The right-hand block (token, date, time in) takes x = 350 and 425 and shares the
                 ' first three row heights of the left block.
-                PrintField(GPID, 2, 1, ": " & dtPrintDetailsM.Rows(0).Item("TokenNo").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 0, ColCurrent + 415, rowstart + 0, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 3, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitDate").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 20, ColCurrent + 415, rowstart + 20, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 20, 1, ": " & dtPrintDetailsM.Rows(0).Item("InTime").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 40, ColCurrent + 415, rowstart + 40, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, ": " & dtPrintDetailsM.Rows(0).Item("TokenNo").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 0, ColCurrent + 415, rowstart + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitDate").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 20, ColCurrent + 415, rowstart + 20, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, ": " & dtPrintDetailsM.Rows(0).Item("InTime").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 40, ColCurrent + 415, rowstart + 40, 0, 0, True, True, 0, 0)
 
                 Dim TranNo As String = ""
                 TranNo = dtPrintDetailsM.Rows(0).Item("TranId").ToString
@@ -208,20 +208,20 @@ Partial Public Class clsGatePass
                     mstream.Close()
                 End If
                 PrintField(GPID, 4, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 4, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
-                PrintField(GPID, 5, 4, ": " & dtPrintDetailsM.Rows(0).Item("Organization").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 20, ColCurrent + 125, rowstart + 20, 190, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, ": " & dtPrintDetailsM.Rows(0).Item("Organization").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 20, ColCurrent + 125, rowstart + 20, 190, 15, True, True, 0, 0)
                 e.Graphics.DrawString(": ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, ColCurrent + 145, rowstart + 40)
-                PrintField(GPID, 6, 4, dtPrintDetailsM.Rows(0).Item("Address").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 40, ColCurrent + 132, rowstart + 40, 200, 50, True, True, 0, 0)
-                PrintField(GPID, 8, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 12, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 10, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Address, 4, dtPrintDetailsM.Rows(0).Item("Address").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 40, ColCurrent + 132, rowstart + 40, 200, 50, True, True, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
                 PrintField(GPID, 14, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 14, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
-                PrintField(GPID, 36, 1, ": " & dtPrintDetailsM.Rows(0).Item("Remarks"), New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 170, ColCurrent + 125, rowstart + 170, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Material, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, ": " & dtPrintDetailsM.Rows(0).Item("Remarks"), New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 170, ColCurrent + 125, rowstart + 170, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 2, 1, ": " & dtPrintDetailsM.Rows(0).Item("TokenNo").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 0, ColCurrent + 415, rowstart + 0, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 3, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitDate").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 20, ColCurrent + 415, rowstart + 20, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 20, 1, ": " & dtPrintDetailsM.Rows(0).Item("InTime").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 40, ColCurrent + 415, rowstart + 40, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, ": " & dtPrintDetailsM.Rows(0).Item("TokenNo").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 0, ColCurrent + 415, rowstart + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitDate").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 20, ColCurrent + 415, rowstart + 20, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, ": " & dtPrintDetailsM.Rows(0).Item("InTime").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 340, rowstart + 40, ColCurrent + 415, rowstart + 40, 0, 0, True, True, 0, 0)
 
                 Dim TranNo As String = ""
                 TranNo = dtPrintDetailsM.Rows(0).Item("TranId").ToString

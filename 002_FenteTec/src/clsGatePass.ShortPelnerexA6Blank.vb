@@ -92,22 +92,22 @@ Partial Public Class clsGatePass
                 ' Values are prefixed with ": " and passed with two coordinate pairs. In the left
                 ' column the second pair sits 95 units right of the first (x 5 and 105).
                 ' Right-column values use x 235 and 295.
-                PrintField(GPID, 2, 1, ": " & dtTable.Rows(0)("TokenNo").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 0, intY + 100, intTopMargin + 0, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 3, 1, ": " & dtTable.Rows(0)("VisitDate").ToString, New Font(font, FontStyle.Regular), e, intY + 230, intTopMargin + 0, intY + 290, intTopMargin + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TokenNo, 1, ": " & dtTable.Rows(0)("TokenNo").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 0, intY + 100, intTopMargin + 0, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & dtTable.Rows(0)("VisitDate").ToString, New Font(font, FontStyle.Regular), e, intY + 230, intTopMargin + 0, intY + 290, intTopMargin + 0, 0, 0, True, True, 0, 0)
 
 
-                PrintField(GPID, 20, 1, ": " & dtTable.Rows(0)("InTime").ToString, New Font(font, FontStyle.Regular), e, intY + 230, intTopMargin + 17, intY + 290, intTopMargin + 17, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 1, 1, ": " & dtTable.Rows(0)("TranId").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 17, intY + 100, intTopMargin + 17, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, ": " & dtTable.Rows(0)("InTime").ToString, New Font(font, FontStyle.Regular), e, intY + 230, intTopMargin + 17, intY + 290, intTopMargin + 17, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, ": " & dtTable.Rows(0)("TranId").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 17, intY + 100, intTopMargin + 17, 0, 0, True, True, 0, 0)
                 ' The bold label and its value below are two calls sharing field number 4, drawn
                 ' at y 138 and y 132.
                 PrintField(GPID, 4, 1, "Name ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 40, intY, intTopMargin + 34, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 4, 1, ": " & dtTable.Rows(0)("VisitorName").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 34, intY + 100, intTopMargin + 34, 0, 0, False, True, 0, 0)
-                PrintField(GPID, 5, 1, ": " & dtTable.Rows(0)("Organization").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 51, intY + 100, intTopMargin + 51, 190, 15, True, True, 0, 0)
-                PrintField(GPID, 6, 4, ": " & dtTable.Rows(0)("Address").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 68, intY + 100, intTopMargin + 68, 248, 15, True, True, 0, 0)
-                PrintField(GPID, 37, 1, ": " & dtTable.Rows(0)("City").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 85, intY + 100, intTopMargin + 85, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 38, 1, ": " & dtTable.Rows(0)("ContactNo").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 102, intY + 100, intTopMargin + 102, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 12, 1, ": " & dtTable.Rows(0)("EmpToMeet").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 119, intY + 100, intTopMargin + 119, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 35, 1, ": " & dtTable.Rows(0)("MeetingLocation").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 136, intY + 100, intTopMargin + 136, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " & dtTable.Rows(0)("VisitorName").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 34, intY + 100, intTopMargin + 34, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, ": " & dtTable.Rows(0)("Organization").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 51, intY + 100, intTopMargin + 51, 190, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.Address, 4, ": " & dtTable.Rows(0)("Address").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 68, intY + 100, intTopMargin + 68, 248, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.City, 1, ": " & dtTable.Rows(0)("City").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 85, intY + 100, intTopMargin + 85, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.ContactNo, 1, ": " & dtTable.Rows(0)("ContactNo").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 102, intY + 100, intTopMargin + 102, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, ": " & dtTable.Rows(0)("EmpToMeet").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 119, intY + 100, intTopMargin + 119, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.MeetingLocation, 1, ": " & dtTable.Rows(0)("MeetingLocation").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 136, intY + 100, intTopMargin + 136, 0, 0, True, True, 0, 0)
                 ' This rule at y 254 closes the visitor block before the visit details.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intY, intTopMargin + 156, intY + intWidth - 30, intTopMargin + 156)
 
@@ -115,18 +115,18 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 23, 1, "Time ", New Font(font, FontStyle.Bold), e, intY + 250, intTopMargin + 168, intY + 250, intTopMargin + 196, 0, 0, False, False, 0, 0)
                 ' Expected duration appears in the right column at (295, 294), beside the "Time"
                 ' label drawn at x 255.
-                PrintField(GPID, 23, 1, ": " & dtTable.Rows(0)("ExpectedDuration").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 120, intY + 290, intTopMargin + 196, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.ExpDuration, 1, ": " & dtTable.Rows(0)("ExpectedDuration").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 120, intY + 290, intTopMargin + 196, 0, 0, False, True, 0, 0)
 
-                PrintField(GPID, 9, 1, ": " & dtTable.Rows(0)("VisitType").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 162, intY + 100, intTopMargin + 162, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 10, 1, ": " & dtTable.Rows(0)("Purpose").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 179, intY + 100, intTopMargin + 179, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, ": " & dtTable.Rows(0)("VisitType").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 162, intY + 100, intTopMargin + 162, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, ": " & dtTable.Rows(0)("Purpose").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 179, intY + 100, intTopMargin + 179, 0, 0, True, True, 0, 0)
 
 
-                PrintField(GPID, 13, 4, ": " & dtTable.Rows(0)("Department").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 196, intY + 100, intTopMargin + 196, 120, 15, True, True, 0, 0)
-                PrintField(GPID, 8, 4, ": " & dtTable.Rows(0)("VehicleDetails").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 213, intY + 100, intTopMargin + 213, 130, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.Department, 4, ": " & dtTable.Rows(0)("Department").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 196, intY + 100, intTopMargin + 196, 120, 15, True, True, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 4, ": " & dtTable.Rows(0)("VehicleDetails").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 213, intY + 100, intTopMargin + 213, 130, 15, True, True, 0, 0)
                 PrintField(GPID, 14, 1, "Equipment ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 202, intY, intTopMargin + 230, 0, 0, False, False, 0, 0)
                 ' Material text gets the widest box (340) of any field, starting 10 units in at y
                 ' 328.
-                PrintField(GPID, 14, 4, ": " & dtTable.Rows(0)("MaterialWithVisitor").ToString, New Font(font, FontStyle.Regular), e, intY + 10, intTopMargin + 230, intY + 100, intTopMargin + 230, 340, 15, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, ": " & dtTable.Rows(0)("MaterialWithVisitor").ToString, New Font(font, FontStyle.Regular), e, intY + 10, intTopMargin + 230, intY + 100, intTopMargin + 230, 340, 15, False, True, 0, 0)
 
 
                 ' "Time out" and a bare ": " are printed at y 311 with no value, leaving space to
@@ -147,7 +147,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Visitor's Signature", New Font(font, FontStyle.Regular), Brushes.Black, intY, intTopMargin + 320)
                 ' The host's name is drawn at (215, 403), just above the "Signature" caption at y
                 ' 418, so the host signs over their own name.
-                PrintField(GPID, 12, 1, dtTable.Rows(0)("EmpToMeet").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 102, intY + 210, intTopMargin + 305, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, dtTable.Rows(0)("EmpToMeet").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 102, intY + 210, intTopMargin + 305, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("Signature", New Font(font, FontStyle.Regular), Brushes.Black, intY + 230, intTopMargin + 320)
 
                 ' This rule at y 435 sets off the numbered site instructions.

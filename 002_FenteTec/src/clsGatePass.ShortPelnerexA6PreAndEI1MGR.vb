@@ -93,39 +93,39 @@ Partial Public Class clsGatePass
                 End If
 
                 'code to print all fields
-                PrintField(GPID, 2, 1, ": " & PDt.Rows(0)("TokenNo").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 0, BLeftMargin + 100, LineX + 0, 0, 0, True, True, 0, 0)  'token
+                PrintField(GPID, Fields.TokenNo, 1, ": " & PDt.Rows(0)("TokenNo").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 0, BLeftMargin + 100, LineX + 0, 0, 0, True, True, 0, 0)  'token
 
                 ' Each value is prefixed with ": " so it reads after its label. ToString turns
                 ' DBNull from an unmatched left join into an empty string, leaving just the ":
                 ' ".
-                PrintField(GPID, 3, 1, ": " & PDt.Rows(0)("VisitDate").ToString(), New Font(PFont, FontStyle.Regular), e, BLeftMargin + 230, LineY + 0, BLeftMargin + 290, LineX + 0, 0, 0, True, True, 0, 0)  'Date of Visit
-                PrintField(GPID, 20, 1, ": " & PDt.Rows(0)("InTime").ToString(), New Font(PFont, FontStyle.Regular), e, BLeftMargin + 230, LineY + 17, BLeftMargin + 290, LineX + 17, 0, 0, True, True, 0, 0)  'Time in
-                PrintField(GPID, 1, 1, ": " & PDt.Rows(0)("TranId").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 17, BLeftMargin + 100, LineX + 17, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, ": " & PDt.Rows(0)("VisitDate").ToString(), New Font(PFont, FontStyle.Regular), e, BLeftMargin + 230, LineY + 0, BLeftMargin + 290, LineX + 0, 0, 0, True, True, 0, 0)  'Date of Visit
+                PrintField(GPID, Fields.TimeIn, 1, ": " & PDt.Rows(0)("InTime").ToString(), New Font(PFont, FontStyle.Regular), e, BLeftMargin + 230, LineY + 17, BLeftMargin + 290, LineX + 17, 0, 0, True, True, 0, 0)  'Time in
+                PrintField(GPID, Fields.GatePassNo, 1, ": " & PDt.Rows(0)("TranId").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 17, BLeftMargin + 100, LineX + 17, 0, 0, True, True, 0, 0)
 
                 ' The label and its value share field number 4, as Time, Equipment and Time
                 ' out below share their numbers with their values.
                 PrintField(GPID, 4, 1, "Name ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 40, BLeftMargin, LineX + 34, 0, 0, False, False, 0, 0)  'Name 
-                PrintField(GPID, 4, 1, ": " & PDt.Rows(0)("VisitorName").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 34, BLeftMargin + 100, LineX + 34, 0, 0, False, True, 0, 0)  'Name 
+                PrintField(GPID, Fields.PersonName, 1, ": " & PDt.Rows(0)("VisitorName").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 34, BLeftMargin + 100, LineX + 34, 0, 0, False, True, 0, 0)  'Name 
                 ' The company name, address, department, vehicle and material calls pass a
                 ' nonzero width and height (190 by 15 here); the other values pass 0, 0.
-                PrintField(GPID, 5, 1, ": " & PDt.Rows(0)("Organization").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 51, BLeftMargin + 100, LineX + 51, 190, 15, True, True, 0, 0)  'Company Name
-                PrintField(GPID, 6, 4, ": " & PDt.Rows(0)("Address").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 68, BLeftMargin + 100, LineX + 68, 248, 15, True, True, 0, 0)  'Address
-                PrintField(GPID, 37, 1, ": " & PDt.Rows(0)("City").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 85, BLeftMargin + 100, LineX + 85, 0, 0, True, True, 0, 0)  'City
-                PrintField(GPID, 38, 1, ": " & PDt.Rows(0)("ContactNo").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 102, BLeftMargin + 100, LineX + 102, 0, 0, True, True, 0, 0)  'Contact No
+                PrintField(GPID, Fields.Organization, 1, ": " & PDt.Rows(0)("Organization").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 51, BLeftMargin + 100, LineX + 51, 190, 15, True, True, 0, 0)  'Company Name
+                PrintField(GPID, Fields.Address, 4, ": " & PDt.Rows(0)("Address").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 68, BLeftMargin + 100, LineX + 68, 248, 15, True, True, 0, 0)  'Address
+                PrintField(GPID, Fields.City, 1, ": " & PDt.Rows(0)("City").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 85, BLeftMargin + 100, LineX + 85, 0, 0, True, True, 0, 0)  'City
+                PrintField(GPID, Fields.ContactNo, 1, ": " & PDt.Rows(0)("ContactNo").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 102, BLeftMargin + 100, LineX + 102, 0, 0, True, True, 0, 0)  'Contact No
 
-                PrintField(GPID, 12, 1, ": " & PDt.Rows(0)("EmpToMeet").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 119, BLeftMargin + 100, LineX + 119, 0, 0, True, True, 0, 0)  'Host Name
-                PrintField(GPID, 35, 1, ": " & PDt.Rows(0)("MeetingLocation").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 136, BLeftMargin + 100, LineX + 136, 0, 0, True, True, 0, 0)  'MeetingLocation
+                PrintField(GPID, Fields.ToMeet, 1, ": " & PDt.Rows(0)("EmpToMeet").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 119, BLeftMargin + 100, LineX + 119, 0, 0, True, True, 0, 0)  'Host Name
+                PrintField(GPID, Fields.MeetingLocation, 1, ": " & PDt.Rows(0)("MeetingLocation").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 136, BLeftMargin + 100, LineX + 136, 0, 0, True, True, 0, 0)  'MeetingLocation
 
                 PrintField(GPID, 23, 1, "Time ", New Font(PFont, FontStyle.Bold), e, BLeftMargin + 250, LineY + 168, BLeftMargin + 250, LineX + 196, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 23, 1, ": " & PDt.Rows(0)("ExpectedDuration").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 120, BLeftMargin + 290, LineX + 196, 0, 0, False, True, 0, 0)  'Expected Duration
+                PrintField(GPID, Fields.ExpDuration, 1, ": " & PDt.Rows(0)("ExpectedDuration").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 120, BLeftMargin + 290, LineX + 196, 0, 0, False, True, 0, 0)  'Expected Duration
 
-                PrintField(GPID, 9, 1, ": " & PDt.Rows(0)("VisitType").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 162, BLeftMargin + 100, LineX + 162, 0, 0, True, True, 0, 0)  'Visit Type
-                PrintField(GPID, 10, 1, ": " & PDt.Rows(0)("Purpose").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 179, BLeftMargin + 100, LineX + 179, 0, 0, True, True, 0, 0)  'Purpose of Visit
-                PrintField(GPID, 13, 4, ": " & PDt.Rows(0)("Department").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 196, BLeftMargin + 100, LineX + 196, 120, 15, True, True, 0, 0)  'Department
+                PrintField(GPID, Fields.VisitType, 1, ": " & PDt.Rows(0)("VisitType").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 162, BLeftMargin + 100, LineX + 162, 0, 0, True, True, 0, 0)  'Visit Type
+                PrintField(GPID, Fields.Purpose, 1, ": " & PDt.Rows(0)("Purpose").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 179, BLeftMargin + 100, LineX + 179, 0, 0, True, True, 0, 0)  'Purpose of Visit
+                PrintField(GPID, Fields.Department, 4, ": " & PDt.Rows(0)("Department").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 196, BLeftMargin + 100, LineX + 196, 120, 15, True, True, 0, 0)  'Department
 
-                PrintField(GPID, 8, 4, ": " & PDt.Rows(0)("VehicleDetails").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 213, BLeftMargin + 100, LineX + 213, 130, 15, True, True, 0, 0) 'Vehicle Footer
+                PrintField(GPID, Fields.Vehicle, 4, ": " & PDt.Rows(0)("VehicleDetails").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 213, BLeftMargin + 100, LineX + 213, 130, 15, True, True, 0, 0) 'Vehicle Footer
                 PrintField(GPID, 14, 1, "Equipment ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 202, BLeftMargin, LineX + 230, 0, 0, False, False, 0, 0)   'Material Footer
-                PrintField(GPID, 14, 4, ": " & PDt.Rows(0)("MaterialWithVisitor").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin + 10, LineY + 230, BLeftMargin + 100, LineX + 230, 340, 15, False, True, 0, 0)  'Material Footer
+                PrintField(GPID, Fields.Material, 4, ": " & PDt.Rows(0)("MaterialWithVisitor").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin + 10, LineY + 230, BLeftMargin + 100, LineX + 230, 340, 15, False, True, 0, 0)  'Material Footer
 
                 ' The Time out label and its ": " are printed with no data value after them.
                 PrintField(GPID, 20, 1, "Time out", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 230, BLeftMargin + 235, LineX + 213, 0, 0, False, False, 0, 0)
@@ -146,7 +146,7 @@ Partial Public Class clsGatePass
 
                 ' The host name is printed again at LineX + 305, above the host's signature
                 ' caption, without the ": " prefix.
-                PrintField(GPID, 12, 1, PDt.Rows(0)("EmpToMeet").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 102, BLeftMargin + 210, LineX + 305, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, PDt.Rows(0)("EmpToMeet").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 102, BLeftMargin + 210, LineX + 305, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("Signature", New Font(PFont, FontStyle.Regular), Brushes.Black, BLeftMargin + 230, LineX + 320)
 
 

@@ -111,13 +111,13 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height)
                 ' Colons are drawn at x 95. Each PrintField call gets a left position at x 12 and
                 ' a value position at x 100, just right of the colon.
-                PrintField(GPID, 1, 1, data(0)("TranId").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, data(0)("TranId").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 210, Height)
-                PrintField(GPID, 3, 1, Format(CDate(data(0)("VisitDate")), "dd/MM/yyyy"), New Font(Fontheader, FontStyle.Bold), e, Width + 160, Height, Width + 215, Height, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(data(0)("VisitDate")), "dd/MM/yyyy"), New Font(Fontheader, FontStyle.Bold), e, Width + 160, Height, Width + 215, Height, 0, 0, True, False, 0, 0)
                 ' Date and time are joined into one string and parsed, then formatted with HH, a
                 ' 24-hour hour; for example, a visit at 14:05 prints as 14:05.
-                PrintField(GPID, 20, 1, Format(CDate(data(0)("VisitDate") & " " & data(0)("VisitTime")), "HH:mm"), New Font(Fontheader, FontStyle.Bold), e, Width + 275, Height, Width + 275, Height, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(data(0)("VisitDate") & " " & data(0)("VisitTime")), "HH:mm"), New Font(Fontheader, FontStyle.Bold), e, Width + 275, Height, Width + 275, Height, 0, 0, False, True, 0, 0)
 
                 ' Each rule line runs from x 5 to x 345, from the outer border to the divider;
                 ' this one is at y 80.
@@ -127,12 +127,12 @@ Partial Public Class clsGatePass
                 ' at 113.
                 Height = Height + (1 * Drinc) + 3
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height)
-                PrintField(GPID, 4, 4, data(0)("VisitorName").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 125, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 4, data(0)("VisitorName").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 125, 12, True, False, 0, 0)
 
                 ' When one or more people accompany the visitor, a count such as "+2" is passed
                 ' with x 225, after the name.
                 If data(0)("PersonsAccompanying") > 0 Then
-                    PrintField(GPID, 11, 1, "+" & data(0)("PersonsAccompanying").ToString(), Fontheader, e, Width + 2, Height, Width + 215, Height, 0, 0, False, False, 0, 0)
+                    PrintField(GPID, Fields.Accompany, 1, "+" & data(0)("PersonsAccompanying").ToString(), Fontheader, e, Width + 2, Height, Width + 215, Height, 0, 0, False, False, 0, 0)
                 End If
 
                 If Not IsDBNull(data(0)("VisitorPhoto")) Then
@@ -149,7 +149,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (1 * Drinc))
-                PrintField(GPID, 5, 4, data(0)("Organization").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 135, 12, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 4, data(0)("Organization").ToString(), New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 135, 12, True, False, 0, 0)
                 Dim Comma As String = ""
                 ' A comma goes between address and city only when both are non-empty. With an
                 ' address of "Plot 4" and a city of "X", the value is "Plot 4, X"; with an empty
@@ -158,17 +158,17 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (2 * Drinc))
                 ' The address gets a 125x40 box, so it can take extra lines. This is why the
                 ' cursor then moves 40 more than the two rows.
-                PrintField(GPID, 6, 4, data(0)("Address").ToString() & Comma & data(0)("City").ToString(), Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 125, 40, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 4, data(0)("Address").ToString() & Comma & data(0)("City").ToString(), Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 125, 40, True, False, 0, 0)
 
                 ' The cursor is at 83+30+40 = 153: phone, then vehicle at 168, material at 183 and
                 ' ID proof at 198.
                 Height = Height + (2 * Drinc) + 40
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height)
-                PrintField(GPID, 7, 1, data(0)("ExtCompanyPhone").ToString(), Fontheader, e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, data(0)("ExtCompanyPhone").ToString(), Fontheader, e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
 
                 e.Graphics.DrawString("Vehicle No", Fontheader, Brushes.Black, Width + 2, Height + (1 * Drinc))
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (1 * Drinc))
-                PrintField(GPID, 8, 1, data(0)("VehicleDetails").ToString(), Fontheader, e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, data(0)("VehicleDetails").ToString(), Fontheader, e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("Material ", Fontheader, Brushes.Black, Width + 2, Height + (2 * Drinc))
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (2 * Drinc))
@@ -190,18 +190,18 @@ Partial Public Class clsGatePass
                 Height = Height + (4 * Drinc) + 3
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height)
                 ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
-                PrintField(GPID, 12, 4, data(0)("EmpToMeet").ToString, New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 4, data(0)("EmpToMeet").ToString, New Font(Fontheader, FontStyle.Bold), e, Width + 2, Height, Width + 90, Height, 0, 0, True, False, 0, 0)
 
                 ' MeetingLocation and Department come out of the query through Isnull(...,''), so
                 ' the comparison with "" and the raw values never meet DBNull. When a location
                 ' exists, " at <location>" is placed at x 230 in a 105x15 box.
-                If data(0)("MeetingLocation") <> "" Then PrintField(GPID, 35, 4, " at " & data(0)("MeetingLocation"), New Font(Fontheader, FontStyle.Regular), e, Width + 2, Height, Width + 220, Height, 105, 15, False, False, 0, 0)
+                If data(0)("MeetingLocation") <> "" Then PrintField(GPID, Fields.MeetingLocation, 4, " at " & data(0)("MeetingLocation"), New Font(Fontheader, FontStyle.Regular), e, Width + 2, Height, Width + 220, Height, 105, 15, False, False, 0, 0)
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (1 * Drinc))
 
-                PrintField(GPID, 13, 1, data(0)("Department"), Fontheader, e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, data(0)("Department"), Fontheader, e, Width + 2, Height + (1 * Drinc), Width + 90, Height + (1 * Drinc), 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString("Purpose of visit", Fontheader, Brushes.Black, Width + 2, Height + (2 * Drinc))
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (2 * Drinc))
-                PrintField(GPID, 10, 1, data(0)("Purpose").ToString(), Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, data(0)("Purpose").ToString(), Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 0, 0, False, False, 0, 0)
                 ' Rule line at y 261 closes the host block; host, department and purpose sit at
                 ' 216, 231 and 246.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), Width - 5, Height + (3 * Drinc), Width + partwidth + 15, Height + (3 * Drinc))

@@ -137,7 +137,7 @@ Partial Public Class clsGatePass
                 ' x = 107. PrintField is given two coordinate pairs: one at x = 12 and one at x =
                 ' 107.
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow)
-                PrintField(GPID, 4, 4, dvModule(0)("VisitorName").ToString(), fntData, e, nLeft + 2, intRow, nLeft + 90 + 7, intRow, 400, 12, True)
+                PrintField(GPID, Fields.PersonName, 4, dvModule(0)("VisitorName").ToString(), fntData, e, nLeft + 2, intRow, nLeft + 90 + 7, intRow, 400, 12, True)
 
                 ' The photo is skipped when the column is null. It starts 2 pixels below the
                 ' visitor name row, on the right.
@@ -152,7 +152,7 @@ Partial Public Class clsGatePass
                 End If
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (1 * nRowHeight))
-                PrintField(GPID, 5, 4, dvModule(0)("Organization").ToString(), fntData, e, nLeft + 2, intRow + (1 * nRowHeight), nLeft + 90 + 7, intRow + (1 * nRowHeight), 400, 12)
+                PrintField(GPID, Fields.Organization, 4, dvModule(0)("Organization").ToString(), fntData, e, nLeft + 2, intRow + (1 * nRowHeight), nLeft + 90 + 7, intRow + (1 * nRowHeight), 400, 12)
 
                 Dim strcomma As String = ""
                 ' A comma is used only when both parts are non-empty. For example, "12 Main St"
@@ -163,26 +163,26 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (2 * nRowHeight))
                 ' The address box is 40 high, which covers rows 2 and 3. That is why the phone
                 ' number moves down to row 4.
-                PrintField(GPID, 6, 4, dvModule(0)("Address").ToString() & strcomma & dvModule(0)("City").ToString(), fntData, e, nLeft + 2, intRow + (2 * nRowHeight), nLeft + 90 + 7, intRow + (2 * nRowHeight), 400, 40)
+                PrintField(GPID, Fields.Address, 4, dvModule(0)("Address").ToString() & strcomma & dvModule(0)("City").ToString(), fntData, e, nLeft + 2, intRow + (2 * nRowHeight), nLeft + 90 + 7, intRow + (2 * nRowHeight), 400, 40)
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (4 * nRowHeight))
-                PrintField(GPID, 7, 1, dvModule(0)("VisitorPhone").ToString(), fntData, e, nLeft + 2, intRow + (4 * nRowHeight), nLeft + 90 + 7, intRow + (4 * nRowHeight))
+                PrintField(GPID, Fields.Telephone, 1, dvModule(0)("VisitorPhone").ToString(), fntData, e, nLeft + 2, intRow + (4 * nRowHeight), nLeft + 90 + 7, intRow + (4 * nRowHeight))
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (5 * nRowHeight))
-                PrintField(GPID, 12, 4, dvModule(0)("EmpToMeet").ToString, fntData, e, nLeft + 2, intRow + (5 * nRowHeight), nLeft + 90 + 7, intRow + (5 * nRowHeight))
+                PrintField(GPID, Fields.ToMeet, 4, dvModule(0)("EmpToMeet").ToString, fntData, e, nLeft + 2, intRow + (5 * nRowHeight), nLeft + 90 + 7, intRow + (5 * nRowHeight))
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (6 * nRowHeight))
-                PrintField(GPID, 13, 1, dvModule(0)("Department"), fntData, e, nLeft + 2, intRow + (6 * nRowHeight), nLeft + 90 + 7, intRow + (6 * nRowHeight))
+                PrintField(GPID, Fields.Department, 1, dvModule(0)("Department"), fntData, e, nLeft + 2, intRow + (6 * nRowHeight), nLeft + 90 + 7, intRow + (6 * nRowHeight))
 
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (7 * nRowHeight))
-                PrintField(GPID, 10, 1, dvModule(0)("Purpose").ToString(), fntData, e, nLeft + 2, intRow + (7 * nRowHeight), nLeft + 90 + 7, intRow + (7 * nRowHeight))
+                PrintField(GPID, Fields.Purpose, 1, dvModule(0)("Purpose").ToString(), fntData, e, nLeft + 2, intRow + (7 * nRowHeight), nLeft + 90 + 7, intRow + (7 * nRowHeight))
 
                 e.Graphics.DrawString("Time In", fntData, Brushes.Black, nLeft + 2, intRow + (8 * nRowHeight))
                 e.Graphics.DrawString(":", fntData, Brushes.Black, nLeft + 90, intRow + (8 * nRowHeight))
                 ' VisitDate and VisitTime are joined with a space and parsed by CDate. If the
                 ' result cannot be parsed, an exception goes to the Catch. The "hh:mm tt" format is a
                 ' 12-hour clock with AM/PM, so 14:30 prints as "02:30 PM".
-                PrintField(GPID, 20, 1, Format(CDate(dvModule(0)("VisitDate") & " " & dvModule(0)("VisitTime")), "hh:mm tt"), fntData, e, nLeft + 2, intRow + (8 * nRowHeight), nLeft + 90 + 7, intRow + (8 * nRowHeight), , -1, False, True)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dvModule(0)("VisitDate") & " " & dvModule(0)("VisitTime")), "hh:mm tt"), fntData, e, nLeft + 2, intRow + (8 * nRowHeight), nLeft + 90 + 7, intRow + (8 * nRowHeight), , -1, False, True)
 
                 ' No value is printed after "Out Time", which leaves the space blank to be filled
                 ' in by hand at x = 260.

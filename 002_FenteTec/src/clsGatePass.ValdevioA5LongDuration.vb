@@ -93,10 +93,10 @@ Partial Public Class clsGatePass
                 ' coordinate pair puts labels at x + 10 and values at x + 115, the same column as
                 ' the separately drawn Department colon.
                 PrintField(GPID, 4, 1, "Name of Employee", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 0)
-                PrintField(GPID, 4, 1, ": " + dt.Rows(0)("VisitorName").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 0)
+                PrintField(GPID, Fields.PersonName, 1, ": " + dt.Rows(0)("VisitorName").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 0)
 
                 PrintField(GPID, 5, 1, "Name of Contractor ", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 11.6, x + 10, Emp_Y1 + 22)
-                PrintField(GPID, 5, 1, ": " + dt.Rows(0)("Organization").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 11.6, x + 115, Emp_Y1 + 22)
+                PrintField(GPID, Fields.Organization, 1, ": " + dt.Rows(0)("Organization").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 11.6, x + 115, Emp_Y1 + 22)
 
                 PrintField(GPID, 3, 1, "Valid From", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 132)
                 PrintField(GPID, 3, 1, ": " + dt.Rows(0)("ValidFrom").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 132)
@@ -110,7 +110,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, 6, 4, dt.Rows(0)("Department").ToString, New Font(myFont, FontStyle.Regular), e, x + 10, Emp_Y1 + 40, x + 123, Emp_Y1 + 44, 200, 50, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
 
                 PrintField(GPID, 12, 1, "Contract Order ", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 88)
-                PrintField(GPID, 12, 1, ": " + dt.Rows(0)("EmpToMeet").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 88)
+                PrintField(GPID, Fields.ToMeet, 1, ": " + dt.Rows(0)("EmpToMeet").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 88)
 
                 PrintField(GPID, 10, 1, "Category ", New Font(myFont, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 110)
                 PrintField(GPID, 10, 1, ": " + dt.Rows(0)("Designation").ToString, New Font(myFont, FontStyle.Regular), e, x + 210, y + 1 * NewLineGap + 10, x + 115, Emp_Y1 + 110)

@@ -103,12 +103,12 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 4, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
                 ' Values start with ": " and the second coordinate pair is y + 115 = 120. This
                 ' keeps every colon in one column to the right of the bold labels at 15.
-                Call PrintField(GPID, 4, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 0, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.PersonName, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 0, 0, 0, True, False, 0, 0)
                 '' Visitor Name
 
                 '' Visitor Organization
                 Call PrintField(GPID, 5, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 22, 0, 0, True, False, 0, 0)
-                Call PrintField(GPID, 5, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 11.6, y + 115, Linposition + 22, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Organization, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 11.6, y + 115, Linposition + 22, 0, 0, True, False, 0, 0)
                 '' Visitor Organization
 
                 '' Visitor Address
@@ -118,19 +118,19 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(": ", New Font(a, FontStyle.Regular), Brushes.Black, y + 115, Linposition + 44)
                 ' The address gets a 200 by 50 area starting at y + 123 = 128, just past the
                 ' colon. This is why the next row sits 44 below rather than 22.
-                Call PrintField(GPID, 6, 4, dtGPHeader.Rows(0)("Address").ToString, New Font(a, FontStyle.Regular), e, y + 10, Linposition + 40, y + 123, Linposition + 44, 200, 50, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Address, 4, dtGPHeader.Rows(0)("Address").ToString, New Font(a, FontStyle.Regular), e, y + 10, Linposition + 40, y + 123, Linposition + 44, 200, 50, False, True, 0, 0)
                 '' Visitor Address
 
                 '' Employee To Meet name
                 Call PrintField(GPID, 12, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 88, 0, 0, True, False, 0, 0)
                 ' EmpToMeet comes from the user joined on MainEmpToMeet. If that user is missing,
                 ' only ": " prints.
-                Call PrintField(GPID, 12, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 88, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.ToMeet, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 88, 0, 0, True, False, 0, 0)
                 '' Employee To Meet name
 
                 '' Purpose
                 Call PrintField(GPID, 10, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 110, 0, 0, True, False, 0, 0)
-                Call PrintField(GPID, 10, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 110, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Purpose, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 110, 0, 0, True, False, 0, 0)
                 '' Purpose
 
                 '' Date From 
@@ -253,12 +253,12 @@ Partial Public Class clsGatePass
                 Call PrintField(GPID, 4, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
                 ' Values here use y + 130 = 140 for the colon column, 15 further right than on the
                 ' 400 wide card because of the larger font.
-                Call PrintField(GPID, 4, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 0, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.PersonName, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 0, 0, 0, True, False, 0, 0)
                 '' Visitor Name
 
                 '' Visitor Organization
                 Call PrintField(GPID, 5, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 24, 0, 0, True, False, 0, 0)
-                Call PrintField(GPID, 5, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 11.6, y + 130, Linposition + 24, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Organization, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 11.6, y + 130, Linposition + 24, 0, 0, True, False, 0, 0)
                 '' Visitor Organization
 
                 '' Visitor Address
@@ -266,17 +266,17 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(": ", New Font(a, FontStyle.Regular), Brushes.Black, y + 130, Linposition + 48)
                 ' As on the card, the address area starts 8 past the colon at y + 138 = 148, and
                 ' the next row is 48 down, two row steps.
-                Call PrintField(GPID, 6, 4, dtGPHeader.Rows(0)("Address").ToString, New Font(a, FontStyle.Regular), e, y + 10, Linposition + 40, y + 138, Linposition + 48, 200, 50, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Address, 4, dtGPHeader.Rows(0)("Address").ToString, New Font(a, FontStyle.Regular), e, y + 10, Linposition + 40, y + 138, Linposition + 48, 200, 50, False, True, 0, 0)
                 '' Visitor Address
 
                 '' Employee To Meet name
                 Call PrintField(GPID, 12, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 96, 0, 0, True, False, 0, 0)
-                Call PrintField(GPID, 12, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 96, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.ToMeet, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 96, 0, 0, True, False, 0, 0)
                 '' Employee To Meet name
 
                 '' Purpose
                 Call PrintField(GPID, 10, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 120, 0, 0, True, False, 0, 0)
-                Call PrintField(GPID, 10, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 120, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Purpose, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 120, 0, 0, True, False, 0, 0)
                 '' Purpose
 
                 '' Date From 

@@ -119,11 +119,11 @@ Partial Public Class clsGatePass
             If .Table.Rows.Count > 0 Then
                 ' Each value is 5 units below its rule. Driver, cleaner, party and material sit at
                 ' y 130 to 205, and entry date, entry time, DC number and DC date at 230 to 305.
-                PrintField(GPID, 24, 1, dvTemp.Item(0).Item("DriverName").ToString, Font, e, 25, 130, 165, 130, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.DriverName, 1, dvTemp.Item(0).Item("DriverName").ToString, Font, e, 25, 130, 165, 130, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 25, 1, dvTemp.Item(0).Item("CleanerName").ToString, Font, e, 25, 155, 165, 155, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.CleanerName, 1, dvTemp.Item(0).Item("CleanerName").ToString, Font, e, 25, 155, 165, 155, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 26, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 25, 180, 165, 180, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.PartyName, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 25, 180, 165, 180, 0, 0, True, True, 0, 0)
 
                 PrintField(GPID, 14, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 25, 205, 165, 205, 0, 0, True, True, 0, 0)
                 ' The photo comes from a fixed local file, not the database, and is skipped with
@@ -136,34 +136,34 @@ Partial Public Class clsGatePass
 
                 ' CDate throws on a null EntryDate or DCDate, and that stops the whole page. The
                 ' dd-MM-yyyy format puts the day first, with dashes.
-                PrintField(GPID, 27, 1, Format(CDate(dvTemp.Item(0).Item("EntryDate")), "dd-MM-yyyy"), Font, e, 25, 230, 165, 230, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.EntryDate, 1, Format(CDate(dvTemp.Item(0).Item("EntryDate")), "dd-MM-yyyy"), Font, e, 25, 230, 165, 230, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 28, 1, dvTemp.Item(0).Item("EntryTime").ToString, Font, e, 25, 255, 165, 255, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.EntryTime, 1, dvTemp.Item(0).Item("EntryTime").ToString, Font, e, 25, 255, 165, 255, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 29, 1, dvTemp.Item(0).Item("DCNo").ToString, Font, e, 25, 280, 165, 280, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.DCNo, 1, dvTemp.Item(0).Item("DCNo").ToString, Font, e, 25, 280, 165, 280, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 30, 1, Format(CDate(dvTemp.Item(0).Item("DCDate")), "dd-MM-yyyy"), Font, e, 25, 305, 165, 305, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.DCDate, 1, Format(CDate(dvTemp.Item(0).Item("DCDate")), "dd-MM-yyyy"), Font, e, 25, 305, 165, 305, 0, 0, True, True, 0, 0)
 
                 ' The right panel starts with WeighBridgeNo, VehicleRegNo and OffLoadingPointNo at
                 ' y 105 to 155. It then repeats party, material, entry and DC values at the left
                 ' panel's heights, but leaves out driver and cleaner.
-                PrintField(GPID, 31, 1, dvTemp.Item(0).Item("WeighBridgeNo").ToString, Font, e, 440, 105, 580, 105, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.WtBridgeNo, 1, dvTemp.Item(0).Item("WeighBridgeNo").ToString, Font, e, 440, 105, 580, 105, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 32, 1, dvTemp.Item(0).Item("VehicleRegNo").ToString, Font, e, 440, 130, 580, 130, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.VehicleRegNo, 1, dvTemp.Item(0).Item("VehicleRegNo").ToString, Font, e, 440, 130, 580, 130, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 33, 1, dvTemp.Item(0).Item("OffLoadingPointNo").ToString, Font, e, 440, 155, 580, 155, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.OffLoadingPoint, 1, dvTemp.Item(0).Item("OffLoadingPointNo").ToString, Font, e, 440, 155, 580, 155, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 26, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 440, 180, 580, 180, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.PartyName, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 440, 180, 580, 180, 0, 0, True, True, 0, 0)
 
                 PrintField(GPID, 14, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 440, 205, 580, 205, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 27, 1, Format(CDate(dvTemp.Item(0).Item("EntryDate")), "dd-MM-yyyy"), Font, e, 440, 230, 580, 230, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.EntryDate, 1, Format(CDate(dvTemp.Item(0).Item("EntryDate")), "dd-MM-yyyy"), Font, e, 440, 230, 580, 230, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 28, 1, dvTemp.Item(0).Item("EntryTime").ToString, Font, e, 440, 255, 580, 255, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.EntryTime, 1, dvTemp.Item(0).Item("EntryTime").ToString, Font, e, 440, 255, 580, 255, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 29, 1, dvTemp.Item(0).Item("DCNo").ToString, Font, e, 440, 280, 580, 280, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.DCNo, 1, dvTemp.Item(0).Item("DCNo").ToString, Font, e, 440, 280, 580, 280, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 30, 1, Format(CDate(dvTemp.Item(0).Item("DCDate")), "dd-MM-yyyy"), Font, e, 440, 305, 580, 305, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.DCDate, 1, Format(CDate(dvTemp.Item(0).Item("DCDate")), "dd-MM-yyyy"), Font, e, 440, 305, 580, 305, 0, 0, True, True, 0, 0)
 
                 ' Unlike the other calls, this one passes False as its first flag. Its value joins
                 ' the dd-MM-yyyy entry date and the raw EntryTime text with a space.
@@ -271,7 +271,7 @@ Partial Public Class clsGatePass
                 n1_m = y + 54 + 2
                 PrintField(GPID, 4, 1, dv(0)("VisitorName").ToString + " / " + dv(0)("VisitorPhone").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
 
-                PrintField(GPID, 5, 1, dv(0)("Organization").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, dv(0)("Organization").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
 
                 ' This rule stops 110 short of the right edge, leaving room for the 100-wide photo
                 ' at x + w - 105.
@@ -281,16 +281,16 @@ Partial Public Class clsGatePass
                 n1_m = n1_m + 2 * IntRowHeight + 2
                 ' EmpToMeet is passed through ToString, so a missing host prints an empty name.
                 ' Department is passed without ToString.
-                PrintField(GPID, 12, 1, dv(0)("EmpToMeet").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 10, 1, dv(0)("Purpose").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, dv(0)("EmpToMeet").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, dv(0)("Purpose").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
                 strMaterial = dv(0)("MaterialWithVisitor").ToString()
                 PrintField(GPID, 14, 1, strMaterial, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 13, 1, dv(0)("Department"), font, e, x + 2, n1_m + 3 * IntRowHeight, x + 100, n1_m + 3 * IntRowHeight, 0, 0, True, False, 0, 0)
-                PrintField(GPID, 3, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy"), font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Department, 1, dv(0)("Department"), font, e, x + 2, n1_m + 3 * IntRowHeight, x + 100, n1_m + 3 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy"), font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined as text and parsed, then printed on a 12-hour
                 ' clock with AM/PM, such as 02:30 PM. The time shares the date's row, 170 units
                 ' in.
-                PrintField(GPID, 20, 1, Format(CDate(dv(0)("VisitDate") & " " & dv(0)("VisitTime")), "hh:mm tt"), font, e, x + 170, n1_m + 4 * IntRowHeight, x + 210, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, Format(CDate(dv(0)("VisitDate") & " " & dv(0)("VisitTime")), "hh:mm tt"), font, e, x + 170, n1_m + 4 * IntRowHeight, x + 210, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' A null photo only leaves out the image. The stream is closed after PrintField
                 ' has used it.
                 If Not IsDBNull(dv(0)("VisitorPhoto")) Then

@@ -327,7 +327,7 @@ Partial Public Class clsGatePass
                 ' The first pair (77, y) places the label and the second (248, y) the value,
                 ' either side of the divider at x = 245. The numbers after GPID identify the field
                 ' and a kind of item, and each call uses its own field number.
-                PrintField(GPID, 1, 1, mdvTemp(0)("TranId").ToString, fntDetails, e, 77, cooY + 4 * dis, 248, cooY + 4 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.GatePassNo, 1, mdvTemp(0)("TranId").ToString, fntDetails, e, 77, cooY + 4 * dis, 248, cooY + 4 * dis, 0, 0, True, True, 0, 0)
                 ' bcCode is only set when the global barcode flag is on. Otherwise it stays
                 ' Nothing and the barcode step later prints "*000000*".
                 If blnBarcodeVersion = True Then
@@ -335,13 +335,13 @@ Partial Public Class clsGatePass
                 End If
                 ' CDate throws on a DBNull VisitDate. That ends this section through the Catch,
                 ' which logs the error and leaves the sub before employees or barcode are drawn.
-                PrintField(GPID, 3, 1, Format(CDate(mdvTemp(0)("VisitDate")), "dd/MM/yyyy"), fntDetails, e, 77, cooY + 5 * dis, 248, cooY + 5 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 20, 1, mdvTemp(0)("InTime").ToString, fntDetails, e, 555, cooY + 5 * dis, 625, cooY + 5 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 4, 1, mdvTemp(0)("VisitorName").ToString, fntDetails, e, 77, cooY + 6 * dis, 248, cooY + 6 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 5, 1, mdvTemp(0)("Organization").ToString, fntDetails, e, 77, cooY + 7 * dis, 248, cooY + 7 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 6, 1, mdvTemp(0)("Address").ToString, fntDetails, e, 77, cooY + 8 * dis, 248, cooY + 8 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 7, 1, mdvTemp(0)("ExtCompanyPhone").ToString, fntDetails, e, 77, cooY + 9 * dis, 248, cooY + 9 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 8, 1, mdvTemp(0)("VehicleDetails").ToString, fntDetails, e, 77, cooY + 10 * dis, 248, cooY + 10 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.IssueDate, 1, Format(CDate(mdvTemp(0)("VisitDate")), "dd/MM/yyyy"), fntDetails, e, 77, cooY + 5 * dis, 248, cooY + 5 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.TimeIn, 1, mdvTemp(0)("InTime").ToString, fntDetails, e, 555, cooY + 5 * dis, 625, cooY + 5 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, mdvTemp(0)("VisitorName").ToString, fntDetails, e, 77, cooY + 6 * dis, 248, cooY + 6 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, mdvTemp(0)("Organization").ToString, fntDetails, e, 77, cooY + 7 * dis, 248, cooY + 7 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Address, 1, mdvTemp(0)("Address").ToString, fntDetails, e, 77, cooY + 8 * dis, 248, cooY + 8 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Telephone, 1, mdvTemp(0)("ExtCompanyPhone").ToString, fntDetails, e, 77, cooY + 9 * dis, 248, cooY + 9 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Vehicle, 1, mdvTemp(0)("VehicleDetails").ToString, fntDetails, e, 77, cooY + 10 * dis, 248, cooY + 10 * dis, 0, 0, True, True, 0, 0)
 
 
                 If IsDBNull(mdvTemp(0)("VisitorPhoto")) = False Then
@@ -359,9 +359,9 @@ Partial Public Class clsGatePass
                 ' Shifts the remaining rows down 5 so VisitType lands at 35 + 11*15 = 200, on the
                 ' line at y = 200, with Purpose at 215 and PersonsAccompanying at 230.
                 cooY = cooY + 5
-                PrintField(GPID, 9, 1, mdvTemp(0)("VisitType").ToString, fntDetails, e, 77, cooY + 11 * dis, 248, cooY + 11 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 10, 1, mdvTemp(0)("Purpose").ToString, fntDetails, e, 77, cooY + 12 * dis, 248, cooY + 12 * dis, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 11, 1, mdvTemp(0)("PersonsAccompanying").ToString, fntDetails, e, 77, cooY + 13 * dis, 248, cooY + 13 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.VisitType, 1, mdvTemp(0)("VisitType").ToString, fntDetails, e, 77, cooY + 11 * dis, 248, cooY + 11 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, mdvTemp(0)("Purpose").ToString, fntDetails, e, 77, cooY + 12 * dis, 248, cooY + 12 * dis, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Accompany, 1, mdvTemp(0)("PersonsAccompanying").ToString, fntDetails, e, 77, cooY + 13 * dis, 248, cooY + 13 * dis, 0, 0, True, True, 0, 0)
                 strMaterial = mdvTemp(0)("MaterialWithVisitor").ToString
 
                 mdvTemp.Dispose()
@@ -408,7 +408,7 @@ Partial Public Class clsGatePass
                 Else
                     blncooY = False
                 End If
-                PrintField(GPID, 12, 1, mdvEmployee(mint_Counter)("EmpFullName"), fntDetails, e, 77, cooY + 15 * dis, intEmpX, cooY + 15 * dis, 0, 0, blncooY, True, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, mdvEmployee(mint_Counter)("EmpFullName"), fntDetails, e, 77, cooY + 15 * dis, intEmpX, cooY + 15 * dis, 0, 0, blncooY, True, 0, 0)
                 PrintField(GPID, 13, 1, mdvEmployee(mint_Counter)("CategoryName"), fntDetails, e, 77, cooY + 16 * dis, intEmpX, cooY + 16 * dis, 0, 0, blncooY, True, 0, 0)
                 temp(ctr - 1) = "(" & mdvEmployee(mint_Counter)("EmpFullName") & ")"
                 ' Columns step 155 apart: 248, 403, 558, matching the verticals at 415 and 595.
