@@ -108,7 +108,7 @@ Partial Public Class clsGatePass
                     ' The photo is placed at x = 10 + 320 - 100 - 1 = 229, y = 85, at 100 x 100,
                     ' beside the name, organization and address rows. The stream is closed right
                     ' after PrintField returns, so the image has to be drawn within that call.
-                    PrintField(FormatId, 19, 2, PhotoImg, Param_Font, e, (marginTop + BoxWidth - PicWidth - 1), objectGap + 2, marginTop + BoxWidth - PicWidth + 8, objectGap + 2, PicWidth, PicHeight, False, True, 0, 0)
+                    PrintField(FormatId, Fields.VisitorPhoto, 2, PhotoImg, Param_Font, e, (marginTop + BoxWidth - PicWidth - 1), objectGap + 2, marginTop + BoxWidth - PicWidth + 8, objectGap + 2, PicWidth, PicHeight, False, True, 0, 0)
                     End Using
                 End If
                 
@@ -181,7 +181,7 @@ Partial Public Class clsGatePass
                 ' is null, only the department prints; otherwise the line reads "Designation ,
                 ' Department" in the smaller font, 10 px below the host name.
                 e.Graphics.DrawString(IIf(IsDBNull(ds(0)("Designation")), "", ds(0)("Designation") & " , ") & ds(0)("Department"), StrFont, Brushes.Black, marginTop + BoxWidth / 2 - 2, objectGap + LineGap + 3, stF)
-                PrintField(FormatId, 16, 1, "Visitor Sign.", Param_Font, e, marginTop, objectGap + LineGap, marginTop + 2, objectGap + LineGap - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "Visitor Sign.", Param_Font, e, marginTop, objectGap + LineGap, marginTop + 2, objectGap + LineGap - 7, 0, 0, False, False, 0, 0)
                 ' The caption ends at x = 10 + 320 + 5 = 335, mirroring "Visitor Sign." on the
                 ' left.
                 e.Graphics.DrawString("Security Sign.", Param_Font, Brushes.Black, marginTop + BoxWidth + 5, objectGap + LineGap - 7, right)
@@ -196,7 +196,7 @@ Partial Public Class clsGatePass
                 GPNO = "*P" & GPNO.PadLeft(5, "0") & " - " & ds(0)("IssuedPassNo").ToString() & "*"
                 ' The pass number is drawn at y = 321 + 37 = 358 with x = CInt(10 + 160 - 90) =
                 ' 80. CInt is needed because BoxWidth / 2 is a Double.
-                PrintField(FormatId, 22, 3, GPNO, New Font("Arial", 7, FontStyle.Regular), e, marginTop + 2, objectGap, CInt(marginTop + (BoxWidth / 2 - 90)), objectGap, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, GPNO, New Font("Arial", 7, FontStyle.Regular), e, marginTop + 2, objectGap, CInt(marginTop + (BoxWidth / 2 - 90)), objectGap, 0, 0, False, True, 0, 0)
 
                 ' No row data is read after this point; everything on the right half is fixed
                 ' text.

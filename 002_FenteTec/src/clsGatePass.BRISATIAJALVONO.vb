@@ -158,7 +158,7 @@ Partial Public Class clsGatePass
                     ' visitor-name row. This keeps its 100-unit width inside the panel, whose
                     ' right edge is at 370.
                     Using imgPhoto As Image = Image.FromStream(msImage)
-                        PrintField(FormatId, 19, 2, imgPhoto, fntArial8, e, intLeft + intWidth - shtPhotoWidth - 1, intY + 2, intLeft + intWidth - shtPhotoWidth - 2, intY + 2, shtPhotoWidth, shtPhotoHeight, False, True, 0, 0)
+                        PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, fntArial8, e, intLeft + intWidth - shtPhotoWidth - 1, intY + 2, intLeft + intWidth - shtPhotoWidth - 2, intY + 2, shtPhotoWidth, shtPhotoHeight, False, True, 0, 0)
                     End Using
                     ' The photo stream is closed here, as the logo stream is above.
                     msImage.Close()
@@ -201,7 +201,7 @@ Partial Public Class clsGatePass
                 ' The remarks column carries the ID proof with a text prefix. Removing "ID Proof
                 ' :" and trimming leaves only the value, since the label is already drawn above.
                 strIdProof = dvGeneral.Item(0).Item("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(FormatId, 36, 1, strIdProof.Trim, fntArial8, e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, strIdProof.Trim, fntArial8, e, intLeft + 2, intY + 1 * intLineGap, intLeft + 90, intY + 1 * intLineGap, 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), intLeft - 5, intY + 2 * intLineGap, intLeft + intWidth + 15, intY + 2 * intLineGap)
                 ' The rule sits at y = 213 and the host block starts at 216. The To Meet,
@@ -255,7 +255,7 @@ Partial Public Class clsGatePass
 
                 'Signatures
                 e.Graphics.DrawString("(" & dvGeneral.Item(0).Item("EmpToMeet") & ")", fntArial8, Brushes.Black, intLeft + intWidth / 2, intY + intLineGap - 7, sfCenter)
-                PrintField(FormatId, 16, 1, "Visitor Sign.", fntArial8, e, intLeft, intY + intLineGap, intLeft + 2, intY + intLineGap - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "Visitor Sign.", fntArial8, e, intLeft, intY + intLineGap, intLeft + 2, intY + intLineGap - 7, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("Autho. Sign.", fntArial8, Brushes.Black, intLeft + intWidth + 5, intY + intLineGap - 7, sfRight)
 
                 ' The view is disposed once every pass field has been read. The instruction text

@@ -152,7 +152,7 @@ Partial Public Class clsGatePass
                     ' The photo is drawn at (239, 70) and stretched to 100 by 100 whatever its
                     ' aspect ratio. It spans the name, organization and address rows.
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
-                    PrintField(FormatId, 19, FieldType.fIMAGE, imgPhoto, oFont, e, PageLeftMargin + PrintWidth - PrintedWidth - 1, YStart + 2, PageLeftMargin + PrintWidth - PrintedWidth - 2, YStart + 2, PrintedWidth, PrintedHeight, False)
+                    PrintField(FormatId, Fields.VisitorPhoto, FieldType.fIMAGE, imgPhoto, oFont, e, PageLeftMargin + PrintWidth - PrintedWidth - 1, YStart + 2, PageLeftMargin + PrintWidth - PrintedWidth - 2, YStart + 2, PrintedWidth, PrintedHeight, False)
                     imgPhoto.Dispose()
                     ' The stream is closed only after PrintField has drawn the image, since an
                     ' image created from a stream needs that stream open while it is used.
@@ -225,7 +225,7 @@ Partial Public Class clsGatePass
                 strGPNumber = "*" & "P" & strGPNumber.PadLeft(5, "0") & " - " & dv(0)("IssuedPassNo").ToString & "*"
                 ' The barcode starts at x 340 / 2 - 90 = 80. The Arial font passed here is not
                 ' used, because the barcode branch draws with bcFont.
-                PrintField(FormatId, 22, FieldType.fBARCODE, strGPNumber, New Font("Arial", 7, FontStyle.Regular), e, PageLeftMargin + 2, YStart, PageLeftMargin + (PrintWidth / 2 - 90), YStart, 0, 0, False, True)
+                PrintField(FormatId, Fields.Barcode, FieldType.fBARCODE, strGPNumber, New Font("Arial", 7, FontStyle.Regular), e, PageLeftMargin + 2, YStart, PageLeftMargin + (PrintWidth / 2 - 90), YStart, 0, 0, False, True)
                 dv.Dispose()
 
             Else

@@ -139,7 +139,7 @@ Partial Public Class clsGatePass
                     ' width of 125 starting at x = 100, so they end at 225 and stay clear of the
                     ' photo.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(GPID, 19, 2, imgPhoto, fnt, e, vPointX + vWidth - vPhotoWidth - 1, vInitailHeight + 2, vPointX + vWidth - vPhotoWidth + 10, vInitailHeight + 2, vPhotoWidth, vPhotoHeight, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fnt, e, vPointX + vWidth - vPhotoWidth - 1, vInitailHeight + 2, vPointX + vWidth - vPhotoWidth + 10, vInitailHeight + 2, vPhotoWidth, vPhotoHeight, False, True)
                     End Using
                     ms.Close()
 
@@ -163,9 +163,9 @@ Partial Public Class clsGatePass
                 ' is trimmed before the 40-character cut.
                 Dim strValue As String = DtView(0)("Remarks").ToString.Replace("ID Proof :", "")
                 If strValue.Trim.Length > 40 Then
-                    PrintField(GPID, 36, 1, strValue.Trim.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
+                    PrintField(GPID, Fields.Remarks, 1, strValue.Trim.Substring(0, 40), fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
                 Else
-                    PrintField(GPID, 36, 1, strValue.Trim, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
+                    PrintField(GPID, Fields.Remarks, 1, strValue.Trim, fnt, e, vPointX + 2, vInitailHeight + (2 * vGap), vPointX + 90, vInitailHeight + (2 * vGap), 0, 0, False)
                 End If
 
                 ' This line sits at 153 + 60 = 213, which leaves a blank row below ID proof. The
@@ -212,7 +212,7 @@ Partial Public Class clsGatePass
                 strBarcode = "*" & strBarcode.PadLeft(6, "0"c) & "*"
                 ' Passed to PrintField at y = 329, below the closing line at 324, with a smaller
                 ' Arial 7 font.
-                PrintField(GPID, 22, 3, strBarcode, New Font("Arial", 7, FontStyle.Regular), e, vPointX + 2, vInitailHeight + 10, vPointX + ((vWidth / 2) - 70), vInitailHeight + 10, 0, 0, False, True)
+                PrintField(GPID, Fields.Barcode, 3, strBarcode, New Font("Arial", 7, FontStyle.Regular), e, vPointX + 2, vInitailHeight + 10, vPointX + ((vWidth / 2) - 70), vInitailHeight + 10, 0, 0, False, True)
                 ' No further data is read after this point. The instruction side below is fixed
                 ' text only.
                 DtView.Dispose()

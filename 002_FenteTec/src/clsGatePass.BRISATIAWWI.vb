@@ -109,7 +109,7 @@ Partial Public Class clsGatePass
                     ' The photo is placed at the panel's right edge, x 10+320-100-1 = 229,
                     ' 100x100, beside the visitor name, organisation and address rows.
                     Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                        PrintField(FormatId, 19, 2, imgPhoto, fontBold, e, LeftMargin + PageWidth - imgWidth - 1, CurrentY + 2, LeftMargin + PageWidth - imgWidth - 2, CurrentY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                        PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, fontBold, e, LeftMargin + PageWidth - imgWidth - 1, CurrentY + 2, LeftMargin + PageWidth - imgWidth - 2, CurrentY + 2, imgWidth, imgHeight, False, True, 0, 0)
                     End Using
                     ms.Close()
                 End If
@@ -144,7 +144,7 @@ Partial Public Class clsGatePass
                 ' Remarks may carry a leading "ID Proof :" label; it is stripped so only the value
                 ' follows the printed colon.
                 Dim IDProof As String = objDataView(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(FormatId, 36, 1, IDProof.Trim, fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, IDProof.Trim, fontBold, e, LeftMargin + 2, CurrentY + 1 * SmallHeight, LeftMargin + 90, CurrentY + 1 * SmallHeight, 0, 0, False, False, 0, 0)
 
                 ' Rule at 168+30 = 198, closing the visitor section.
                 e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)
@@ -194,7 +194,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(IIf(IsDBNull(objDataView(0)("Designation")), "", objDataView(0)("Designation") & " , ") & objDataView(0)("Department"), fontSmall, System.Drawing.Brushes.Black, LeftMargin + ((PageWidth / 2) - 2), (CurrentY + SmallHeight) + 3, sfC)
                 ' Visitor signature label sits at the left edge while the security label is
                 ' right-aligned with sfR at x 335, so both share the 299 baseline.
-                PrintField(FormatId, 16, 1, "Visitor Sign.", fontBold, e, LeftMargin, (CurrentY + SmallHeight), LeftMargin + 2, (CurrentY + SmallHeight) - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "Visitor Sign.", fontBold, e, LeftMargin, (CurrentY + SmallHeight), LeftMargin + 2, (CurrentY + SmallHeight) - 7, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("Security Sign.", fontBold, System.Drawing.Brushes.Black, LeftMargin + PageWidth + 5, (CurrentY + SmallHeight) - 7, sfR)
                 ' Final rule of the left panel at y 321.
                 e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMargin - 5, CurrentY + 2 * SmallHeight, LeftMargin + PageWidth + 15, CurrentY + 2 * SmallHeight)

@@ -140,7 +140,7 @@ Partial Public Class clsGatePass
                     breaker = False
                 End If
                 PrintField(GPID, Fields.ToMeet, 1, dtvGPDetail1(iYm)("EmpFullName"), prtFNT8, e, 77, iPrintField + 14 * lHeight + 28, iX, iPrintField + 14 * lHeight + 60, 0, 0, False, True, 0, 0) 'Name
-                PrintField(GPID, 13, 1, dtvGPDetail1(iYm)("CategoryName"), prtFNT8, e, 77, iPrintField + 15 * lHeight + 29, iX, iPrintField + 15 * lHeight + 62, 0, 0, False, True, 0, 0) 'Dept.
+                PrintField(GPID, Fields.Department, 1, dtvGPDetail1(iYm)("CategoryName"), prtFNT8, e, 77, iPrintField + 15 * lHeight + 29, iX, iPrintField + 15 * lHeight + 62, 0, 0, False, True, 0, 0) 'Dept.
                 iX += 155
                 intcount += 1
                 ' Stopping when intcount reaches 4 prints at most three employees; any further
@@ -171,7 +171,7 @@ Partial Public Class clsGatePass
                 ' "*000042*". If the header found no row, istrBarText is Nothing, its Len is 0,
                 ' and the result is "*000000*". An id of six or more digits gets no zeros.
                 istrBarText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(istrBarText))) & istrBarText & "*"
-                PrintField(GPID, 22, 3, istrBarText, prtFNT9, e, 210, iPrintField + 30 * lHeight + 43, 210, iPrintField + 29 * lHeight + 43, 0, 0, False, True, 0, 0) 'Visitor Card Number'
+                PrintField(GPID, Fields.Barcode, 3, istrBarText, prtFNT9, e, 210, iPrintField + 30 * lHeight + 43, 210, iPrintField + 29 * lHeight + 43, 0, 0, False, True, 0, 0) 'Visitor Card Number'
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & ControlClass.GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Barcode in Gate Pass','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" + System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString + "')")

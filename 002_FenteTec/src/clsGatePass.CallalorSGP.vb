@@ -100,7 +100,7 @@ Partial Public Class clsGatePass
                 'print name
                 PrintField(GPID, Fields.ToMeet, 1, dv(i)("EmpFullName"), font, e, 77, intYStart + intYAdd * 15, XStart, 285, , , blnPrint, True)
                 'print department
-                PrintField(GPID, 13, 1, dv(i)("CategoryName"), font, e, 77, intYStart + intYAdd * 16, XStart, 307, , , blnPrint, True)
+                PrintField(GPID, Fields.Department, 1, dv(i)("CategoryName"), font, e, 77, intYStart + intYAdd * 16, XStart, 307, , , blnPrint, True)
 
                 XStart = XStart + 100
 
@@ -134,7 +134,7 @@ Partial Public Class clsGatePass
                 strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))) & strTranId & "*"
                 ' The barcode uses 3 in the slot where every text field passes 1, and both of its
                 ' coordinate pairs are (90, 460).
-                PrintField(GPID, 22, 3, strTranId, font, e, 90, 460, 90, 460, , , False, True)
+                PrintField(GPID, Fields.Barcode, 3, strTranId, font, e, 90, 460, 90, 460, , , False, True)
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
                 clsProcObj.ExecuteSQL("insert into tbl_ErrorLog values('" & GetServerTime.ToString("MM/dd/yyyy hh:mm tt") & "'," & myUserId & "," & intRowid & ",'Printing the Barcode in Gate Pass','" & Replace(ex.Message, "'", "''") & "','PrintGatePass Procedure','" & Replace(ex.StackTrace, "'", "''") & "','" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & "')")

@@ -110,7 +110,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.ToMeet, 1, myDataView(0)("EmpToMeet").ToString, sfont, e, StartXTkn + 1, dblMainY, StartXTkn + 90, dblMainY)
                 PrintField(GPID, Fields.Purpose, 1, myDataView(0)("Purpose").tostring, sfont, e, StartXTkn + 1, dblMainY + 1 * AuthSignHeight, StartXTkn + 90, dblMainY + 1 * AuthSignHeight)
                 MatWithVisitor = myDataView(0)("MaterialWithVisitor").tostring
-                PrintField(GPID, 14, 1, MatWithVisitor, sfont, e, StartXTkn + 1, dblMainY + 2 * AuthSignHeight, StartXTkn + 90, dblMainY + 2 * AuthSignHeight)
+                PrintField(GPID, Fields.Material, 1, MatWithVisitor, sfont, e, StartXTkn + 1, dblMainY + 2 * AuthSignHeight, StartXTkn + 90, dblMainY + 2 * AuthSignHeight)
 
                 PrintField(GPID, Fields.Department, 1, myDataView(0)("Department"), sfont, e, StartXTkn + 1, dblMainY + 3 * AuthSignHeight, StartXTkn + 90, dblMainY + 3 * AuthSignHeight)
 
@@ -128,7 +128,7 @@ Partial Public Class clsGatePass
                     ' The photo is placed at x=255, y=45 and sized 70 by 70, right of the rows and
                     ' below the header rule.
                     Using imgPhoto As Image = Image.FromStream(myStream)
-                        PrintField(GPID, 19, 2, imgPhoto, sfont, e, StartXTkn, dblMainY + 5 * AuthSignHeight, StartXTkn + width - 75, StartYTkn + 40 + 5, 70, 70, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, sfont, e, StartXTkn, dblMainY + 5 * AuthSignHeight, StartXTkn + width - 75, StartYTkn + 40 + 5, 70, 70, False, True)
                     End Using
                     myStream.Close()
                 End If
@@ -192,7 +192,7 @@ Partial Public Class clsGatePass
                 "4. Please contact ............................... in  case of emergency."
         ' Instructions use a 6-point font in a box the full card width minus 2 and 100 high, with
         ' each vbLf starting a new line.
-        PrintField(GPID, 17, 4, footer, New Font("Arial", 6, FontStyle.Regular), e, StartXTkn + 1, dblMainY, StartXTkn + 1, dblMainY + AuthSignHeight, width - 2, 100, True)
+        PrintField(GPID, Fields.Instruct, 4, footer, New Font("Arial", 6, FontStyle.Regular), e, StartXTkn + 1, dblMainY, StartXTkn + 1, dblMainY + AuthSignHeight, width - 2, 100, True)
         ' Bottom row at 220-12=208 shows currDate, the computed exit time or the Today fallback.
         PrintField(GPID, 23, 1, Format(currDate, "dd-MMM-yyyy hh:mm tt"), New Font("Arial", 6, FontStyle.Bold), e, StartXTkn + 1, StartYTkn + height - 12, StartXTkn + 90, StartYTkn + height - 12, 0, 0, True, False)
         Exit Sub
@@ -277,7 +277,7 @@ Partial Public Class clsGatePass
                     ' Photo at x=275, y=35, 100 by 100, filling the right column above the date
                     ' and time.
                     Using imgPhoto As Image = Image.FromStream(myStream)
-                        PrintField(GPID, 19, 2, imgPhoto, sfont, e, StartXTkn, StartYTkn + 5, StartXTkn + width - 105, StartYTkn + 5, 100, 100, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, sfont, e, StartXTkn, StartYTkn + 5, StartXTkn + width - 105, StartYTkn + 5, 100, 100, False, True)
                     End Using
                     myStream.Close()
                 End If
@@ -307,7 +307,7 @@ Partial Public Class clsGatePass
                 bartext = "*" + Mid("000000", 1, Math.Max(0, 6 - Len(bartext))) + bartext + "*"
 
                 ' The barcode text goes in the right column at y=184, level with the company name.
-                PrintField(GPID, 22, 3, bartext, New Font("Arial", 7, FontStyle.Regular), e, StartXTkn + width - 105, dblMainY, StartXTkn + width - 105, dblMainY, 0, 0, False, True)
+                PrintField(GPID, Fields.Barcode, 3, bartext, New Font("Arial", 7, FontStyle.Regular), e, StartXTkn + width - 105, dblMainY, StartXTkn + width - 105, dblMainY, 0, 0, False, True)
 
                 myDataView.Dispose()
 

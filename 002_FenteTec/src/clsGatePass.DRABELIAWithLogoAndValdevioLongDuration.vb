@@ -137,7 +137,7 @@ Partial Public Class clsGatePass
                     ' is 70, and its 100 by 100 box covers the right side of the rows down to y
                     ' 170.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(FormatId, 19, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 1, row0 + 2, marginLeft + DW - PhotoWidth - 2, row0 + 2, PhotoWidth, PhotoLength, False, True, 0, 0)
+                        PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 1, row0 + 2, marginLeft + DW - PhotoWidth - 2, row0 + 2, PhotoWidth, PhotoLength, False, True, 0, 0)
                     End Using
                     ' An image from Image.FromStream needs its stream open while it is used, so
                     ' the stream is closed only after PrintField has returned.
@@ -210,7 +210,7 @@ Partial Public Class clsGatePass
                 row0 = row0 + (2 * Rectheight) + 5
 
                 'Print Footer Details
-                PrintField(FormatId, 16, 1, "(Visitor Sign.)", FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 2, row0 + (1 * Rectheight) - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "(Visitor Sign.)", FieldFont, e, marginLeft + 2, row0 + (1 * Rectheight), marginLeft + 2, row0 + (1 * Rectheight) - 7, 0, 0, False, False, 0, 0)
 
                 ' The host name is centred at x 168 (DW / 2 - 2), between the visitor caption on
                 ' the left and the right-aligned caption that ends at x 335.
@@ -233,7 +233,7 @@ Partial Public Class clsGatePass
                 ' left as it is.
                 barcodeval = "*P" & barcodeval.PadLeft(5, "0") & " - " & dvTempData(0)("IssuedPassNo").ToString & "*"
                 ' The second coordinate pair starts at x marginLeft + (170 - 90) = 80.
-                PrintField(FormatId, 22, 3, barcodeval, New Font("Arial", 7, FontStyle.Regular), e, marginLeft + 2, row0, marginLeft + ((DW / 2) - 90), row0, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, barcodeval, New Font("Arial", 7, FontStyle.Regular), e, marginLeft + 2, row0, marginLeft + ((DW / 2) - 90), row0, 0, 0, False, True, 0, 0)
 
                 dvTempData.Dispose()
             Else
@@ -317,21 +317,21 @@ Partial Public Class clsGatePass
                     ms = New MemoryStream(ImgData)
                     ' The photo is placed at (610, 100) in a 75 by 75 box.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(GPID, 19, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 5, row0 + 2, marginLeft + 400, 19, PhotoWidth, PhotoLength, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, FieldFont, e, marginLeft + DW - PhotoWidth - 5, row0 + 2, marginLeft + 400, 19, PhotoWidth, PhotoLength, False, True, 0, 0)
                     End Using
                     ms.Close()
                 End If
 
                 'Print Visitor Name
-                PrintField(GPID, 4, 1, "Name ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 0, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 0, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.PersonName, 1, ": " & dtTempData.Rows(0).Item("VisitorName").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 0, 0, 0, True, False, 0, 0)
 
                 'Print Organization
-                PrintField(GPID, 5, 1, "Organization ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 11.6, marginLeft + 10, row0 + 24, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Organization, 1, "Organization ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 11.6, marginLeft + 10, row0 + 24, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.Organization, 1, ": " & dtTempData.Rows(0).Item("Organization").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 11.6, marginLeft + 130, row0 + 24, 0, 0, True, False, 0, 0)
 
                 'Print Address
-                PrintField(GPID, 6, 1, "Address ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 48, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Address, 1, "Address ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 48, 0, 0, True, False, 0, 0)
                 ' The colon is drawn directly because the address value goes through a separate
                 ' call with a 200 by 50 area starting at x 148, eight units to the right of the
                 ' colon.
@@ -341,11 +341,11 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.Address, 4, dtTempData.Rows(0).Item("Address").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 10, row0 + 40, marginLeft + 138, row0 + 48, 200, 50, False, True, 0, 0)
 
                 'Print Person to meet
-                PrintField(GPID, 12, 1, "Person visited ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 96, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.ToMeet, 1, "Person visited ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 96, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.ToMeet, 1, ": " & dtTempData.Rows(0).Item("EmpToMeet").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 96, 0, 0, True, False, 0, 0)
 
                 'Print Reason
-                PrintField(GPID, 10, 1, "Reason ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 120, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Purpose, 1, "Reason ", New Font(FieldFont, FontStyle.Bold), e, marginLeft + 10, marginTop + 1 * Rectheight + 10, marginLeft + 10, row0 + 120, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.Purpose, 1, ": " & dtTempData.Rows(0).Item("Purpose").ToString, New Font(FieldFont, FontStyle.Regular), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 130, row0 + 120, 0, 0, True, False, 0, 0)
 
                 'Print Valid From
@@ -360,7 +360,7 @@ Partial Public Class clsGatePass
                 barcodeval = "*P" & barcodeval.PadLeft(5, "0") & " - " & dtTempData.Rows(0).Item("IssuedPassNo").ToString & "*"
                 ' Placed on the Valid From row (y 242), with x 260, to the right of the value
                 ' column.
-                PrintField(GPID, 22, 3, barcodeval, New Font("Arial", 10, FontStyle.Bold), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 250, row0 + 144, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, barcodeval, New Font("Arial", 10, FontStyle.Bold), e, marginLeft + 225, marginTop + 1 * Rectheight + 10, marginLeft + 250, row0 + 144, 0, 0, False, True, 0, 0)
 
                 'Print Footer Signature
                 e.Graphics.DrawString("Visitor's Signature", New Font(FieldFont, FontStyle.Bold), Brushes.Black, marginLeft + 345, row0 + 206)

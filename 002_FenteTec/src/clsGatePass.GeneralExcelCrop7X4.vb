@@ -283,7 +283,7 @@ Partial Public Class clsGatePass
                 myBarcode1 = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(getString))) & getString & "*"
                 ' The barcode text goes to PrintField at x 105, y 330, which is 20 above the
                 ' signature row.
-                PrintField(GPID, 22, 3, myBarcode1, Fontsmall, e, Left2, FromY - 20, Left2, FromY - 20, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, myBarcode1, Fontsmall, e, Left2, FromY - 20, Left2, FromY - 20, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("VISITOR SIGN", oGateFont, Brushes.Black, PrintSpan3, FromY)
 
                 ' The view is disposed once the fields are drawn; nothing below reads it.

@@ -164,7 +164,7 @@ Partial Public Class clsGatePass
                     ' below the name row. PicLeft (95) and PicTop (100) are passed as the box size
                     ' arguments. The stream is closed only after PrintField returns.
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(GPID, 19, 2, imgPhoto, fntGPName, e, LeftX + PageWidth - PicLeft - 1, StartYC + 2, LeftX + PageWidth - PicLeft + 10, StartYC + 2, PicLeft, PicTop, False, True, 0, 0)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fntGPName, e, LeftX + PageWidth - PicLeft - 1, StartYC + 2, LeftX + PageWidth - PicLeft + 10, StartYC + 2, PicLeft, PicTop, False, True, 0, 0)
                     imgPhoto.Dispose()
                     ms.Close()
                 End If
@@ -194,7 +194,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Material ", fntGPName, Brushes.Black, LeftX + 2, StartYC + 2 * Space)
                 e.Graphics.DrawString(":", fntGPName, Brushes.Black, LeftX + 85, StartYC + 2 * Space)
                 strMaterial = rsGPPrint.Item(0).Item("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strMaterial, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, strMaterial, fntGPName, e, LeftX + 2, StartYC + 2 * Space, LeftX + 90, StartYC + 2 * Space, 0, 0, False, False, 0, 0)
 
 
                 e.Graphics.DrawString("ID Proof", fntGPName, Brushes.Black, LeftX + 2, StartYC + 3 * Space)
@@ -202,7 +202,7 @@ Partial Public Class clsGatePass
                 ' The "ID Proof :" prefix is stripped from Remarks and the rest is trimmed, so "ID
                 ' Proof : Passport" prints as "Passport".
                 Dim str As String = rsGPPrint.Item(0).Item("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, str.Trim, fntGPName, e, LeftX + 2, StartYC + 3 * Space, LeftX + 90, StartYC + 3 * Space, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, str.Trim, fntGPName, e, LeftX + 2, StartYC + 3 * Space, LeftX + 90, StartYC + 3 * Space, 0, 0, False, False, 0, 0)
                 ' This second separator lies at 186 + 4 × 15 = 246, and the host section starts at
                 ' 249.
                 e.Graphics.DrawLine(New System.Drawing.Pen(Brushes.Black), LeftX - 5, StartYC + 4 * Space, LeftX + PageWidth + 15, StartYC + 4 * Space)
@@ -236,7 +236,7 @@ Partial Public Class clsGatePass
                 ' The signature captions sit on y 322 + 15 - 7 = 330. The visitor caption is at
                 ' the left, the host name centred at x 190, and "Autho. Sign." right-aligned to
                 ' end at x 375.
-                PrintField(GPID, 16, 1, "Visitor Sign.", fntGPName, e, LeftX, StartYC + 1 * Space, LeftX + 2, StartYC + 1 * Space - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", fntGPName, e, LeftX, StartYC + 1 * Space, LeftX + 2, StartYC + 1 * Space - 7, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("(" & rsGPPrint.Item(0).Item("EmpToMeet") & ")", fntGPName, Brushes.Black, LeftX + PageWidth / 2, StartYC + 1 * Space - 7, strFormat)
                 e.Graphics.DrawString("Autho. Sign.", fntGPName, Brushes.Black, LeftX + PageWidth + 5, StartYC + 1 * Space - 7, rightalign)
                 ' The view is disposed after the last data read; the right half below uses only

@@ -123,7 +123,7 @@ Partial Public Class clsGatePass
                     Dim imageData As Byte() = oRecordSet(0)("VisitorPhoto")
                     Dim ms As New IO.MemoryStream(imageData)
                     Using photoImg As Image = Image.FromStream(ms)
-                        PrintField(FormatId, 19, 2, photoImg, font4, e, left + width_1 - imageWd - 1, Ylevel + 2, left + width_1 - imageWd - 2, Ylevel + 2, imageWd, imageHt, False, True, 0, 0)
+                        PrintField(FormatId, Fields.VisitorPhoto, 2, photoImg, font4, e, left + width_1 - imageWd - 1, Ylevel + 2, left + width_1 - imageWd - 2, Ylevel + 2, imageWd, imageHt, False, True, 0, 0)
                     End Using
                     ms.Close()
                 End If
@@ -161,7 +161,7 @@ Partial Public Class clsGatePass
                 ' Proof : Passport" becomes " Passport", then "Passport" after Trim. Remarks
                 ' without that label print unchanged.
                 Dim straddd As String = oRecordSet(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(FormatId, 36, 1, straddd.Trim, font4, e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, straddd.Trim, font4, e, left + 2, Ylevel + (1 * PLheight), left + 90, Ylevel + (1 * PLheight), 0, 0, False, False, 0, 0)
 
                 ' Rule at 168 + 30 = 198 closes the visitor block. The host block starts at 201.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), left - 5, Ylevel + (2 * PLheight), left + width_1 + 15, Ylevel + (2 * PLheight))
@@ -215,7 +215,7 @@ Partial Public Class clsGatePass
                 ' Department is always a string because of the Isnull in the query.
                 e.Graphics.DrawString(IIf(IsDBNull(oRecordSet(0)("Designation")), "", oRecordSet(0)("Designation") & " , ") & oRecordSet(0)("Department"), font5, Brushes.Black, left + (width_1 / 2) - 2, Ylevel + PLheight + 3, sf1)
 
-                PrintField(FormatId, 16, 1, "Visitor Sign.", font4, e, left, Ylevel + PLheight, left + 2, Ylevel + PLheight - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "Visitor Sign.", font4, e, left, Ylevel + PLheight, left + 2, Ylevel + PLheight - 7, 0, 0, False, False, 0, 0)
 
                 ' Right-aligned via sf2 so the caption ends at x = 335, opposite "Visitor Sign."
                 ' on the left.
@@ -231,7 +231,7 @@ Partial Public Class clsGatePass
                 ' asterisks. ID 42 with pass number 3 becomes "*P00042 - 3*", unlike the unpadded
                 ' header form.
                 gpno = "*P" & gpno.PadLeft(5, "0") & " - " & oRecordSet(0)("IssuedPassNo").ToString & "*"
-                PrintField(FormatId, 22, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, left + 2, Ylevel, CInt(left + (width_1 / 2 - 90)), Ylevel, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, left + 2, Ylevel, CInt(left + (width_1 / 2 - 90)), Ylevel, 0, 0, False, True, 0, 0)
 
                 ' The data view is released here. The back side needs only CompName, which was
                 ' copied out earlier.

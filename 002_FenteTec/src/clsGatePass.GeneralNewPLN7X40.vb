@@ -155,7 +155,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                     ' 234, one pitch below the date. The stream is closed only after PrintField
                     ' returns, because the image is read from it.
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(GPID, 19, 2, imgPhoto, fnt8, e, LeftMargin + rWidth - PointY - 1, PrintY + 2, LeftMargin + rWidth - PointY + 10, PrintY + 2, PointY, PointWidth, False, True, 0, 0)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fnt8, e, LeftMargin + rWidth - PointY - 1, PrintY + 2, LeftMargin + rWidth - PointY + 10, PrintY + 2, PointY, PointWidth, False, True, 0, 0)
                     imgPhoto.Dispose()
                     ms.Close()
                 End If
@@ -186,7 +186,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 e.Graphics.DrawString(":", fnt8, Brushes.Black, LeftMargin + 85, PrintY + (2 * MoveSpace))
 
                 strMaterial = ds.Item(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strMaterial, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, strMaterial, fnt8, e, LeftMargin + 2, PrintY + (2 * MoveSpace), LeftMargin + 90, PrintY + (2 * MoveSpace), 0, 0, False, False, 0, 0)
 
                 Dim strID As String
 
@@ -196,7 +196,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 ' case-sensitive) and the result is trimmed. For example, "ID Proof : Passport"
                 ' prints as "Passport".
                 strID = ds.Item(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, strID.Trim, fnt8, e, LeftMargin + 2, PrintY + (3 * MoveSpace), LeftMargin + 90, PrintY + (3 * MoveSpace), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, strID.Trim, fnt8, e, LeftMargin + 2, PrintY + (3 * MoveSpace), LeftMargin + 90, PrintY + (3 * MoveSpace), 0, 0, False, False, 0, 0)
 
                 ' Separator at 153 + 60 = 213. The host block then starts at 216.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin - 5, PrintY + (4 * MoveSpace), LeftMargin + rWidth + 15, PrintY + (4 * MoveSpace))
@@ -230,7 +230,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 ' The signature captions share y = 289 + 15 − 7 = 297. The visitor caption is on
                 ' the left, the host's name is centred at x = 170, and "Security Sign." is
                 ' right-aligned to x = 335.
-                PrintField(GPID, 16, 1, "Visitor Sign.", fnt8, e, LeftMargin, PrintY + MoveSpace, LeftMargin + 2, PrintY + MoveSpace - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", fnt8, e, LeftMargin, PrintY + MoveSpace, LeftMargin + 2, PrintY + MoveSpace - 7, 0, 0, False, False, 0, 0)
 
                 'vi emp to meet name
                 e.Graphics.DrawString("(" & ds.Item(0)("EmpToMeet") & ")", fnt8, Brushes.Black, LeftMargin + rWidth / 2, PrintY + MoveSpace - 7, drawFormat)
@@ -253,7 +253,7 @@ Partial Public Class clsGatePass 'code related to preparation of Gate Pass
                 strSQL = "*" & strSQL.PadLeft(6, "0"c) & "*"
                 ' The barcode value is placed at x = 10 + (160 − 70) = 100, 10 pixels below the
                 ' last separator.
-                PrintField(GPID, 22, 3, strSQL, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, PrintY + 10, LeftMargin + (rWidth / 2 - 70), PrintY + 10, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strSQL, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, PrintY + 10, LeftMargin + (rWidth / 2 - 70), PrintY + 10, 0, 0, False, True, 0, 0)
 
                 ' No row values are read after this point. The right panel uses only strCompName,
                 ' which was copied out earlier.

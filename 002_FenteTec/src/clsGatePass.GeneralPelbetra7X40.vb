@@ -184,7 +184,7 @@ Partial Public Class clsGatePass
                     ImageData = rdo(0)("VisitorPhoto")
                     mstream = New System.IO.MemoryStream(ImageData)
                     Using photoImage As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
-                        PrintField(GPID, 19, 2, photoImage, LinePrintFont, e, Left + Width - ImgWidth - 1, Text_Top + 2, Left + Width - ImgWidth + 10, Text_Top + 2, ImgWidth, ImgHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, photoImage, LinePrintFont, e, Left + Width - ImgWidth - 1, Text_Top + 2, Left + Width - ImgWidth + 10, Text_Top + 2, ImgWidth, ImgHeight, False, True, 0, 0)
                     End Using
                     mstream.Close()
                 End If
@@ -224,7 +224,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Material ", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (2 * VerticalGap))
                 e.Graphics.DrawString(":", LinePrintFont, System.Drawing.Brushes.Black, Left + 85, Text_Top + (2 * VerticalGap))
                 strPrintText = rdo(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strPrintText, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, strPrintText, LinePrintFont, e, Left + 2, Text_Top + (2 * VerticalGap), Left + 90, Text_Top + (2 * VerticalGap), 0, 0, False, False, 0, 0)
 
                 'ID Proof
                 e.Graphics.DrawString("ID Proof", LinePrintFont, System.Drawing.Brushes.Black, Left + 2, Text_Top + (3 * VerticalGap))
@@ -234,7 +234,7 @@ Partial Public Class clsGatePass
                 ' Remarks are stored with an "ID Proof :" prefix. The prefix is removed and the
                 ' rest trimmed, so "ID Proof : Passport" prints "Passport".
                 strRemarks = strRemarks.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, strRemarks.Trim, LinePrintFont, e, Left + 2, Text_Top + (3 * VerticalGap), Left + 90, Text_Top + (3 * VerticalGap), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, strRemarks.Trim, LinePrintFont, e, Left + 2, Text_Top + (3 * VerticalGap), Left + 90, Text_Top + (3 * VerticalGap), 0, 0, False, False, 0, 0)
 
                 ''----------------
                 ''Line(One More)
@@ -285,7 +285,7 @@ Partial Public Class clsGatePass
                 Text_Top = Text_Top + (3 * VerticalGap) + 3
                 Text_Top = Text_Top + VerticalGap + 10
 
-                PrintField(GPID, 16, 1, "Visitor Sign.", LinePrintFont, e, Left, Text_Top + VerticalGap, Left + 2, Text_Top + VerticalGap - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", LinePrintFont, e, Left, Text_Top + VerticalGap, Left + 2, Text_Top + VerticalGap - 7, 0, 0, False, False, 0, 0)
                 ' The host's name in parentheses is centred at Left+Width/2 = 170, between the
                 ' visitor and security signature labels.
                 e.Graphics.DrawString("(" & rdo(0)("EmpToMeet") & ")", LinePrintFont, Brushes.Black, Left + Width / 2, Text_Top + VerticalGap - 7, cenBellow)
@@ -310,7 +310,7 @@ Partial Public Class clsGatePass
                 ' For example, "123" gets Mid("000000",1,3) = "000", giving "*000123*". A
                 ' six-digit or longer id gets no padding.
                 strTicketId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTicketId))) & strTicketId & "*"
-                PrintField(GPID, 22, 3, strTicketId, NonReturnableFont, e, Left + 2, Text_Top + 10, Left + (Width / 2 - 70), Text_Top + 10, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strTicketId, NonReturnableFont, e, Left + 2, Text_Top + 10, Left + (Width / 2 - 70), Text_Top + 10, 0, 0, False, True, 0, 0)
 
                 ' Every database value has been read by this point. CompanyName holds the only
                 ' value the instruction panel needs.

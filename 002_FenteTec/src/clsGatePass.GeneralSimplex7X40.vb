@@ -195,7 +195,7 @@ Partial Public Class clsGatePass
                     ' The photo top is z + 2 = 85 and it is 100 high. It therefore covers the
                     ' name, company, address and phone rows down to about 185.
                     Dim photoImage As Image = Image.FromStream(strImage)
-                    PrintField(GPID, 19, 2, photoImage, Labelfont, e, x + n - imgwdth - 1, _
+                    PrintField(GPID, Fields.VisitorPhoto, 2, photoImage, Labelfont, e, x + n - imgwdth - 1, _
                         z + 2, x + n - imgwdth + 10, z + 2, imgwdth, imght, False, True, 0, 0)
 
                     ' The stream is closed only after PrintField has been given the image.
@@ -232,7 +232,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Material ", Labelfont, Brushes.Black, x + 2, z + 2 * q)
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 2 * q)
                 MyString = DtView(0).Item("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, MyString, Labelfont, e, x + 2, _
+                PrintField(GPID, Fields.Material, 1, MyString, Labelfont, e, x + 2, _
                     z + 2 * q, x + 90, z + 2 * q, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("ID Proof", Labelfont, Brushes.Black, x + 2, z + 3 * q)
                 e.Graphics.DrawString(":", Labelfont, Brushes.Black, x + 85, z + 3 * q)
@@ -241,7 +241,7 @@ Partial Public Class clsGatePass
                 ' Every "ID Proof :" in Remarks is removed, matching case, and the rest is
                 ' trimmed. For example "ID Proof : Passport" prints as "Passport".
                 Dim strRemain = strReplace.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, strRemain.Trim, Labelfont, e, x + 2, _
+                PrintField(GPID, Fields.Remarks, 1, strRemain.Trim, Labelfont, e, x + 2, _
                     z + 3 * q, x + 90, z + 3 * q, 0, 0, False, False, 0, 0)
                 ' The divider sits under the fourth row, at 153 + 60 = 213.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), x - 5, z + (4 * q), x + n + 15, z + (4 * q))
@@ -309,7 +309,7 @@ Partial Public Class clsGatePass
                 WidthTotal = (n / 2) - 70
                 'Draw bar code along with text.
 
-                PrintField(GPID, 22, 3, strval, New Font("Arial", 7, FontStyle.Regular), e, x + 2, _
+                PrintField(GPID, Fields.Barcode, 3, strval, New Font("Arial", 7, FontStyle.Regular), e, x + 2, _
                    z + 10, x + WidthTotal, z + 10, 0, 0, False, True, 0, 0)
 
                 ' All database values have been read by this point. The instructions column below

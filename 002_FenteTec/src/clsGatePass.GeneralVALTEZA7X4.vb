@@ -151,7 +151,7 @@ Partial Public Class clsGatePass
                     bytImgContent = CType(DV(0)("VisitorPhoto"), Byte())
                     mem = New System.IO.MemoryStream(bytImgContent)
                     Using imgPhoto As Image = Bitmap.FromStream(mem)
-                        PrintField(GPID, 19, 2, imgPhoto, fntLabelFont, e, intWidth + intLabelWidth - intImgWidth - 1, intTopPosition + 2, intWidth + intLabelWidth - intImgWidth + 10, intTopPosition + 2, intImgWidth, intImgHeight, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fntLabelFont, e, intWidth + intLabelWidth - intImgWidth - 1, intTopPosition + 2, intWidth + intLabelWidth - intImgWidth + 10, intTopPosition + 2, intImgWidth, intImgHeight, False, True)
                     End Using
                     ' The stream is closed only after the drawing call has finished with the
                     ' bitmap.
@@ -184,7 +184,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Material ", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (2 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (2 * intSpace))
                 vGuestMaterial = DV(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, vGuestMaterial, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
+                PrintField(GPID, Fields.Material, 1, vGuestMaterial, fntLabelFont, e, intWidth + 2, intTopPosition + (2 * intSpace), intWidth + 90, intTopPosition + (2 * intSpace))
 
                 e.Graphics.DrawString("ID Proof", fntLabelFont, Brushes.Black, intWidth + 2, intTopPosition + (3 * intSpace))
                 e.Graphics.DrawString(":", fntLabelFont, Brushes.Black, intWidth + 85, intTopPosition + (3 * intSpace))
@@ -193,7 +193,7 @@ Partial Public Class clsGatePass
                 ' Passport" becomes " Passport", and the Trim on the next call makes it
                 ' "Passport".
                 remV = DV(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, remV.Trim, fntLabelFont, e, intWidth + 2, intTopPosition + (3 * intSpace), intWidth + 90, intTopPosition + (3 * intSpace))
+                PrintField(GPID, Fields.Remarks, 1, remV.Trim, fntLabelFont, e, intWidth + 2, intTopPosition + (3 * intSpace), intWidth + 90, intTopPosition + (3 * intSpace))
 
                 ' This rule sits at y 168 + 60 = 228 and closes the visitor section. The host
                 ' section starts 3 units lower, at 231.
@@ -226,7 +226,7 @@ Partial Public Class clsGatePass
 
                 ' The three captions share one baseline, 319 + 15 - 7 = 327: visitor on the left,
                 ' host centred at x 170, security right-aligned at x 335.
-                PrintField(GPID, 16, 1, "Visitor Sign.", fntLabelFont, e, intWidth, intTopPosition + intSpace, intWidth + 2, intTopPosition + intSpace - 7)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", fntLabelFont, e, intWidth, intTopPosition + intSpace, intWidth + 2, intTopPosition + intSpace - 7)
                 e.Graphics.DrawString("(" & DV(0)("EmpToMeet") & ")" & " Out time ", fntLabelFont, Brushes.Black, intWidth + (intLabelWidth / 2), intTopPosition + intSpace - 7, oSF)
                 e.Graphics.DrawString("Security Sign.", fntLabelFont, Brushes.Black, intWidth + intLabelWidth + 5, intTopPosition + intSpace - 7, iSF)
                 ' Under the host caption, the designation and a comma are printed only when

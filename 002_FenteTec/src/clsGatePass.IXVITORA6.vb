@@ -130,7 +130,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LM, HMargin + 15, LM + PW - 30, HMargin + 15)
 
                 'Name   
-                PrintField(GPID, 4, 1, "Name ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 40, LM, HMargin + 17, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 40, LM, HMargin + 17, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.PersonName, 1, ": " & oDS.Rows(0).Item("VisitorName").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 34, LM + 100, HMargin + 17, 0, 0, False, True, 0, 0)
 
                 'Company
@@ -151,7 +151,7 @@ Partial Public Class clsGatePass
                     bytImage = oDS.Rows(0).Item("VisitorPhoto")
                     oStream = New System.IO.MemoryStream(bytImage)
                     Using imgPhoto As System.Drawing.Image = Bitmap.FromStream(oStream)
-                        PrintField(GPID, 19, 2, imgPhoto, myFont, e, LM + PW - IW - 5, HMargin + 2, LM + 275, HMargin + 30, IW, IH, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, myFont, e, LM + PW - IW - 5, HMargin + 2, LM + 275, HMargin + 30, IW, IH, False, True, 0, 0)
                     End Using
                     ' The stream is closed once PrintField has been given the bitmap built from
                     ' it.
@@ -173,7 +173,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LM, HMargin + 158, LM + PW - 30, HMargin + 158)
 
                 'Expected Duration 
-                PrintField(GPID, 23, 1, "Expected Duration ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 168, LM, HMargin + 162, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.ExpDuration, 1, "Expected Duration ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 168, LM, HMargin + 162, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.ExpDuration, 1, ": " & oDS.Rows(0).Item("ExpectedDuration").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 120, LM + 100, HMargin + 162, 0, 0, False, True, 0, 0)
 
                 'Visiting Type
@@ -183,13 +183,13 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.Purpose, 1, ": " & oDS.Rows(0).Item("Purpose").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 196, LM + 100, HMargin + 196, 0, 0, True, True, 0, 0)
 
                 'Material With Visitor
-                PrintField(GPID, 14, 1, "Equipment ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 202, LM, HMargin + 213, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, "Equipment ", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 202, LM, HMargin + 213, 0, 0, False, False, 0, 0)
                 ' Equipment text is given a 340 by 15 box, so it is cut to one line across nearly
                 ' the full width.
                 PrintField(GPID, Fields.Material, 4, ": " & oDS.Rows(0).Item("MaterialWithVisitor").ToString(), New Font(myFont, FontStyle.Regular), e, LM + 10, HMargin + 230, LM + 100, HMargin + 213, 340, 15, False, True, 0, 0)
 
-                PrintField(GPID, 36, 1, "Remark", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 230, LM, HMargin + 230, 0, 0, False, False, 0, 0)
-                PrintField(GPID, 36, 1, ": " & oDS.Rows(0).Item("remarks").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 230, LM + 100, HMargin + 230, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, "Remark", New Font(myFont, FontStyle.Bold), e, LM, HMargin + 230, LM, HMargin + 230, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, ": " & oDS.Rows(0).Item("remarks").ToString(), New Font(myFont, FontStyle.Regular), e, LM, HMargin + 230, LM + 100, HMargin + 230, 0, 0, False, False, 0, 0)
 
                 ' Field number 20 is used again, the same number as the in-time value; the ": "
                 ' after this label is left blank.
@@ -223,7 +223,7 @@ Partial Public Class clsGatePass
 
                 ' The token is printed in a 7 point bold font at x 125, y 468, below the last
                 ' separator.
-                PrintField(GPID, 22, 3, strToken, New Font("Arial", 7, FontStyle.Bold), e, LM, HMargin + 250, LM + 120, HMargin + 370, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strToken, New Font("Arial", 7, FontStyle.Bold), e, LM, HMargin + 250, LM + 120, HMargin + 370, 0, 0, False, True, 0, 0)
 
             ElseIf oDS.Rows.Count < 1 Then
                 ' Logs the missing row with the server time as MM/dd/yyyy hh:mm tt, the current

@@ -117,7 +117,7 @@ Partial Public Class clsGatePass
                     Dim mstream As New System.IO.MemoryStream(imgData)
 
                     Using bmpPhoto As Image = Bitmap.FromStream(mstream)
-                        PrintField(GPID, 19, 2, bmpPhoto, MyFont, e, intStartX + intPageWidth - imgWidth - 1, intLastY + 2, intStartX + intPageWidth - imgWidth - 2, intLastY + 2, imgWidth, imgHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, bmpPhoto, MyFont, e, intStartX + intPageWidth - imgWidth - 1, intLastY + 2, intStartX + intPageWidth - imgWidth - 2, intLastY + 2, imgWidth, imgHeight, False, True, 0, 0)
                     End Using
 
                     ' The stream is closed only after PrintField has returned, so the bitmap is
@@ -179,7 +179,7 @@ Partial Public Class clsGatePass
                 intLastY = intLastY + (4 * intLineHeight) + 3
                 SP = "Material with the visitor : " & myDataView(0)("MaterialWithVisitor").ToString()
                 ' The materials text gets a box 336 wide and 50 high, spanning the card.
-                PrintField(GPID, 14, 4, SP, MyFont, e, intStartX + 2, intLastY, intStartX + 2, intLastY, intPageWidth - 4, 50, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, SP, MyFont, e, intStartX + 2, intLastY, intStartX + 2, intLastY, intPageWidth - 4, 50, False, True, 0, 0)
 
                 ' Remarks sit at 249 + 30 - 5 = 274, with the colon at x = 119 instead of 95.
                 e.Graphics.DrawString(":", MyFont, Brushes.Black, intStartX + 119, intLastY + (2 * intLineHeight) - 5)
@@ -192,7 +192,7 @@ Partial Public Class clsGatePass
                 ' 302.
                 intLastY = intLastY + intLineHeight + 30
 
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", MyFont, e, intStartX + 2, intLastY + intLineHeight, intStartX + 2, intLastY + intLineHeight - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", MyFont, e, intStartX + 2, intLastY + intLineHeight, intStartX + 2, intLastY + intLineHeight - 7, 0, 0, False, False, 0, 0)
 
                 ' The host's name is centred at x = 170 using c, and the security caption is
                 ' right-aligned against x = 335 using fmtRight.
@@ -216,7 +216,7 @@ Partial Public Class clsGatePass
                 PassNo = "*" + Mid("000000", 1, Math.Max(0, 6 - (Len(PassNo)))) + PassNo + "*"
                 ' Dividing by 2 gives a Double, so CInt turns x = 0 + (170 - 70) = 100 back into
                 ' an integer.
-                PrintField(GPID, 22, 3, PassNo, New Font("Arial", 7, FontStyle.Regular), e, intStartX + 2, intLastY, CInt(intStartX + ((intPageWidth / 2) - 70)), intLastY, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, PassNo, New Font("Arial", 7, FontStyle.Regular), e, intStartX + 2, intLastY, CInt(intStartX + ((intPageWidth / 2) - 70)), intLastY, 0, 0, False, True, 0, 0)
                 myDataView.Dispose()
             Else
                 ' Logs the server time, current user, row id, a fixed description and the first

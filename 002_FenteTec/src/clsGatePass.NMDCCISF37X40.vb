@@ -89,7 +89,7 @@ Partial Public Class clsGatePass
                     Dim imgPhoto As Image = Image.FromStream(ms)
                     ' The photo box is 100 by 100 and ends one unit short of the right edge: 340 -
                     ' 100 - 1 = 239 for its left side.
-                    PrintField(GPID, 19, 2, imgPhoto, FontAddress, e, intLeftMargin + intPageWidth - intImageLeft - 1, intNextLine + 2, intLeftMargin + intPageWidth - intImageLeft - 2, intNextLine + 2, intImageLeft, intImageTop, False, True, 0, 0)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, FontAddress, e, intLeftMargin + intPageWidth - intImageLeft - 1, intNextLine + 2, intLeftMargin + intPageWidth - intImageLeft - 2, intNextLine + 2, intImageLeft, intImageTop, False, True, 0, 0)
                     ' The stream is closed only after PrintField has drawn the image, because GDI+
                     ' needs a stream-backed Image's stream while the image is used.
                     imgPhoto.Dispose()
@@ -148,7 +148,7 @@ Partial Public Class clsGatePass
                 strPrintText = "Material with the visitor : " & dvGatePass(0)("MaterialWithVisitor").ToString
                 ' The material text gets a box as wide as the page less 4 units (336) and 50 units
                 ' high, starting at y = 249.
-                PrintField(GPID, 14, 4, strPrintText, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 2, intNextLine, intPageWidth - 4, 50, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, strPrintText, FontAddress, e, intLeftMargin + 2, intNextLine, intLeftMargin + 2, intNextLine, intPageWidth - 4, 50, False, True, 0, 0)
 
                 ' The colon sits at x + 119 here, not x + 95, and the remarks value starts at x +
                 ' 125.
@@ -159,7 +159,7 @@ Partial Public Class clsGatePass
                 ' The rule is at 249 + 40 = 289, and the signature band starts at 249 + 45 = 294.
                 intNextLine = intNextLine + intLineHeight + 30
 
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", FontAddress, e, intLeftMargin + 2, intNextLine + intLineHeight, intLeftMargin + 2, intNextLine + intLineHeight - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", FontAddress, e, intLeftMargin + 2, intNextLine + intLineHeight, intLeftMargin + 2, intNextLine + intLineHeight - 7, 0, 0, False, False, 0, 0)
                 ' The host's name is centred on x = 170 by sf2, and the right-hand caption is
                 ' right-aligned at x = 335 by sf3.
                 e.Graphics.DrawString("(" & dvGatePass(0)("EmpToMeet") & ")", FontAddress, Brushes.Black, intLeftMargin + intPageWidth / 2, intNextLine + intLineHeight - 7, sf2)
@@ -178,7 +178,7 @@ Partial Public Class clsGatePass
                 ' "*000123*". An id of seven or more digits gets no padding.
                 strPrintText = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPrintText))) & strPrintText & "*"
                 ' The barcode's second x position is 340 / 2 - 70 = 100.
-                PrintField(GPID, 22, 3, strPrintText, FontAddressSmall, e, intLeftMargin + 2, intNextLine, CInt(intLeftMargin + (intPageWidth / 2 - 70)), intNextLine, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strPrintText, FontAddressSmall, e, intLeftMargin + 2, intNextLine, CInt(intLeftMargin + (intPageWidth / 2 - 70)), intNextLine, 0, 0, False, True, 0, 0)
                 dvGatePass.Dispose()
             Else
                 ' No row means nothing is drawn and no exception is raised. The miss is only

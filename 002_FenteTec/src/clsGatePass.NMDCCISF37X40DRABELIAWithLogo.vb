@@ -156,7 +156,7 @@ Partial Public Class clsGatePass
                     ' With a 100-wide photo the image goes at x 239 (340 - 100 - 1), two units
                     ' below the visitor name row, so it sits beside the next rows.
                     Using imgPhoto As Image = Image.FromStream(fsSigstream)
-                        PrintField(GPID, 19, 2, imgPhoto, grdFont, e, intXMargin + intPageWidth - (intWidth) - 1, intTopMargin + 2, intXMargin + intPageWidth - (intWidth) - 2, intTopMargin + 2, intWidth, intHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, grdFont, e, intXMargin + intPageWidth - (intWidth) - 1, intTopMargin + 2, intXMargin + intPageWidth - (intWidth) - 2, intTopMargin + 2, intWidth, intHeight, False, True, 0, 0)
                     End Using
 
                     ' The photo stream is closed only after PrintField has been handed the image.
@@ -226,7 +226,7 @@ Partial Public Class clsGatePass
 
                 ' Both coordinate pairs are at x 2, and the box spans the card width less 4 (336)
                 ' and 50 units of height, so long material lists wrap.
-                PrintField(GPID, 14, 4, MaterialWithMan, grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 2, intTopMargin, intPageWidth - 4, 50, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, MaterialWithMan, grdFont, e, intXMargin + 2, intTopMargin, intXMargin + 2, intTopMargin, intPageWidth - 4, 50, False, True, 0, 0)
 
                 ' Remarks sit 25 units below the material text (y 274), with the colon at x 119
                 ' and the value at x 125.
@@ -239,7 +239,7 @@ Partial Public Class clsGatePass
 
                 intTopMargin = intTopMargin + (1 * strSideMargin) + 30
 
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", grdFont, e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 2, intTopMargin + (1 * strSideMargin) - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", grdFont, e, intXMargin + 2, intTopMargin + (1 * strSideMargin), intXMargin + 2, intTopMargin + (1 * strSideMargin) - 7, 0, 0, False, False, 0, 0)
 
                 ' The employee's name is centred on x 170, half the card width, between the
                 ' visitor caption on the left and the right-aligned caption.
@@ -262,7 +262,7 @@ Partial Public Class clsGatePass
                 ' becomes "*000042*"; an id of six or more digits gets no zeros.
                 strBarCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strBarCode))) & strBarCode & "*"
                 ' The barcode starts at x 100 (340 / 2 - 70).
-                PrintField(GPID, 22, 3, strBarCode, New Font("Arial", 7, FontStyle.Regular), e, intXMargin + 2, intTopMargin, CInt(intXMargin + ((intPageWidth / 2) - 70)), intTopMargin, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strBarCode, New Font("Arial", 7, FontStyle.Regular), e, intXMargin + 2, intTopMargin, CInt(intXMargin + ((intPageWidth / 2) - 70)), intTopMargin, 0, 0, False, True, 0, 0)
 
                 ' The view is disposed only when a row was found and the whole card was drawn.
                 drPage.Dispose()

@@ -130,7 +130,7 @@ Partial Public Class clsGatePass
                     ' The photo's left edge is X 235 (10 + 320 - 100 + 5), so it ends at X 335
                     ' inside the border and shares rows with the name, organization and address.
                     Dim imgPhoto As Image = Image.FromStream(ImageStream)
-                    PrintField(FormatId, 19, 2, imgPhoto, dbfont, e, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, intPhotoWidth, intPhotoHeight, False, True, 0, 0)
+                    PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, dbfont, e, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, iBreadth + iHeight - intPhotoWidth + 5, intvGetValue + 2, intPhotoWidth, intPhotoHeight, False, True, 0, 0)
                     imgPhoto.Dispose()
                     ' The stream is closed only after PrintField returns, because an Image created
                     ' from a stream needs that stream open while it is drawn.
@@ -226,7 +226,7 @@ Partial Public Class clsGatePass
                 ' handwritten signatures.
                 intvGetValue = intvGetValue + (2 * iLeft + 10)
 
-                PrintField(FormatId, 16, 1, "(Visitor Sign.)", dbfont, e, iBreadth + 2, intvGetValue + iLeft, iBreadth + 2, intvGetValue + iLeft - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "(Visitor Sign.)", dbfont, e, iBreadth + 2, intvGetValue + iLeft, iBreadth + 2, intvGetValue + iLeft - 7, 0, 0, False, False, 0, 0)
 
                 ' The host's name is centred under the middle signature space, between the visitor
                 ' caption on the left and the security caption on the right.
@@ -249,7 +249,7 @@ Partial Public Class clsGatePass
 
                 ' The barcode's second X is CInt(10 + (160 - 90)) = 80, drawn 5 below the current
                 ' row.
-                PrintField(FormatId, 22, 3, strGatePass, dbFontSmall, e, iBreadth + 2, intvGetValue, CInt(iBreadth + (iHeight / 2 - 90)), intvGetValue + 5, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, strGatePass, dbFontSmall, e, iBreadth + 2, intvGetValue, CInt(iBreadth + (iHeight / 2 - 90)), intvGetValue + 5, 0, 0, False, True, 0, 0)
 
                 dtvGatepassIssue.Dispose()
             Else

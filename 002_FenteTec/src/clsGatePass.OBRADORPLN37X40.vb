@@ -96,7 +96,7 @@ Partial Public Class clsGatePass
                     ' The photo box is UW by PW (100 by 100) and starts at x = 10 + 320 - 100 - 1
                     ' = 229, to the right of the 125-wide text fields.
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(GPID, 19, 2, imgPhoto, NewFont, e, MLeft + PgUW - UW - 1, y + 2, MLeft + PgUW - UW + 10, y + 2, UW, PW, False, True)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, NewFont, e, MLeft + PgUW - UW - 1, y + 2, MLeft + PgUW - UW + 10, y + 2, UW, PW, False, True)
                     imgPhoto.Dispose()
                     ms.Close()
                 End If
@@ -122,7 +122,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString(":", NewFont, Brushes.Black, MLeft + 95, y + 2 * rowheight)
                 Dim materiallist As String
                 materiallist = dvTemp.Item(0).Item("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, materiallist, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight, , , False)
+                PrintField(GPID, Fields.Material, 1, materiallist, NewFont, e, MLeft + 2, y + 2 * rowheight, MLeft + 100, y + 2 * rowheight, , , False)
 
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), MLeft - 5, y + 3 * rowheight, MLeft + PgUW + 15, y + 3 * rowheight)
@@ -194,7 +194,7 @@ Partial Public Class clsGatePass
                 ' becomes 264 + 15 + 20 = 299.
                 y = y + 1 * rowheight + 20
 
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 2, y + 1 * rowheight - 7, , , False)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", NewFont, e, MLeft + 2, y + 1 * rowheight, MLeft + 2, y + 1 * rowheight - 7, , , False)
 
                 ' The host's name is centred at MLeft + 160, between the visitor caption on the
                 ' left and the security caption on the right.
@@ -215,7 +215,7 @@ Partial Public Class clsGatePass
 
                 St = "*" & St.PadLeft(6, "0"c) & "*"
                 'Print Day BarCode Area
-                PrintField(GPID, 22, 3, St, New Font("Arial", 7, FontStyle.Regular), e, MLeft + 7, y + 5, MLeft + (PgUW / 2 - 65), y + 5, , , False, True)
+                PrintField(GPID, Fields.Barcode, 3, St, New Font("Arial", 7, FontStyle.Regular), e, MLeft + 7, y + 5, MLeft + (PgUW / 2 - 65), y + 5, , , False, True)
 
                 dvTemp.Dispose()
             Else

@@ -99,7 +99,7 @@ Partial Public Class clsGatePass
                     Dim _VisitorImage As Image = Image.FromStream(_MemoryStream)
                     ' Photo x is 0+340-100-1 = 239 and y is 68+2 = 70. At 100×100 it sits right of
                     ' the 125-wide value column, which ends at x=225, and reaches down to y=170.
-                    PrintField(GPID, 19, 2, _VisitorImage, PrintFont, e, (LeftMargin + PrintableWidth - ImageWidth - 1), TopYMargin + 2, (LeftMargin + PrintableWidth - ImageWidth - 2), TopYMargin + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, _VisitorImage, PrintFont, e, (LeftMargin + PrintableWidth - ImageWidth - 1), TopYMargin + 2, (LeftMargin + PrintableWidth - ImageWidth - 2), TopYMargin + 2, ImageWidth, ImageHeight, False, True, 0, 0)
                     ' Closed only after PrintField returns, because an Image from Image.FromStream
                     ' needs its stream open while it is drawn.
                     _VisitorImage.Dispose()
@@ -157,12 +157,12 @@ Partial Public Class clsGatePass
                 ' strSQL is reused here as a text buffer, since the query has already run.
                 strSQL = "Material with the visitor : " & dvGatePass.Item(0)("MaterialWithVisitor").ToString()
                 ' The material text gets a full-width box of 336 by 50.
-                PrintField(GPID, 14, 4, strSQL, PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 2, TopYMargin, PrintableWidth - 4, 50, False, True, 0, 0)
+                PrintField(GPID, Fields.Material, 4, strSQL, PrintFont, e, LeftMargin + 2, TopYMargin, LeftMargin + 2, TopYMargin, PrintableWidth - 4, 50, False, True, 0, 0)
                 ' Rule at 249+15+25 = 289; the signature block starts at 294.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), LeftMargin, TopYMargin + PrintYDistance + 25, LeftMargin + PrintableWidth, TopYMargin + PrintYDistance + 25)
                 TopYMargin = TopYMargin + PrintYDistance + 30
 
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", PrintFont, e, LeftMargin + 2, TopYMargin + PrintYDistance, LeftMargin + 2, TopYMargin + PrintYDistance, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", PrintFont, e, LeftMargin + 2, TopYMargin + PrintYDistance, LeftMargin + 2, TopYMargin + PrintYDistance, 0, 0, False, False, 0, 0)
                 ' All three captions share y=309. The host name is centred at x=170, between the
                 ' visitor caption at the left and the security caption ending at x=335.
                 e.Graphics.DrawString("(" & dvGatePass.Item(0)("EmpToMeet") & ")", PrintFont, Brushes.Black, LeftMargin + (PrintableWidth / 2), TopYMargin + PrintYDistance, drawFormat)
@@ -177,7 +177,7 @@ Partial Public Class clsGatePass
                 ' Len is 2, Mid takes 4 zeros, and the result is "*000042*".
                 strPassNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strPassNo))) & strPassNo & "*"
 
-                PrintField(GPID, 22, 3, strPassNo, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, TopYMargin, LeftMargin + ((PrintableWidth / 2) - 70), TopYMargin, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strPassNo, New Font("Arial", 7, FontStyle.Regular), e, LeftMargin + 2, TopYMargin, LeftMargin + ((PrintableWidth / 2) - 70), TopYMargin, 0, 0, False, True, 0, 0)
 
                 dvGatePass.Dispose()
             Else

@@ -113,7 +113,7 @@ Partial Public Class clsGatePass
                     Dim strm As New MemoryStream(Imgbuffer)
                     Dim imgPhoto As Image = Image.FromStream(strm)
                     ' A 100 by 100 photo is right-aligned: x = 0 + 340 - 100 - 1 = 239.
-                    PrintField(GPID, 19, 2, imgPhoto, font, e, intLeft + intWidth - intImgWt - 1, posY + 2, intLeft + intWidth - intImgWt - 2, posY + 2, intImgWt, intImgHt, False, True, Nothing, Nothing)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, font, e, intLeft + intWidth - intImgWt - 1, posY + 2, intLeft + intWidth - intImgWt - 2, posY + 2, intImgWt, intImgHt, False, True, Nothing, Nothing)
                     ' The stream is closed only after PrintField has used the image created from
                     ' it.
                     imgPhoto.Dispose()
@@ -170,7 +170,7 @@ Partial Public Class clsGatePass
                 strMatVisitor = "Material with the visitor : " & ds(0)("MaterialWithVisitor").ToString
                 ' The material text gets a box the full width less 4 units (336) and 50 units
                 ' high, so long lists can run onto more lines.
-                PrintField(GPID, 14, 4, strMatVisitor, font, e, intLeft + 2, posY, intLeft + 2, posY, intWidth - 4, 50, False, True, Nothing, Nothing)
+                PrintField(GPID, Fields.Material, 4, strMatVisitor, font, e, intLeft + 2, posY, intLeft + 2, posY, intWidth - 4, 50, False, True, Nothing, Nothing)
                 'Material Details
                 e.Graphics.DrawString(":", font, Brushes.Black, intLeft + 119, posY + 2 * intLineSpace - 5)
                 PrintField(GPID, Fields.Remarks, 1, ds(0)("Remarks").ToString, font, e, intLeft + 2, posY + 2 * intLineSpace - 5, intLeft + 125, posY + 2 * intLineSpace - 5, 0, 0, True, False, Nothing, Nothing)
@@ -180,7 +180,7 @@ Partial Public Class clsGatePass
                 ' From 249 this gives 294, so the signature captions are drawn at 294 + 15 - 7 =
                 ' 302.
                 posY = posY + intLineSpace + 30
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", font, e, intLeft + 2, posY + intLineSpace, intLeft + 2, posY + intLineSpace - 7, 0, 0, False, False, Nothing, Nothing)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", font, e, intLeft + 2, posY + intLineSpace, intLeft + 2, posY + intLineSpace - 7, 0, 0, False, False, Nothing, Nothing)
                 ' The host's name is printed in brackets, centred under the middle signature
                 ' space.
                 e.Graphics.DrawString("(" & ds(0)("EmpToMeet") & ")", font, Brushes.Black, intLeft + (intWidth / 2), posY + intLineSpace - 7, StringFormat_CenterTop)
@@ -198,7 +198,7 @@ Partial Public Class clsGatePass
                 ' becomes "*000042*". A longer id is wrapped in asterisks without padding.
                 strThirdBarcode = "*" & strThirdBarcode.PadLeft(6, "0"c) & "*"
                 ' The barcode x is 340 / 2 - 70 = 100.
-                PrintField(GPID, 22, 3, strThirdBarcode, Smallfont, e, intLeft + 2, posY, intLeft + (intWidth / 2 - 70), posY, 0, 0, False, True, Nothing, Nothing)
+                PrintField(GPID, Fields.Barcode, 3, strThirdBarcode, Smallfont, e, intLeft + 2, posY, intLeft + (intWidth / 2 - 70), posY, 0, 0, False, True, Nothing, Nothing)
 
                 ds.Dispose()
 

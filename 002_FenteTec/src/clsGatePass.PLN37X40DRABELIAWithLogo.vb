@@ -121,7 +121,7 @@ Partial Public Class clsGatePass
                     ' The photo is placed 100 by 100 against the right border, from x 239 to 339,
                     ' so it sits beside the visitor rows.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(GPID, 19, 2, imgPhoto, FontLbl, e, leftMargin + totalWidth - intMaxImgwidth - 1, LineTop + 2, leftMargin + totalWidth - intMaxImgwidth - 2, LineTop + 2, intMaxImgwidth, intMaxImgheight, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, FontLbl, e, leftMargin + totalWidth - intMaxImgwidth - 1, LineTop + 2, leftMargin + totalWidth - intMaxImgwidth - 2, LineTop + 2, intMaxImgwidth, intMaxImgheight, False, True)
                     End Using
 
                     ms.Close()
@@ -164,7 +164,7 @@ Partial Public Class clsGatePass
                 If strNew.Length > 17 Then
                     strNew = strNew.Substring(0, 17)
                 End If
-                PrintField(GPID, 12, 1, strNew, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht))
+                PrintField(GPID, Fields.ToMeet, 1, strNew, New Font(FontLbl, FontStyle.Bold), e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 100, LineTop + (1 * ht))
                 ' MeetingLocation and Department come from Isnull(...,'') in the query, so they
                 ' are strings here and never DBNull.
                 If ds(0)("MeetingLocation") <> "" Then
@@ -185,7 +185,7 @@ Partial Public Class clsGatePass
 
                 ' A full-width box, 336 wide and 50 high, lets the material text wrap before the
                 ' remarks row.
-                PrintField(GPID, 14, 4, printVariable, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 2, LineTop, totalWidth - 4, 50, False, True)
+                PrintField(GPID, Fields.Material, 4, printVariable, FontLbl, e, leftMargin + 2, LineTop, leftMargin + 2, LineTop, totalWidth - 4, 50, False, True)
                 e.Graphics.DrawString(":", FontLbl, Brushes.Black, leftMargin + 119, LineTop + (2 * ht) - 5)
                 ' Remarks sit 25 units into the material box (y 274), with their colon at x 119,
                 ' further right than the other colons.
@@ -195,7 +195,7 @@ Partial Public Class clsGatePass
                 LineTop = LineTop + (1 * ht) + 30
                 ' The second y is 7 units higher, so the visitor caption lines up with the host
                 ' and security captions at y 302.
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", FontLbl, e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 2, LineTop + (1 * ht) - 7, 0, 0, False)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", FontLbl, e, leftMargin + 2, LineTop + (1 * ht), leftMargin + 2, LineTop + (1 * ht) - 7, 0, 0, False)
 
                 ' The host name is centred at x 170 under the middle signature space.
                 e.Graphics.DrawString("(" & ds(0)("EmpToMeet") & ")", FontLbl, Brushes.Black, leftMargin + (totalWidth / 2), LineTop + (1 * ht) - 7, sf)
@@ -214,7 +214,7 @@ Partial Public Class clsGatePass
                 strSql = "*" & (Mid("000000", 1, Math.Max(0, 6 - Len(strSql)))) & strSql & "*"
                 ' The barcode starts 70 units left of the card's centre, at y 329 below the last
                 ' divider.
-                PrintField(GPID, 22, 3, strSql, New Font("Arial", 7, FontStyle.Regular), e, leftMargin + 2, LineTop, leftMargin + (totalWidth / 2 - 70), LineTop, 0, 0, False, True)
+                PrintField(GPID, Fields.Barcode, 3, strSql, New Font("Arial", 7, FontStyle.Regular), e, leftMargin + 2, LineTop, leftMargin + (totalWidth / 2 - 70), LineTop, 0, 0, False, True)
                 ds.Dispose()
             Else
                 ' Writes the server time, current user, row id, fixed description texts and the

@@ -126,7 +126,7 @@ Partial Public Class clsGatePass
                     Dim arrImage() As Byte = CType(dsPrintGatePassHdr(0).Item("VisitorPhoto"), Byte())
                     Using ms As New IO.MemoryStream(arrImage)
                         Using imgPhoto As Image = Image.FromStream(ms)
-                            Call PrintField(GPID, 19, 2, imgPhoto, fontHeading, e, BorderXLft + PrintWidth - picSignImgWidth - 1, YPos + 2, BorderXLft + PrintWidth - picSignImgWidth - 2, YPos + 2, picSignImgWidth, picSignImgHeight, False, True, 0, 0)
+                            Call PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fontHeading, e, BorderXLft + PrintWidth - picSignImgWidth - 1, YPos + 2, BorderXLft + PrintWidth - picSignImgWidth - 2, YPos + 2, picSignImgWidth, picSignImgHeight, False, True, 0, 0)
                         End Using
                     End Using
                 End If
@@ -171,7 +171,7 @@ Partial Public Class clsGatePass
                 If sEmpName.Length > 17 Then
                     sEmpName = sEmpName.Substring(0, 17)
                 End If
-                Call PrintField(GPID, 12, 1, sEmpName, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.ToMeet, 1, sEmpName, fontBold, e, BorderXLft + 2, YPos + 1 * iSpace, BorderXLft + 100, YPos + 1 * iSpace, 0, 0, True, False, 0, 0)
 
                 ' The Isnull in the query makes this value a string, never DBNull. When it is
                 ' non-empty, " at location" is printed on the host's row starting at x 220.
@@ -192,7 +192,7 @@ Partial Public Class clsGatePass
                 strLine = "Material with the visitor : " & dsPrintGatePassHdr(0).Item("MaterialWithVisitor").ToString
                 ' The material line is given the full width less 4 and 50 pixels of height, so it
                 ' can wrap onto the space above the remarks row.
-                Call PrintField(GPID, 14, 4, strLine, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 2, YPos, PrintWidth - 4, 50, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Material, 4, strLine, fontHeading, e, BorderXLft + 2, YPos, BorderXLft + 2, YPos, PrintWidth - 4, 50, False, True, 0, 0)
 
                 ' The remarks row sits at 266 + 30 - 5 = 291. Its colon and value are placed
                 ' further right (119 and 125) than the other rows.
@@ -207,7 +207,7 @@ Partial Public Class clsGatePass
                 ' The three captions share one baseline at 311 + 15 - 7 = 319. The visitor caption
                 ' is at the left, the host name is centred at x 170, and the security caption ends
                 ' at x 335.
-                Call PrintField(GPID, 16, 1, "(Visitor Sign.)", fontHeading, e, BorderXLft + 2, YPos + iSpace, BorderXLft + 2, YPos + iSpace - 7, 0, 0, False, False, 0, 0)
+                Call PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", fontHeading, e, BorderXLft + 2, YPos + iSpace, BorderXLft + 2, YPos + iSpace - 7, 0, 0, False, False, 0, 0)
                 e.Graphics.DrawString("(" & dsPrintGatePassHdr(0).Item("EmpToMeet") & ")", fontHeading, Brushes.Black, BorderXLft + PrintWidth / 2, YPos + iSpace - 7, p_style)
                 e.Graphics.DrawString("(Security Sign.)", fontHeading, Brushes.Black, BorderXLft + PrintWidth - 5, YPos + iSpace - 7, r_style)
                 ' If Designation is null, only the department is shown; otherwise the line reads
@@ -227,7 +227,7 @@ Partial Public Class clsGatePass
                 strPrintidline = "*" & Mid$("000000", 1, Math.Max(0, 6 - Len(strPrintidline))) & strPrintidline & "*"
 
                 ' The second x is 0 + (340 / 2 - 70) = 100.
-                Call PrintField(GPID, 22, 3, strPrintidline, fontSmall, e, BorderXLft + 2, YPos, BorderXLft + (PrintWidth / 2 - 70), YPos, 0, 0, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Barcode, 3, strPrintidline, fontSmall, e, BorderXLft + 2, YPos, BorderXLft + (PrintWidth / 2 - 70), YPos, 0, 0, False, True, 0, 0)
 
                 ' The view is disposed only on this successful path.
                 dsPrintGatePassHdr.Dispose()

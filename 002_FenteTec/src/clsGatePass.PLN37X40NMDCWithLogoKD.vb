@@ -129,7 +129,7 @@ Partial Public Class clsGatePass
                     ' The stream is closed as soon as PrintField returns, so the photo has to be
                     ' drawn within that call.
                     Using imgPhoto As Image = Image.FromStream(mstream)
-                        PrintField(GPID, 19, 2, imgPhoto, drawFont8, e, intMarginLeftP + intWidthP - intMaxPhotoWidth - 1, intYST + 2, intMarginLeftP + intWidthP - intMaxPhotoWidth - 2, intYST + 2, intMaxPhotoWidth, intMaxPhotoHeight, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, drawFont8, e, intMarginLeftP + intWidthP - intMaxPhotoWidth - 1, intYST + 2, intMarginLeftP + intWidthP - intMaxPhotoWidth - 2, intYST + 2, intMaxPhotoWidth, intMaxPhotoHeight, False, True)
                     End Using
                     mstream.Close()
                 End If
@@ -173,7 +173,7 @@ Partial Public Class clsGatePass
                 If Remp.Length > 17 Then
                     Remp = Remp.Substring(0, 17)
                 End If
-                PrintField(GPID, 12, 1, Remp, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
+                PrintField(GPID, Fields.ToMeet, 1, Remp, drawFont8B, e, intMarginLeftP + 2, intYST + (1 * VerticalFactor), intMarginLeftP + 100, intYST + (1 * VerticalFactor))
                 ' The query turns a missing location into "", so " at ..." is added only when a
                 ' location is set, to the right at x = 220.
                 If datviewGatePass(0)("MeetingLocation") <> "" Then
@@ -196,7 +196,7 @@ Partial Public Class clsGatePass
                 'Material 
                 stringtemp = "Material with the visitor : " & datviewGatePass(0)("MaterialWithVisitor").ToString
                 ' Material text gets the full inner width (336) and 50 units of height to wrap.
-                PrintField(GPID, 14, 4, stringtemp, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 2, intYST, intWidthP - 4, 50, False, True)
+                PrintField(GPID, Fields.Material, 4, stringtemp, drawFont8, e, intMarginLeftP + 2, intYST, intMarginLeftP + 2, intYST, intWidthP - 4, 50, False, True)
                 ' Remarks sits 25 below the material line, with its colon at 119 and value at 125.
                 e.Graphics.DrawString(":", drawFont8, Brushes.Black, intMarginLeftP + 119, intYST + (2 * VerticalFactor) - 5)
                 PrintField(GPID, Fields.Remarks, 1, datviewGatePass(0)("Remarks").ToString, drawFont8, e, intMarginLeftP + 2, intYST + (2 * VerticalFactor) - 5, intMarginLeftP + 125, intYST + (2 * VerticalFactor) - 5)
@@ -206,7 +206,7 @@ Partial Public Class clsGatePass
                 ' Cursor moves to 249 + 45 = 294, so the signature captions print at 302.
                 intYST = intYST + VerticalFactor + 30
                 'Sign Area
-                PrintField(GPID, 16, 1, "(Visitor Sign.)", drawFont8, e, intMarginLeftP + 2, intYST + VerticalFactor, intMarginLeftP + 2, intYST + VerticalFactor - 7, 0, 0, False, False)
+                PrintField(GPID, Fields.Visitorsign, 1, "(Visitor Sign.)", drawFont8, e, intMarginLeftP + 2, intYST + VerticalFactor, intMarginLeftP + 2, intYST + VerticalFactor - 7, 0, 0, False, False)
                 ' Host name is centred at x = 170, between the visitor and security captions.
                 e.Graphics.DrawString("(" & datviewGatePass(0)("EmpToMeet") & ")", drawFont8, Brushes.Black, intMarginLeftP + (intWidthP / 2), intYST + VerticalFactor - 7, strFormat)
                 e.Graphics.DrawString("(Security Sign.)", drawFont8, Brushes.Black, intMarginLeftP + intWidthP - 5, intYST + VerticalFactor - 7, strFormatRight)
@@ -226,7 +226,7 @@ Partial Public Class clsGatePass
                 ' e.g. 123 becomes "*000123*". An id longer than six digits is used as it is.
                 strBarCode = "*" & strBarCode.PadLeft(6, "0"c) & "*"
                 ' intWidthP / 2 is a Double, so the x is CInt(170 - 70) = 100.
-                PrintField(GPID, 22, 3, strBarCode, drawFont7, e, intMarginLeftP + 2, intYST, CInt(intMarginLeftP + ((intWidthP / 2) - 70)), intYST, 0, 0, False, True)
+                PrintField(GPID, Fields.Barcode, 3, strBarCode, drawFont7, e, intMarginLeftP + 2, intYST, CInt(intMarginLeftP + ((intWidthP / 2) - 70)), intYST, 0, 0, False, True)
 
                 'disposing code
                 datviewGatePass.Dispose()

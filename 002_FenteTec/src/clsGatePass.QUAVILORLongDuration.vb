@@ -96,7 +96,7 @@ Partial Public Class clsGatePass
                     ' and from y 85 to 185, so it sits beside the visitor, organisation and
                     ' address rows; the stream is closed once PrintField returns.
                     Dim VisitorPic As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(FormatId, 19, 2, VisitorPic, printFont, e, startY + pageWidth - width - 1, Y + 2, startY + pageWidth - width - 2, Y + 2, width, height, False, True)
+                    PrintField(FormatId, Fields.VisitorPhoto, 2, VisitorPic, printFont, e, startY + pageWidth - width - 1, Y + 2, startY + pageWidth - width - 2, Y + 2, width, height, False, True)
                     VisitorPic.Dispose()
                     ms.Close()
                 End If
@@ -147,7 +147,7 @@ Partial Public Class clsGatePass
                 Y = Y + (4 * Offset) + 5
                 Y = Y + (2 * Offset) - 5
 
-                PrintField(FormatId, 16, 1, "(Visitor Sign.)", printFont, e, startY + 2, Y + Offset, startY + 2, (Y + Offset) - 7, 0, 0, False)
+                PrintField(FormatId, Fields.Visitorsign, 1, "(Visitor Sign.)", printFont, e, startY + 2, Y + Offset, startY + 2, (Y + Offset) - 7, 0, 0, False)
                 ' The host's name is centred at 10 + 160 = 170, between the visitor caption on the
                 ' left and the security caption, which ends at 10 + 320 - 5 = 325.
                 e.Graphics.DrawString("(" & objReader(0).Item("EmpToMeet") & ")", printFont, System.Drawing.Brushes.Black, startY + (pageWidth / 2), (Y + Offset) - 7, fmt)
@@ -166,7 +166,7 @@ Partial Public Class clsGatePass
                 ' with IssuedPassNo 7 gives "*P00042 - 7*", and IDs of five or more digits are
                 ' left as they are.
                 strPass = "*P" & strPass.PadLeft(5, "0") & " - " & objReader(0).Item("IssuedPassNo").ToString & "*"
-                PrintField(FormatId, 22, 3, strPass, New Font("Arial", 7, System.Drawing.FontStyle.Regular), e, startY + 2, Y, startY + ((pageWidth / 2) - 90), Y, 0, 0, False, True)
+                PrintField(FormatId, Fields.Barcode, 3, strPass, New Font("Arial", 7, System.Drawing.FontStyle.Regular), e, startY + 2, Y, startY + ((pageWidth / 2) - 90), Y, 0, 0, False, True)
 
                 ' The view is disposed only on the success path.
                 objReader.Dispose()

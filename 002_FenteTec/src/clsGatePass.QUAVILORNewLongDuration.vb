@@ -119,7 +119,7 @@ Partial Public Class clsGatePass
                     ' 329, inside the divider. Starting at y = 85 and 100 high, it spans the name,
                     ' organisation, address, phone and ID proof rows.
                     Using imgPhoto As Image = Image.FromStream(msImage)
-                        PrintField(FormatId, 19, 2, imgPhoto, strFont, e, iLeftMargin + iFormWidth - iImageWidth - 1, iStartY + 2, iLeftMargin + iFormWidth - iImageWidth - 2, iStartY + 2, iImageWidth, iImageHeight, False, True, 0, 0)
+                        PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, strFont, e, iLeftMargin + iFormWidth - iImageWidth - 1, iStartY + 2, iLeftMargin + iFormWidth - iImageWidth - 2, iStartY + 2, iImageWidth, iImageHeight, False, True, 0, 0)
                     End Using
                     ' The stream is closed only after PrintField has drawn the image, because an
                     ' image loaded from a stream needs that stream open while it is used.
@@ -159,7 +159,7 @@ Partial Public Class clsGatePass
                 ' and the rest trimmed, so "ID Proof : ABC" prints as "ABC". Remarks without that
                 ' exact prefix print unchanged apart from trimming.
                 Dim SRemarks As String = dtrPrint(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(FormatId, 36, 1, SRemarks.Trim, strFont, e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Remarks, 1, SRemarks.Trim, strFont, e, iLeftMargin + 2, iStartY + 1 * iLineSpacing, iLeftMargin + 90, iStartY + 1 * iLineSpacing, 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawLine(New Pen(Brushes.Black), iLeftMargin - 5, iStartY + 2 * iLineSpacing, iLeftMargin + iFormWidth + 15, iStartY + 2 * iLineSpacing)
                 ' A rule at y = 198 closes the visitor block. The host block starts at y = 201.
@@ -220,7 +220,7 @@ Partial Public Class clsGatePass
                 ' name.
                 e.Graphics.DrawString(IIf(IsDBNull(dtrPrint(0)("Designation")), "", dtrPrint(0)("Designation") & " , ") & dtrPrint(0)("Department"), strPrintFont, Brushes.Black, iLeftMargin + iFormWidth / 2 - 2, iStartY + iLineSpacing + 3, strCenterStringFormat)
 
-                PrintField(FormatId, 16, 1, "Visitor Sign.", strFont, e, iLeftMargin, iStartY + iLineSpacing, iLeftMargin + 2, iStartY + iLineSpacing - 7, 0, 0, False, False, 0, 0)
+                PrintField(FormatId, Fields.Visitorsign, 1, "Visitor Sign.", strFont, e, iLeftMargin, iStartY + iLineSpacing, iLeftMargin + 2, iStartY + iLineSpacing - 7, 0, 0, False, False, 0, 0)
                 ' This caption is right-aligned to end at x = 335, inside the divider at 345,
                 ' opposite the visitor caption at the left edge.
                 e.Graphics.DrawString("Security Sign.", strFont, Brushes.Black, iLeftMargin + iFormWidth + 5, iStartY + iLineSpacing - 7, strFarStringFormat)
@@ -237,7 +237,7 @@ Partial Public Class clsGatePass
                 ' than five digits are not cut.
                 strBarGatepass = "*P" & strBarGatepass.PadLeft(5, "0") & " - " & dtrPrint(0)("IssuedPassNo").ToString & "*"
                 ' The second X is 10 + (160 - 90) = 80.
-                PrintField(FormatId, 22, 3, strBarGatepass, New Font("Arial", 7, FontStyle.Regular), e, iLeftMargin + 2, iStartY, iLeftMargin + (iFormWidth / 2 - 90), iStartY, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, strBarGatepass, New Font("Arial", 7, FontStyle.Regular), e, iLeftMargin + 2, iStartY, iLeftMargin + (iFormWidth / 2 - 90), iStartY, 0, 0, False, True, 0, 0)
 
                 ' The instruction half below uses no query data, so the view is disposed here,
                 ' once the last field has been read.

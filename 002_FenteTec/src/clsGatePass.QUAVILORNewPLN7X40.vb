@@ -148,7 +148,7 @@ Partial Public Class clsGatePass
                     ' - 1 = 234 and y = 85. At 95x100 it reaches down to about y = 185, so it sits
                     ' beside the organisation, address, phone, vehicle and material rows.
                     Using imgPhoto As Image = Image.FromStream(imageStream)
-                        PrintField(GPID, 19, 2, imgPhoto, _
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, _
                                                           fontCommon, e, xStart + PrntWidth - PhotoWidth - 1, yNext + 2, xStart + PrntWidth - PhotoWidth + 10, yNext + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
                     End Using
                     ' The stream is closed only after PrintField returns, because an image from
@@ -191,7 +191,7 @@ Partial Public Class clsGatePass
                 e.Graphics.DrawString("Material ", fontCommon, System.Drawing.Brushes.Black, xStart + 2, yNext + (2 * fldHeight))
                 e.Graphics.DrawString(":", fontCommon, System.Drawing.Brushes.Black, xStart + 85, yNext + (2 * fldHeight))
                 Dim strMaterial = objDS(0).Item("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, strMaterial, _
+                PrintField(GPID, Fields.Material, 1, strMaterial, _
                                       fontCommon, e, xStart + 2, yNext + (2 * fldHeight), xStart + 90, yNext + (2 * fldHeight), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("ID Proof", fontCommon, System.Drawing.Brushes.Black, xStart + 2, yNext + (3 * fldHeight))
@@ -199,7 +199,7 @@ Partial Public Class clsGatePass
                 ' The stored remarks may carry an "ID Proof :" prefix. It is stripped and the rest
                 ' trimmed, so "ID Proof : Passport" prints as "Passport".
                 Dim strRemarks = objDS(0).Item("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, strRemarks.Trim, _
+                PrintField(GPID, Fields.Remarks, 1, strRemarks.Trim, _
                                       fontCommon, e, xStart + 2, yNext + (3 * fldHeight), xStart + 90, yNext + (3 * fldHeight), 0, 0, False, False, 0, 0)
 
                 'Host
@@ -238,7 +238,7 @@ Partial Public Class clsGatePass
                 yNext = yNext + (3 * fldHeight) + 3
 
                 yNext = yNext + fldHeight + 10
-                PrintField(GPID, 16, 1, "Visitor Sign.", _
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", _
                                          fontCommon, e, xStart, yNext + fldHeight, xStart + 2, yNext + fldHeight - 7, 0, 0, False, False, 0, 0)
 
                 ' The three captions share one baseline at 289 - 7 + 15 = 297. The host's name is
@@ -262,7 +262,7 @@ Partial Public Class clsGatePass
                 ' The TranId is left-padded with zeros to six digits and wrapped in asterisks, so
                 ' 42 becomes "*000042*". An id of six or more digits gets no padding.
                 strtranID = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strtranID))) & strtranID & "*"
-                PrintField(GPID, 22, 3, strtranID, _
+                PrintField(GPID, Fields.Barcode, 3, strtranID, _
                        New Font("Arial", 7, FontStyle.Regular), e, xStart + 2, yNext + 10, CInt(xStart + (PrntWidth / 2 - 70)), yNext + 10, 0, 0, False, True, 0, 0)
 
                 ' The data view is no longer needed; the right half is static text only.

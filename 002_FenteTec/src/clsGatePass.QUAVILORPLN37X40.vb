@@ -91,7 +91,7 @@ where TR.TranId=" & intRowid
                     Dim VisitorImage As Image = Image.FromStream(Stream)
                     ' The photo uses the 100 by 100 logo size and sits against the right edge: 10
                     ' + 320 - 100 - 1 = 229.
-                    PrintField(GPID, 19, 2, VisitorImage, myFont, e, rect_xstart + rect_xsize - CompanyLogoWidth - 1, TopStart + 2, rect_xstart + rect_xsize - CompanyLogoWidth + 10, TopStart + 2, CompanyLogoWidth, CompanyLogoHeight, False, True, 0, 0)
+                    PrintField(GPID, Fields.VisitorPhoto, 2, VisitorImage, myFont, e, rect_xstart + rect_xsize - CompanyLogoWidth - 1, TopStart + 2, rect_xstart + rect_xsize - CompanyLogoWidth + 10, TopStart + 2, CompanyLogoWidth, CompanyLogoHeight, False, True, 0, 0)
                     VisitorImage.Dispose()
                     Stream.Close()
                 End If
@@ -120,14 +120,14 @@ where TR.TranId=" & intRowid
                 e.Graphics.DrawString("Material ", myFont, Brushes.Black, rect_xstart + 2, TopStart + (2 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (2 * RowDistance))
                 MaterialDetails = MyDV(0)("MaterialWithVisitor").ToString
-                PrintField(GPID, 14, 1, MaterialDetails, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, MaterialDetails, myFont, e, rect_xstart + 2, TopStart + (2 * RowDistance), rect_xstart + 90, TopStart + (2 * RowDistance), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("ID Proof", myFont, Brushes.Black, rect_xstart + 2, TopStart + (3 * RowDistance))
                 e.Graphics.DrawString(":", myFont, Brushes.Black, rect_xstart + 85, TopStart + (3 * RowDistance))
                 ' Removes the "ID Proof :" prefix stored in Remarks; the leftover spaces are
                 ' trimmed in the next call.
                 remarks = MyDV(0)("Remarks").ToString.Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, remarks.Trim, myFont, e, rect_xstart + 2, TopStart + (3 * RowDistance), rect_xstart + 90, TopStart + (3 * RowDistance), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, remarks.Trim, myFont, e, rect_xstart + 2, TopStart + (3 * RowDistance), rect_xstart + 90, TopStart + (3 * RowDistance), 0, 0, False, False, 0, 0)
                 ' Closes the visitor block: the line is drawn at 153 + 60 = 213, and TopStart
                 ' moves to 216.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), rect_xstart - 5, TopStart + (4 * RowDistance), rect_xstart + (rect_xsize) + 15, TopStart + (4 * RowDistance))
@@ -158,7 +158,7 @@ where TR.TranId=" & intRowid
                 TopStart += (3 * RowDistance) + 3
                 TopStart += RowDistance + 10
                 'Visitor Signature            
-                PrintField(GPID, 16, 1, "Visitor Signature", myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 2, TopStart + (1 * RowDistance) - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Signature", myFont, e, rect_xstart + 2, TopStart + (1 * RowDistance), rect_xstart + 2, TopStart + (1 * RowDistance) - 7, 0, 0, False, False, 0, 0)
                 ' Drawn right-aligned ending at 10 + 320 - 5 = 325, opposite the visitor caption.
                 e.Graphics.DrawString("Security Signature", myFont, Brushes.Black, rect_xstart + rect_xsize - 5, TopStart + (1 * RowDistance) - 7, sfr)
                 e.Graphics.DrawLine(New Pen(Brushes.Black), rect_xstart - 5, TopStart + (2 * RowDistance), rect_xstart + (rect_xsize) + 15, TopStart + (2 * RowDistance))
@@ -174,7 +174,7 @@ where TR.TranId=" & intRowid
                 ' "*000123*".
                 strTranId = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(strTranId))) & strTranId & "*"
                 ' The x position uses half the inner width: 10 + (160 - 70) = 100.
-                PrintField(GPID, 22, 3, strTranId, New Font("Arial", 7, FontStyle.Regular), e, rect_xstart + 2, TopStart + 10, rect_xstart + ((rect_xsize / 2) - 70), TopStart + 10, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strTranId, New Font("Arial", 7, FontStyle.Regular), e, rect_xstart + 2, TopStart + 10, rect_xstart + ((rect_xsize / 2) - 70), TopStart + 10, 0, 0, False, True, 0, 0)
                 MyDV.Dispose()
             Else
                 ' Logs the empty result with the server time, user id, the requested row id and

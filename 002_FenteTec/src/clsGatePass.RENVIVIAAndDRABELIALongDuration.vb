@@ -121,7 +121,7 @@ Where TR.GatepassID = " & intRowid
                     ' The 100 by 100 photo sits flush with the right edge: x = 340 - 100 - 1 =
                     ' 239, y = 68 + 2 = 70.
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(FormatId, 19, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
                     imgPhoto.Dispose()
                     ms.Close()
                 End If
@@ -200,7 +200,7 @@ Where TR.GatepassID = " & intRowid
                 gpno = "*P" + gpno.PadLeft(5, "0") + " - " + drsTemp(0).Item("IssuedPassNo").ToString() + "*"
                 ' The barcode line uses a 7-point font, with its second position at x = 0 + (340 /
                 ' 2 - 70) = 100.
-                PrintField(FormatId, 22, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, TopMargin + 2, CurrentY, TopMargin + ((PageWidth / 2) - 70), CurrentY, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, TopMargin + 2, CurrentY, TopMargin + ((PageWidth / 2) - 70), CurrentY, 0, 0, False, True, 0, 0)
 
                 ' The view is disposed only on the path that printed.
                 drsTemp.Dispose()
@@ -299,7 +299,7 @@ Where TR.GatepassID = " & intRowid
                     Dim arrImage() As Byte = CType(drsTemp(0).Item("VisitorPhoto"), Byte())
                     Dim ms As MemoryStream = New MemoryStream(arrImage)
                     Dim imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                    PrintField(FormatId, 19, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
+                    PrintField(FormatId, Fields.VisitorPhoto, 2, imgPhoto, TextFont, e, TopMargin + PageWidth - ImageWidth - 1, CurrentY + 2, TopMargin + PageWidth - ImageWidth - 2, CurrentY + 2, ImageWidth, ImageHeight, False, True, 0, 0)
                     imgPhoto.Dispose()
                     ms.Close()
                 End If
@@ -364,7 +364,7 @@ Where TR.GatepassID = " & intRowid
                 Dim gpno As String = drsTemp(0).Item("GatepassID").ToString()
                 gpno = "*P" + gpno.PadLeft(5, "0") + " - " + drsTemp(0).Item("IssuedPassNo").ToString() + "*"
                 ' The barcode line moves 20 pixels left of the other layout: x = 170 - 90 = 80.
-                PrintField(FormatId, 22, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, TopMargin + 2, CurrentY, TopMargin + ((PageWidth / 2) - 90), CurrentY, 0, 0, False, True, 0, 0)
+                PrintField(FormatId, Fields.Barcode, 3, gpno, New Font("Arial", 7, FontStyle.Regular), e, TopMargin + 2, CurrentY, TopMargin + ((PageWidth / 2) - 90), CurrentY, 0, 0, False, True, 0, 0)
 
                 drsTemp.Dispose()
             Else

@@ -65,14 +65,14 @@ Partial Public Class clsGatePass
                         ' (425, 19). With no photo stored, this call is skipped and the rest of the
                         ' pass still prints.
                         Using img As Image = Image.FromStream(mstream)
-                            PrintField(GPID, 19, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 415, 19, ImgWt, ImgHt, False, True, 0, 0)
+                            PrintField(GPID, Fields.VisitorPhoto, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 415, 19, ImgWt, ImgHt, False, True, 0, 0)
                         End Using
                         mstream.Close()
                     End Using
                 End If
                 ' Label calls give the first coordinate pair y = 5 + 1 * 15 + 10 = 30 and put the
                 ' row's y in the second pair, while value calls carry the row's y in both.
-                PrintField(GPID, 4, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
                 ' Values in the left block get a second x of 10 + 125 = 135. ToString turns a
                 ' DBNull column into an empty value, so a missing name prints as ": " alone.
                 PrintField(GPID, Fields.PersonName, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
@@ -86,7 +86,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.Vehicle, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
                 PrintField(GPID, Fields.ToMeet, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
                 PrintField(GPID, Fields.Purpose, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 14, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.Material, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
                 ' Remarks is joined without ToString, so a DBNull value goes through the &
                 ' operator's own conversion and not through ToString.
@@ -108,7 +108,7 @@ Partial Public Class clsGatePass
 
                 ' The padded number is placed at (355, 194), below the right-hand block and the
                 ' photo, and it is passed the 7-point Arial font.
-                PrintField(GPID, 22, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
 
                 ' Both captions sit at y = 304, below the remarks row at 268: the visitor's at x =
                 ' 355 and the authorised signatory's at x = 25.
@@ -203,11 +203,11 @@ Partial Public Class clsGatePass
                     ' It is the same photo placement as the other layout, except the second
                     ' coordinate pair is (410, 10) instead of (425, 19).
                     Using img As Image = Image.FromStream(mstream)
-                        PrintField(GPID, 19, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 400, 10, ImgWt, ImgHt, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, img, ff, e, ColCurrent + colWidth1 - ImgWt - 5, rowstart + 2, ColCurrent + 400, 10, ImgWt, ImgHt, False, True, 0, 0)
                     End Using
                     mstream.Close()
                 End If
-                PrintField(GPID, 4, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 0, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.PersonName, 1, ": " & dtPrintDetailsM.Rows(0).Item("VisitorName").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 0, ColCurrent + 125, rowstart + 0, 0, 0, False, True, 0, 0)
                 PrintField(GPID, Fields.Organization, 4, ": " & dtPrintDetailsM.Rows(0).Item("Organization").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 20, ColCurrent + 125, rowstart + 20, 190, 15, True, True, 0, 0)
                 e.Graphics.DrawString(": ", New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, ColCurrent + 145, rowstart + 40)
@@ -215,7 +215,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.Vehicle, 1, ": " & dtPrintDetailsM.Rows(0).Item("VehicleDetails").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 90, ColCurrent + 125, rowstart + 90, 0, 0, True, True, 0, 0)
                 PrintField(GPID, Fields.ToMeet, 1, ": " & dtPrintDetailsM.Rows(0).Item("EmpToMeet").ToString, New System.Drawing.Font(ff, System.Drawing.FontStyle.Regular), e, ColCurrent + 10, rowstart + 110, ColCurrent + 125, rowstart + 110, 0, 0, True, True, 0, 0)
                 PrintField(GPID, Fields.Purpose, 1, ": " & dtPrintDetailsM.Rows(0).Item("Purpose").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 130, ColCurrent + 125, rowstart + 130, 0, 0, True, True, 0, 0)
-                PrintField(GPID, 14, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, "Equipment if any ", New Font(ff, FontStyle.Bold), e, ColCurrent + 10, colStart + (1 * rowlen) + 10, ColCurrent + 10, rowstart + 150, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.Material, 1, ": " & dtPrintDetailsM.Rows(0).Item("MaterialWithVisitor").ToString, New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 150, ColCurrent + 125, rowstart + 150, 0, 0, False, True, 0, 0)
                 PrintField(GPID, Fields.Remarks, 1, ": " & dtPrintDetailsM.Rows(0).Item("Remarks"), New Font(ff, FontStyle.Regular), e, ColCurrent + 10, rowstart + 170, ColCurrent + 125, rowstart + 170, 0, 0, True, True, 0, 0)
 
@@ -230,7 +230,7 @@ Partial Public Class clsGatePass
                 ' more than six characters is kept whole.
                 TranNo = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(TranNo))) & TranNo & "*"
 
-                PrintField(GPID, 22, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, TranNo, New Font("Arial", 7, FontStyle.Bold), e, ColCurrent + 225, colStart + (1 * rowlen) + 10, ColCurrent + 345, rowstart + 96, 0, 0, False, True, 0, 0)
 
                 e.Graphics.DrawString("Authorised signatory", New Font(ff, FontStyle.Bold), Brushes.Black, 25, rowstart + 206)
                 e.Graphics.DrawString("Visitor's Signature", New Font(ff, FontStyle.Bold), Brushes.Black, ColCurrent + 345, rowstart + 206)

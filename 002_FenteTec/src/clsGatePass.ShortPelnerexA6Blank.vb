@@ -79,7 +79,7 @@ Partial Public Class clsGatePass
                     ' The photo position works out to x 5 + 400 - 75 - 5 = 325 and y 98 + 2 = 100,
                     ' with a size of 75 by 75.
                     Using imgPhoto As Image = Image.FromStream(memlog)
-                        PrintField(GPID, 19, 2, imgPhoto, font, e, intY + intWidth - intPhotoImgWidth - 5, intTopMargin + 2, intY + 290, 10, intPhotoImgWidth, intPhotoImgHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, font, e, intY + intWidth - intPhotoImgWidth - 5, intTopMargin + 2, intY + 290, 10, intPhotoImgWidth, intPhotoImgHeight, False, True, 0, 0)
                     End Using
                     ' The stream is closed only after PrintField has used the image, because an
                     ' image made by Image.FromStream needs its stream open while it is drawn.
@@ -100,7 +100,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.GatePassNo, 1, ": " & dtTable.Rows(0)("TranId").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 17, intY + 100, intTopMargin + 17, 0, 0, True, True, 0, 0)
                 ' The bold label and its value below are two calls sharing field number 4, drawn
                 ' at y 138 and y 132.
-                PrintField(GPID, 4, 1, "Name ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 40, intY, intTopMargin + 34, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 40, intY, intTopMargin + 34, 0, 0, False, False, 0, 0)
                 PrintField(GPID, Fields.PersonName, 1, ": " & dtTable.Rows(0)("VisitorName").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 34, intY + 100, intTopMargin + 34, 0, 0, False, True, 0, 0)
                 PrintField(GPID, Fields.Organization, 1, ": " & dtTable.Rows(0)("Organization").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 51, intY + 100, intTopMargin + 51, 190, 15, True, True, 0, 0)
                 PrintField(GPID, Fields.Address, 4, ": " & dtTable.Rows(0)("Address").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 68, intY + 100, intTopMargin + 68, 248, 15, True, True, 0, 0)
@@ -123,7 +123,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, Fields.Department, 4, ": " & dtTable.Rows(0)("Department").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 196, intY + 100, intTopMargin + 196, 120, 15, True, True, 0, 0)
                 PrintField(GPID, Fields.Vehicle, 4, ": " & dtTable.Rows(0)("VehicleDetails").ToString, New Font(font, FontStyle.Regular), e, intY, intTopMargin + 213, intY + 100, intTopMargin + 213, 130, 15, True, True, 0, 0)
-                PrintField(GPID, 14, 1, "Equipment ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 202, intY, intTopMargin + 230, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, "Equipment ", New Font(font, FontStyle.Bold), e, intY, intTopMargin + 202, intY, intTopMargin + 230, 0, 0, False, False, 0, 0)
                 ' Material text gets the widest box (340) of any field, starting 10 units in at y
                 ' 328.
                 PrintField(GPID, Fields.Material, 4, ": " & dtTable.Rows(0)("MaterialWithVisitor").ToString, New Font(font, FontStyle.Regular), e, intY + 10, intTopMargin + 230, intY + 100, intTopMargin + 230, 340, 15, False, True, 0, 0)
@@ -143,7 +143,7 @@ Partial Public Class clsGatePass
 
                 ' The barcode text is passed with field number 22 and mode 3, in Arial 7 bold at y
                 ' 348.
-                PrintField(GPID, 22, 3, strBarCode, New Font("Arial", 7, FontStyle.Bold), e, intY, intTopMargin + 250, intY + 10, intTopMargin + 250, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strBarCode, New Font("Arial", 7, FontStyle.Bold), e, intY, intTopMargin + 250, intY + 10, intTopMargin + 250, 0, 0, False, True, 0, 0)
                 e.Graphics.DrawString("Visitor's Signature", New Font(font, FontStyle.Regular), Brushes.Black, intY, intTopMargin + 320)
                 ' The host's name is drawn at (215, 403), just above the "Signature" caption at y
                 ' 418, so the host signs over their own name.

@@ -87,7 +87,7 @@ Partial Public Class clsGatePass
                     VCardImgData = PDt.Rows(0)("VisitorPhoto")
                     Dim MStr As New System.IO.MemoryStream(VCardImgData)
                     Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(MStr)
-                        PrintField(GPID, 19, 2, imgPhoto, PFont, e, BLeftMargin + TSBorder - PWidth - 5, LineY + 2, BLeftMargin + 290, 10, PWidth, PHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, PFont, e, BLeftMargin + TSBorder - PWidth - 5, LineY + 2, BLeftMargin + 290, 10, PWidth, PHeight, False, True, 0, 0)
                     End Using
                     MStr.Close()
                 End If
@@ -104,7 +104,7 @@ Partial Public Class clsGatePass
 
                 ' The label and its value share field number 4, as Time, Equipment and Time
                 ' out below share their numbers with their values.
-                PrintField(GPID, 4, 1, "Name ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 40, BLeftMargin, LineX + 34, 0, 0, False, False, 0, 0)  'Name 
+                PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 40, BLeftMargin, LineX + 34, 0, 0, False, False, 0, 0)  'Name 
                 PrintField(GPID, Fields.PersonName, 1, ": " & PDt.Rows(0)("VisitorName").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 34, BLeftMargin + 100, LineX + 34, 0, 0, False, True, 0, 0)  'Name 
                 ' The company name, address, department, vehicle and material calls pass a
                 ' nonzero width and height (190 by 15 here); the other values pass 0, 0.
@@ -124,7 +124,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.Department, 4, ": " & PDt.Rows(0)("Department").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 196, BLeftMargin + 100, LineX + 196, 120, 15, True, True, 0, 0)  'Department
 
                 PrintField(GPID, Fields.Vehicle, 4, ": " & PDt.Rows(0)("VehicleDetails").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin, LineY + 213, BLeftMargin + 100, LineX + 213, 130, 15, True, True, 0, 0) 'Vehicle Footer
-                PrintField(GPID, 14, 1, "Equipment ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 202, BLeftMargin, LineX + 230, 0, 0, False, False, 0, 0)   'Material Footer
+                PrintField(GPID, Fields.Material, 1, "Equipment ", New Font(PFont, FontStyle.Bold), e, BLeftMargin, LineY + 202, BLeftMargin, LineX + 230, 0, 0, False, False, 0, 0)   'Material Footer
                 PrintField(GPID, Fields.Material, 4, ": " & PDt.Rows(0)("MaterialWithVisitor").ToString, New Font(PFont, FontStyle.Regular), e, BLeftMargin + 10, LineY + 230, BLeftMargin + 100, LineX + 230, 340, 15, False, True, 0, 0)  'Material Footer
 
                 ' The Time out label and its ": " are printed with no data value after them.
@@ -138,7 +138,7 @@ Partial Public Class clsGatePass
                 sTemp = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(sTemp))) & sTemp & "*"
 
                 ' Field 22 is drawn with its own 7-point bold Arial instead of PFont.
-                PrintField(GPID, 22, 3, sTemp, New Font("Arial", 7, FontStyle.Bold), e, BLeftMargin, LineY + 250, BLeftMargin + 10, LineX + 250, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, sTemp, New Font("Arial", 7, FontStyle.Bold), e, BLeftMargin, LineY + 250, BLeftMargin + 10, LineX + 250, 0, 0, False, True, 0, 0)
                 ' The signature captions are drawn straight onto the page graphics, not
                 ' through PrintField. Both sit at y = LineX + 320 = 418, the visitor's at x 5
                 ' and the host's at x 235.

@@ -142,7 +142,7 @@ Partial Public Class clsGatePass
                     ' The photo is placed at the right of the panel: x = 10+320-95-1 = 234, y 85,
                     ' size 95x100. The stream is closed after PrintField returns.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(GPID, 19, 2, imgPhoto, Fontheader, e, Width + partwidth - PhotoWidth - 1, Height + 2, Width + partwidth - PhotoWidth + 10, Height + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, Fontheader, e, Width + partwidth - PhotoWidth - 1, Height + 2, Width + partwidth - PhotoWidth + 10, Height + 2, PhotoWidth, PhotoHeight, False, True, 0, 0)
                     End Using
                     ms.Close()
 
@@ -175,14 +175,14 @@ Partial Public Class clsGatePass
 
                 strDet = data(0)("MaterialWithVisitor").ToString()
 
-                PrintField(GPID, 14, 1, strDet, Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, strDet, Fontheader, e, Width + 2, Height + (2 * Drinc), Width + 90, Height + (2 * Drinc), 0, 0, False, False, 0, 0)
 
                 e.Graphics.DrawString("ID Proof", Fontheader, Brushes.Black, Width + 2, Height + (3 * Drinc))
                 e.Graphics.DrawString(":", Fontheader, Brushes.Black, Width + 85, Height + (3 * Drinc))
                 ' Remarks carries the ID proof text. The "ID Proof :" prefix is removed and the
                 ' rest is trimmed before printing.
                 Dim str0 As String = data(0)("Remarks").ToString().Replace("ID Proof :", "")
-                PrintField(GPID, 36, 1, str0.Trim(), Fontheader, e, Width + 2, Height + (3 * Drinc), Width + 90, Height + (3 * Drinc), 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Remarks, 1, str0.Trim(), Fontheader, e, Width + 2, Height + (3 * Drinc), Width + 90, Height + (3 * Drinc), 0, 0, False, False, 0, 0)
 
                 ' Rule line at y 213 closes the visitor block.
                 e.Graphics.DrawLine(New Pen(Brushes.Black), Width - 5, Height + (4 * Drinc), Width + partwidth + 15, Height + (4 * Drinc))
@@ -210,7 +210,7 @@ Partial Public Class clsGatePass
                 ' The cursor moves to 264+25 = 289, leaving blank space above the signature
                 ' captions for signing.
                 Height = Height + (1 * Drinc) + 10
-                PrintField(GPID, 16, 1, "Visitor Sign.", Fontheader, e, Width, Height + (1 * Drinc), Width + 2, Height + (1 * Drinc) - 7, 0, 0, False, False, 0, 0)
+                PrintField(GPID, Fields.Visitorsign, 1, "Visitor Sign.", Fontheader, e, Width, Height + (1 * Drinc), Width + 2, Height + (1 * Drinc) - 7, 0, 0, False, False, 0, 0)
                 ' The host name in brackets is centred at x 170, between "Visitor Sign." on the
                 ' left and "Security Sign." on the right.
                 e.Graphics.DrawString("(" & data(0)("EmpToMeet") & ")", Fontheader, Brushes.Black, Width + (partwidth / 2), Height + (1 * Drinc) - 7, Printformat)
@@ -230,7 +230,7 @@ Partial Public Class clsGatePass
                 ' gets Mid("000000",1,3) = "000", giving "*000123*"; a six-digit id gets no zeros.
                 strDet = "*" & Mid("000000", 1, Math.Max(0, 6 - (Len(strDet)))) & strDet & "*"
                 ' The barcode string is passed at x = 10+(160-70) = 100, y 329.
-                PrintField(GPID, 22, 3, strDet, New Font("Arial", 7, FontStyle.Regular), e, Width + 2, Height + 10, Width + ((partwidth / 2) - 70), Height + 10, 0, 0, False, True, 0, 0)
+                PrintField(GPID, Fields.Barcode, 3, strDet, New Font("Arial", 7, FontStyle.Regular), e, Width + 2, Height + 10, Width + ((partwidth / 2) - 70), Height + 10, 0, 0, False, True, 0, 0)
 
                 'Part 2- General Instructions
                 data.Dispose()

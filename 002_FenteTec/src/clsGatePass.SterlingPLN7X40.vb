@@ -145,7 +145,7 @@ Partial Public Class clsGatePass
                     arrImage = dvModule(0)("VisitorPhoto")
                     mstream = New MemoryStream(arrImage)
                     Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(mstream)
-                        PrintField(GPID, 19, 2, imgPhoto, fntData, e, nLeft + nCol1 - intFieldLeft - 1, intRow + 2, nLeft + nCol1 - intFieldLeft - 20, intRow + 2, intFieldLeft, intColLeft, False, True)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fntData, e, nLeft + nCol1 - intFieldLeft - 1, intRow + 2, nLeft + nCol1 - intFieldLeft - 20, intRow + 2, intFieldLeft, intColLeft, False, True)
                     End Using
                     ' The stream is closed only after PrintField has used the image built from it.
                     mstream.Close()

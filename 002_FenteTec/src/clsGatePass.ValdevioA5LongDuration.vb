@@ -83,7 +83,7 @@ Partial Public Class clsGatePass
                     ImageBytes = dt.Rows(0)("VisitorPhoto")
                     Using mstream As New System.IO.MemoryStream(ImageBytes)
                         Using photo As Image = Image.FromStream(mstream)
-                            PrintField(GPID, 19, 2, photo, myFont, e, x + width - myImageWidth - 5, Emp_Y1 + 2, y + 310, 15, myImageWidth, myImageHeight, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
+                            PrintField(GPID, Fields.VisitorPhoto, 2, photo, myFont, e, x + width - myImageWidth - 5, Emp_Y1 + 2, y + 310, 15, myImageWidth, myImageHeight, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
                         End Using
                     End Using
                 End If
@@ -120,7 +120,7 @@ Partial Public Class clsGatePass
                 ' For example, GatepassID 42 and IssuedPassNo 7 give "*P00042 - 7*". PadLeft only
                 ' pads, so IDs longer than five digits stay whole.
                 strTempgpnum = "*" & "P" & strTempgpnum.PadLeft(5, "0") & " - " & dt.Rows(0)("IssuedPassNo").ToString & "*" ' Change For Adv QR Custom code-2
-                PrintField(GPID, 22, 3, strTempgpnum, New Font("Arial", 10, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 196, 0, 0, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
+                PrintField(GPID, Fields.Barcode, 3, strTempgpnum, New Font("Arial", 10, FontStyle.Bold), e, x + 10, y + 1 * NewLineGap + 10, x + 10, Emp_Y1 + 196, 0, 0, False, True, CType(0, StringFormatFlags), CType(0, StringFormatFlags))
 
                 ' The caption sits 260 below Emp_Y1, at 358. This leaves room under the pass
                 ' number row at 294.

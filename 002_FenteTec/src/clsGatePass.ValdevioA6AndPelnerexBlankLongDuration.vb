@@ -91,7 +91,7 @@ Partial Public Class clsGatePass
                     ' The first coordinate puts the photo's left edge at 5 + 400 - 75 - 5 = 325,
                     ' so a 75 pixel wide photo ends 5 pixels inside the 405 border.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        Call PrintField(GPID, 19, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 310, 15, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                        Call PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 310, 15, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
                     End Using
                     ' Image.FromStream needs its stream open while the image is in use, so the
                     ' stream is closed only after the PrintField call has returned.
@@ -100,19 +100,19 @@ Partial Public Class clsGatePass
                 '' Visitors Photo Print
 
                 '' Visitor Name
-                Call PrintField(GPID, 4, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
                 ' Values start with ": " and the second coordinate pair is y + 115 = 120. This
                 ' keeps every colon in one column to the right of the bold labels at 15.
                 Call PrintField(GPID, Fields.PersonName, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 0, 0, 0, True, False, 0, 0)
                 '' Visitor Name
 
                 '' Visitor Organization
-                Call PrintField(GPID, 5, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 22, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Organization, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 22, 0, 0, True, False, 0, 0)
                 Call PrintField(GPID, Fields.Organization, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 11.6, y + 115, Linposition + 22, 0, 0, True, False, 0, 0)
                 '' Visitor Organization
 
                 '' Visitor Address
-                Call PrintField(GPID, 6, 1, "Address ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 44, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Address, 1, "Address ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 44, 0, 0, True, False, 0, 0)
                 ' The address row draws its colon directly because its value call passes the raw
                 ' address without the ": " prefix.
                 e.Graphics.DrawString(": ", New Font(a, FontStyle.Regular), Brushes.Black, y + 115, Linposition + 44)
@@ -122,14 +122,14 @@ Partial Public Class clsGatePass
                 '' Visitor Address
 
                 '' Employee To Meet name
-                Call PrintField(GPID, 12, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 88, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.ToMeet, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 88, 0, 0, True, False, 0, 0)
                 ' EmpToMeet comes from the user joined on MainEmpToMeet. If that user is missing,
                 ' only ": " prints.
                 Call PrintField(GPID, Fields.ToMeet, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 88, 0, 0, True, False, 0, 0)
                 '' Employee To Meet name
 
                 '' Purpose
-                Call PrintField(GPID, 10, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 110, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Purpose, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 110, 0, 0, True, False, 0, 0)
                 Call PrintField(GPID, Fields.Purpose, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 210, x + 1 * lineheight + 10, y + 115, Linposition + 110, 0, 0, True, False, 0, 0)
                 '' Purpose
 
@@ -152,7 +152,7 @@ Partial Public Class clsGatePass
                 StrValidity = "*P" & StrValidity.PadLeft(5, "0"c) & " - " & dtGPHeader.Rows(0)("IssuedPassNo").ToString & "*"
                 ' Printed at Linposition + 196 = 294, one empty row step below the Valid Up To row
                 ' at 252.
-                Call PrintField(GPID, 22, 3, StrValidity, New Font("Arial", 10, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 196, 0, 0, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Barcode, 3, StrValidity, New Font("Arial", 10, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 196, 0, 0, False, True, 0, 0)
 
                 '' Visitor Signature
                 e.Graphics.DrawString("Visitor's Signature", New Font(a, FontStyle.Bold), Brushes.Black, y + 10, Linposition + 260)
@@ -242,7 +242,7 @@ Partial Public Class clsGatePass
                     ' The photo's left edge is 10 + 680 - 75 - 5 = 610, and the second coordinate
                     ' pair moves to y + 400 = 410.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        Call PrintField(GPID, 19, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 400, 19, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
+                        Call PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, a, e, y + intWidth - VisitorPhotoWidth - 5, Linposition + 2, y + 400, 19, VisitorPhotoWidth, VisitorPhotoHeight, False, True, 0, 0)
                     End Using
                     ms.Close()
                 End If
@@ -250,19 +250,19 @@ Partial Public Class clsGatePass
 
 
                 '' Visitor Name
-                Call PrintField(GPID, 4, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.PersonName, 1, "Name ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 0, 0, 0, True, False, 0, 0)
                 ' Values here use y + 130 = 140 for the colon column, 15 further right than on the
                 ' 400 wide card because of the larger font.
                 Call PrintField(GPID, Fields.PersonName, 1, ": " & dtGPHeader.Rows(0)("VisitorName").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 0, 0, 0, True, False, 0, 0)
                 '' Visitor Name
 
                 '' Visitor Organization
-                Call PrintField(GPID, 5, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 24, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Organization, 1, "Organization ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 11.6, y + 10, Linposition + 24, 0, 0, True, False, 0, 0)
                 Call PrintField(GPID, Fields.Organization, 1, ": " & dtGPHeader.Rows(0)("Organization").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 11.6, y + 130, Linposition + 24, 0, 0, True, False, 0, 0)
                 '' Visitor Organization
 
                 '' Visitor Address
-                Call PrintField(GPID, 6, 1, "Address ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 48, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Address, 1, "Address ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 48, 0, 0, True, False, 0, 0)
                 e.Graphics.DrawString(": ", New Font(a, FontStyle.Regular), Brushes.Black, y + 130, Linposition + 48)
                 ' As on the card, the address area starts 8 past the colon at y + 138 = 148, and
                 ' the next row is 48 down, two row steps.
@@ -270,12 +270,12 @@ Partial Public Class clsGatePass
                 '' Visitor Address
 
                 '' Employee To Meet name
-                Call PrintField(GPID, 12, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 96, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.ToMeet, 1, "Person visited ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 96, 0, 0, True, False, 0, 0)
                 Call PrintField(GPID, Fields.ToMeet, 1, ": " & dtGPHeader.Rows(0)("EmpToMeet").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 96, 0, 0, True, False, 0, 0)
                 '' Employee To Meet name
 
                 '' Purpose
-                Call PrintField(GPID, 10, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 120, 0, 0, True, False, 0, 0)
+                Call PrintField(GPID, Fields.Purpose, 1, "Reason ", New Font(a, FontStyle.Bold), e, y + 10, x + 1 * lineheight + 10, y + 10, Linposition + 120, 0, 0, True, False, 0, 0)
                 Call PrintField(GPID, Fields.Purpose, 1, ": " & dtGPHeader.Rows(0)("Purpose").ToString, New Font(a, FontStyle.Regular), e, y + 225, x + 1 * lineheight + 10, y + 130, Linposition + 120, 0, 0, True, False, 0, 0)
                 '' Purpose
 
@@ -292,7 +292,7 @@ Partial Public Class clsGatePass
                 StrValidity = "*P" & StrValidity.PadLeft(5, "0"c) & " - " & dtGPHeader.Rows(0)("IssuedPassNo").ToString & "*"
                 ' The pass number shares the Valid From row at Linposition + 144 = 242. Its second
                 ' coordinate pair starts at y + 250 = 260, to the right of that row's value.
-                Call PrintField(GPID, 22, 3, StrValidity, New Font("Arial", 10, FontStyle.Bold), e, y + 225, x + 1 * lineheight + 10, y + 250, Linposition + 144, 0, 0, False, True, 0, 0)
+                Call PrintField(GPID, Fields.Barcode, 3, StrValidity, New Font("Arial", 10, FontStyle.Bold), e, y + 225, x + 1 * lineheight + 10, y + 250, Linposition + 144, 0, 0, False, True, 0, 0)
 
                 '' Visitor Signature
                 e.Graphics.DrawString("Visitor's Signature", New Font(a, FontStyle.Bold), Brushes.Black, y + 345, Linposition + 206)

@@ -125,7 +125,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, Fields.PartyName, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 25, 180, 165, 180, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 14, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 25, 205, 165, 205, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Material, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 25, 205, 165, 205, 0, 0, True, True, 0, 0)
                 ' The photo comes from a fixed local file, not the database, and is skipped with
                 ' no error if the file is absent.
                 If File.Exists("C:\samplephoto.jpg") Then
@@ -155,7 +155,7 @@ Partial Public Class clsGatePass
 
                 PrintField(GPID, Fields.PartyName, 1, dvTemp.Item(0).Item("PartyName").ToString, Font, e, 440, 180, 580, 180, 0, 0, True, True, 0, 0)
 
-                PrintField(GPID, 14, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 440, 205, 580, 205, 0, 0, True, True, 0, 0)
+                PrintField(GPID, Fields.Material, 1, dvTemp.Item(0).Item("MaterialDescription").ToString, Font, e, 440, 205, 580, 205, 0, 0, True, True, 0, 0)
 
                 PrintField(GPID, Fields.EntryDate, 1, Format(CDate(dvTemp.Item(0).Item("EntryDate")), "dd-MM-yyyy"), Font, e, 440, 230, 580, 230, 0, 0, True, True, 0, 0)
 
@@ -178,11 +178,11 @@ Partial Public Class clsGatePass
                     ' 42 is padded with four zeros and gives *000042*. An id of six or more
                     ' digits gets no padding.
                     strTranNoBarcode = "*" + strTranNoBarcode.PadLeft(6, "0"c) + "*"
-                    PrintField(GPID, 22, 3, strTranNoBarcode, Font, e, 80, 350, 80, 350, 0, 0, False, True, 0, 0)
+                    PrintField(GPID, Fields.Barcode, 3, strTranNoBarcode, Font, e, 80, 350, 80, 350, 0, 0, False, True, 0, 0)
                     PrintField(GPID, 22, 1, strTranNoBarcode, Font, e, 150, 390, 150, 390, 0, 0, False, True, 0, 0)
-                    PrintField(GPID, 22, 3, strTranNoBarcode, Font, e, 495, 350, 495, 350, 0, 0, False, True, 0, 0)
+                    PrintField(GPID, Fields.Barcode, 3, strTranNoBarcode, Font, e, 495, 350, 495, 350, 0, 0, False, True, 0, 0)
                     PrintField(GPID, 22, 1, strTranNoBarcode, Font, e, 565, 390, 565, 390, 0, 0, False, True, 0, 0)
-                    PrintField(GPID, 22, 3, strTranNoBarcode, Font, e, 530, 480, 530, 480, 0, 0, False, True, 0, 0)
+                    PrintField(GPID, Fields.Barcode, 3, strTranNoBarcode, Font, e, 530, 480, 530, 480, 0, 0, False, True, 0, 0)
                     PrintField(GPID, 22, 1, strTranNoBarcode, Font, e, 610, 520, 610, 520, 0, 0, False, True, 0, 0)
                 End If
 
@@ -284,7 +284,7 @@ Partial Public Class clsGatePass
                 PrintField(GPID, Fields.ToMeet, 1, dv(0)("EmpToMeet").ToString, font, e, x + 2, n1_m, x + 100, n1_m, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.Purpose, 1, dv(0)("Purpose").ToString, font, e, x + 2, n1_m + 1 * IntRowHeight, x + 100, n1_m + 1 * IntRowHeight, 0, 0, True, False, 0, 0)
                 strMaterial = dv(0)("MaterialWithVisitor").ToString()
-                PrintField(GPID, 14, 1, strMaterial, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
+                PrintField(GPID, Fields.Material, 1, strMaterial, font, e, x + 2, n1_m + 2 * IntRowHeight, x + 100, n1_m + 2 * IntRowHeight, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.Department, 1, dv(0)("Department"), font, e, x + 2, n1_m + 3 * IntRowHeight, x + 100, n1_m + 3 * IntRowHeight, 0, 0, True, False, 0, 0)
                 PrintField(GPID, Fields.IssueDate, 1, Format(CDate(dv(0)("VisitDate")), "dd/MM/yyyy"), font, e, x + 2, n1_m + 4 * IntRowHeight, x + 100, n1_m + 4 * IntRowHeight, 0, 0, True, False, 0, 0)
                 ' VisitDate and VisitTime are joined as text and parsed, then printed on a 12-hour
@@ -297,7 +297,7 @@ Partial Public Class clsGatePass
                     Dim VisitorPhotoBytes As Byte() = CType(dv(0)("VisitorPhoto"), Byte())
                     Dim VisitorPhotoMetaStream As New System.IO.MemoryStream(VisitorPhotoBytes)
                     Using imgPhoto As System.Drawing.Image = System.Drawing.Image.FromStream(VisitorPhotoMetaStream)
-                        PrintField(GPID, 19, 2, imgPhoto, font, e, x, n1_m + 5 * IntRowHeight, x + w - 105, y + 58, 100, 100, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, font, e, x, n1_m + 5 * IntRowHeight, x + w - 105, y + 58, 100, 100, False, True, 0, 0)
                     End Using
                     VisitorPhotoMetaStream.Close()
                 End If
@@ -339,7 +339,7 @@ Partial Public Class clsGatePass
 
         ' The instructions are drawn in 7-point Arial, with w - 2 = 398 and 100 passed as the last
         ' two size values.
-        PrintField(GPID, 17, 4, ts, New Font("Arial", 7, FontStyle.Regular), e, x + 2, n1_m, x + 2, n1_m + IntRowHeight, w - 2, 100, True, False, 0, 0)
+        PrintField(GPID, Fields.Instruct, 4, ts, New Font("Arial", 7, FontStyle.Regular), e, x + 2, n1_m, x + 2, n1_m + IntRowHeight, w - 2, 100, True, False, 0, 0)
 
 
     End Sub

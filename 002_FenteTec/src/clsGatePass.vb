@@ -351,7 +351,7 @@ Partial Public Class clsGatePass
                     ' Unlike the text rows, this call passes an explicit position and size
                     ' (675,125, 75×70) for the photo box at the right of the grid.
                     Using imgPhoto As Image = Image.FromStream(ms)
-                        PrintField(GPID, 19, 2, imgPhoto, fntDetails, e, 77, cooY + 11 * dis, 675, 125, 75, 70, False, True, 0, 0)
+                        PrintField(GPID, Fields.VisitorPhoto, 2, imgPhoto, fntDetails, e, 77, cooY + 11 * dis, 675, 125, 75, 70, False, True, 0, 0)
                     End Using
                     ms.Close()
                 End If
@@ -409,7 +409,7 @@ Partial Public Class clsGatePass
                     blncooY = False
                 End If
                 PrintField(GPID, Fields.ToMeet, 1, mdvEmployee(mint_Counter)("EmpFullName"), fntDetails, e, 77, cooY + 15 * dis, intEmpX, cooY + 15 * dis, 0, 0, blncooY, True, 0, 0)
-                PrintField(GPID, 13, 1, mdvEmployee(mint_Counter)("CategoryName"), fntDetails, e, 77, cooY + 16 * dis, intEmpX, cooY + 16 * dis, 0, 0, blncooY, True, 0, 0)
+                PrintField(GPID, Fields.Department, 1, mdvEmployee(mint_Counter)("CategoryName"), fntDetails, e, 77, cooY + 16 * dis, intEmpX, cooY + 16 * dis, 0, 0, blncooY, True, 0, 0)
                 temp(ctr - 1) = "(" & mdvEmployee(mint_Counter)("EmpFullName") & ")"
                 ' Columns step 155 apart: 248, 403, 558, matching the verticals at 415 and 595.
                 intEmpX = intEmpX + 155
@@ -434,20 +434,20 @@ Partial Public Class clsGatePass
         ' cooY goes back from 25 to 30, so the material label is at 30 + 255 = 285 and its value
         ' one row lower at 300, between the lines at 285 and 320.
         cooY = cooY + 5
-        PrintField(GPID, 14, 1, strMaterial, fntDetails, e, 77, cooY + 17 * dis, 77, cooY + 18 * dis, 0, 0, True, True, 0, 0)
+        PrintField(GPID, Fields.Material, 1, strMaterial, fntDetails, e, 77, cooY + 17 * dis, 77, cooY + 18 * dis, 0, 0, True, True, 0, 0)
 
         ' cooY becomes 35. The signature label then sits at 320, on the line at y = 320, and the
         ' names at 35 + 10 + 300 = 345, above the line at 365.
         cooY = cooY + 5
 
-        PrintField(GPID, 15, 1, "Signature", New Font("Verdana", 8, FontStyle.Bold), e, 77, cooY + 19 * dis, 77, cooY + 19 * dis, 0, 0, False, True, 0, 0)
+        PrintField(GPID, Fields.Sign, 1, "Signature", New Font("Verdana", 8, FontStyle.Bold), e, 77, cooY + 19 * dis, 77, cooY + 19 * dis, 0, 0, False, True, 0, 0)
 
         'Print signature comments i.e. To be signed by the below
-        PrintField(GPID, 15, 1, temp(0) & "     " & temp(1) & "     " & temp(2), fntDetails, e, 77, cooY + 10 + 20 * dis, 77, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
+        PrintField(GPID, Fields.Sign, 1, temp(0) & "     " & temp(1) & "     " & temp(2), fntDetails, e, 77, cooY + 10 + 20 * dis, 77, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
         'Sign by the (Security/HOD)
-        PrintField(GPID, 15, 1, "(Security/Entry By)", fntDetails, e, 630, cooY + 10 + 20 * dis, 630, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
+        PrintField(GPID, Fields.Sign, 1, "(Security/Entry By)", fntDetails, e, 630, cooY + 10 + 20 * dis, 630, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
         'Visitor's Sign 
-        PrintField(GPID, 16, 1, "(Visitor's Sign.)", fntDetails, e, 520, cooY + 10 + 20 * dis, 520, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
+        PrintField(GPID, Fields.Visitorsign, 1, "(Visitor's Sign.)", fntDetails, e, 520, cooY + 10 + 20 * dis, 520, cooY + 10 + 20 * dis, 0, 0, False, True, 0, 0)
 
 
         ' Each vbCr starts a new line, giving five lines of rules text for the instructions block
@@ -456,14 +456,14 @@ Partial Public Class clsGatePass
 
         ' This call passes a 750×80 box, so the rules text is laid out in the area from x = 77
         ' down toward the line at y = 445.
-        PrintField(GPID, 17, 4, strTemp, New Font("Verdana", 7, FontStyle.Regular), e, 77, cooY + 22 * dis, 77, cooY + 5 + 23 * dis, 750, 80, True, True, 0, 0)
+        PrintField(GPID, Fields.Instruct, 4, strTemp, New Font("Verdana", 7, FontStyle.Regular), e, 77, cooY + 22 * dis, 77, cooY + 5 + 23 * dis, 750, 80, True, True, 0, 0)
         Try
             ' Left-pads the transaction id with zeros to six characters and wraps it in asterisks.
             ' For TranId 42, Mid("000000", 1, 4) gives "0000" and the result is "*000042*". An id
             ' of six or more characters gets no zeros.
             bcCode = "*" & Mid("000000", 1, Math.Max(0, 6 - Len(bcCode))) & bcCode & "*"
             ' Drawn at (540,448), inside the bottom strip right of the vertical at x = 490.
-            PrintField(GPID, 22, 3, bcCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448, 0, 0, False, True, 0, 0)
+            PrintField(GPID, Fields.Barcode, 3, bcCode, New Font("Verdana", 7, FontStyle.Regular), e, 540, 448, 540, 448, 0, 0, False, True, 0, 0)
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
