@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Appointments, long-duration passes and entry by pass card (issue 11): an appointment booked and
+''' Appointments, long-duration passes and entry by pass card: an appointment booked and
 ''' cancelled with its SMS, the host told that the appointment visitor has arrived, a long-duration
 ''' pass issued with its card printed, the holder's entry by the card, and the rules behind them.
 ''' The appointment module is closed in the demo, so its list is opened as the menu opens it. Cards

@@ -1,7 +1,7 @@
 Imports FenteTec
 
 ''' <summary>
-''' Authorization between the gate and the employee (issue 7): the request, the answers Allow, Do not
+''' Authorization between the gate and the employee: the request, the answers Allow, Do not
 ''' allow and Forward, the answer back at the gate, the reminders and the forward to the absence
 ''' delegate, the grid's Allow and Deny, and the visitors in your absence. Admin logs in at the Main
 ''' Gate and is the person to meet as well, so the one running program is both ends; every message
@@ -230,7 +230,7 @@ Public Class AuthorizationTests
     End Function
 
     ''' <summary>
-    ''' Closes the gate pass entry (issues 5 and 8) as soon as it opens and keeps its TranId in
+    ''' Closes the gate pass entry as soon as it opens and keeps its TranId in
     ''' intEntryId; a timer of its own reaches it also when it opens inside another dialog's answer.
     ''' </summary>
     Private Sub CloseGatePassEntryWhenShown()

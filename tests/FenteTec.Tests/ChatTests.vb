@@ -1,7 +1,7 @@
 Imports FenteTec
 
 ''' <summary>
-''' Chat, online users and presence (issue 13). Every user's IP is 127.0.0.1, so the one running program
+''' Chat, online users and presence. Every user's IP is 127.0.0.1, so the one running program
 ''' is both ends: a chat line or a status broadcast sent over TCP 9500 comes back to its own listener,
 ''' which the main window's timer polls while Dialogs.WaitFor lets the UI run.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Gate pass entry and printing (issue 8): the pass of an authorized visitor, the walk-in visitor
+''' Gate pass entry and printing: the pass of an authorized visitor, the walk-in visitor
 ''' without authorization, deleting a pass not yet issued, and the rules behind them. Passes print
 ''' to the PDF printer (CUPS); a printed pass is read back by OCR.
 ''' </summary>

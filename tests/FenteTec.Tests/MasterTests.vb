@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' The masters and settings screens (issue 6), each opened from the main window's menu.
+''' The masters and settings screens, each opened from the main window's menu.
 ''' </summary>
 Public Class MasterTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Material inward and outward (issue 15): the item master, the outward entry, its authorization, the
+''' Material inward and outward: the item master, the outward entry, its authorization, the
 ''' outward challan printed through the RDLC viewer, the inward entry of returned items and the
 ''' material reports, each opened from the main menu as the program opens it, and the rules behind them.
 ''' </summary>

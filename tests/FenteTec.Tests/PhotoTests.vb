@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Visitor photos and visiting cards (issue 10): the camera's two-click photo saved with the visit
+''' Visitor photos and visiting cards: the camera's two-click photo saved with the visit
 ''' and shown again, the photo album of a request, the card scanned into the request, and the rules
 ''' behind them. The camera and the card scanner are the stand-ins in stubs/StandIns; what they see
 ''' is an image file of one colour this test writes (WEBCAM_IMAGE, CARDSCAN_IMAGE and its .txt).

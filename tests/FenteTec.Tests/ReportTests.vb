@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Visitor reports (issue 16): each report of Reports › Gate Pass, run through Frm_GenReport as the
+''' Visitor reports: each report of Reports › Gate Pass, run through Frm_GenReport as the
 ''' menu opens it, with the rows its viewer shows read back; and Reports › BRISATIA, the long-duration
 ''' pass summary whose ticked passes print four to a sheet (read back by OCR from the PDF printer).
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Net
 Imports FenteTec
 
 ''' <summary>
-''' SMS (issue 14): Send SMS through the SMS gateway and through the GSM modem (with a reply read back), the
+''' SMS: Send SMS through the SMS gateway and through the GSM modem (with a reply read back), the
 ''' proxy prompt and a mobile number that is not 10 digits. The gateway and the modem are the stand-ins in stubs/.
 ''' </summary>
 Public Class SmsTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' The first run, the login and the shell (issue 4).
+''' The first run, the login and the shell.
 ''' </summary>
 Public Class StartTests
 

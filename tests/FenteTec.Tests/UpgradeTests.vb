@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports AGPUpgrade
 
 ''' <summary>
-''' AGPUpgrade's run against an installed folder and its database (issue 18). The refused lock
+''' AGPUpgrade's run against an installed folder and its database. The refused lock
 ''' stops Start at "Not Allow.", so the steps behind it are called as Start calls them.
 ''' </summary>
 Public Class UpgradeTests

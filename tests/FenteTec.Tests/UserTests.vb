@@ -1,7 +1,7 @@
 Imports FenteTec
 
 ''' <summary>
-''' Users, groups and rights, passwords, active/inactive users and the directory login (issue 5).
+''' Users, groups and rights, passwords, active/inactive users and the directory login.
 ''' </summary>
 Public Class UserTests
 

@@ -4,7 +4,7 @@ Imports System.Reflection.Emit
 Imports FenteTec
 
 ''' <summary>
-''' The utilities (issue 17): backup, purge, CSV import, the automatic upgrade and the calculator,
+''' The utilities: backup, purge, CSV import, the automatic upgrade and the calculator,
 ''' each opened from the main window's menu or at start as the program opens it.
 ''' </summary>
 Public Class UtilityTests

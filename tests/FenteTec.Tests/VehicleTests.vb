@@ -2,7 +2,7 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Vehicles (issue 12): the vehicle entry opened from the gate's item of the Vehicle Transaction
+''' Vehicles: the vehicle entry opened from the gate's item of the Vehicle Transaction
 ''' menu and its pass, the vehicle transaction types, and the bar-code utility (F10) checking a
 ''' vehicle or a visitor out. The vehicle module is closed in the demo, so each test opens its form
 ''' as the menu would. Passes print to the PDF printer (CUPS) and are read back by OCR.

@@ -2,8 +2,8 @@ Imports System.IO
 Imports FenteTec
 
 ''' <summary>
-''' Current visitors, visitor exit, visitor history, the filter dialog and the error-log export
-''' (issue 9), each opened from the main window's menu.
+''' Current visitors, visitor exit, visitor history, the filter dialog and the error-log export,
+''' each opened from the main window's menu.
 ''' </summary>
 Public Class VisitorTests
 
