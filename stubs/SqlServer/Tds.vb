@@ -424,7 +424,7 @@ Public Class TdsReader
                         If len = 0 Then Return DBNull.Value
                         Dim raw() As Byte = Take(len)
                         Select Case len
-                            Case 1 : Return CByte(raw(0))
+                            Case 1 : Return raw(0)
                             Case 2 : Return BitConverter.ToInt16(raw, 0)
                             Case 4 : Return BitConverter.ToInt32(raw, 0)
                             Case Else : Return BitConverter.ToInt64(raw, 0)

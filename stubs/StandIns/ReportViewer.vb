@@ -303,7 +303,7 @@ Namespace Microsoft.Reporting.WinForms
                 objBox.Text = Evaluate(xBox, rowFirst, If(strTableSet Is Nothing, Nothing, dicFields(strTableSet)))
                 objBox.Bold = Elements(xBox, "FontWeight").Any(Function(x) x.Value = "Bold")
                 Dim xFontSize As XElement = Elements(xBox, "FontSize").FirstOrDefault()
-                If xFontSize IsNot Nothing Then objBox.FontSize = CSng(Inches(xFontSize.Parent, "FontSize") * 72)
+                If xFontSize IsNot Nothing Then objBox.FontSize = Inches(xFontSize.Parent, "FontSize") * 72
                 objPage.Boxes.Add(objBox)
             Next
             objPage.Title = If(objPage.Boxes.Count > 0, objPage.Boxes(0).Text, IO.Path.GetFileNameWithoutExtension(ReportPath))
