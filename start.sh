@@ -5,8 +5,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 prog="${1:-FenteTec}"
 case "$prog" in
-  FenteTec) proj=002_FenteTec/src/FenteTec.vbproj ;;
-  AGPUpgrade) proj=001_AGPUpgrade/src/AGPUpgrade.vbproj ;;
+  FenteTec) proj=FenteTec/src/FenteTec.vbproj ;;
+  AGPUpgrade) proj=AGPUpgrade/src/AGPUpgrade.vbproj ;;
   *) echo "usage: bash start.sh FenteTec|AGPUpgrade" >&2; exit 2 ;;
 esac
 dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
