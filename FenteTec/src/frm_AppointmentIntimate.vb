@@ -10,7 +10,7 @@ Public Class frm_AppointmentIntimate
     ''' <summary>
     ''' Milliseconds shown in the current cycle, advanced 1000 per FormTimer tick.
     ''' </summary>
-    Dim intTotalSeconds As Integer = 0
+    Dim intElapsedMilliseconds As Integer = 0
     ''' <summary>
     ''' Milliseconds hidden in the current cycle, advanced 1000 per notifyTimer tick.
     ''' </summary>
@@ -77,11 +77,11 @@ Public Class frm_AppointmentIntimate
             lblMessage.LinkColor = Color.Blue
         End If
 
-        intTotalSeconds = intTotalSeconds + 1000
+        intElapsedMilliseconds = intElapsedMilliseconds + 1000
         ' The equality test needs a display time above zero: with 5 seconds the form hides on the
         ' fifth tick, but with 0 the counter never matches and the form never hides.
-        If intTotalSeconds = intMessageDisplayTime Then
-            intTotalSeconds = 0
+        If intElapsedMilliseconds = intMessageDisplayTime Then
+            intElapsedMilliseconds = 0
             intDisplayed += 1
 
             Me.Hide()

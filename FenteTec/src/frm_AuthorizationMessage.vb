@@ -18,7 +18,7 @@ Public Class frm_AuthorizationMessage
     ''' Milliseconds elapsed in the current display period, despite its name; it grows by 1000 each
     ''' FormTimer tick.
     ''' </summary>
-    Dim intTotalSeconds As Integer = 0
+    Dim intElapsedMilliseconds As Integer = 0
     ''' <summary>
     ''' Milliseconds elapsed in the current hidden period, grown by notifyTimer.
     ''' </summary>
@@ -86,11 +86,11 @@ Public Class frm_AuthorizationMessage
         Else
             lblMessage.LinkColor = Color.Blue
         End If
-        intTotalSeconds += 1000
+        intElapsedMilliseconds += 1000
         ' With a display time of 10 s, this matches on the tenth tick. With a reminder count of 3,
         ' the form is shown three times and hidden twice before forwarding.
-        If intTotalSeconds = intMessageDisplayTime Then
-            intTotalSeconds = 0
+        If intElapsedMilliseconds = intMessageDisplayTime Then
+            intElapsedMilliseconds = 0
             If intDisplayed = intReminderCount Then
                 AutoForwardToMyAbsenceCall()
             Else

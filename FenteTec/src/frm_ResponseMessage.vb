@@ -5,10 +5,10 @@ Imports System.Data.SqlClient
 Public Class frm_ResponseMessage
     Public strResponse As String
     ''' <summary>
-    ''' intTotalSeconds counts milliseconds while the message is on screen; intCount counts
+    ''' intElapsedMilliseconds counts milliseconds while the message is on screen; intCount counts
     ''' milliseconds while it sits in the tray.
     ''' </summary>
-    Dim intTotalSeconds, intCount As Integer
+    Dim intElapsedMilliseconds, intCount As Integer
     Dim clsFuncObj As New clsFunctions
     Dim intMessageDisplayTime, intMessageHideTime, intReminderCount As Integer
     Dim intDisplayed As Integer = 1
@@ -49,11 +49,11 @@ Public Class frm_ResponseMessage
         Else
             lblMessage.LinkColor = Color.Blue
         End If
-        intTotalSeconds += 1000
+        intElapsedMilliseconds += 1000
         ' The check needs exact equality. A display time of zero or less never matches, so the
         ' form never hides.
-        If intTotalSeconds = intMessageDisplayTime Then
-            intTotalSeconds = 0
+        If intElapsedMilliseconds = intMessageDisplayTime Then
+            intElapsedMilliseconds = 0
             ' Hands over to notifyTimer until the form has been shown intReminderCount times: the
             ' form hides and only the tray icon remains.
             Me.Hide()
