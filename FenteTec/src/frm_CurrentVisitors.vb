@@ -330,16 +330,16 @@ Public Class frm_CurrentVisitors
         Dim vStatus As Int16
         With dtgVisitorGrid
             vStatus = dtgVisitorGrid("VisitorStatusID", .CurrentCell.RowIndex).Value
-            If vStatus = 28 Or vStatus = 74 Or vStatus = 30 Then
+            If vStatus = VisitorStatus.Inside Or vStatus = VisitorStatus.MeetingOver Or vStatus = VisitorStatus.Overstaying Then
                 ValidateOut = True
             Else
-                If vStatus = 29 Then 'Left
+                If vStatus = VisitorStatus.Left Then
                     MsgBox(clsFuncObj.GetErrorMsg("E20"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateOut = False
-                ElseIf vStatus = 31 Then  'Rejected
+                ElseIf vStatus = VisitorStatus.Rejected Then
                     MsgBox(clsFuncObj.GetErrorMsg("E21"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateOut = False
-                ElseIf vStatus = 32 Then 'Waiting
+                ElseIf vStatus = VisitorStatus.Waiting Then
                     MsgBox(clsFuncObj.GetErrorMsg("E22"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateOut = False
                 End If
@@ -355,19 +355,19 @@ Public Class frm_CurrentVisitors
         With dtgVisitorGrid
             If .CurrentCell Is Nothing Then Exit Function
             vStatus = dtgVisitorGrid("VisitorStatusID", .CurrentCell.RowIndex).Value
-            If vStatus = 28 Or vStatus = 30 Then
+            If vStatus = VisitorStatus.Inside Or vStatus = VisitorStatus.Overstaying Then
                 ValidateMeetingOver = True
             Else
-                If vStatus = 74 Then
+                If vStatus = VisitorStatus.MeetingOver Then
                     MsgBox("Meeting already finised.", MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateMeetingOver = False
-                ElseIf vStatus = 31 Then  'Rejected
+                ElseIf vStatus = VisitorStatus.Rejected Then
                     MsgBox(clsFuncObj.GetErrorMsg("E21"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateMeetingOver = False
-                ElseIf vStatus = 29 Then  'Left
+                ElseIf vStatus = VisitorStatus.Left Then
                     MsgBox(clsFuncObj.GetErrorMsg("E24"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateMeetingOver = False
-                ElseIf vStatus = 32 Then 'Waiting
+                ElseIf vStatus = VisitorStatus.Waiting Then
                     MsgBox(clsFuncObj.GetErrorMsg("E22"), MsgBoxStyle.Information, strGlbApplicationName)
                     ValidateMeetingOver = False
                 End If
@@ -382,8 +382,8 @@ Public Class frm_CurrentVisitors
     Public Sub UpdateVisitorStatus(ByVal StatusID As Integer, ByVal TranID As Integer)
         Try
             If dtgVisitorGrid.Rows.Count > 0 Then
-                If (StatusID = 28 Or StatusID = 74) And GetOverStayingSeconds(TranID) > 0 Then
-                    clsProcObj.ExecuteSQL("Update tbl_Transaction set VisitorStatusId = " & 30 & " where TranId = " & TranID)
+                If (StatusID = VisitorStatus.Inside Or StatusID = VisitorStatus.MeetingOver) And GetOverStayingSeconds(TranID) > 0 Then
+                    clsProcObj.ExecuteSQL("Update tbl_Transaction set VisitorStatusId = " & VisitorStatus.Overstaying & " where TranId = " & TranID)
                 End If
             End If
         Catch ex As Exception
@@ -410,7 +410,7 @@ Public Class frm_CurrentVisitors
 
         ' The status filter in the query is what yields 0 for Left, Waiting, Rejected or already
         ' overstaying rows, because no row comes back.
-        ds = clsFuncObj.GetDataset("Select TR.TranId, Tr.InTime as 'InTime',Tr.ExpectedDuration from tbl_Transaction TR where TranID=" & TranID & " and VisitorStatusId IN (" & 28 & "," & 74 & ")")
+        ds = clsFuncObj.GetDataset("Select TR.TranId, Tr.InTime as 'InTime',Tr.ExpectedDuration from tbl_Transaction TR where TranID=" & TranID & " and VisitorStatusId IN (" & VisitorStatus.Inside & "," & VisitorStatus.MeetingOver & ")")
         Try
             If ds.Tables(0).Rows.Count > 0 Then
                 With ds.Tables(0)
@@ -452,7 +452,7 @@ Public Class frm_CurrentVisitors
         If dtgVisitorGrid.Rows.Count > 0 AndAlso dtgVisitorGrid.CurrentCell.RowIndex >= 0 Then
             vStatus = dtgVisitorGrid("VisitorStatusID", dtgVisitorGrid.CurrentCell.RowIndex).Value
             ' Rejected passes cannot be opened; a stored message is shown instead.
-            If vStatus = 31 Then
+            If vStatus = VisitorStatus.Rejected Then
                 MsgBox(clsFuncObj.GetErrorMsg("E26"), MsgBoxStyle.Information, strGlbApplicationName)
                 Exit Sub
             End If
@@ -491,7 +491,7 @@ Public Class frm_CurrentVisitors
         Try
             ' Stamps MeetingDone, the full server date and time, and status 74 in one update, then
             ' reloads so the row's status, colour and span base change together.
-            clsProcObj.ExecuteSQL("Update tbl_Transaction set MeetingDone=1, MeetingEndTime = '" & GetServerTime.ToString("MM/dd/yyyy hh:mm:ss tt") & "', VisitorStatusId =" & 74 & " where TranId = " & TranID)
+            clsProcObj.ExecuteSQL("Update tbl_Transaction set MeetingDone=1, MeetingEndTime = '" & GetServerTime.ToString("MM/dd/yyyy hh:mm:ss tt") & "', VisitorStatusId =" & VisitorStatus.MeetingOver & " where TranId = " & TranID)
             RefreshFlexGrid()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
@@ -523,7 +523,7 @@ Public Class frm_CurrentVisitors
         Try
             ' Only the server time of day is written to OutTime. The same update sets status 29
             ' and records this station's intGateID as the exit gate.
-            clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime().ToString("hh:mm:ss tt") & "', VisitorStatusId =" & 29 & ",ExitGate=" & intGateID & " where TranId = " & TranID)
+            clsProcObj.ExecuteSQL("Update tbl_Transaction set OutTime = '" & GetServerTime().ToString("hh:mm:ss tt") & "', VisitorStatusId =" & VisitorStatus.Left & ",ExitGate=" & intGateID & " where TranId = " & TranID)
             RefreshFlexGrid()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, strGlbApplicationName)
