@@ -96,7 +96,7 @@ Public Class frm_Enter
 
         Try
             'Administrator Login
-            If txtUserName.Text.ToUpper.Trim = "SYSTEM" And txtPassword.Text.ToUpper.Trim = "<ADMIN_PASSWORD>" Then
+            If txtUserName.Text.ToUpper.Trim = "SYSTEM" And txtPassword.Text.ToUpper.Trim = My.Settings.SystemPassword Then
                 Me.Hide()
 
                 strCurrentUser = Trim(txtUserName.Text)
