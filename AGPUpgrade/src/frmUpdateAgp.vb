@@ -136,7 +136,11 @@ Public Class frmUpdateAgp
             lblStatus.Text = "Database Backup in process..."
             System.Windows.Forms.Application.DoEvents()
             'Backuping Database befor Upgradation in the FolderName given by user
-            BackupDatabase(txtAGPPath.Text)
+            If Not BackupDatabase(txtAGPPath.Text) Then
+                lblFinishMsg.Text = "Error occured Upgrading AGP"
+                txtReport.Text = txtReport.Text & vbCrLf & " Failed to Backup Database..." & vbCrLf & lblStatus.Text
+                Exit Sub
+            End If
 
             System.Threading.Thread.Sleep(100)
             ' With LastDataVersion 63, an ActVer of 62 runs UpgradeDatabase, while 63 or more
