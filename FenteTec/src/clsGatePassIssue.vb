@@ -179,10 +179,10 @@ Public Class clsGatePassIssue
         Try
             Dim StrGetQuery As String
             StrGetQuery = "SELECT * FROM ( " & vbLf & _
-            "Select GP.GatepassID,GP.VisitorID,VM.VisitorName as VisitorName,CNT.CompanyName as Organization,CAD.ExtCompanyAddress as Address," & _
-            "VT1.CategoryName as VisitType,VT2.CategoryName as VisitorType,DET.Purpose,DET.IssDate,DET.ValidFrom,DET.ValidUpto,IsValid as Active,GP.Remarks From TBL_GatePassIssue as GP " & vbLf & _
-            "Left Outer Join TBL_VisitorMaster as VM on VM.VisitorID=DET.VisitorID " & vbLf & _
-            "Left Outer Join TBL_ExternalCompany as CNT on CNT.CompanyID=DET.CompanyID" & vbLf & _
+            "Select GP.GatepassID,GP.VisitorID,VM.VisitorName as VisitorName,CNT.ExtCompanyName as Organization,CAD.ExtCompanyAddress as Address," & _
+            "VT1.CategoryName as VisitType,VT2.CategoryName as VisitorType,GP.Purpose,GP.IssDate,GP.ValidFrom,GP.ValidUpto,IsValid as Active,GP.Remarks From TBL_GatePassIssue as GP " & vbLf & _
+            "Left Outer Join TBL_VisitorMaster as VM on VM.VisitorID=GP.VisitorID " & vbLf & _
+            "Left Outer Join TBL_ExternalCompany as CNT on CNT.ExtCompanyID=GP.CompanyID" & vbLf & _
             "Left Outer Join (Select CategoryID,CategoryName From TBL_Categories Where CategoryType='Visit Type') as VT1 On VT1.CategoryID=GP.VisitType " & vbLf & _
             "Left Outer Join (Select CategoryID,CategoryName From TBL_Categories Where CategoryType='Visitor Type') as VT2 On VT2.CategoryID=GP.VisitorType " & vbLf & _
             "Left Outer Join TBL_CompanyAddresses as CAD on CAD.ExtCompanyID=GP.CompanyID and CAD.AddressID=GP.CompanyAddID " & vbLf & _
