@@ -274,10 +274,10 @@ Public Class clsGatePassIssue
             myParams(22) = New SqlParameter("@IssuedPassNo", IssuedPassNo)
             myParams(23) = New SqlParameter("@OperationMode", OperationMode)
             myParams(24) = New SqlParameter("@SiteID", GI_SiteID)
-            myParams(25) = New SqlParameter("@UspUserID", myUserId)
-            myParams(26) = New SqlParameter("@UspUserIPAddress", My.Settings.IP)
-            myParams(27) = New SqlParameter("@DrivingLicense", vDrivingLicense)
-            myParams(28) = New SqlParameter("@DateOfBirth", vDateofBirth)
+            myParams(26) = New SqlParameter("@UspUserID", myUserId)
+            myParams(27) = New SqlParameter("@UspUserIPAddress", My.Settings.IP)
+            myParams(28) = New SqlParameter("@DrivingLicense", vDrivingLicense)
+            myParams(29) = New SqlParameter("@DateOfBirth", vDateofBirth)
 
             intResult = SqlHelper.ExecuteNonQuery(sqlCnn, CommandType.StoredProcedure, "USP_SaveGatepass", myParams)
             If myParams(0).Value >= 0 Then Return myParams(0).Value

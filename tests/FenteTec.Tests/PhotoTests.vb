@@ -117,6 +117,29 @@ Public Class PhotoTests
     End Sub
 
     <Test()>
+    Public Sub TheCardOfANewLongDurationPassIsKeptWithItsHolder()
+        TestDatabase.Create()
+        TestDatabase.Execute("Update TBL_Parameters set StoreCardIMG = 1")
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuPreapprovedGatePass.PerformClick()
+        Dim frmGrid As frm_MasterGrid = Application.OpenForms.OfType(Of frm_MasterGrid)().First(Function(f) f.Text = "Long duration Gatepass")
+        Dialogs.OnForm("frm_GatePassIssue", Sub(f)
+                                                Dim frmPass As frm_GatePassIssue = DirectCast(f, frm_GatePassIssue)
+                                                ' The card as the scan leaves it in the form.
+                                                frmPass.picCardIMG.Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(Picture("card.png", Color.Blue))))
+                                                frmPass.cmbOrganization.Text = "Zenith Labs"
+                                                frmPass.cmbVisitorName.Text = "Ann Smith"
+                                                frmPass.cmbPersonTomeet.SelectedValue = 1
+                                                frmPass.cmbVisitType.SelectedValue = 12
+                                                frmPass.cmbVisitorType.SelectedValue = 16
+                                                frmPass.cmbPurpose.Text = "Audit"
+                                                frmPass.btnOK.PerformClick()
+                                            End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual("320x240 blue", Stored("Select VM.VisitorCard from TBL_VisitorMaster VM join TBL_GatePassIssue GP on GP.VisitorID = VM.VisitorId where VM.VisitorName = 'Ann Smith'"), "the card stored with the pass holder")
+    End Sub
+
+    <Test()>
     Public Sub OnlyAGateUserAtAGateWithACardScannerGetsTheScanButton()
         TestDatabase.Create()
         TestDatabase.Execute("Update TBL_Gates set InstalledCardScan = 1 where GateID = 1")
