@@ -633,11 +633,11 @@ Public Class frm_GatePassEntry
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
-        ' Printing is a save with the issue flag set. The "Printed" response row is written after
-        ' cmdSave_Click returns.
+        ' Printing is a save with the issue flag set. cmdSave_Click clears the flag once the pass
+        ' is saved and printed, and only then is the "Printed" response row written.
         blnPrintGatePass = True
         cmdSave_Click(sender, e)
-        SendRecordInRequest()
+        If Not blnPrintGatePass Then SendRecordInRequest()
 
     End Sub
 

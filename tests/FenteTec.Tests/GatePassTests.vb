@@ -85,6 +85,21 @@ Public Class GatePassTests
     End Sub
 
     <Test()>
+    Public Sub APrintRefusedForWantOfAnAddressRecordsNoPrintedPass()
+        TestDatabase.Create()
+        Dim intTranId As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
+        Dialogs.OnForm("frm_GatePassEntry", Sub(f)
+                                                Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
+                                                frmEntry.cmdPrint.PerformClick()
+                                                frmEntry.cmdCancel.PerformClick()
+                                            End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual(New clsFunctions().GetErrorMsg("E34"), Dialogs.Texts.LastOrDefault(), "refused")
+        Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_Response where TranId = " & intTranId)), "no Printed row")
+    End Sub
+
+    <Test()>
     Public Sub APassNotYetIssuedIsDeletedAndAnIssuedOneIsRefusedWithE07()
         TestDatabase.Create()
         Dim intIssued As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
