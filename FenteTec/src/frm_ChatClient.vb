@@ -108,6 +108,8 @@ Public Class frm_ChatClient
 
         Try
             cmbMessageTo_SelectedIndexChanged(sender, e)
+            ' A chat opened without a recipient keeps the one its first message goes to.
+            SqlHelper.ExecuteNonQuery(Cnn.ConnectionString, CommandType.Text, "Update tbl_ChatSession set ToUserId = @ToUserId where SessionId = @SessionId and ToUserId = 0", New SqlParameter("@ToUserId", intTargetUserId), New SqlParameter("@SessionId", lngSessionId))
             Me.Tag = lngSessionId & "|" & UCase(strClickedUser.Trim)
 
             'Sending Message to Client 

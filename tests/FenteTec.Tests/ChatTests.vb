@@ -19,7 +19,7 @@ Public Class ChatTests
                                              f.Close()
                                          End Sub)
         TestSession.MainForm.mnuChat.PerformClick()
-        Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select count(*) from tbl_ChatSession where SessionId = 1 and FromUserId = 1")), "session")
+        Assert.AreEqual(1, CInt(TestDatabase.Scalar("Select count(*) from tbl_ChatSession where SessionId = 1 and FromUserId = 1 and ToUserId = 2")), "session with the user chosen")
         Assert.AreEqual("Where" & Chr(253) & "s the visitor?", TestDatabase.Scalar("Select Message from tbl_ChatSessionDetails where SessionId = 1 and UserId = 1"), "line kept, quote replaced")
         Dim frmIn As frm_ChatClient = WaitForChat(Function(c) c.strClickedUser = "Admin")
         Assert.AreEqual("Administrator", frmIn.cmbMessageTo.Text, "the window that 0101010101 opened answers the sender")
