@@ -178,6 +178,7 @@ Public Class frm_MasterGrid
             sr = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, SMGLib.strGlbApplicationName)
+            Exit Sub
         End Try
         ' The E53 message text is read from the error-message table through GetErrorMsg. The new
         ' file is then opened with the program Windows links to .txt files.

@@ -323,6 +323,27 @@ Public Class MasterTests
     End Sub
 
     <Test()>
+    Public Sub AnErrorsTextFileThatCannotBeWrittenIsNotReportedAsMade()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuErrorMsg.PerformClick()
+        Dim frmGrid As frm_MasterGrid = Grid("Errors")
+        ' A folder stands in the way of the file's name for each second the click may take.
+        Dim lstBlocked As New List(Of String)
+        For intSecond As Integer = 0 To 9
+            Dim dtAt As Date = Now.AddSeconds(intSecond)
+            lstBlocked.Add(Application.StartupPath & "\Errors" & Format(dtAt, "dd-MM-yyyy") & Replace(Format(dtAt, "hh:mm:ss tt"), ":", "") & ".txt")
+            Directory.CreateDirectory(lstBlocked.Last())
+        Next
+        Try
+            frmGrid.cntxtRightClick.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Generate Text File").PerformClick()
+        Finally
+            lstBlocked.ForEach(Sub(strBlocked) Directory.Delete(strBlocked))
+        End Try
+        Assert.IsFalse(Dialogs.Texts.Contains(New clsFunctions().GetErrorMsg("E53")), "not reported as made: " & String.Join(" | ", Dialogs.Texts))
+    End Sub
+
+    <Test()>
     Public Sub AnEditedSmsTemplateFillsTheMessageToSend()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
