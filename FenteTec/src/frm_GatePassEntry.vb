@@ -634,10 +634,12 @@ Public Class frm_GatePassEntry
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         ' Printing is a save with the issue flag set. cmdSave_Click clears the flag once the pass
-        ' is saved and printed, and only then is the "Printed" response row written.
+        ' is saved and printed, and only then is the "Printed" response row written. A refused
+        ' save leaves the flag set; it is cleared here, so a later OK saves without issuing.
         blnPrintGatePass = True
         cmdSave_Click(sender, e)
         If Not blnPrintGatePass Then SendRecordInRequest()
+        blnPrintGatePass = False
 
     End Sub
 

@@ -85,18 +85,20 @@ Public Class GatePassTests
     End Sub
 
     <Test()>
-    Public Sub APrintRefusedForWantOfAnAddressRecordsNoPrintedPass()
+    Public Sub APrintRefusedForWantOfAnAddressRecordsNoPrintedPassAndTheNextOkDoesNotIssue()
         TestDatabase.Create()
         Dim intTranId As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
         Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
         Dialogs.OnForm("frm_GatePassEntry", Sub(f)
                                                 Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
                                                 frmEntry.cmdPrint.PerformClick()
-                                                frmEntry.cmdCancel.PerformClick()
+                                                frmEntry.cmbAddress.Text = "12 Park Street"
+                                                frmEntry.cmdSave.PerformClick()
                                             End Sub)
         frmGrid.mnuModify.PerformClick()
-        Assert.AreEqual(New clsFunctions().GetErrorMsg("E34"), Dialogs.Texts.LastOrDefault(), "refused")
+        Assert.IsTrue(Dialogs.Texts.Contains(New clsFunctions().GetErrorMsg("E34")), "print refused")
         Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_Response where TranId = " & intTranId)), "no Printed row")
+        Assert.AreEqual(False, TestDatabase.Scalar("Select IssueGatePass from TBL_Transaction where VisitorCompanyAddressId is not null and TranId = " & intTranId), "saved by OK, not issued")
     End Sub
 
     <Test()>
