@@ -623,14 +623,15 @@ Public Class frmUpdateAgp
 
     ''' <summary>
     ''' Hands the server, database name, credentials and this setup's startup folder to
-    ''' InstallDB.Main, then appends any text left in DbErrors to txtReport.
+    ''' InstallDB.Main, then throws any text left in DbErrors to btnStartUpdate_Click, which
+    ''' reports it and stops before the program copy and SetVersion.
     ''' </summary>
     Private Sub UpgradeDatabase(ByVal AgpPath As String)
         'Calling InstallDB to Upgrade DB
         Dim objdb As New InstallDB
         objdb.Main(DBServer, AGPDBName, DBUser, DBPwd, System.Windows.Forms.Application.StartupPath)
         If objdb.DbErrors <> "" Then
-            txtReport.Text = txtReport.Text & vbCrLf & objdb.DbErrors
+            Throw New Exception(objdb.DbErrors)
         End If
     End Sub
 
