@@ -103,6 +103,8 @@ Public Class frm_UserGroups
                 ' Apostrophes are doubled so the name can sit inside the SQL string literal.
                 clsProcObj.PopulateComboBox(cmbCopyRightsFrom, "Select GroupId, GroupName from tbl_Groups where groupname <> '" & Replace(Trim(txtGroupName.Text), "'", "''") & "'", "GroupName", "GroupId")
                 blnCopyRightsFromComboFill = True
+                ' Cleared as for a new group, so leaving the combo copies nothing until a group is chosen.
+                cmbCopyRightsFrom.SelectedIndex = -1
                 ' The left join from tbl_Forms yields one row per form, and isnull turns a missing
                 ' rights row into 0. Example: group 7 has a row only for form 3, so form 3 shows
                 ' its stored flags and every other form shows all 0.

@@ -150,6 +150,24 @@ Public Class UserTests
     End Sub
 
     <Test()>
+    Public Sub TabbingThroughCopyRightsFromKeepsTheEditedGroupsRights()
+        TestDatabase.Create()
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuGroupRights.PerformClick()
+        Dim frmGrid As frm_MasterGrid = Grid("Group Rights")
+        SelectRow(frmGrid.dtgMainGrid, "GroupName", "User")
+        Dialogs.OnForm("frm_UserGroups", Sub(f)
+                                             Dim frmGroup As frm_UserGroups = DirectCast(f, frm_UserGroups)
+                                             frmGroup.cmbCopyRightsFrom.Focus()
+                                             frmGroup.SelectNextControl(frmGroup.cmbCopyRightsFrom, True, True, True, True)
+                                             frmGroup.btnSave.PerformClick()
+                                         End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_GroupRights where GroupID = 3 and AllowDelete = 1")), "no delete right copied in")
+        Assert.AreEqual(8, CInt(TestDatabase.Scalar("Select count(*) from TBL_GroupRights where GroupID = 3 and AllowAdd = 1")), "its own rights kept")
+    End Sub
+
+    <Test()>
     Public Sub ADuplicateGroupNameShowsTheProceduresMessage()
         TestDatabase.Create()
         TestSession.Login("Admin", "admin")
