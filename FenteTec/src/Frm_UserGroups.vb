@@ -361,8 +361,11 @@ Public Class frm_UserGroups
     ''' Ticking Read clears Add, Delete and Modify; then, if any of those three is unticked, Read is
     ''' forced on. Example: Add=1, Delete=0, Modify=1 gives Read=1; clicking Read gives Read only.
     ''' </summary>
-    Private Sub dtgRights_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgRights.CellClick
+    Private Sub dtgRights_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgRights.CellContentClick
         If e.RowIndex >= 0 Then
+            ' Raised once the click has toggled the tick, which is still being edited; it is
+            ' committed first so the rules act on it.
+            dtgRights.CommitEdit(DataGridViewDataErrorContexts.Commit)
             If e.ColumnIndex = 5 Then
                 If dtgRights(5, e.RowIndex).Value = True Then
                     dtgRights(2, e.RowIndex).Value = False

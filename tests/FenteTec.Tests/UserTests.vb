@@ -21,6 +21,15 @@ Public Class UserTests
         grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = strName OrElse CStr(r.Cells(2).Value) = strName).Cells(intColumn).Value = True
     End Sub
 
+    ''' <summary>Clicks the middle of a grid cell as a person does, through the X server (xdotool).</summary>
+    Private Shared Sub ClickCell(ByVal grd As DataGridView, ByVal intColumn As Integer, ByVal intRow As Integer)
+        grd.FirstDisplayedScrollingRowIndex = intRow
+        Dim rctCell As Rectangle = grd.GetCellDisplayRectangle(intColumn, intRow, False)
+        Dim ptAt As Point = grd.PointToScreen(New Point(rctCell.X + rctCell.Width \ 2, rctCell.Y + rctCell.Height \ 2))
+        Process.Start("xdotool", "mousemove " & ptAt.X & " " & ptAt.Y & " click 1").WaitForExit()
+        Dialogs.WaitFor(Function() False, 1)
+    End Sub
+
     Private Shared Sub AddUser(ByVal strName As String, ByVal strPassword As String)
         TestDatabase.Execute("Insert into tbl_Users (UserName, Password, EmpFullName, SiteID) values ('" & strName & "', '" & New clsFunctions().EncriptUsernamePassword(strPassword) & "', '" & strName & " Name', 22)")
     End Sub
@@ -165,6 +174,25 @@ Public Class UserTests
         frmGrid.mnuModify.PerformClick()
         Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_GroupRights where GroupID = 3 and AllowDelete = 1")), "no delete right copied in")
         Assert.AreEqual(8, CInt(TestDatabase.Scalar("Select count(*) from TBL_GroupRights where GroupID = 3 and AllowAdd = 1")), "its own rights kept")
+    End Sub
+
+    <Test()>
+    Public Sub ClickingReadLeavesTheFormReadOnly()
+        TestDatabase.Create()
+        TestDatabase.Execute("Update TBL_GroupRights set AllowDelete = 1, AllowRead = 0 where GroupID = 3 and FormID = 2")
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuGroupRights.PerformClick()
+        Dim frmGrid As frm_MasterGrid = Grid("Group Rights")
+        SelectRow(frmGrid.dtgMainGrid, "GroupName", "User")
+        Dialogs.OnForm("frm_UserGroups", Sub(f)
+                                             Dim frmGroup As frm_UserGroups = DirectCast(f, frm_UserGroups)
+                                             frmGroup.tabGroup.SelectedTab = frmGroup.TabPage2
+                                             ClickCell(frmGroup.dtgRights, 5, frmGroup.dtgRights.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 2).Index)
+                                             frmGroup.btnSave.Focus()
+                                             frmGroup.btnSave.PerformClick()
+                                         End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual("0001", TestDatabase.Scalar("Select cast(AllowAdd as varchar) + cast(AllowDelete as varchar) + cast(AllowModify as varchar) + cast(AllowRead as varchar) from TBL_GroupRights where GroupID = 3 and FormID = 2"))
     End Sub
 
     <Test()>
