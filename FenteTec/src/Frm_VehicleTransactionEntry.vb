@@ -719,9 +719,9 @@ Public Class Frm_VehicleTransactionEntry
         For Each ctrl In Forms
         Next
         ctrl = Nothing
-        ' Runs after every save that got past the return-value check, adding the gate passage row
-        ' if it is missing.
-        UpdateVehicleTrack()
+        ' Runs only after a save the procedure accepted, adding the gate passage row if it is
+        ' missing.
+        If blnUpdateStatus Then UpdateVehicleTrack()
 
     End Sub
     ''' <summary>

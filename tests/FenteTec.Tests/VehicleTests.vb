@@ -166,6 +166,23 @@ Public Class VehicleTests
     End Sub
 
     <Test()>
+    Public Sub ARefusedSaveRecordsNoPassageAtTheGate()
+        TestDatabase.Create()
+        ArrangeGate()
+        Dim intVehicle As Integer = AddVehicle("MH12AB1234")
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenEntries()
+        Dialogs.OnModal("Frm_VehicleTransactionEntry", Sub(f)
+                                                           ' Removed elsewhere while the form is open, so the procedure refuses the save.
+                                                           TestDatabase.Execute("Delete from TBL_VehicleTransactionValue where TranID = " & intVehicle)
+                                                           DirectCast(f, Frm_VehicleTransactionEntry).cmdSave.PerformClick()
+                                                           DirectCast(f, Frm_VehicleTransactionEntry).cmdCancel.PerformClick()
+                                                       End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual("Vehicle entry " & intVehicle & " was not found.", Dialogs.Texts.LastOrDefault(), "refused")
+        Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_VehicleTrack")), "nothing tracked")
+    End Sub
+
+    <Test()>
     Public Sub AVehicleTransactionTypeNeedsAFreshNameAndOneWithFieldsIsNotDeleted()
         TestDatabase.Create()
         TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
