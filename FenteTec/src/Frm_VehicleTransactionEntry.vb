@@ -642,13 +642,13 @@ Public Class Frm_VehicleTransactionEntry
                                 Case "OffLoadingPointNo".ToUpper
                                     .Add(New SqlParameter("@uspOffLoadingPointNo", SqlDbType.VarChar, 20)).Value = lblEdit.Text.Trim
                                 Case "EntryDate".ToUpper
-                                    ' The label holds dd/MM/yyyy; Convert.ToDateTime parses it
-                                    ' with the current culture and the value is sent month first,
-                                    ' so day 25 of month 12 goes out as 12/25/yyyy. An empty label
-                                    ' throws here and ends in the first Catch.
-                                    .Add(New SqlParameter("@uspEntryDate", SqlDbType.VarChar, 20)).Value = Format(Convert.ToDateTime(lblEdit.Text), "MM/dd/yyyy")
+                                    ' The label holds dd/MM/yyyy as FillRecords wrote it, and the
+                                    ' value is sent month first, so day 25 of month 12 goes out as
+                                    ' 12/25/yyyy. An empty label sends "", which the procedure
+                                    ' treats as no date.
+                                    .Add(New SqlParameter("@uspEntryDate", SqlDbType.VarChar, 20)).Value = If(lblEdit.Text = "", "", Format(Date.ParseExact(lblEdit.Text, "dd/MM/yyyy", Nothing), "MM/dd/yyyy"))
                                 Case "DCDate".ToUpper
-                                    .Add(New SqlParameter("@uspDCDate", SqlDbType.VarChar, 20)).Value = Format(Convert.ToDateTime(lblEdit.Text), "MM/dd/yyyy")
+                                    .Add(New SqlParameter("@uspDCDate", SqlDbType.VarChar, 20)).Value = If(lblEdit.Text = "", "", Format(Date.ParseExact(lblEdit.Text, "dd/MM/yyyy", Nothing), "MM/dd/yyyy"))
                             End Select
                         End If
                         If TypeOf (cntrol) Is DateTimePicker Then

@@ -183,6 +183,25 @@ Public Class VehicleTests
     End Sub
 
     <Test()>
+    Public Sub AnEntryDateShownAtTheGateIsSavedAsItWas()
+        TestDatabase.Create()
+        ArrangeGate()
+        TestDatabase.Execute("Insert into TBL_VehicleTransactionFields (GateID, FieldID, Action, Seq) values (1, 5, 'D', 5)")
+        Dim intVehicle As Integer = AddVehicle("MH12AB1234")
+        TestDatabase.Execute("Update TBL_VehicleTransactionValue set EntryDate = '2024-03-05' where TranID = " & intVehicle)
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenEntries()
+        Dialogs.OnForm("Frm_VehicleTransactionEntry", Sub(f) DirectCast(f, Frm_VehicleTransactionEntry).cmdSave.PerformClick())
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual(#3/5/2024#, CDate(TestDatabase.Scalar("Select EntryDate from TBL_VehicleTransactionValue where TranID = " & intVehicle)), "5 March kept")
+        Dialogs.OnForm("Frm_VehicleTransactionEntry", Sub(f)
+                                                          Field(f, "VehicleRegNo").Text = "MH14CD5678"
+                                                          DirectCast(f, Frm_VehicleTransactionEntry).cmdSave.PerformClick()
+                                                      End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual(Today, CDate(TestDatabase.Scalar("Select EntryDate from TBL_VehicleTransactionValue where VehicleRegNo = 'MH14CD5678'")).Date, "a new entry is dated today")
+    End Sub
+
+    <Test()>
     Public Sub AVehicleTransactionTypeNeedsAFreshNameAndOneWithFieldsIsNotDeleted()
         TestDatabase.Create()
         TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
