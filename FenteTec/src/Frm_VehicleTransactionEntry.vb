@@ -735,9 +735,9 @@ Public Class Frm_VehicleTransactionEntry
         Try
             If clsFuncObj.FindFieldValue("Select IsNull(count(*),0) as EntryCount From TBL_VehicleTrack Where VHTranID=" & intRowId & " And GateID=" & intGateID, "EntryCount") = 0 Then
                 strGatePassStatus = CStr(clsFuncObj.FindFieldValue("Select IsNull(GateTransaction,'') GateTransaction from TBL_Gates Where GateID=" & intGateID, "GateTransaction"))
-                ' Now is turned into text in the current culture's date format inside the quoted
-                ' literal.
-                clsProcObj.ExecuteSQL("Insert into TBL_VehicleTrack (VHTranID,GateID,TranName,TranDtTime) values(" & intRowId & "," & intGateID & ",'" & Strings.Replace(strGatePassStatus, "'", "''") & "','" & Now & "')")
+                ' Now goes into the quoted literal as ISO 8601 text (yyyy-MM-ddTHH:mm:ss), which
+                ' the server reads the same whatever the PC's or the server's date format.
+                clsProcObj.ExecuteSQL("Insert into TBL_VehicleTrack (VHTranID,GateID,TranName,TranDtTime) values(" & intRowId & "," & intGateID & ",'" & Strings.Replace(strGatePassStatus, "'", "''") & "','" & Format(Now, "s") & "')")
             End If
         Catch ex As Exception
 

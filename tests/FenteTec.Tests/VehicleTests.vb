@@ -202,6 +202,25 @@ Public Class VehicleTests
     End Sub
 
     <Test()>
+    Public Sub AnEntrySavedOnADayFirstPcIsTrackedAtTheTimeOfSaving()
+        TestDatabase.Create()
+        ArrangeGate()
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenEntries()
+        Dim cltWas As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dialogs.OnForm("Frm_VehicleTransactionEntry", Sub(f)
+                                                          Field(f, "VehicleRegNo").Text = "MH12AB1234"
+                                                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                                                          Try
+                                                              DirectCast(f, Frm_VehicleTransactionEntry).cmdSave.PerformClick()
+                                                          Finally
+                                                              Threading.Thread.CurrentThread.CurrentCulture = cltWas
+                                                          End Try
+                                                      End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual(Today, CDate(TestDatabase.Scalar("Select TranDtTime from TBL_VehicleTrack where GateID = 1")).Date, "tracked today")
+    End Sub
+
+    <Test()>
     Public Sub AVehicleTransactionTypeNeedsAFreshNameAndOneWithFieldsIsNotDeleted()
         TestDatabase.Create()
         TestDatabase.Execute("Insert into TBL_VehicleTransaction (TranName) values ('Inward Delivery')")
