@@ -15,7 +15,8 @@ Public Class VisitorTests
 
     ''' <summary>A visit to Admin at the Main Gate, in since intMinutes ago (expected to take an hour).</summary>
     Private Shared Function AddVisit(ByVal strName As String, ByVal intStatus As Integer, Optional ByVal intMinutes As Integer = 5, Optional ByVal intDaysAgo As Integer = 0) As Integer
-        Dim dtIn As Date = Now.AddMinutes(-intMinutes).AddDays(-intDaysAgo)
+        ' The list holds the day's visits only, so a visit stays on its day however early the run.
+        Dim dtIn As Date = Now.AddMinutes(-Math.Min(intMinutes, Int(Now.TimeOfDay.TotalMinutes))).AddDays(-intDaysAgo)
         TestDatabase.Execute("Insert into TBL_VisitorMaster (VisitorName, VisitorPhone) values ('" & strName & "', '9876543210')")
         TestDatabase.Execute("Insert into TBL_Transaction (VisitorId, VisitDate, VisitTime, MainEmpToMeetId, EntryGate, InTime, VisitorStatusId, ExpectedDuration, Purpose, SiteID) " & _
             "select max(VisitorId), '" & dtIn.ToString("MM/dd/yyyy") & "', '" & dtIn.ToString("hh:mm:ss tt") & "', 1, 1, '" & dtIn.ToString("hh:mm:ss tt") & "', " & intStatus & ", '01:00:00', 'Meeting', 22 from TBL_VisitorMaster")
@@ -67,6 +68,7 @@ Public Class VisitorTests
         AddVisit("Ravi Kumar", 28)
         AddVisit("Wait Ing", 32)
         Dim intLate As Integer = AddVisit("Long Stay", 28, 180)
+        TestDatabase.Execute("Update TBL_Transaction set ExpectedDuration = '00:00:01' where TranId = " & intLate)
         AddVisit("Yester Day", 28, 5, 1)
         TestSession.Login("Admin", "admin")
         TestSession.MainForm.mnuCurrentVisitors.PerformClick()
@@ -82,7 +84,7 @@ Public Class VisitorTests
         Next
         Assert.AreEqual(Color.Green.ToArgb(), colColours("Ravi Kumar").ToArgb(), "inside")
         Assert.AreEqual(Color.Blue.ToArgb(), colColours("Wait Ing").ToArgb(), "waiting")
-        Assert.AreEqual(30, Status(intLate), "past its expected hour")
+        Assert.AreEqual(30, Status(intLate), "past its expected time")
         Assert.IsTrue(frmCur.stbCurrentVisitors.Panels(1).Text.StartsWith("Inside : "), "counts in the status bar")
         RaiseKey(grd, "OnKeyPress", New KeyPressEventArgs("w"c))
         Assert.AreEqual("Wait Ing", grd("Visitor Name", grd.CurrentCell.RowIndex).Value, "typing finds the visitor")
