@@ -573,7 +573,7 @@ Public Class frm_MaterialInword_Entry
                             ' document lists before the document, department and representative
                             ' values are assigned.
                             cmbOrganization.SelectedValue = ds.Tables(0).Rows(0).Item("VendorID")
-                            cmbOutwardDocNo.SelectedValue = ds.Tables(0).Rows(0).Item("DocNo")
+                            cmbOutwardDocNo.SelectedValue = CDec(BarCodeTranID)
 
                             cmbDepartment.SelectedValue = ds.Tables(0).Rows(0).Item("DeptID")
 

@@ -263,6 +263,24 @@ Public Class MaterialTests
     End Sub
 
     <Test()>
+    Public Sub AScannedLineFillsTheInwardFromItsOutwardDocument()
+        TestDatabase.Create()
+        Dim intItem As Integer = ArrangeItem("Drill", False)
+        Dim intTranID As Integer = ArrangeOutward(intItem, True, True)
+        Dim intSubTranID As Integer = CInt(TestDatabase.Scalar("Select SubTranID from TBL_OutwardSubTran where TranID = " & intTranID))
+        Dim frmGrid As frm_grid_4_Material = OpenGrid("Inward")
+        Dialogs.OnForm("frm_MaterialInword_Entry", Sub(f)
+                                                       Dim frmInward As frm_MaterialInword_Entry = DirectCast(f, frm_MaterialInword_Entry)
+                                                       frmInward.txtSubTranID.Text = CStr(intSubTranID)
+                                                       VisitorTests.PressKey(frmInward.txtSubTranID, Keys.Enter)
+                                                       Later(f, AddressOf frmInward.btnSave.PerformClick)
+                                                   End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual(CStr(intTranID) & "|" & ArrangedVisitor, TestDatabase.Scalar("Select OutwardDocNo + '|' + CONVERT(varchar, RespID) from TBL_InwardMainTran"), "the scanned line's document")
+        Assert.AreEqual("D1 IN", String.Join(",", SqlColumn("Select SrNo + ' ' + Status from TBL_OutwardSubTran")), "the scanned line came in")
+    End Sub
+
+    <Test()>
     Public Sub TheMaterialReportsListTheOutwardAndInwardLines()
         TestDatabase.Create()
         Dim intItem As Integer = ArrangeItem("Drill", False)
