@@ -193,8 +193,6 @@ Public Class frm_MaterialInword_Entry
             Dim _returnValue As Integer = 0
             If Validation() = True Then
 
-                ' ardDocNo is Int16, so an outward TranID above 32767 raises an OverflowException
-                ' when this call converts the value.
                 SaveMainTransaction(cmbOutwardDocNo.SelectedValue, cmbOutwardDocNo.SelectedValue, cmbDepartment.SelectedValue)
             End If
 
@@ -233,7 +231,7 @@ Public Class frm_MaterialInword_Entry
     ''' return of -9 shows the procedure's message and keeps the form open. Any other value does
     ''' nothing further, and the form also stays open.
     ''' </summary>
-    Private Sub SaveMainTransaction(ByVal ArgOutwardTranID As Decimal, ByVal ardDocNo As Int16, ByVal argDeptID As Integer)
+    Private Sub SaveMainTransaction(ByVal ArgOutwardTranID As Decimal, ByVal ardDocNo As Integer, ByVal argDeptID As Integer)
 
         OpenConnection()
         Dim cmd As SqlCommand

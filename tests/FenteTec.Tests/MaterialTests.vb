@@ -233,6 +233,8 @@ Public Class MaterialTests
     <Test()>
     Public Sub ReturnedItemsComeInAgainstTheirOutwardDocument()
         TestDatabase.Create()
+        ' Outward entries numbered past 32767, as a site's are after some years.
+        TestDatabase.Execute("SET IDENTITY_INSERT TBL_OutWardMainTran ON; INSERT INTO TBL_OutWardMainTran (TranID) VALUES (40000); SET IDENTITY_INSERT TBL_OutWardMainTran OFF; DELETE FROM TBL_OutWardMainTran")
         Dim intItem As Integer = ArrangeItem("Drill", False)
         Dim intTranID As Integer = ArrangeOutward(intItem, True, True)
         TestDatabase.Execute("Insert into TBL_OutwardSubTran (TranID, OutwardType, ItemID, Quantity, SrNo, EDR, Description, Status) values (" & intTranID & ", 'Returnable', " & intItem & ", '5', 'D2', GETDATE(), '', 'OUT')")
