@@ -271,10 +271,7 @@ Public Class frm_MaterialInword_Entry
                 .Add(New SqlParameter("@RespID", SqlDbType.Int)).Value = cmbVisitor.SelectedValue
                 .Add(New SqlParameter("@EntryByID", SqlDbType.Int)).Value = myUserId
                 .Add(New SqlParameter("@SiteID", SqlDbType.Int)).Value = GI_SiteID
-                ' Quotes are doubled even though the text is sent as a parameter, so a remark it's
-                ' reaches the procedure as it''s. The modify branch of btnSave_Click sends the
-                ' trimmed text unchanged.
-                .Add(New SqlParameter("@Remarks", SqlDbType.VarChar)).Value = txtRemarks.Text.Trim.Replace("'", "''")
+                .Add(New SqlParameter("@Remarks", SqlDbType.VarChar)).Value = txtRemarks.Text.Trim
             End With
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Text)

@@ -244,11 +244,13 @@ Public Class MaterialTests
                                                        frmInward.cmbOrganization.SelectedValue = ArrangedVendor
                                                        frmInward.cmbVisitor.SelectedValue = ArrangedVisitor
                                                        frmInward.cmbOutwardDocNo.SelectedValue = CDec(intTranID)
+                                                       frmInward.txtRemarks.Text = "Drill's case"
                                                        frmInward.dtgMainGrid.Item("Select", 0).Value = True
                                                        Later(f, AddressOf frmInward.btnSave.PerformClick)
                                                    End Sub)
         frmGrid.mnuNew.PerformClick()
         Assert.AreEqual(CStr(intTranID) & "|7|1", TestDatabase.Scalar("Select OutwardDocNo + '|' + CONVERT(varchar, DeptID) + '|' + CONVERT(varchar, EntryBy) from TBL_InwardMainTran"))
+        Assert.AreEqual("Drill's case", TestDatabase.Scalar("Select Remarks from TBL_InwardMainTran"), "the remarks as typed")
         Assert.AreEqual("D1|2", TestDatabase.Scalar("Select SrNo + '|' + Quantity from TBL_InwardSubTran"), "the ticked line came in")
         Assert.AreEqual("D1 IN,D2 OUT", String.Join(",", SqlColumn("Select SrNo + ' ' + Status from TBL_OutwardSubTran order by SubTranID")))
 
