@@ -222,6 +222,13 @@ Public Class frm_Merge
             ' Runs whether or not the user confirmed, reloading the lists so deleted records
             ' disappear.
             CMBMerge_SelectedIndexChanged(sender, New System.EventArgs)
+            ' The company combo is restored first, because in visitor mode its change refills
+            ' CMBMain with that company's visitors.
+            If LastIndexForVisitorsCompany <= CMBVisitorCompany.Items.Count - 1 Then
+                CMBVisitorCompany.SelectedIndex = LastIndexForVisitorsCompany
+            Else
+                CMBVisitorCompany.SelectedIndex = CMBVisitorCompany.Items.Count - 1
+            End If
             ' The position is restored by index, not by id, and clamped to the last item. For
             ' example, index 9 in a list shrunk to 7 items becomes 6. If earlier items were
             ' deleted, a different record may end up selected.
@@ -229,12 +236,6 @@ Public Class frm_Merge
                 CMBMain.SelectedIndex = LastIndexForMerge
             Else
                 CMBMain.SelectedIndex = CMBMain.Items.Count - 1
-            End If
-            ' The company combo is restored and clamped in the same way.
-            If LastIndexForVisitorsCompany <= CMBVisitorCompany.Items.Count - 1 Then
-                CMBVisitorCompany.SelectedIndex = LastIndexForVisitorsCompany
-            Else
-                CMBVisitorCompany.SelectedIndex = CMBVisitorCompany.Items.Count - 1
             End If
             CMBMain.Focus()
         Catch ex As Exception

@@ -624,6 +624,33 @@ Public Class MasterTests
     End Sub
 
     <Test()>
+    Public Sub DuplicateVisitorsAreMergedAndTheMainOneStaysChosen()
+        TestDatabase.Create()
+        TestDatabase.Execute("Insert into TBL_ExternalCompany values (1, 'Acme', 0)")
+        TestDatabase.Execute("Insert into TBL_ExternalCompany values (2, 'Bolt', 0)")
+        For Each strName As String In {"Anil", "Ravi", "Ravi Kumar"}
+            TestDatabase.Execute("Insert into TBL_VisitorMaster (VisitorName, CompanyId) values ('" & strName & "', 2)")
+        Next
+        TestSession.Login("Admin", "admin")
+        Dim strShown As String = ""
+        OnDialog("frm_Merge", Sub(f)
+                                  Dim frmMerge As frm_Merge = DirectCast(f, frm_Merge)
+                                  frmMerge.CMBMerge.SelectedIndex = 1
+                                  frmMerge.CMBVisitorCompany.SelectedValue = 2
+                                  frmMerge.CMBMain.SelectedValue = 2
+                                  frmMerge.DGVMerge("Select", 1).Value = True
+                                  frmMerge.DGVMerge("IsChanged", 1).Value = True
+                                  frmMerge.btnSave.PerformClick()
+                                  strShown = frmMerge.CMBVisitorCompany.Text & "/" & frmMerge.CMBMain.Text
+                                  frmMerge.btnCancel.PerformClick()
+                              End Sub)
+        TestSession.MainForm.mnuMerge.PerformClick()
+        Assert.AreEqual(New clsFunctions().GetErrorMsg("H223"), Dialogs.Texts.LastOrDefault(), "merged")
+        Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_VisitorMaster where VisitorName = 'Ravi Kumar'")), "duplicate removed")
+        Assert.AreEqual("Bolt/Ravi", strShown, "the company and the main visitor still chosen")
+    End Sub
+
+    <Test()>
     Public Sub ABlacklistedCompanyIsRefusedOnTheAuthorizationForm()
         TestDatabase.Create()
         TestDatabase.Execute("Insert into TBL_ExternalCompany values (1, 'Acme', 0)")
