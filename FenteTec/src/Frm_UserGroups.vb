@@ -363,9 +363,9 @@ Public Class frm_UserGroups
     ''' </summary>
     Private Sub dtgRights_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgRights.CellContentClick
         If e.RowIndex >= 0 Then
-            ' Raised once the click has toggled the tick, which is still being edited; it is
-            ' committed first so the rules act on it.
-            dtgRights.CommitEdit(DataGridViewDataErrorContexts.Commit)
+            ' Raised once the click has toggled the tick, which is still being edited; the edit is
+            ' ended first so the rules act on it and its end cannot later undo what they set.
+            dtgRights.EndEdit()
             If e.ColumnIndex = 5 Then
                 If dtgRights(5, e.RowIndex).Value = True Then
                     dtgRights(2, e.RowIndex).Value = False

@@ -188,11 +188,13 @@ Public Class UserTests
                                              Dim frmGroup As frm_UserGroups = DirectCast(f, frm_UserGroups)
                                              frmGroup.tabGroup.SelectedTab = frmGroup.TabPage2
                                              ClickCell(frmGroup.dtgRights, 5, frmGroup.dtgRights.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 2).Index)
+                                             ClickCell(frmGroup.dtgRights, 5, frmGroup.dtgRights.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index)
                                              frmGroup.btnSave.Focus()
                                              frmGroup.btnSave.PerformClick()
                                          End Sub)
         frmGrid.mnuModify.PerformClick()
         Assert.AreEqual("0001", TestDatabase.Scalar("Select cast(AllowAdd as varchar) + cast(AllowDelete as varchar) + cast(AllowModify as varchar) + cast(AllowRead as varchar) from TBL_GroupRights where GroupID = 3 and FormID = 2"))
+        Assert.AreEqual("1011", TestDatabase.Scalar("Select cast(AllowAdd as varchar) + cast(AllowDelete as varchar) + cast(AllowModify as varchar) + cast(AllowRead as varchar) from TBL_GroupRights where GroupID = 3 and FormID = 1"), "a ticked Read clicked beside an unticked Delete stays ticked")
     End Sub
 
     <Test()>
