@@ -313,8 +313,8 @@ Public Class GateWaySMSCOMM
         End If
         Try
             respoce = SendMsgGateWay("", MsgText, False, _
-                IIf(Scheduled = CDate(""), Date.Now, Scheduled), _
-                IIf(Scheduled = CDate(""), Date.Now, Scheduled))
+                IIf(Scheduled = Nothing, Date.Now, Scheduled), _
+                IIf(Scheduled = Nothing, Date.Now, Scheduled))
             Return True
         Catch ex As Exception
             Return False

@@ -78,6 +78,17 @@ Public Class SmsTests
     End Sub
 
     <Test()>
+    Public Sub SendMessageSendsTheTextToItsMobileNoThroughTheGateway()
+        TestDatabase.Create()
+        ArrangeGateway()
+        Dim intSent As Integer = GatewayLines().Length
+        Dim objSMS As New GateWaySMSCOMM With {.MobileNo = "9812345678"}
+        Assert.IsTrue(objSMS.SendMessage("Your visitor has arrived."), "sent")
+        Assert.AreEqual(intSent + 1, GatewayLines().Length, "one message at the gateway")
+        Assert.AreEqual("Your visitor has arrived.", GatewayLines().Last().Split(ControlChars.Tab)(7), "the text")
+    End Sub
+
+    <Test()>
     Public Sub ANumberThatIsNotTenDigitsIsRefused()
         TestDatabase.Create()
         ArrangeGateway()
