@@ -312,7 +312,7 @@ Public Class GateWaySMSCOMM
             Dim p As System.Uri = WebRequest.DefaultWebProxy.GetProxy(New Uri("http://www.google.co.in"))
         End If
         Try
-            respoce = SendMsgGateWay("", MsgText, False, _
+            respoce = SendMsgGateWay(MobileNo, MsgText, False, _
                 IIf(Scheduled = Nothing, Date.Now, Scheduled), _
                 IIf(Scheduled = Nothing, Date.Now, Scheduled))
             Return True

@@ -85,7 +85,8 @@ Public Class SmsTests
         Dim objSMS As New GateWaySMSCOMM With {.MobileNo = "9812345678"}
         Assert.IsTrue(objSMS.SendMessage("Your visitor has arrived."), "sent")
         Assert.AreEqual(intSent + 1, GatewayLines().Length, "one message at the gateway")
-        Assert.AreEqual("Your visitor has arrived.", GatewayLines().Last().Split(ControlChars.Tab)(7), "the text")
+        Dim strFields As String() = GatewayLines().Last().Split(ControlChars.Tab)
+        Assert.AreEqual("9812345678|Your visitor has arrived.", strFields(4) & "|" & strFields(7), "number and text")
     End Sub
 
     <Test()>
