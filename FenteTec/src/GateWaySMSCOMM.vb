@@ -315,7 +315,7 @@ Public Class GateWaySMSCOMM
             respoce = SendMsgGateWay(MobileNo, MsgText, False, _
                 IIf(Scheduled = Nothing, Date.Now, Scheduled), _
                 IIf(Scheduled = Nothing, Date.Now, Scheduled))
-            Return True
+            Return respoce <> "" And respoce <> "False"
         Catch ex As Exception
             Return False
         End Try

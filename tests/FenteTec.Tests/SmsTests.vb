@@ -78,7 +78,7 @@ Public Class SmsTests
     End Sub
 
     <Test()>
-    Public Sub SendMessageSendsTheTextToItsMobileNoThroughTheGateway()
+    Public Sub SendMessageSendsTheTextToItsMobileNoThroughTheGatewayAndFailsWhenItCannotBeReached()
         TestDatabase.Create()
         ArrangeGateway()
         Dim intSent As Integer = GatewayLines().Length
@@ -87,6 +87,13 @@ Public Class SmsTests
         Assert.AreEqual(intSent + 1, GatewayLines().Length, "one message at the gateway")
         Dim strFields As String() = GatewayLines().Last().Split(ControlChars.Tab)
         Assert.AreEqual("9812345678|Your visitor has arrived.", strFields(4) & "|" & strFields(7), "number and text")
+        Dim strGateway As String = FenteTec.My.MySettings.Default.SMSGateway
+        Try
+            FenteTec.My.MySettings.Default("SMSGateway") = "127.0.0.1:1"
+            Assert.IsFalse(objSMS.SendMessage("Your visitor has arrived."), "no gateway, not sent")
+        Finally
+            FenteTec.My.MySettings.Default("SMSGateway") = strGateway
+        End Try
     End Sub
 
     <Test()>
