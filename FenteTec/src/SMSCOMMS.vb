@@ -110,8 +110,8 @@ Public Class SMSCOMMS
     End Sub
 
     ''' <summary>
-    ''' Writes the whole AT sequence in one pass without waiting for each reply, and relies on the
-    ''' reader thread to react to the modem's output.
+    ''' Writes the AT commands without waiting for each reply, then waits for the modem's ">"
+    ''' prompt, which the reader thread reports, before writing the body.
     ''' </summary>
     Public Function SendSMS(ByVal CellNumber As String, ByVal SMSMessage As String) As Boolean
         Dim MessageToSent As String = Nothing
@@ -130,14 +130,17 @@ Public Class SMSCOMMS
             SMSPort.WriteLine("AT" & Chr(13))
             SMSPort.WriteLine("AT+CMGF=1" & Chr(13))
             SMSPort.WriteLine("AT+CSCA=" & Chr(34) & "+919422099997" & Chr(34) & Chr(13) & Chr(10))
-            SMSPort.WriteLine("AT+CMGS=" & Chr(34) & CellNumber & Chr(34) & Chr(13) & Chr(10))
-            ' Cleared just before the body is written. The reader thread sets it when it sees the
-            ' modem's ">" prompt.
+            ' Cleared before the message is opened. The reader thread sets it when it sees the
+            ' modem's ">" prompt, which is waited for up to five seconds.
             _ContSMS = False
+            SMSPort.WriteLine("AT+CMGS=" & Chr(34) & CellNumber & Chr(34) & Chr(13) & Chr(10))
+            For i As Integer = 1 To 50
+                If _ContSMS = True Then Exit For
+                SleepThread()
+            Next
             ' Ctrl-Z, Chr(26), ends the message body and tells the modem to send it.
             SMSPort.WriteLine(MessageToSent & Chr(13) & Chr(10) & Chr(26))
-            ' The message is logged and the box shown only if the reader had already seen the
-            ' prompt by the time the write returned.
+            ' The message is logged and the box shown only if the modem gave the prompt.
             If _ContSMS = True Then
                 SaveSentMessage(MessageToSent, "A")
                 _SentMessage = True

@@ -162,7 +162,8 @@ Public Class SmsTests
         TestSession.Login("Admin", "admin")
         Dialogs.OnForm("frm_SMSParameter", Sub(f)
                                                Dim frmSetting As frm_SMSParameter = DirectCast(f, frm_SMSParameter)
-                                               frmSetting.cmbBaudRate.SelectedItem = "9600"
+                                               ' The fastest line, on which the text is written long before a modem gives its prompt.
+                                               frmSetting.cmbBaudRate.SelectedItem = "921600"
                                                frmSetting.cmbDataBit.SelectedItem = "8"
                                                f.BeginInvoke(Sub() frmSetting.cmdSave.PerformClick())
                                            End Sub)
