@@ -407,9 +407,9 @@ Public Class clsFunctions
                         If Not Trim(drGateCriteria("FieldValue").ToString()) = "" Then
                             CALVAVEXLib.strFilterOn = CALVAVEXLib.strFilterOn & "[" & drGateCriteria("FieldName").ToString() & "] " & drGateCriteria("Condition").ToString() & " " & drGateCriteria("FieldValue").ToString() & ", "
                             If Trim(drGateCriteria("Condition").ToString()) = "Like" And drGateCriteria("FieldDataType") = "System.DateTime" Then
-                                strFilterCriteria = strFilterCriteria + IIf(ReturnColumnName(drGateCriteria("FieldName").ToString()) = "", "[" & drGateCriteria("FieldName").ToString() & "]", ReturnColumnName(drGateCriteria("FieldName").ToString()) & " = " & ChangeString(strValue, True, True))
+                                strFilterCriteria = strFilterCriteria + IIf(ReturnColumnName(drGateCriteria("FieldName").ToString()) = "", "[" & drGateCriteria("FieldName").ToString() & "]", ReturnColumnName(drGateCriteria("FieldName").ToString())) & " = " & ChangeString(strValue, True, True) & " and "
                             ElseIf Trim(drGateCriteria("Condition").ToString()) = "==" Then
-                                strFilterCriteria = strFilterCriteria + IIf(ReturnColumnName(drGateCriteria("FieldName").ToString()) = "", "[" & drGateCriteria("FieldName").ToString() & "]", ReturnColumnName(drGateCriteria("FieldName").ToString())) & " = " & ChangeString(strValue, True, True)
+                                strFilterCriteria = strFilterCriteria + IIf(ReturnColumnName(drGateCriteria("FieldName").ToString()) = "", "[" & drGateCriteria("FieldName").ToString() & "]", ReturnColumnName(drGateCriteria("FieldName").ToString())) & " = " & ChangeString(strValue, True, True) & " and "
                             ElseIf Trim(drGateCriteria("Condition").ToString()) = "IN" Then
                                 strFilterCriteria = strFilterCriteria & " ("
                                 Dim intLengthStr As Integer

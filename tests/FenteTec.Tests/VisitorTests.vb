@@ -291,6 +291,31 @@ Public Class VisitorTests
     End Sub
 
     <Test()>
+    Public Sub VisitorHistoryIsFilteredByAVisitDateLikeADayTogetherWithAName()
+        TestDatabase.Create()
+        AddVisit("Ravi Kumar", 29, 0)
+        AddVisit("Ravi Kumar", 29, 0, 3)
+        AddVisit("Asha Rao", 29, 0, 3)
+        TestSession.Login("Admin", "admin")
+        TestSession.MainForm.mnuHistory.PerformClick()
+        Dim frmHistory As frm_VisitorHistory = Child(Of frm_VisitorHistory)()
+        Dialogs.OnForm("frm_Filter", Sub(f)
+                                         Dim grdFilter As DataGridView = DirectCast(f, frm_Filter).dtgFilter
+                                         Dim rowDate As DataGridViewRow = grdFilter.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Field").Value) = "Visit Date")
+                                         rowDate.Cells("Check").Value = True
+                                         rowDate.Cells("Condition").Value = "Like"
+                                         rowDate.Cells("Value").Value = Now.AddDays(-3).ToString("dd-MM-yyyy")
+                                         Dim rowName As DataGridViewRow = grdFilter.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Field").Value) = "Visitor Name")
+                                         rowName.Cells("Check").Value = True
+                                         rowName.Cells("Condition").Value = "="
+                                         rowName.Cells("Value").Value = "Ravi Kumar"
+                                         DirectCast(f, frm_Filter).cmdOK.PerformClick()
+                                     End Sub)
+        frmHistory.mnuFilter.PerformClick()
+        Assert.AreEqual("Ravi Kumar", Names(frmHistory.dtgVisitorHistory), "his visit of that day")
+    End Sub
+
+    <Test()>
     Public Sub AFilterOffersANameThatIsPartOfAnother()
         TestDatabase.Create()
         AddVisit("Asha Rao", 29)
