@@ -1093,7 +1093,7 @@ Public Class clsProcedures
             dataTable1 = grd.DataSource
             If dataTable1.Columns(strcolumn).DataType IsNot Type.GetType("System.DateTime") Then
 
-                dataTable1.DefaultView.Sort = strcolumn & " " & IIf(grd.SortOrder = System.Windows.Forms.SortOrder.None, "ASC", "DESC")
+                dataTable1.DefaultView.Sort = strcolumn & " " & IIf(grd.SortOrder = System.Windows.Forms.SortOrder.Descending, "DESC", "ASC")
                 ' The column name is bracketed and quotes in FindStr are doubled, so names with
                 ' spaces and text with apostrophes still form a valid filter.
                 dataTable1.DefaultView.RowFilter = "[" & strcolumn & "] like '" & Replace(FindStr, "'", "''") & "%'"

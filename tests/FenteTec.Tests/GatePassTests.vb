@@ -181,6 +181,18 @@ Public Class GatePassTests
         Assert.AreEqual(0, CInt(TestDatabase.Scalar("Select count(*) from TBL_Transaction")), "nothing saved")
     End Sub
 
+    <Test()>
+    Public Sub TypingInTheListFindsTheVisitorAndKeepsTheListInNameOrder()
+        TestDatabase.Create()
+        For Each strVisitor As String In {"Sunil Joshi", "Anil Rao", "Ravi Kumar"}
+            ArrangeAuthorizedVisit(strVisitor)
+        Next
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmGrid.dtgMainGrid, {New KeyPressEventArgs("r"c)})
+        Assert.AreEqual("Ravi Kumar", frmGrid.dtgMainGrid("Visitor Name", frmGrid.dtgMainGrid.CurrentCell.RowIndex).Value, "found")
+        Assert.AreEqual("Anil Rao,Ravi Kumar,Sunil Joshi", String.Join(",", frmGrid.dtgMainGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Visitor Name").Value))), "in name order")
+    End Sub
+
     ''' <summary>Fills the walk-in form: a new visitor of a new company at a new address, to meet the Administrator.</summary>
     Private Sub FillWalkIn(ByVal frmWalkIn As frm_GatePassNoAuthorization, ByVal strVisitor As String, ByVal blnPrint As Boolean, Optional ByVal intHost As Integer = 1)
         ' Typed first: the click on the duration takes the focus from the organization, whose
