@@ -133,8 +133,10 @@ Public Class frm_MasterGrid
             Case "Vehicle Transaction"
             Case "Gate Pass Print Format"
                 ' The print format list has no filter, and only the SYSTEM user can add or delete
-                ' formats. For every other user, New and Delete are hidden here.
+                ' formats. For every other user, New and Delete are hidden here. Set as Default is
+                ' offered to every user who opens the list.
                 mnuFilter.Visible = False
+                mnuSetDefault.Visible = True
                 mnuClearFilter.Visible = False
                 Dim blnEnable As Boolean = False
                 If UCase(SMGLib.strCurrentUser) = "SYSTEM" Then

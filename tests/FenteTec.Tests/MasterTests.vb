@@ -482,6 +482,7 @@ Public Class MasterTests
         Assert.AreEqual("Guest", TestDatabase.Scalar("Select ModifiedLabel from TBL_GatePassFields where GatePassID = 2 and FieldID = " & intField))
         Assert.AreEqual("Guest", strLabel, "the format's list shows the new label")
         SelectRow(frmGrid.dtgMainGrid, 2)
+        Assert.IsTrue(frmGrid.mnuSetDefault.Available, "Set as Default offered")
         frmGrid.mnuSetDefault.PerformClick()
         Assert.AreEqual(2, CInt(TestDatabase.Scalar("Select GatePassID from TBL_GatePass where IsDefaultFormat = 1")), "new default")
     End Sub
