@@ -469,10 +469,13 @@ Public Class frm_MasterGrid
 #Region "Search Timer"
     Private Sub tmGridSearch_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmGridSearch.Tick
         ' Ends the type-ahead search: clears the text, resets the current cell's colors and stops
-        ' the timer until the next key press.
+        ' the timer until the next key press. A list reloaded empty meanwhile, as by a filter that
+        ' matches nothing, has no current cell to reset.
         FindStr = ""
-        dtgMainGrid.CurrentCell.Style.SelectionBackColor = dtgMainGrid.DefaultCellStyle.SelectionBackColor
-        dtgMainGrid.CurrentCell.Style.SelectionForeColor = dtgMainGrid.DefaultCellStyle.SelectionForeColor
+        If Not dtgMainGrid.CurrentCell Is Nothing Then
+            dtgMainGrid.CurrentCell.Style.SelectionBackColor = dtgMainGrid.DefaultCellStyle.SelectionBackColor
+            dtgMainGrid.CurrentCell.Style.SelectionForeColor = dtgMainGrid.DefaultCellStyle.SelectionForeColor
+        End If
         tmGridSearch.Stop()
     End Sub
 #End Region

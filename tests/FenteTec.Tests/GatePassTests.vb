@@ -191,6 +191,17 @@ Public Class GatePassTests
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmGrid.dtgMainGrid, {New KeyPressEventArgs("r"c)})
         Assert.AreEqual("Ravi Kumar", frmGrid.dtgMainGrid("Visitor Name", frmGrid.dtgMainGrid.CurrentCell.RowIndex).Value, "found")
         Assert.AreEqual("Anil Rao,Ravi Kumar,Sunil Joshi", String.Join(",", frmGrid.dtgMainGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Visitor Name").Value))), "in name order")
+        Dialogs.OnForm("frm_Filter", Sub(f)
+                                         Dim rowName As DataGridViewRow = DirectCast(f, frm_Filter).dtgFilter.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Field").Value) = "Visitor Name")
+                                         rowName.Cells("Check").Value = True
+                                         rowName.Cells("Condition").Value = "="
+                                         rowName.Cells("Value").Value = "Nobody"
+                                         DirectCast(f, frm_Filter).cmdOK.PerformClick()
+                                     End Sub)
+        frmGrid.mnuFilter.PerformClick()
+        Assert.AreEqual(0, frmGrid.dtgMainGrid.Rows.Count, "the filter lists nobody")
+        GetType(frm_MasterGrid).GetMethod("tmGridSearch_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmGrid, {Nothing, EventArgs.Empty})
+        Assert.IsFalse(frmGrid.tmGridSearch.Enabled, "the search ends on the empty list")
     End Sub
 
     ''' <summary>Fills the walk-in form: a new visitor of a new company at a new address, to meet the Administrator.</summary>
