@@ -172,11 +172,11 @@ Public Class frmUpdateAgp
 
             System.Threading.Thread.Sleep(100)
             ' This must follow UpdateExe: CopyFiles skips any name already present in the target
-            ' folder, so only UpdateExe replaces the program file.
+            ' folder except report (.rdlc) files, so only UpdateExe replaces the program file.
             lblStatus.Text = "Copying new Files..."
             System.Windows.Forms.Application.DoEvents()
             'Copying the files of the Current Folder that are not yet in the AGP Folder
-            '(New files) from Current Folder to AGP Folder
+            '(New files), and the report files, from Current Folder to AGP Folder
             CopyNewAGPFiles(txtAGPPath.Text)
 
             System.Threading.Thread.Sleep(100)
@@ -655,10 +655,11 @@ Public Class frmUpdateAgp
     End Sub
 
     ''' <summary>
-    ''' Copies each file of SrcPath that is not yet in DestPath, skipping the running setup program,
-    ''' then repeats for each subfolder into a subfolder of DestPath with the same name. DestPath is
-    ''' created only when a file needs copying. Each call has its own Try, so an error stops the
-    ''' rest of that folder but not the parent's other subfolders.
+    ''' Copies each file of SrcPath that is not yet in DestPath, and each report (.rdlc) file over the
+    ''' one already there, skipping the running setup program, then repeats for each subfolder into
+    ''' a subfolder of DestPath with the same name. DestPath is created only when a file needs
+    ''' copying. Each call has its own Try, so an error stops the rest of that folder but not the
+    ''' parent's other subfolders.
     ''' </summary>
     Private Sub CopyFiles(ByVal SrcPath As String, ByVal DestPath As String)
         '-----------------------------------------------------------------------------------------------
@@ -679,7 +680,7 @@ Public Class frmUpdateAgp
             For Each fri In fiArr
                 ' Paths are compared upper-cased so the running setup file is recognised whatever
                 ' its letter case.
-                If fri.FullName.ToUpper <> System.Windows.Forms.Application.ExecutablePath.ToUpper And Not File.Exists(DestPath & "\" & fri.Name) Then
+                If fri.FullName.ToUpper <> System.Windows.Forms.Application.ExecutablePath.ToUpper And (Not File.Exists(DestPath & "\" & fri.Name) Or Microsoft.VisualBasic.Right(fri.FullName, 5).ToLower = ".rdlc") Then
                     If Not Directory.Exists(DestPath) Then
                         Directory.CreateDirectory(DestPath)
                     End If

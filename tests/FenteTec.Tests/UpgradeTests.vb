@@ -86,6 +86,8 @@ Public Class UpgradeTests
     Public Sub TheStepsBehindTheLockCopyTheProgramAndTheNewFiles()
         Dim strFolder As String = MakeInstalledFolder("Data62")
         File.WriteAllText(Path.Combine(strFolder, "StandIns.dll"), "installed library")
+        Directory.CreateDirectory(Path.Combine(strFolder, "Reports"))
+        File.WriteAllText(Path.Combine(strFolder, "Reports", "rpt_InwardTran.rdlc"), "outdated report")
         Dim frmUpgrade As New frmUpdateAgp
         Assert.IsTrue(RunStep(frmUpgrade, "CheckAppVersion", strFolder, "FenteTec.exe"), "the installed program is older")
         Assert.IsTrue(RunStep(frmUpgrade, "UpdateExe", strFolder, "FenteTec.exe"), "program copied")
@@ -98,5 +100,6 @@ Public Class UpgradeTests
         Assert.IsTrue(File.Exists(Path.Combine(strFolder, "DB Scripts", "SQL_TABLES.sql")), "new files in subfolders copied")
         Assert.IsTrue(File.Exists(Path.Combine(strFolder, "FenteTec.exe.config")), "new files copied")
         Assert.AreEqual("installed library", File.ReadAllText(Path.Combine(strFolder, "StandIns.dll")), "files already there are kept")
+        Assert.IsTrue(File.ReadAllBytes(Path.Combine(Application.StartupPath, "Reports", "rpt_InwardTran.rdlc")).SequenceEqual(File.ReadAllBytes(Path.Combine(strFolder, "Reports", "rpt_InwardTran.rdlc"))), "reports already there are replaced")
     End Sub
 End Class
