@@ -301,9 +301,9 @@ Public Class frm_GatePassEntry
                 cmbAddress.SelectedValue = IIf(IsDBNull(Address), 0, Address)
                 Dim dt1 As DataTable
                 dt1 = ds.Tables(0)
-                ' City and phone are filled from the first row of the returned addresses.
-                cmbCity.Text = IIf(IsDBNull(dt1.Rows(0).Item("ExtCompanyCity").ToString) Or Trim(dt1.Rows(0).Item("ExtCompanyCity").ToString) = "", "", Trim(dt1.Rows(0).Item("ExtCompanyCity").ToString))
-                txtPhone.Text = IIf(IsDBNull(dt1.Rows(0).Item("ExtCompanyPhone").ToString) Or Trim(dt1.Rows(0).Item("ExtCompanyPhone").ToString) = "", "", Trim(dt1.Rows(0).Item("ExtCompanyPhone").ToString))
+                ' City and phone are filled from the row of the address selected above.
+                cmbCity.Text = IIf(IsDBNull(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString) Or Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString) = "", "", Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString))
+                txtPhone.Text = IIf(IsDBNull(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString) Or Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString) = "", "", Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString))
                 dt1 = Nothing
             End If
         Catch ex As Exception

@@ -204,6 +204,25 @@ Public Class GatePassTests
         Assert.IsFalse(frmGrid.tmGridSearch.Enabled, "the search ends on the empty list")
     End Sub
 
+    <Test()>
+    Public Sub ModifyShowsTheCityAndPhoneOfTheStoredAddressAndSavesThemBack()
+        TestDatabase.Create()
+        Dim intTranId As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
+        TestDatabase.Execute("INSERT INTO TBL_CompanyAddresses (AddressId, ExtCompanyId, ExtCompanyAddress, ExtCompanyCity, ExtCompanyPhone) SELECT (Select ISNULL(MAX(AddressId), 0) + 1 from TBL_CompanyAddresses), VisitorCompanyId, '12 Park Street', 'Pune', '111' FROM TBL_Transaction WHERE TranId = " & intTranId)
+        TestDatabase.Execute("INSERT INTO TBL_CompanyAddresses (AddressId, ExtCompanyId, ExtCompanyAddress, ExtCompanyCity, ExtCompanyPhone) SELECT (Select ISNULL(MAX(AddressId), 0) + 1 from TBL_CompanyAddresses), VisitorCompanyId, '4 Hill Road', 'Nashik', '222' FROM TBL_Transaction WHERE TranId = " & intTranId)
+        TestDatabase.Execute("Update TBL_Transaction set VisitorCompanyAddressId = (Select MAX(AddressId) from TBL_CompanyAddresses) where TranId = " & intTranId)
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
+        Dim strShown As String = ""
+        Dialogs.OnForm("frm_GatePassEntry", Sub(f)
+                                                Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
+                                                strShown = frmEntry.cmbAddress.Text & "," & frmEntry.cmbCity.Text & "," & frmEntry.txtPhone.Text
+                                                frmEntry.cmdSave.PerformClick()
+                                            End Sub)
+        frmGrid.mnuModify.PerformClick()
+        Assert.AreEqual("4 Hill Road,Nashik,222", strShown, "the stored address's city and phone")
+        Assert.AreEqual("Nashik,222", TestDatabase.Scalar("Select AD.ExtCompanyCity + ',' + AD.ExtCompanyPhone from TBL_Transaction TR join TBL_CompanyAddresses AD on AD.AddressId = TR.VisitorCompanyAddressId where TR.TranId = " & intTranId), "saved back unchanged")
+    End Sub
+
     ''' <summary>Fills the walk-in form: a new visitor of a new company at a new address, to meet the Administrator.</summary>
     Private Sub FillWalkIn(ByVal frmWalkIn As frm_GatePassNoAuthorization, ByVal strVisitor As String, ByVal blnPrint As Boolean, Optional ByVal intHost As Integer = 1)
         ' Typed first: the click on the duration takes the focus from the organization, whose
