@@ -716,7 +716,7 @@ Public Class frm_GatePassEntry
                     txtVisitType.Text = dr("Visit Type")
                     txtDepartment.Text = IIf(IsDBNull(dr("Department")), "", dr("Department"))
                     txtDuration.Text = dr("Expected Duration")
-                    txtPurpose.Text = IIf(Trim(dr("Purpose")) = "" Or IsDBNull(dr("Purpose")), "", dr("Purpose"))
+                    txtPurpose.Text = IIf(Trim(dr("Purpose").ToString) = "" Or IsDBNull(dr("Purpose")), "", dr("Purpose"))
                 End If
                 ' The reader is closed as soon as the fields are copied.
                 dr.Close()
