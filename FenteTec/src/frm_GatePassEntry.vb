@@ -661,9 +661,11 @@ Public Class frm_GatePassEntry
     End Sub
 
     Private Sub cmbVisitorName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVisitorName.LostFocus
-        ' Runs the selection logic again whenever focus leaves the combo, so the dependent fields
-        ' are reloaded from the current selection.
-        cmbVisitorName_SelectedIndexChanged(sender, e)
+        ' Runs the selection logic again when focus leaves the combo on another visitor than the
+        ' one of intRowId, so the dependent fields and a captured photo are not reloaded needlessly.
+        If cmbVisitorName.SelectedValue <> clsFuncObj.FindFieldValue("Select VisitorId from tbl_Transaction where TranId = " & intRowId, "VisitorId") Then
+            cmbVisitorName_SelectedIndexChanged(sender, e)
+        End If
     End Sub
 
     Private Sub cmbVisitorName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVisitorName.SelectedIndexChanged

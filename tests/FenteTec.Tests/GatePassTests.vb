@@ -205,6 +205,35 @@ Public Class GatePassTests
     End Sub
 
     <Test()>
+    Public Sub ChoosingAVisitorForANewPassShowsHisPendingVisitAndKeepsACapturedPhoto()
+        TestDatabase.Create()
+        ' An earlier, issued visit of Ravi Kumar for an interview, then his pending visit with no purpose stored.
+        Dim intEarlier As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
+        TestDatabase.Execute("Update TBL_Transaction set IssueGatePass = 1, VisitTypeId = 14, Purpose = 'Interview' where TranId = " & intEarlier)
+        TestDatabase.Execute("INSERT INTO TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, MainEmpToMeetId, VisitorStatusId, ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose, IssueGatePass, AuthoRequest, PersonsAccompanying, IsAppointment, IsExecuted, MeetingLocation, GatePassID, SiteID) " &
+                             "SELECT VisitorId, VisitDate, VisitTime, VisitorCompanyId, 1, 32, ExpectedDuration, 12, VisitorTypeId, NULL, 0, 0, 0, 0, 0, 0, 0, 22 FROM TBL_Transaction WHERE TranId = " & intEarlier)
+        Dim intPending As Integer = CInt(TestDatabase.Scalar("Select MAX(TranId) from TBL_Transaction"))
+        ' The list is opened while no authorization is required, so New is enabled; authorization
+        ' is then required, as System › Parameters saves it, and New opens the entry form.
+        TestDatabase.Execute("Update TBL_Parameters set AuthorizationRequired = 0")
+        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
+        CALVAVEXLib.blnAuthorizationRequired = True
+        Dim strShown As String = "", imgCaptured As New Bitmap(8, 8), blnPhotoKept As Boolean
+        Dialogs.OnForm("frm_GatePassEntry", Sub(f)
+                                                Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
+                                                frmEntry.cmbVisitorName.SelectedValue = CInt(TestDatabase.Scalar("Select VisitorId from TBL_Transaction where TranId = " & intPending))
+                                                strShown = frmEntry.intRowId & "," & frmEntry.txtVisitType.Text & "," & frmEntry.txtPurpose.Text
+                                                frmEntry.PicVisitorPhoto.Image = imgCaptured
+                                                GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmEntry.cmbVisitorName, {EventArgs.Empty})
+                                                blnPhotoKept = frmEntry.PicVisitorPhoto.Image Is imgCaptured
+                                                frmEntry.cmdCancel.PerformClick()
+                                            End Sub)
+        frmGrid.mnuNew.PerformClick()
+        Assert.AreEqual(intPending & ",Official,", strShown, "the pending visit, its purpose empty")
+        Assert.IsTrue(blnPhotoKept, "the captured photo is kept when the visitor combo loses the focus")
+    End Sub
+
+    <Test()>
     Public Sub ModifyShowsTheCityAndPhoneOfTheStoredAddressAndSavesThemBack()
         TestDatabase.Create()
         Dim intTranId As Integer = ArrangeAuthorizedVisit("Ravi Kumar")
