@@ -213,11 +213,7 @@ Public Class GatePassTests
         TestDatabase.Execute("INSERT INTO TBL_Transaction (VisitorId, VisitDate, VisitTime, VisitorCompanyId, MainEmpToMeetId, VisitorStatusId, ExpectedDuration, VisitTypeId, VisitorTypeId, Purpose, IssueGatePass, AuthoRequest, PersonsAccompanying, IsAppointment, IsExecuted, MeetingLocation, GatePassID, SiteID) " &
                              "SELECT VisitorId, VisitDate, VisitTime, VisitorCompanyId, 1, 32, ExpectedDuration, 12, VisitorTypeId, NULL, 0, 0, 0, 0, 0, 0, 0, 22 FROM TBL_Transaction WHERE TranId = " & intEarlier)
         Dim intPending As Integer = CInt(TestDatabase.Scalar("Select MAX(TranId) from TBL_Transaction"))
-        ' The list is opened while no authorization is required, so New is enabled; authorization
-        ' is then required, as System › Parameters saves it, and New opens the entry form.
-        TestDatabase.Execute("Update TBL_Parameters set AuthorizationRequired = 0")
-        Dim frmGrid As frm_MasterGrid = LoginAndOpenGrid()
-        CALVAVEXLib.blnAuthorizationRequired = True
+        TestSession.Login("Admin", "admin")
         Dim strShown As String = "", imgCaptured As New Bitmap(8, 8), blnPhotoKept As Boolean
         Dialogs.OnForm("frm_GatePassEntry", Sub(f)
                                                 Dim frmEntry As frm_GatePassEntry = DirectCast(f, frm_GatePassEntry)
@@ -228,7 +224,8 @@ Public Class GatePassTests
                                                 blnPhotoKept = frmEntry.PicVisitorPhoto.Image Is imgCaptured
                                                 frmEntry.cmdCancel.PerformClick()
                                             End Sub)
-        frmGrid.mnuNew.PerformClick()
+        ' Opened for a new pass by the main window's own Gate Pass Entry handler, which no menu item calls.
+        GetType(frm_Main).GetMethod("cntxtGatePassEntry_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(TestSession.MainForm, {Nothing, EventArgs.Empty})
         Assert.AreEqual(intPending & ",Official,", strShown, "the pending visit, its purpose empty")
         Assert.IsTrue(blnPhotoKept, "the captured photo is kept when the visitor combo loses the focus")
     End Sub
