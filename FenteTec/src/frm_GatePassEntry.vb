@@ -302,8 +302,9 @@ Public Class frm_GatePassEntry
                 Dim dt1 As DataTable
                 dt1 = ds.Tables(0)
                 ' City and phone are filled from the row of the address selected above.
-                cmbCity.Text = IIf(IsDBNull(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString) Or Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString) = "", "", Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyCity").ToString))
-                txtPhone.Text = IIf(IsDBNull(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString) Or Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString) = "", "", Trim(dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0)).Item("ExtCompanyPhone").ToString))
+                Dim drAddress As DataRow = dt1.Rows(Math.Max(cmbAddress.SelectedIndex, 0))
+                cmbCity.Text = IIf(IsDBNull(drAddress.Item("ExtCompanyCity").ToString) Or Trim(drAddress.Item("ExtCompanyCity").ToString) = "", "", Trim(drAddress.Item("ExtCompanyCity").ToString))
+                txtPhone.Text = IIf(IsDBNull(drAddress.Item("ExtCompanyPhone").ToString) Or Trim(drAddress.Item("ExtCompanyPhone").ToString) = "", "", Trim(drAddress.Item("ExtCompanyPhone").ToString))
                 dt1 = Nothing
             End If
         Catch ex As Exception
